@@ -1,0 +1,26 @@
+/*
+ * Loads the layout of the button bar, an empty grid. QPSView places it in its bottom row, spanning
+ * both columns, and it has no code of its own.
+ */
+using System.Diagnostics.CodeAnalysis;
+using System.Windows;
+using System.Windows.Controls;
+using com.galdalor.pelnevan.synergy.pluginAPI;
+using com.galdalor.tulip.barker.capacity;
+using com.galdalor.tulip.capacity;
+using com.galdalor.tulip.constraintsAPI;
+using GaldaLor.Synergy.QuickPlatformSelector.Controller;
+
+namespace GaldaLor.Synergy.QuickPlatformSelector.View
+{
+    /// <summary>
+    /// Interaction logic for ButtonBarView.xaml
+    /// </summary>
+    public partial class ButtonBarView : UserControl
+    {
+        public ButtonBarView()
+        {
+            InitializeComponent();
+        }
+    }
+}

@@ -1,0 +1,17 @@
+using System.Windows;
+using System.Windows.Controls;
+using GaldaLor.Synergy.QuickPlatformSelector.Application;
+
+namespace GaldaLor.Synergy.QuickPlatformSelector.View
+{
+	public partial class SelectPlatformView : System.Windows.Controls.UserControl
+	{
+		#region Constructor
+		public SelectPlatformView()
+		{
+			// Required to initialize variables
+			InitializeComponent();
+		}
+		#endregion
+    }
+}

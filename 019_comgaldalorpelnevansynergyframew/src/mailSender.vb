@@ -1,0 +1,37 @@
+Imports System.Text
+
+Public Class MailSender
+
+    ''' <summary>
+    ''' Builds a mailto: URI from the three values in the order to, subject, body, and hands it
+    ''' to the shell, which opens the default mail client with the message filled in.
+    ''' </summary>
+    Public Sub sendEmail(ByVal emailTo As String, ByVal subject As String, ByVal emailBody As String)
+
+        Dim sb1 As StringBuilder = New StringBuilder()
+
+        ' Start to construct the horrid mailto: paramater
+        sb1.Append("mailto:")
+        sb1.Append(emailTo)
+        sb1.Append("?subject=")
+        sb1.Append(subject)
+        sb1.Append("&body=")
+        sb1.Append(emailBody)
+
+        Dim theProcess As New Process()
+        theProcess.StartInfo.FileName = sb1.ToString()
+        ' UseShellExecute must be True so the mailto: URI goes to its registered protocol
+        ' handler instead of being started as an executable.
+        theProcess.StartInfo.UseShellExecute = True
+        theProcess.StartInfo.RedirectStandardOutput = False
+        theProcess.Start()
+
+        ' Disposing frees only the Process object; the mail client started by the shell keeps
+        ' running.
+        theProcess.Dispose()
+
+
+    End Sub
+
+
+End Class

@@ -1,0 +1,20 @@
+/*
+ * Code-behind that only loads the welcome view's markup, a grid holding an empty canvas.
+ */
+using System.Windows;
+using System.Windows.Controls;
+
+namespace GaldaLor.Synergy.RequirementsWorkbench.Plugin.View
+{
+	/// <summary>
+	/// Interaction logic for WelcomeView.xaml
+	/// </summary>
+	public partial class WelcomeView : UserControl
+	{
+		public WelcomeView()
+		{
+			InitializeComponent();
+		}
+        
+	}
+}

@@ -1,0 +1,54 @@
+Partial Class UserControl_DiskShelves_v3
+    Inherits SDSBaseUserControl
+
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_RAWSpace As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_Controllers As Syncfusion.Windows.Forms.Tools.ComboBoxAdv
+    Friend WithEvents GroupBox_Stack As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button_ClearShelf6 As System.Windows.Forms.Button
+    Friend WithEvents Button_ClearShelf5 As System.Windows.Forms.Button
+    Friend WithEvents Button_ClearShelf4 As System.Windows.Forms.Button
+    Friend WithEvents Button_ClearShelf3 As System.Windows.Forms.Button
+    Friend WithEvents Button_ClearShelf2 As System.Windows.Forms.Button
+    Friend WithEvents Button_ClearShelf1 As System.Windows.Forms.Button
+    Friend WithEvents Button_AddStack As System.Windows.Forms.Button
+    Friend WithEvents Button_ClearDiskTypes As System.Windows.Forms.Button
+    Friend WithEvents Label_ShelfID6 As System.Windows.Forms.Label
+    Friend WithEvents Label_ShelfID5 As System.Windows.Forms.Label
+    Friend WithEvents Label_ShelfID4 As System.Windows.Forms.Label
+    Friend WithEvents Label_ShelfID3 As System.Windows.Forms.Label
+    Friend WithEvents Label_ShelfID2 As System.Windows.Forms.Label
+    Friend WithEvents Label_ShelfID1 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown_Slot_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_Cabinet_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DiskCount_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ComboBox_DiskType_6 As System.Windows.Forms.ComboBox
+    Friend WithEvents NumericUpDown_Slot_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_Cabinet_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DiskCount_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ComboBox_DiskType_5 As System.Windows.Forms.ComboBox
+    Friend WithEvents NumericUpDown_Slot_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_Cabinet_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DiskCount_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ComboBox_DiskType_4 As System.Windows.Forms.ComboBox
+    Friend WithEvents NumericUpDown_Slot_3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_Cabinet_3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DiskCount_3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ComboBox_DiskType_3 As System.Windows.Forms.ComboBox
+    Friend WithEvents NumericUpDown_Slot_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_Cabinet_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DiskCount_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ComboBox_DiskType_2 As System.Windows.Forms.ComboBox
+    Friend WithEvents NumericUpDown_Slot_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_Cabinet_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DiskCount_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_DiskType_1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label_144FC As System.Windows.Forms.Label
+End Class

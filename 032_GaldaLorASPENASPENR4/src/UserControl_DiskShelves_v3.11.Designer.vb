@@ -1,0 +1,57 @@
+Partial Class UserControl_DiskShelves_v3
+    Inherits SDSBaseUserControl
+
+    Friend WithEvents Label_1000ATA As System.Windows.Forms.Label
+    Friend WithEvents Label_750ATA As System.Windows.Forms.Label
+    Friend WithEvents Label_500ATA As System.Windows.Forms.Label
+    Friend WithEvents Label_450FC As System.Windows.Forms.Label
+    Friend WithEvents Label_300FC As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents GroupBox_StackMapping As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox_PartnerFilerInitPorts As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox_PrimaryFilerInitPorts As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents ListBox_StackList As System.Windows.Forms.ListBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox_TieA As System.Windows.Forms.CheckBox
+    Friend WithEvents Label_OutAPort As System.Windows.Forms.Label
+    Friend WithEvents Label_OutBPort As System.Windows.Forms.Label
+    Friend WithEvents Label_InBPort As System.Windows.Forms.Label
+    Friend WithEvents Label_InAPort As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox_TieBPorts As System.Windows.Forms.CheckBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox_StackType As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_ATA As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_FC As System.Windows.Forms.RadioButton
+    Friend WithEvents Label_Status As System.Windows.Forms.Label
+    Friend WithEvents GroupBox_StackLocation As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_Location_B As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_Location_A As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox_FMC_Switch_LocationA As System.Windows.Forms.GroupBox
+    Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button_Decrement_Cab As System.Windows.Forms.Button
+    Friend WithEvents Button_Increment_Cab As System.Windows.Forms.Button
+    Friend WithEvents Button_CabinetBottom As System.Windows.Forms.Button
+    Friend WithEvents Button_CabinetTop As System.Windows.Forms.Button
+    Friend WithEvents TreeViewAdv_PrimaryInitPorts As Syncfusion.Windows.Forms.Tools.TreeViewAdv
+    Friend WithEvents TreeViewAdv_PartnerInitPorts As Syncfusion.Windows.Forms.Tools.TreeViewAdv
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox_FMC_Switch_LocationB As System.Windows.Forms.GroupBox
+    Friend WithEvents TreeViewAdv_SwitchPorts_A As Syncfusion.Windows.Forms.Tools.TreeViewAdv
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents RB_CabinetType As System.Windows.Forms.RadioButton
+    Friend WithEvents TextBox_cabinet1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_cabinet2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_cabinet6 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_cabinet5 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_cabinet4 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_cabinet3 As System.Windows.Forms.TextBox
+    Friend WithEvents Panel_Diskstacks_Out As System.Windows.Forms.Panel
+    Friend WithEvents Panel_diskstacks_In As System.Windows.Forms.Panel
+    Friend WithEvents ErrorProvider2 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+End Class

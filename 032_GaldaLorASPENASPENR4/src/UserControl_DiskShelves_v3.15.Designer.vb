@@ -1,0 +1,52 @@
+Partial Class UserControl_DiskShelves_v3
+    Inherits SDSBaseUserControl
+
+    Friend WithEvents NumericUpDown_DS2246_Cabinet_10 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DS2246_DiskCount_10 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ComboBox_DS2246_DiskType_10 As System.Windows.Forms.ComboBox
+    Friend WithEvents TextBox_DS2246_cabinet10 As System.Windows.Forms.TextBox
+    Friend WithEvents Button_DS2246_ClearShelf9 As System.Windows.Forms.Button
+    Friend WithEvents Label_DS2246_ShelfID9 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown_DS2246_Slot_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DS2246_Cabinet_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DS2246_DiskCount_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ComboBox_DS2246_DiskType_9 As System.Windows.Forms.ComboBox
+    Friend WithEvents TextBox_DS2246_cabinet9 As System.Windows.Forms.TextBox
+    Friend WithEvents Button_DS2246_ClearShelf8 As System.Windows.Forms.Button
+    Friend WithEvents Label_DS2246_ShelfID8 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown_DS2246_Slot_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DS2246_Cabinet_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DS2246_DiskCount_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ComboBox_DS2246_DiskType_8 As System.Windows.Forms.ComboBox
+    Friend WithEvents TextBox_DS2246_cabinet8 As System.Windows.Forms.TextBox
+    Friend WithEvents Button_DS2246_ClearShelf7 As System.Windows.Forms.Button
+    Friend WithEvents Label_DS2246_ShelfID7 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown_DS2246_Slot_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DS2246_Cabinet_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_DS2246_DiskCount_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ComboBox_DS2246_DiskType_7 As System.Windows.Forms.ComboBox
+    Friend WithEvents TextBox_DS2246_cabinet7 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox_DS2246_CabinetType As System.Windows.Forms.GroupBox
+    Friend WithEvents RB_DS2246_CabinetType As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button_DS2246_CabinetBottom As System.Windows.Forms.Button
+    Friend WithEvents Button_DS2246_CabinetTop As System.Windows.Forms.Button
+    Friend WithEvents Button_DS2246_Decrement_Cab As System.Windows.Forms.Button
+    Friend WithEvents Button_DS2246_Increment_Cab As System.Windows.Forms.Button
+    Friend WithEvents NumericUpDown_DS2246_Cabinet_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label_DS2246_Status As System.Windows.Forms.Label
+    Friend WithEvents Button_DS2246_ClearShelf1 As System.Windows.Forms.Button
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label_DS2246_450SAS As System.Windows.Forms.Label
+    Friend WithEvents Label_DS2246_600SAS As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Button_DS2246_ClearShelf6 As System.Windows.Forms.Button
+    Friend WithEvents Button_DS2246_ClearShelf5 As System.Windows.Forms.Button
+    Friend WithEvents Button_DS2246_ClearShelf4 As System.Windows.Forms.Button
+    Friend WithEvents Button_DS2246_ClearShelf3 As System.Windows.Forms.Button
+    Friend WithEvents Button_DS2246_ClearShelf2 As System.Windows.Forms.Button
+    Friend WithEvents Button_DS2246_AddStack As System.Windows.Forms.Button
+    Friend WithEvents Button_DS2246_ClearDiskTypes As System.Windows.Forms.Button
+    Friend WithEvents Label_DS2246_ShelfID6 As System.Windows.Forms.Label
+    Friend WithEvents Label_DS2246_ShelfID5 As System.Windows.Forms.Label
+End Class

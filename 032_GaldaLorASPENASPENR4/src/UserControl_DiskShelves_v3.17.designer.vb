@@ -1,0 +1,57 @@
+Partial Class UserControl_DiskShelves_v3
+    Inherits SDSBaseUserControl
+    Friend WithEvents nudDS4486_ShelfId_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents btnDS4486_Clear_10 As System.Windows.Forms.Button
+    Friend WithEvents lblDS4486_ShelfId_10 As System.Windows.Forms.Label
+    Friend WithEvents nudDS4486_Slot_10 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_Cabinet_10 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_DiskCount_10 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4486_DiskType_10 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtDS4486_Cabinet_10 As System.Windows.Forms.TextBox
+    Friend WithEvents btnDS4486_Clear_9 As System.Windows.Forms.Button
+    Friend WithEvents lblDS4486_ShelfId_9 As System.Windows.Forms.Label
+    Friend WithEvents nudDS4486_Slot_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_Cabinet_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_DiskCount_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4486_DiskType_9 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtDS4486_Cabinet_9 As System.Windows.Forms.TextBox
+    Friend WithEvents btnDS4486_Clear_8 As System.Windows.Forms.Button
+    Friend WithEvents lblDS4486_ShelfId_8 As System.Windows.Forms.Label
+    Friend WithEvents nudDS4486_Slot_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_Cabinet_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_DiskCount_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4486_DiskType_8 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtDS4486_Cabinet_8 As System.Windows.Forms.TextBox
+    Friend WithEvents btnDS4486_Clear_7 As System.Windows.Forms.Button
+    Friend WithEvents lblDS4486_ShelfId_7 As System.Windows.Forms.Label
+    Friend WithEvents nudDS4486_Slot_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_Cabinet_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_DiskCount_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4486_DiskType_7 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtDS4486_Cabinet_7 As System.Windows.Forms.TextBox
+    Friend WithEvents gbxDS4486_CabinetType As System.Windows.Forms.GroupBox
+    Friend WithEvents rdoDS4486_Cabinet As System.Windows.Forms.RadioButton
+    Friend WithEvents gbxDS4486_CabinetShortcut As System.Windows.Forms.GroupBox
+    Friend WithEvents btnDS4486_CabinetBottom As System.Windows.Forms.Button
+    Friend WithEvents btnDS4486_CabinetTop As System.Windows.Forms.Button
+    Friend WithEvents btnDS4486_CabinetMinus As System.Windows.Forms.Button
+    Friend WithEvents btnDS4486_CabinetPlus As System.Windows.Forms.Button
+    Friend WithEvents nudDS4486_Cabinet_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblDS4486_Status As System.Windows.Forms.Label
+    Friend WithEvents btnDS4486_Clear_1 As System.Windows.Forms.Button
+    Friend WithEvents lblDS4486_QuickLinks As System.Windows.Forms.Label
+    Friend WithEvents lblDS4486_QuickLink3000MSATA As System.Windows.Forms.Label
+    Friend WithEvents lblDS4486_Clear As System.Windows.Forms.Label
+    Friend WithEvents btnDS4486_Clear_6 As System.Windows.Forms.Button
+    Friend WithEvents btnDS4486_Clear_5 As System.Windows.Forms.Button
+    Friend WithEvents btnDS4486_Clear_4 As System.Windows.Forms.Button
+    Friend WithEvents btnDS4486_Clear_3 As System.Windows.Forms.Button
+    Friend WithEvents btnDS4486_Clear_2 As System.Windows.Forms.Button
+    Friend WithEvents btnDS4486_AddStack As System.Windows.Forms.Button
+    Friend WithEvents btnDS4486_ClearDiskTypes As System.Windows.Forms.Button
+    Friend WithEvents lblDS4486_ShelfId_6 As System.Windows.Forms.Label
+    Friend WithEvents lblDS4486_ShelfId_5 As System.Windows.Forms.Label
+    Friend WithEvents lblDS4486_ShelfId_4 As System.Windows.Forms.Label
+    Friend WithEvents lblDS4486_ShelfId_3 As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class UserControl_DiskShelves_v3
+    Inherits SDSBaseUserControl
+
+    Friend WithEvents lblDS4486_ShelfId_2 As System.Windows.Forms.Label
+    Friend WithEvents lblDS4486_ShelfId_1 As System.Windows.Forms.Label
+    Friend WithEvents nudDS4486_Slot_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_Cabinet_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_DiskCount_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4486_DiskType_6 As System.Windows.Forms.ComboBox
+    Friend WithEvents nudDS4486_Slot_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_Cabinet_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_DiskCount_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4486_DiskType_5 As System.Windows.Forms.ComboBox
+    Friend WithEvents nudDS4486_Slot_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_Cabinet_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_DiskCount_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4486_DiskType_4 As System.Windows.Forms.ComboBox
+    Friend WithEvents nudDS4486_Slot_3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_Cabinet_3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_DiskCount_3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4486_DiskType_3 As System.Windows.Forms.ComboBox
+    Friend WithEvents nudDS4486_Slot_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_Cabinet_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_DiskCount_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4486_DiskType_2 As System.Windows.Forms.ComboBox
+    Friend WithEvents nudDS4486_Slot_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4486_DiskCount_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblDS4486_Slot As System.Windows.Forms.Label
+    Friend WithEvents cboDS4486_DiskType_1 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblDS4486_DiskType As System.Windows.Forms.Label
+    Friend WithEvents lblDS4486_Cabinet As System.Windows.Forms.Label
+    Friend WithEvents lblDS4486_DiskCount As System.Windows.Forms.Label
+    Friend WithEvents txtDS4486_Cabinet_1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDS4486_Cabinet_6 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDS4486_Cabinet_5 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDS4486_Cabinet_4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDS4486_Cabinet_3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDS4486_Cabinet_2 As System.Windows.Forms.TextBox
+    Friend WithEvents lblDS4486_ShelfId As System.Windows.Forms.Label
+    Friend WithEvents TabPageAdv_DS4246 As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents gbxDS4246 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnDS4246_AssignShelfId As System.Windows.Forms.Button
+    Friend WithEvents nudDS4246_ShelfId_10 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_ShelfId_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_ShelfId_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_ShelfId_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_ShelfId_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_ShelfId_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_ShelfId_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_ShelfId_3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_ShelfId_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_ShelfId_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents btnDS4246_Clear_10 As System.Windows.Forms.Button
+    Friend WithEvents lblDS4246_ShelfId_10 As System.Windows.Forms.Label
+    Friend WithEvents nudDS4246_Slot_10 As System.Windows.Forms.NumericUpDown
+End Class

@@ -1,0 +1,62 @@
+Partial Class UserControl_DiskShelves_v3
+    Inherits SDSBaseUserControl
+
+    Friend WithEvents nudDS4246_Cabinet_10 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_DiskCount_10 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4246_DiskType_10 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtDS4246_Cabinet_10 As System.Windows.Forms.TextBox
+    Friend WithEvents btnDS4246_Clear_9 As System.Windows.Forms.Button
+    Friend WithEvents lblDS4246_ShelfId_9 As System.Windows.Forms.Label
+    Friend WithEvents nudDS4246_Slot_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_Cabinet_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_DiskCount_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4246_DiskType_9 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtDS4246_Cabinet_9 As System.Windows.Forms.TextBox
+    Friend WithEvents btnDS4246_Clear_8 As System.Windows.Forms.Button
+    Friend WithEvents lblDS4246_ShelfId_8 As System.Windows.Forms.Label
+    Friend WithEvents nudDS4246_Slot_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_Cabinet_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_DiskCount_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4246_DiskType_8 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtDS4246_Cabinet_8 As System.Windows.Forms.TextBox
+    Friend WithEvents btnDS4246_Clear_7 As System.Windows.Forms.Button
+    Friend WithEvents lblDS4246_ShelfId_7 As System.Windows.Forms.Label
+    Friend WithEvents nudDS4246_Slot_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_Cabinet_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_DiskCount_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cboDS4246_DiskType_7 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtDS4246_Cabinet_7 As System.Windows.Forms.TextBox
+    Friend WithEvents gbxDS4246_CabinetType As System.Windows.Forms.GroupBox
+    Friend WithEvents rdoDS4246_GaldaLorCabinet As System.Windows.Forms.RadioButton
+    Friend WithEvents gbxDS4246_CabinetShortcut As System.Windows.Forms.GroupBox
+    Friend WithEvents btnDS4246_CabinetBottom As System.Windows.Forms.Button
+    Friend WithEvents btnDS4246_CabinetTop As System.Windows.Forms.Button
+    Friend WithEvents btnDS4246_CabinetMinus As System.Windows.Forms.Button
+    Friend WithEvents btnDS4246_CabinetPlus As System.Windows.Forms.Button
+    Friend WithEvents nudDS4246_Cabinet_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblDS4246_Status As System.Windows.Forms.Label
+    Friend WithEvents btnDS4246_Clear_1 As System.Windows.Forms.Button
+    Friend WithEvents lblDS4246_QuickLinks As System.Windows.Forms.Label
+    Friend WithEvents lblDS4246_2000ATA As System.Windows.Forms.Label
+    Friend WithEvents lblDS4246_1000ATA As System.Windows.Forms.Label
+    Friend WithEvents lblDS4246_600SAS As System.Windows.Forms.Label
+    Friend WithEvents lblDS4246_450SAS As System.Windows.Forms.Label
+    Friend WithEvents lblDS4246_Clear As System.Windows.Forms.Label
+    Friend WithEvents btnDS4246_Clear_6 As System.Windows.Forms.Button
+    Friend WithEvents btnDS4246_Clear_5 As System.Windows.Forms.Button
+    Friend WithEvents btnDS4246_Clear_4 As System.Windows.Forms.Button
+    Friend WithEvents btnDS4246_Clear_3 As System.Windows.Forms.Button
+    Friend WithEvents btnDS4246_Clear_2 As System.Windows.Forms.Button
+    Friend WithEvents btnDS4246_AddStack As System.Windows.Forms.Button
+    Friend WithEvents btnDS4246_ClearDiskTypes As System.Windows.Forms.Button
+    Friend WithEvents lblDS4246_ShelfId_6 As System.Windows.Forms.Label
+    Friend WithEvents lblDS4246_ShelfId_5 As System.Windows.Forms.Label
+    Friend WithEvents lblDS4246_ShelfId_4 As System.Windows.Forms.Label
+    Friend WithEvents lblDS4246_ShelfId_3 As System.Windows.Forms.Label
+    Friend WithEvents lblDS4246_ShelfId_2 As System.Windows.Forms.Label
+    Friend WithEvents lblDS4246_ShelfId_1 As System.Windows.Forms.Label
+    Friend WithEvents nudDS4246_Slot_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_Cabinet_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDS4246_DiskCount_6 As System.Windows.Forms.NumericUpDown
+
+End Class

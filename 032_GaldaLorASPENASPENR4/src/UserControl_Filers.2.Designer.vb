@@ -1,0 +1,67 @@
+Partial Class UserControl_Filers
+    Inherits SDSBaseUserControl
+
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox_FC0h As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_0h_Init As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_0h_Target As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox_FC0g As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_0g_Init As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_0g_Target As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox_FC0f As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_0f_Init As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_0f_Target As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox_FC0e As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_0e_Init As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_0e_Target As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox_FC0d As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_0d_Init As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_0d_Target As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox_FC0c As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_0c_Init As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_0c_Target As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox_FC0b As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_0b_Init As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_0b_Target As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox_FC0a As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_0a_Init As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_0a_Target As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown_PartnerSlot As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Combo_Model As System.Windows.Forms.ComboBox
+    Friend WithEvents NumericUpDown_PartnerCabinet As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_PrimarySlot As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label_Partner As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown_PrimaryCabinet As System.Windows.Forms.NumericUpDown
+    Friend WithEvents TextBox_Hostname As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Elevation As System.Windows.Forms.Label
+    Friend WithEvents TextBox_PartnerHostname As System.Windows.Forms.TextBox
+    Friend WithEvents Label_cabinet As System.Windows.Forms.Label
+    Friend WithEvents CheckBox_Clustered As System.Windows.Forms.CheckBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox_SoftwareDiskOwnership As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboBox_CFMode As System.Windows.Forms.ComboBox
+    Friend WithEvents Label_CFMode As System.Windows.Forms.Label
+    Friend WithEvents TextBox_ONTAPVersion As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_PCI1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_PCI2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_PCI3 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_PCI8 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox_PCI4 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_PCI7 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox_PCI5 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_PCI6 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+
+End Class

@@ -1,0 +1,65 @@
+Partial Class UserControl_Flexvols
+    Inherits SDSBaseUserControl
+
+    Friend WithEvents GroupBox_FlexvolOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_VolName As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_Aggregate As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_Filer As System.Windows.Forms.ComboBox
+    Friend WithEvents NumericUpDown_VolumeSize As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_VolumeUnit As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown_SnapReserve As System.Windows.Forms.NumericUpDown
+    Friend WithEvents CheckBox_AutoSize As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox_StoragePolicyManagement As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_AutoGrowMaxUnit As System.Windows.Forms.ComboBox
+    Friend WithEvents CheckBox_AutoDelete As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboBox_AutoGrowIncrementUnit As System.Windows.Forms.ComboBox
+    Friend WithEvents NumericUpDown_AutoGrowMax As System.Windows.Forms.NumericUpDown
+    Friend WithEvents CheckBox_AutoGrow As System.Windows.Forms.CheckBox
+    Friend WithEvents NumericUpDown_AutoGrowIncrement As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label_AutoGrowMax As System.Windows.Forms.Label
+    Friend WithEvents Label_AutoGrowIncrement As System.Windows.Forms.Label
+    Friend WithEvents Label_TryFirst As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_TryFirst As System.Windows.Forms.ComboBox
+    Friend WithEvents RadioButton_SnapVaultDest As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_SANAutoBoth As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_SANAutoDelete As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_SANFull As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_NAS As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents NumericUpDown_SnapshotHourly As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_SnapshotNightly As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_SnapshotWeekly As System.Windows.Forms.NumericUpDown
+    Friend WithEvents TextBox_SnapshotHourlySchedule As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown_FractionalReserve As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents RadioButton_root As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_SecurityStyle As System.Windows.Forms.ComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents RadioButton_Manual As System.Windows.Forms.RadioButton
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Button_Save As System.Windows.Forms.Button
+    Friend WithEvents Button_Clear As System.Windows.Forms.Button
+    Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents CheckBox_SIS As System.Windows.Forms.CheckBox
+    Friend WithEvents TextBox_SIS_Schedule As System.Windows.Forms.TextBox
+    Friend WithEvents Label_SIS_Schedule As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+
+End Class

@@ -1,0 +1,3 @@
+namespace GaldaLor.Synergy.Core.ModelSupport {
+	public delegate void ThrowsExceptionsIfTheDomainObjectShouldNotBeStored (object domainObject);
+}

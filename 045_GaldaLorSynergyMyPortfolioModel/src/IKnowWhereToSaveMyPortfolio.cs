@@ -1,0 +1,5 @@
+namespace GaldaLor.Synergy.MyPortfolio.Model {
+	public interface IKnowWhereToSaveMyPortfolio {
+		string MyPortfolioFolderPath { get; }
+	}
+}

@@ -1,0 +1,19 @@
+namespace GaldaLor.Synergy.MyPortfolio.Model {
+	using System;
+	using System.ComponentModel.Composition;
+	using System.IO;
+	using System.Reflection;
+	using BootStrap;
+
+	[Export(typeof(IKnowWhereToSaveMyPortfolio))]
+	public class KnowsWhereToSaveMyPortfolio : IKnowWhereToSaveMyPortfolio {
+		public string MyPortfolioFolderPath {
+			get {
+				var entryAssembly = Assembly.GetEntryAssembly();
+				var productName = AssemblyUtil.Instance.GetAssemblyProduct(entryAssembly);
+				var folderPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), productName);
+				return folderPath;
+			}
+		}
+	}
+}

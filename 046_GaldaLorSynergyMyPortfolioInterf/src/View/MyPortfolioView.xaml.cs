@@ -1,0 +1,18 @@
+/*
+ * Code-behind for the main portfolio screen, whose grid puts a ribbon bar above three views
+ * sharing one workspace row.
+ */
+using GaldaLor.Synergy.MyPortfolio.Interface.Presenter;
+using System.Windows;
+using System.Windows.Controls;
+
+namespace GaldaLor.Synergy.MyPortfolio.Interface.View
+{
+    public partial class MyPortfolioView : UserControl
+    {
+        public MyPortfolioView()
+        {
+            this.InitializeComponent();         
+        }                       
+    }
+}

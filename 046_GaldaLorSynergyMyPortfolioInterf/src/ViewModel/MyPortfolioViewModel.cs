@@ -1,0 +1,15 @@
+using GaldaLor.Synergy.MyPortfolio.Model;
+
+namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
+{
+    using Core.Aspects;
+
+    /// <summary>
+    /// Represent the MyPortfolioView Control ViewModel
+    /// </summary>
+    [AutoNotifyPropertyChanged]
+    public class MyPortfolioViewModel
+    {
+
+    }
+}

@@ -1,0 +1,3 @@
+Public Enum MetricSubCode
+    None = 0
+End Enum

@@ -1,0 +1,32 @@
+/*
+ * Converts a shape's size on the slide into pixel dimensions for a bitmap, using the resolution of
+ * a new 10×10 bitmap.
+ */
+using System;
+using System.Drawing;
+using Aspose.Slides;
+
+namespace GaldaLor.Synergy.EfficiencyPlugin.Reporting
+{
+    public static class SlideHelper
+    {
+        public static Size GetBitmapSize(this Shape shape)
+        {
+            // Treat wonky resolution issues.
+            var bmpdummy = new Bitmap(10, 10);
+
+            var toturn = new Func<int, float, int>((pptsize, resolution) =>
+            {
+                // Rounding happens before scaling, so results are whole multiples of the
+                // resolution: at resolution 96, a width of 5720 gives Round(10) × 96 = 960.
+                double mystery = Math.Round(pptsize / 572.0);
+                int retval = (int)(mystery * resolution);
+                return retval;
+            });
+
+            var target = new Size(toturn(shape.Width, bmpdummy.HorizontalResolution)
+                                    , toturn(shape.Height, bmpdummy.VerticalResolution));
+            return target;
+        }
+    }
+}
