@@ -13,7 +13,7 @@ namespace GaldaLor.Synergy.Model.Things
     using System.Linq;
     using GaldaLor.Synergy.CommonMath;
     using GaldaLor.Synergy.CommonMath.Units;
-    using GaldaLor.Synergy.Data.DM;
+    using static GaldaLor.Synergy.Data.DM;
     using GaldaLor.Synergy.Core.ModelSupport;
 
     /// <summary>

@@ -12,7 +12,6 @@ using System.Collections.Generic;
 using System.Linq;
 using GaldaLor.Synergy.Model.Things;
 using GaldaLor.Synergy.CommonMath;
-using GaldaLor.Synergy.CommonMath.AggregateOverheads;
 using GaldaLor.Synergy.CommonMath.Units;
 using GaldaLor.Synergy.CommonMath.RAID;
 

@@ -14,7 +14,6 @@ using System.Linq;
 using GaldaLor.Synergy.Model.Things;
 using GaldaLor.Synergy.CommonMath;
 using GaldaLor.Synergy.CommonMath.RAID;
-using GaldaLor.Synergy.Model.Policy;
 using GaldaLor.Synergy.CommonMath.Units;
 using GaldaLor.Synergy.CommonMath.Spares;
 

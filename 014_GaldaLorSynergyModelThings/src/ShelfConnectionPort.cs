@@ -14,7 +14,6 @@ using GaldaLor.Synergy.Data;
 using GaldaLor.Synergy.Core;
 using System.Runtime.Serialization;
 using System.Collections.Generic;
-using GaldaLor.Synergy.Core.ChangeTracking;
 
 namespace GaldaLor.Synergy.Model.Things
 {

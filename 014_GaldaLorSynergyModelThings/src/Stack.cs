@@ -12,7 +12,6 @@ using GaldaLor.Synergy.CommonMath;
 using GaldaLor.Synergy.CommonMath.Units;
 using GaldaLor.Synergy.Core.Aspects;
 using PostSharp.Aspects;
-using SynergyDatabase.Utilities;
 
 namespace GaldaLor.Synergy.Model.Things
 {
@@ -35,10 +34,10 @@ namespace GaldaLor.Synergy.Model.Things
 			{
 				switch (Type)
 				{
-					// QSFP allows 10 shelves and Mini 6; any other type throws, and so do IsFull
+					// SAS allows 10 shelves and FC 6; any other type throws, and so do IsFull
 					// and CanTakeNewShelfWithDrivesOfClass through it.
-					case ShelfConnectionType.QSFP: return 10;
-					case ShelfConnectionType.Mini: return 6;
+					case ShelfConnectionType.SAS: return 10;
+					case ShelfConnectionType.FC: return 6;
 					default: throw new NotImplementedException("unknown shelf connection type");
 				}
 			}
@@ -50,10 +49,10 @@ namespace GaldaLor.Synergy.Model.Things
 		{
 			switch (Type)
 			{
-				case ShelfConnectionType.QSFP: return !IsFull;
-				// A Mini stack takes any class when empty, otherwise only the drive class of the
+				case ShelfConnectionType.SAS: return !IsFull;
+				// An FC stack takes any class when empty, otherwise only the drive class of the
 				// first shelf's first drive.
-				case ShelfConnectionType.Mini: return !IsFull && (this.Shelves.Count == 0 || ClassOfFirstDrive == driveClass);
+				case ShelfConnectionType.FC: return !IsFull && (this.Shelves.Count == 0 || ClassOfFirstDrive == driveClass);
 				default: throw new NotImplementedException("unknown shelf connection type");
 			}
 		}

@@ -16,7 +16,7 @@ using GaldaLor.Synergy.CommonMath;
 using GaldaLor.Synergy.Model;
 using GaldaLor.Synergy.Core.ModelSupport;
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.Model.Things
 {

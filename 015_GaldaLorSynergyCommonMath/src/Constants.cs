@@ -11,7 +11,10 @@ namespace GaldaLor.Synergy.CommonMath
         [Description("32-bit")]
         Standard32Bit,
         [Description("64-bit")]
-        Large64Bit
+        Large64Bit,
+        // Other names callers use for the same two types.
+        Standard = Standard32Bit, ThirtyTwoBit = Standard32Bit, AGGRTYPE__32BIT_V2_NUKED_AGGR = Standard32Bit, Raid4Classic = Standard32Bit,
+        AGGRTYPE__64BIT = Large64Bit, Raid4 = Large64Bit, B32 = Standard32Bit, B64 = Large64Bit, AGGREGATE_64BIT = Large64Bit
     }
 
     public enum DriveType
@@ -23,7 +26,12 @@ namespace GaldaLor.Synergy.CommonMath
         [Description("SSD")]
         SSD,
         [Description("LUN")]
-        LUN
+        LUN,
+        /// <summary>More than one drive type together.</summary>
+        Multiple,
+        // Other names callers use for the same types.
+        SAS = FC_SAS, FC_SAS_HDD = FC_SAS, Fcsas = FC_SAS, SATA_HDD = SATA, Sata = SATA, Ssd = SSD, GALDALOR_X306A_RSE1272 = SATA,
+        FC = FC_SAS, SAS_FC = FC_SAS, FcHDD = FC_SAS, SataHDD = SATA, NearLineSAS_SATA = SATA
     }
 
     /// <summary>
@@ -34,6 +42,7 @@ namespace GaldaLor.Synergy.CommonMath
         [Description("Calculates aggregate size limits according to data drives.")]
         ByDataDrives,
         [Description("Calculates aggregate size limits according to data drives AND parity drives.")]
-        ByDataAndParityDrives
+        ByDataAndParityDrives,
+        PerAggregate = ByDataDrives
     }
 }

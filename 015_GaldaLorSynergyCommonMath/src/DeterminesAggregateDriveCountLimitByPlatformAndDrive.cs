@@ -2,7 +2,7 @@
  * Works out how many drives of one kind fit under a platform's aggregate size limit for its ONTAP
  * release. It also records how that release enforces the limit.
  */
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 using System;
 using GaldaLor.Synergy.CommonMath.Units;
 

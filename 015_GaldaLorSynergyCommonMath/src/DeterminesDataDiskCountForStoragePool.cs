@@ -5,7 +5,7 @@
  */
 using System;
 using GaldaLor.Synergy.CommonMath.Units;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.CommonMath
 {
@@ -14,10 +14,10 @@ namespace GaldaLor.Synergy.CommonMath
     public static int DataDisksRequired(TiB storagePoolSize, DriveSummary driveCapacitySummary)
     {
       Proportion waflOverhead = (Proportion)((decimal)1.0 - ImportantConstants.WaflOverhead);
-      GiB rightSizedDataCapacity = (driveCapacitySummary.RightSizedCapacity - ImportantConstants.PerDiskOperatingSystemReservation) * waflOverhead;
+      GiB rightSizedDataCapacity = (driveCapacitySummary.RightSizedCapacity - (GiB)ImportantConstants.PerDiskOperatingSystemReservation) * waflOverhead;
       // The quotient is rounded up, so 11.4 disks becomes 12, and Max ensures at least one disk
       // even for a zero-sized pool.
-      int computedRequiredDisks = (int)(Math.Ceiling(storagePoolSize / rightSizedDataCapacity));
+      int computedRequiredDisks = (int)(Math.Ceiling((decimal)(GiB)storagePoolSize / (decimal)rightSizedDataCapacity));
       return Math.Max(1, computedRequiredDisks);
     }
   }

@@ -4,7 +4,7 @@
  */
 namespace GaldaLor.Synergy.CommonMath
 {
-  using GaldaLor.Synergy.Data.DM;
+  using static GaldaLor.Synergy.Data.DM;
 
 	public static class DeterminesDriveRandomReadPerformance
   {

@@ -8,7 +8,7 @@
 namespace GaldaLor.Synergy.CommonMath
 {
 	using System;
-	using GaldaLor.Synergy.Data.DM;
+	using static GaldaLor.Synergy.Data.DM;
 
 	using GaldaLor.Synergy.CommonMath.Units;
 

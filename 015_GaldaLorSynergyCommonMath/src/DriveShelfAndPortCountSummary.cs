@@ -13,7 +13,7 @@ using GaldaLor.Synergy.CommonMath.RAID;
 using GaldaLor.Synergy.CommonMath.Spares;
 using GaldaLor.Synergy.CommonMath.Units;
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.CommonMath
 {
@@ -32,9 +32,9 @@ namespace GaldaLor.Synergy.CommonMath
       var driveCountSummary = DetermineInitialDriveCounts(out creationInfo);
 
       // A 24-slot shelf counts as SAS with up to 10 shelves per stack; any other shelf, including
-      // a missing one, counts as SATA with up to 6.
+      // a missing one, counts as FC with up to 6 per loop.
       bool isShelf24 = ShelfModel != null && ShelfModel.DriveSlotCount==24;
-      var shelfConnectionType = isShelf24 ? ShelfConnectionType.SAS : ShelfConnectionType.SATA;
+      var shelfConnectionType = isShelf24 ? ShelfConnectionType.SAS : ShelfConnectionType.FC;
       int maxDiskShelf = isShelf24 ? 10 : 6;
       // With multipath, each stack takes two ports per controller instead of one.
       int stackSize = BuildOptions.MultiPathHighAvailability ? 2 : 1;
@@ -229,6 +229,16 @@ namespace GaldaLor.Synergy.CommonMath
         spareCalculator.DriveCount = (totalDiskCount + sparesCount);
       } while (spareCalculator.QualifyingSparesRequired != sparesCount);
       return sparesCount;
+    }
+
+    /// <summary>
+    /// The live drives shared out evenly among the controllers, each controller's spares counted
+    /// as DetermineInitialDriveCounts counts them, and summed; 10 drives on 3 controllers count as
+    /// 3, 3 and 4.
+    /// </summary>
+    public static int DeterminSparesCountGivenLiveDriveInformation(int liveDriveCount, int controllerCount)
+    {
+      return Enumerable.Range(0, controllerCount).Sum(i => DetermineSparesCount((liveDriveCount + i) / controllerCount));
     }
 
     /// <summary>

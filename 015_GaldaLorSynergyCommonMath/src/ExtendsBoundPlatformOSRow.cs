@@ -3,7 +3,7 @@
  * stored number is wrapped as TiB without any conversion.
  */
 using GaldaLor.Synergy.CommonMath.Units;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 using System.Linq;
 
 namespace GaldaLor.Synergy.CommonMath

@@ -2,7 +2,7 @@
  * Derives facts about an ONTAP release from its row: a parsed OntapVersion, the aggregate types it
  * supports, and an older character-based test of whether limits count data drives only.
  */
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 using System;
 using System.Collections.Generic;
 

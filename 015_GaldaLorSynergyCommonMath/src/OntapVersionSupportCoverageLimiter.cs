@@ -7,12 +7,10 @@
  * another, and afterwards it only exposes the results read-only.
  */
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.Queries;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using GaldaLor.Synergy.Core.Aspects;
-using GaldaLor.Synergy.Core.Attributes;
 using DriveRow = GaldaLor.Synergy.Data.DM.DriveRow;
 using ShelfRow = GaldaLor.Synergy.Data.DM.ShelfRow;
 using BoundPlatformOSRow = GaldaLor.Synergy.Data.DM.BoundPlatformOSRow;

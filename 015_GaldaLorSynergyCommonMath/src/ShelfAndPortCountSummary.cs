@@ -4,7 +4,7 @@
  */
 using System.Collections.Generic;
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.CommonMath
 {

@@ -13,7 +13,7 @@ using System.Linq;
 using System;
 using GaldaLor.Synergy.Core.ModelSupport;
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 using GaldaLor.Synergy.Model.Things;
 using GaldaLor.Synergy.Model.Building.Properties;
 using GaldaLor.Synergy.CommonMath;

@@ -505,7 +505,7 @@ Public Class frmMainSynergy
     ''' link is attached to it in Load.
     ''' </summary>
     Private Sub CheckForUpdates2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForUpdates2ToolStripMenuItem.Click, CheckForUpdatesToolStripMenuItem.Click
-        Dim f As New frmCheckforUpdates
+        Dim f As New frmCheckforUpdates(True, bDeveloperFlag)
         f.ShowDialog(Me)
     End Sub
 

@@ -6,12 +6,10 @@
  */
 using System;
 using System.Linq;
-using Common.Debugging;
 using GaldaLor.Synergy.CommonMath;
 using GaldaLor.Synergy.CommonMath.Units;
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.DM;
-using GaldaLor.Synergy.Data.LanguageExtensions;
+using static GaldaLor.Synergy.Data.DM;
 using GaldaLor.Synergy.Model.Things;
 
 namespace GaldaLor.Synergy.StorageWorkBench.Model

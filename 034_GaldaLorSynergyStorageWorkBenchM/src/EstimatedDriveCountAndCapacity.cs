@@ -2,11 +2,10 @@
  * Holds an estimated usable capacity in GiB together with a per-type drive count summary. The
  * class only stores these values and derives nothing.
  */
-using CommonMath.Units;
-using Core.ModelSupport;
+using GaldaLor.Synergy.Core.ModelSupport;
 using GaldaLor.Synergy.CommonMath;
 using GaldaLor.Synergy.CommonMath.Units;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 using GaldaLor.Synergy.Model.Things;
 
 namespace GaldaLor.Synergy.StorageWorkBench.Model

@@ -5,9 +5,8 @@
 using System.Collections.Generic;
 using System.Linq;
 using GaldaLor.Synergy.CommonMath;
-using GaldaLor.Synergy.Data.LanguageExtensions;
 using GaldaLor.Synergy.Model.Things;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.StorageWorkBench.Model
 {

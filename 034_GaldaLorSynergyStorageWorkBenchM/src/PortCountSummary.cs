@@ -2,7 +2,7 @@
  * Holds, for one port type, how many ports are present and how many are required. Nothing in this
  * class compares the two counts or keeps them in range.
  */
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.StorageWorkBench.Model
 {

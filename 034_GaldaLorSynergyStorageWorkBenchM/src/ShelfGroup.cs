@@ -8,14 +8,13 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 using GaldaLor.Synergy.CommonMath;
 using GaldaLor.Synergy.CommonMath.Units;
-using Model.Building;
-using Model;
-using Core.ModelSupport;
+using GaldaLor.Synergy.Model.Building;
+using GaldaLor.Synergy.Model;
+using GaldaLor.Synergy.Core.ModelSupport;
 using System.Collections.ObjectModel;
-using CommonMath.Units;
 using GaldaLor.Synergy.Model.Things;
 
 namespace GaldaLor.Synergy.StorageWorkBench.Model

@@ -6,9 +6,8 @@
 using GaldaLor.Synergy.Model.Things;
 using GaldaLor.Synergy.CommonMath;
 using GaldaLor.Synergy.CommonMath.Units;
-using GaldaLor.Synergy.Data.DM;
-using CommonMath.Units;
-using Model.Building;
+using static GaldaLor.Synergy.Data.DM;
+using GaldaLor.Synergy.Model.Building;
 
 namespace GaldaLor.Synergy.StorageWorkBench.Model
 {

@@ -40,9 +40,9 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
             Assembly thisAssembly = Assembly.GetEntryAssembly();
             string strLocation = thisAssembly.Location.ToString();
 
-            // Cuts the path at its last backslash, so C:\Tools\app.exe becomes C:\Tools. A path
-            // with no backslash, or with one only at index 0, is returned whole.
-            int nLastSlash = strLocation.LastIndexOf('\\');
+            // Cuts the path at its last directory separator, so C:\Tools\app.exe becomes C:\Tools.
+            // A path with no separator, or with one only at index 0, is returned whole.
+            int nLastSlash = strLocation.LastIndexOf(System.IO.Path.DirectorySeparatorChar);
             if (nLastSlash > 0)
             {
                 strLocation = strLocation.Substring(0, nLastSlash);

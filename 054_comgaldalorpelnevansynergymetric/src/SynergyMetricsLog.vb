@@ -40,6 +40,10 @@ Public Class SynergyMetricsLog
         End Get
     End Property
 
+    Private Sub New()
+        initLogFile()
+    End Sub
+
     Public ReadOnly Property FileName As String
         Get
             Return Me.strFileName

@@ -20,10 +20,10 @@ Public Class SynergyMetricsResponse
     Private strUserName As String
     Private strLoginName As String
     Private strUserType As String
-    Private lstEntitlements As List(Of String)
+    Private lstEntitlements As New List(Of String)
     Private strEnvDump As String
-    Private lstLicenseKeys As List(Of String)
-    Private lstRevokedKeys As List(Of String)
+    Private lstLicenseKeys As New List(Of String)
+    Private lstRevokedKeys As New List(Of String)
     Private strStatusCode As String
     Private strStatusMessage As String
     ''' <summary>

@@ -304,7 +304,7 @@ namespace GaldaLor.Synergy.Model.Translation
                 string importedOperatingSystemVersion = storageSystem.ImportedOperatingSystemVersion.Equals(string.Empty) ? null : storageSystem.ImportedOperatingSystemVersion;
                 int DM_PlatformModelId = (storageSystem.DM_PlatformModelId == -1) ? -1 : storageSystem.DM_PlatformModelId;
                 int DM_OSId = (storageSystem.DM_OSId == -1) ? -1 : storageSystem.DM_OSId;
-                string platformNameIfKnown = storageSystem.BoundPlatformIfKnown;
+                var platformNameIfKnown = storageSystem.BoundPlatformIfKnown;
 
                 PortableModel.StorageSystemRow row = null;
 
@@ -316,7 +316,7 @@ namespace GaldaLor.Synergy.Model.Translation
                 row.ImportedModel =  importedModel;
                 row.ImportedOperatingSystemVersion = importedOperatingSystemVersion;
                 row.IsImported = storageSystem.IsImported;
-                row.HasIOExpansionModule= row.HasIOExpansionModule;
+                row.HasIOExpansionModule= storageSystem.HasIOExpansionModule;
 
                 this.model.StorageSystem.AddStorageSystemRow(row);
 

@@ -1,5 +1,5 @@
 Public Class TimeUtil
-    Private Shared dateUnixOrigin As Date
+    Private Shared dateUnixOrigin As Date = New Date(1970, 1, 1, 0, 0, 0, DateTimeKind.Utc)
 
     ''' <summary>
     ''' Counts whole seconds from dateStart to local now, rounded down, so 2.9 seconds gives 2

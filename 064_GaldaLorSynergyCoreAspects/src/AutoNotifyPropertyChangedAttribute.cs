@@ -29,6 +29,23 @@ namespace GaldaLor.Synergy.Core.Aspects
     [MulticastAttributeUsage(MulticastTargets.Class, Inheritance = MulticastInheritance.Strict)]
     public sealed class AutoNotifyPropertyChangedAttribute : InstanceLevelAspect, INotifyPropertyChanged, IHaveOnPropertyChangedMethod
     {
+        public AutoNotifyPropertyChangedAttribute() { }
+
+        /// <summary>
+        /// The form placed on a single property, naming it as Class.Property.
+        /// </summary>
+        public AutoNotifyPropertyChangedAttribute(string qualifiedPropertyName)
+        {
+            QualifiedPropertyName = qualifiedPropertyName;
+        }
+
+        public string QualifiedPropertyName { get; private set; }
+
+        /// <summary>
+        /// Names of declared properties left out of notification, as if marked SuppressAutoNotification.
+        /// </summary>
+        public string[] AttributeExclusions { get; set; }
+
         #region Static
 
         /// <summary>
@@ -160,7 +177,8 @@ namespace GaldaLor.Synergy.Core.Aspects
         {
             // DeclaredOnly leaves out properties inherited from base classes.
             const BindingFlags DeclaredInstanceProperty = BindingFlags.Public | BindingFlags.Instance | BindingFlags.DeclaredOnly;
-            return type.GetProperties(DeclaredInstanceProperty).Where(IsValidTargetProperty);
+            return type.GetProperties(DeclaredInstanceProperty).Where(IsValidTargetProperty)
+                       .Where(property => AttributeExclusions == null || !AttributeExclusions.Contains(property.Name));
         }
 
         private static bool IsValidTargetProperty(PropertyInfo property)

@@ -13,7 +13,7 @@ using System.Collections.Generic;
 using System.Linq;
 
 using GaldaLor.Synergy.CommonMath.Units;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.CommonMath.RAID
 {
@@ -138,7 +138,7 @@ namespace GaldaLor.Synergy.CommonMath.RAID
 			return drivesNecessary;
 		}
 
-		public static IEnumerable<SingleAggregateCreationInformation> GetDetailsOfAggregatesRequiredToSatisfyCapacityRequirement(DriveSummary driveSummary, GiB totalNeeded, BoundPlatformOSRow boundModel, RaidType raidType, bool isMirrored=false)
+		public static IEnumerable<SingleAggregateCreationInformation> GetDetailsOfAggregatesRequiredToSatisfyCapacityRequirement(this DriveSummary driveSummary, GiB totalNeeded, BoundPlatformOSRow boundModel, RaidType raidType, bool isMirrored=false)
 		{
 			// Enforcing positivity here since unit tests occasionally pass 0. Currently this is allowed and returns 0 drives, but that can lead to strange behavior in the UI.
 			decimal totalNeeded_GiB = Math.Max( 1.0M, totalNeeded.Value );

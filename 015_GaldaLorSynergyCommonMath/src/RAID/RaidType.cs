@@ -14,6 +14,9 @@ namespace GaldaLor.Synergy.CommonMath.RAID
         RAID_DP,
 
         [Description("RAID0")]
-        RAID_0
+        RAID_0,
+
+        // Other names callers use for the same types.
+        Raid4 = RAID_4, RaidDP = RAID_DP, RaidDp = RAID_DP, Raid0 = RAID_0
     }
 }

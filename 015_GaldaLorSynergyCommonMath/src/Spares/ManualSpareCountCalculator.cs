@@ -8,13 +8,9 @@
 using System;
 using System.Linq;
 using System.ComponentModel;
-using GaldaLor.Synergy.Core.Attributes;
 using GaldaLor.Synergy.Core.Aspects;
 using PostSharp.Aspects;
-using PostSharp.Serialization;
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.Queries;
-using GaldaLor.Synergy.Data.Queries.LooseParameter;
 using System.Diagnostics.CodeAnalysis;
 
 namespace GaldaLor.Synergy.CommonMath.Spares
@@ -31,8 +27,6 @@ namespace GaldaLor.Synergy.CommonMath.Spares
         /// </summary>
         public ManualSpareCountCalculator()
         {
-            this.InitializeAspects();
-
             // These defaults are assigned before the handler is attached, so none of them triggers
             // a recalculation.
             DriveCount = 0;

@@ -15,7 +15,10 @@ namespace GaldaLor.Synergy.CommonMath.Spares
         Balanced,
 
         [Description("Maximum spares")]
-        Maximum
+        Maximum,
+
+        // Other names callers use for the same levels.
+        Low = Minimum, AVL = Balanced
     }
 
     public interface ICalculateSpareDriveRequirements

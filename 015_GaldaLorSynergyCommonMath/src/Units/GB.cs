@@ -20,7 +20,7 @@ namespace GaldaLor.Synergy.CommonMath.Units
 		{
 		}
 
-		public static explicit operator GB(decimal value)
+		public static implicit operator GB(decimal value)
 		{
 			return new GB(value);
 		}

@@ -1,7 +1,7 @@
 /*
  * Wraps a decimal as a GiB quantity so capacities are not mixed with bare numbers by accident.
- * Implicit conversions scale the value into KiB, MiB or TiB by powers of 1024, while turning a
- * decimal into GiB needs an explicit cast. Arithmetic stays in GiB: two GiB values add or
+ * Implicit conversions scale the value into KiB, MiB or TiB by powers of 1024, and a decimal
+ * becomes GiB implicitly. Arithmetic stays in GiB: two GiB values add or
  * subtract, and a GiB scales by a plain decimal. Every operation returns a new object and reads
  * Value from its operands, so a null operand throws NullReferenceException.
  */
@@ -48,12 +48,12 @@ namespace GaldaLor.Synergy.CommonMath.Units
         }
 
         /// <summary>
-        /// Allow for explicit conversions from a plain decimal value into a GiB unit
+        /// Allow for implicit conversions from a plain decimal value into a GiB unit
         /// object.
         /// </summary>
         /// <param name="value">The value to convert from</param>
         /// <returns>A GiB holding the given value</returns>
-        public static explicit operator GiB(decimal value)
+        public static implicit operator GiB(decimal value)
         {
             return new GiB(value);
         }

@@ -8,7 +8,7 @@ using System.Collections.Generic;
 using System.Data;
 using System.Linq;
 
-using DM;
+using static GaldaLor.Synergy.Data.DM;
 
 #endregion
 

@@ -8,7 +8,7 @@
 using System;
 using System.Text.RegularExpressions;
 
-using DM;
+using static GaldaLor.Synergy.Data.DM;
 
 #endregion
 

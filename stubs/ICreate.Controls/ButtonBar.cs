@@ -1,0 +1,80 @@
+// Stand-in for the ICreate.Controls library: a bar of image buttons; each ButtonBarButton raises Click.
+using System;
+using System.ComponentModel;
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace ICreate.Controls.Bars
+{
+    public class ButtonBar : FlowLayoutPanel, ISupportInitialize
+    {
+        public ButtonBar()
+        {
+            WrapContents = false;
+        }
+
+        public Color ActiveBackColor { get; set; }
+        public Color HotBackColor { get; set; }
+        public Color CheckedForeColor { get; set; }
+        public bool Animate { get; set; }
+        public ButtonBarPosition ButtonBarPosition { get; set; }
+        public Position MenuPosition { get; set; }
+        public int NumberOfDesignTimeItems { get; set; }
+        public ButtonBarStyle Style { get; set; }
+
+        internal void Place(Button button, int index)
+        {
+            Controls.Add(button);
+            Controls.SetChildIndex(button, Math.Min(Math.Max(index, 0), Controls.Count - 1));
+            button.Height = Math.Max(button.Height, ClientSize.Height - button.Margin.Vertical);
+            if (!HotBackColor.IsEmpty) button.FlatAppearance.MouseOverBackColor = HotBackColor;
+            if (!ActiveBackColor.IsEmpty) button.FlatAppearance.MouseDownBackColor = ActiveBackColor;
+        }
+
+        public void BeginInit() { }
+
+        public void EndInit() { }
+    }
+
+    /// <summary>One button of a ButtonBar; setting Parent puts it on the bar at Index.</summary>
+    [DesignTimeVisible(false)]
+    public class ButtonBarButton : Component
+    {
+        private readonly Button button = new Button
+        {
+            AutoSize = true,
+            FlatStyle = FlatStyle.Flat,
+            TextImageRelation = TextImageRelation.ImageBeforeText,
+            UseVisualStyleBackColor = false,
+        };
+        private ButtonBar parent;
+
+        public ButtonBarButton()
+        {
+            button.FlatAppearance.BorderSize = 0;
+            button.Click += (s, e) => Click?.Invoke(this, e);
+        }
+
+        public event EventHandler Click;
+
+        public string Name { get; set; }
+        public object Tag { get; set; }
+        public string MenuText { get; set; }
+        public int Index { get; set; }
+
+        public string Text { get => button.Text; set => button.Text = value; }
+        public Image Image { get => button.Image; set => button.Image = value; }
+        public bool Enabled { get => button.Enabled; set => button.Enabled = value; }
+
+        public ButtonBar Parent
+        {
+            get => parent;
+            set
+            {
+                parent?.Controls.Remove(button);
+                parent = value;
+                parent?.Place(button, Index);
+            }
+        }
+    }
+}

@@ -1,0 +1,47 @@
+// Stand-in for Syncfusion Windows Forms Tools (Syncfusion.Windows.Forms.Tools): TreeNodeAdv and its collection.
+using System.Collections;
+using System.Windows.Forms;
+
+namespace Syncfusion.Windows.Forms.Tools
+{
+    public class TreeNodeAdv : TreeNode
+    {
+        public TreeNodeAdv()
+        {
+            Nodes = new TreeNodeAdvCollection(base.Nodes);
+        }
+
+        public TreeNodeAdv(string text) : this()
+        {
+            Text = text;
+        }
+
+        public new TreeNodeAdvCollection Nodes { get; }
+
+        /// <summary>Images from the tree's LeftImageList shown before the text; the first is drawn.</summary>
+        public int[] LeftImageIndices
+        {
+            get => new[] { ImageIndex };
+            set => ImageIndex = SelectedImageIndex = value != null && value.Length > 0 ? value[0] : -1;
+        }
+    }
+
+    /// <summary>The child nodes of a TreeViewAdv or TreeNodeAdv, typed as TreeNodeAdv.</summary>
+    public class TreeNodeAdvCollection : IEnumerable
+    {
+        private readonly TreeNodeCollection nodes;
+
+        internal TreeNodeAdvCollection(TreeNodeCollection nodes)
+        {
+            this.nodes = nodes;
+        }
+
+        public TreeNodeAdv this[int index] => (TreeNodeAdv)nodes[index];
+
+        public int Add(TreeNodeAdv node) => nodes.Add(node);
+
+        public void Clear() => nodes.Clear();
+
+        public IEnumerator GetEnumerator() => nodes.GetEnumerator();
+    }
+}
