@@ -5,7 +5,8 @@ set -uo pipefail
 cd "$(dirname "$0")"
 dotnet build Synergy.sln -v q -nologo -clp:ErrorsOnly || exit 1
 [ "${1:-}" = "--no-tests" ] && exit 0
-bash stubs/servers/up.sh >/dev/null || exit 1
+server=$(bash stubs/servers/up.sh | tail -1) || exit 1
+trap 'kill $server 2>/dev/null' EXIT
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 rm -rf tests/results && mkdir -p tests/results
 status=0

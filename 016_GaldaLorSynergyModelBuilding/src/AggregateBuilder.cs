@@ -195,7 +195,7 @@ namespace GaldaLor.Synergy.Model.Building
 			// The && short-circuits, so the platform model is only read when the plan's count
 			// equals the system's total drive count.
 			return plan.Count() == StorageSystem.AllDrives.Count
-				&& StorageSystem.BoundPlatformIfKnown.PlatformModelRow.IsClustered();
+				&& StorageSystem.BoundPlatformIfKnown.PlatformModelRow.IsClustered == "yes";
 		}
 
 		/// <summary>

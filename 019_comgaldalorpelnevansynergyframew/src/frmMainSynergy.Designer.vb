@@ -75,6 +75,7 @@ Partial Class frmMainSynergy
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog
         Me.pnlMainWnd = New WeifenLuo.WinFormsUI.Docking.DockPanel
+        Me.pnlMainWnd.Theme = New WeifenLuo.WinFormsUI.Docking.VS2005Theme()
         Me.Label1 = New System.Windows.Forms.Label
         Me.MenuStrip1.SuspendLayout()
         Me.StatusStrip1.SuspendLayout()

@@ -711,7 +711,7 @@ Public Class frmMainSynergy
         End If
 
         ' Force use of docking windows on new systems
-        pnlMainWnd.DocumentStyle = WeifenLuo.WinFormsUI.Docking.DocumentStyle.DockingMdi
+        pnlMainWnd.DocumentStyle = WeifenLuo.WinFormsUI.Docking.DocumentStyle.DockingWindow
         pnlMainWnd.ShowDocumentIcon = True
 
         ' Plugins are started in one pass and added to the UI in a second pass, because adding one
@@ -764,7 +764,7 @@ Public Class frmMainSynergy
 
         ' The default pane factory is wrapped rather than replaced, and this happens before the
         ' command bar is shown, so every pane created from here on uses the wrapper.
-        pnlMainWnd.Extender.DockPaneFactory = New SynergyDockPaneFactory(pnlMainWnd.Extender.DockPaneFactory)
+        pnlMainWnd.Theme.Extender.DockPaneFactory = New SynergyDockPaneFactory(pnlMainWnd.Theme.Extender.DockPaneFactory)
 
         ' The group panels are adjusted before the pane is first shown.
         frmCommandBarPane.AdjustCollapsingGroupPanels()
@@ -1079,12 +1079,12 @@ Public Class frmMainSynergy
         Dim bSameDir As Boolean = False
         backUpFile = settings.getValue("MyPortfolio", "MyPortfolioBackupFile", Nothing)
 
-        defaultDir = defualtFile.Substring(0, defualtFile.LastIndexOf("\"))
+        defaultDir = IO.Path.GetDirectoryName(defualtFile)
 
         backUpDir = Nothing
         ' With no backup file configured, backUpDir stays Nothing.
         If backUpFile IsNot Nothing Then
-            backUpDir = backUpFile.Trim().Substring(0, backUpFile.Trim().LastIndexOf("\"))
+            backUpDir = IO.Path.GetDirectoryName(backUpFile.Trim())
         End If
 
         If defaultDir = backUpDir Then

@@ -646,10 +646,10 @@ NOERROR: Exit Sub
         If (SaveFileDialog1.ShowDialog(Me) = DialogResult.OK) Then
             Dim fileDirectory As String
 
-            ' The directory is everything before the last backslash. For example, "C:\Data\p.clv"
+            ' The directory is everything before the last separator. For example, "C:\Data\p.clv"
             ' gives "C:\Data". The current backup path is split the same way.
-            fileDirectory = SaveFileDialog1.FileName.Trim.Substring(0, SaveFileDialog1.FileName.Trim.LastIndexOf("\"))
-            Dim fileBackDirectory As String = tbMyPortfolioBackupDirectory.Text.Trim.Substring(0, tbMyPortfolioBackupDirectory.Text.Trim.LastIndexOf("\"))
+            fileDirectory = IO.Path.GetDirectoryName(SaveFileDialog1.FileName.Trim)
+            Dim fileBackDirectory As String = IO.Path.GetDirectoryName(tbMyPortfolioBackupDirectory.Text.Trim)
 
             ' The comparison is a plain, case-sensitive string match. When the two directories
             ' match, the choice is refused and both boxes keep their old values.

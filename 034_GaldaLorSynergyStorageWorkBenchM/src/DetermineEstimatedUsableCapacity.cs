@@ -75,7 +75,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
 
         private static int GetRaidSizeBasedOnDriveType(StorageSystem system, DriveRow driveRow)
         {
-            return system.GetEffectivePolicy<RaidPolicy>().CustomLimitOnRaidSizeByDriveType[driveRow.GetDriveClass()];
+            return system.GetEffectivePolicy<RaidPolicy>().GetCustomLimitOnRaidSizeByDriveType(driveRow.GetDriveClass());
         }
 
 

@@ -5,6 +5,7 @@
  * captures an aggregate with its drive count and the capacity summary of its first drive.
  */
 using System;
+using GaldaLor.Synergy.CommonMath;
 using GaldaLor.Synergy.Model.Things;
 using System.Linq;
 
