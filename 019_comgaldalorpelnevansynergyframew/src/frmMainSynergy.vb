@@ -813,8 +813,8 @@ Public Class frmMainSynergy
 
     Private Sub frmMainSynergy_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         ' Shown can be raised more than once, so this guard makes the startup sequence run only
-        ' once.
-        If Not bShown Then
+        ' once (and not at all after Load has closed the form, which Mono still shows).
+        If Not bShown And bValidActivation Then
             bShown = True
 
             ' Restoring the layout comes first, so the licensing and other dialogs open over a
