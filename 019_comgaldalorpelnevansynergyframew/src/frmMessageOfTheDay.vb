@@ -107,7 +107,7 @@ Public Class frmMessageOfTheDay
     End Function
 
     Private Function getStoredLastAcknowledged() As Integer
-        Return CInt(settings.getValue(SynergySettings.MOTD_SECTION, LAST_ACKNOWLEDGED_KEY, -1))
+        Return CInt(settings.getValue(SynergySettings.MOTD_SECTION, LAST_ACKNOWLEDGED_KEY, 0))
     End Function
 
     Private Function getStoredLastOptional() As Integer

@@ -142,9 +142,9 @@ Partial Public Class frmOptions
         ' WorkingArea leaves out the taskbar and docked bars of the screen that holds this form.
         ' The "resolution" shown is therefore the usable desktop, not the full monitor size.
         Dim workingArea As Rectangle = Screen.FromControl(Me).WorkingArea
-        ' The first two characters of the system directory give the drive letter and colon. For
-        ' example, C:\Windows gives "C:", whose drive is then queried for size and free space.
-        Dim diskInfo As DriveInfo = My.Computer.FileSystem.GetDriveInfo(System.Environment.SystemDirectory.Substring(0, 2))
+        ' The root of the system directory names its drive. For example, C:\Windows gives "C:\",
+        ' whose drive is then queried for size and free space (Mono has no system directory: "/").
+        Dim diskInfo As DriveInfo = My.Computer.FileSystem.GetDriveInfo(Path.GetPathRoot(System.Environment.SystemDirectory & Path.DirectorySeparatorChar))
         Dim CoreEng As LoginUtil = LoginUtil.Instance
         ' Memory byte counts are divided by 1024 twice to give binary megabytes, and CInt rounds
         ' the result. For example, 8589934592 bytes becomes 8192. The variables named used hold

@@ -432,6 +432,18 @@ Public Class frmProjects
 
         ' The main window closing does not close its dock contents first.
         AddHandler frmMainSynergy.Instance.FormClosing, AddressOf frmMainSynergy_FormClosing
+        setPortfolioMenus(True)
+    End Sub
+
+    ''' <summary>
+    ''' The main window's Close, Save and Save As portfolio items apply only while a portfolio is open.
+    ''' </summary>
+    Private Sub setPortfolioMenus(ByVal bOpen As Boolean)
+        With frmMainSynergy.Instance
+            .ClosePortfolioToolStripMenuItem.Enabled = bOpen
+            .SavePortfolioToolStripMenuItem1.Enabled = bOpen
+            .SavePortfolioAsToolStripMenuItem.Enabled = bOpen
+        End With
     End Sub
 
     Private Sub frmMainSynergy_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
@@ -451,6 +463,7 @@ Public Class frmProjects
         tmrBackup.Stop()
         RemoveHandler frmMainSynergy.Instance.FormClosing, AddressOf frmMainSynergy_FormClosing
         modCommon.CounterProject = 0
+        setPortfolioMenus(False)
     End Sub
 
 #End Region
