@@ -53,10 +53,21 @@ Public Class StartTests
             Assert.Equal("2", records(strDataDir).Last()(2))
         End Using
 
-        ' Signed in with the saved credentials: the licence server refuses the metrics post.
+        ' A wrong saved password is refused by the sign-in server (record 121) and the dialog asks again.
         Dim ini As New IniFile(Path.Combine(strDataDir, "SynergySettings.ini"))
         ini.WriteBoolean("Authentication", "bSaveCredentials", True)
         ini.WriteString("Authentication", "strUsername", Crypto.Instance.encryptIniValue("alice"))
+        ini.WriteString("Authentication", "strPassword", Crypto.Instance.encryptIniValue("wrong"))
+        Using p As Process = start("")
+            Assert.True(X11.WaitForWindow("Sign In"), "sign-in dialog again")
+            Assert.Equal("121", records(strDataDir).Last()(2))
+            X11.Close("Sign In")
+            Assert.True(X11.WaitForWindow("Response Invalid"), "licence refusal")
+            X11.Close("Response Invalid")
+            Assert.True(p.WaitForExit(20000), "program ends")
+        End Using
+
+        ' Signed in with the saved credentials: the licence server refuses the metrics post.
         ini.WriteString("Authentication", "strPassword", Crypto.Instance.encryptIniValue("synergy"))
         Using p As Process = start("")
             Assert.True(X11.WaitForWindow("Response Invalid"), "licence refusal")
