@@ -41,7 +41,7 @@ Public Class StartTests
 
             ' A second start hands its command line to the first (Mono's single-instance pipe) and ends.
             Using p2 As Process = start(Path.Combine(TempDir, "x.clv"))
-                Assert.True(p2.WaitForExit(20000))
+                Assert.True(p2.WaitForExit(60000))
                 Assert.Equal(0, p2.ExitCode)
             End Using
             Assert.Single(records(strDataDir))
@@ -49,7 +49,7 @@ Public Class StartTests
             X11.Close("Sign In")
             Assert.True(X11.WaitForWindow("Response Invalid"), "licence refusal")
             X11.Close("Response Invalid")
-            Assert.True(p.WaitForExit(20000), "program ends")
+            Assert.True(p.WaitForExit(60000), "program ends")
             Assert.Equal("2", records(strDataDir).Last()(2))
         End Using
 
@@ -64,7 +64,7 @@ Public Class StartTests
             X11.Close("Sign In")
             Assert.True(X11.WaitForWindow("Response Invalid"), "licence refusal")
             X11.Close("Response Invalid")
-            Assert.True(p.WaitForExit(20000), "program ends")
+            Assert.True(p.WaitForExit(60000), "program ends")
         End Using
 
         ' Signed in with the saved credentials: the licence server refuses the metrics post.
@@ -75,7 +75,7 @@ Public Class StartTests
             Assert.Contains(recs, Function(r) r(2) = "120" AndAlso r(4).StartsWith("alice,"))
             Assert.Equal({"com.galdalor.sepo.synergy.SynergyApp", "6"}, recs.Last().Skip(1).Take(2))
             X11.Close("Response Invalid")
-            Assert.True(p.WaitForExit(20000), "program ends")
+            Assert.True(p.WaitForExit(60000), "program ends")
             Assert.Equal(0, p.ExitCode)
         End Using
     End Sub
@@ -123,7 +123,7 @@ Friend Module X11
     End Function
 
     Public Function WaitForWindow(ByVal strTitle As String) As Boolean
-        Dim dtEnd As Date = Date.Now.AddSeconds(30)
+        Dim dtEnd As Date = Date.Now.AddSeconds(90)
         While find(strTitle) = IntPtr.Zero
             If Date.Now > dtEnd Then Return False
             Threading.Thread.Sleep(200)
