@@ -114,6 +114,14 @@ Friend Module Host
         Return obj.GetType().GetMethod(strMethod, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(obj, args)
     End Function
 
+    Public Sub ClickMenu(ByVal frm As Form, ByVal strItem As String)
+        CType(Member(frm, strItem), ToolStripItem).PerformClick()
+    End Sub
+
+    Public Function LoaderObject(ByVal strClass As String) As Object
+        Return Type.GetType("com.galdalor.pelnevan.synergy.loader." & strClass & ", GaldaLor Synergy").GetProperty("Instance").GetValue(Nothing)
+    End Function
+
     ''' <summary>
     ''' Records of SynergyMetrics.dat: time, id, code, sub-code, data.
     ''' </summary>

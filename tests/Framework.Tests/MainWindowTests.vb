@@ -38,10 +38,9 @@ Public Class MainWindowTests
     Public Sub HelpWindowsOpenWithTheirContentAndUpdateCheckGoesOn()
         OnUi(Sub()
                  Dim frm As frmMainSynergy = OpenMainWindow()
-                 Dim click As Action(Of String) = Sub(strItem) CType(Member(frm, strItem), ToolStripItem).PerformClick()
 
                  ' Home: its tiles launch the plug-ins found by id (here the test plug-in on the first).
-                 click("TipsToolStripMenuItem")
+                 ClickMenu(frm, "TipsToolStripMenuItem")
                  Dim home As frmTips = Application.OpenForms.OfType(Of frmTips)().Last()
                  Dim link1 As CommandLink = Member(home, "PluginCommandLink1")
                  Assert.IsType(Of TestPlugin)(link1.Tag)
@@ -57,7 +56,7 @@ Public Class MainWindowTests
                                                              strInstructions = f.Controls.Find("lblInstructions", True)(0).Text
                                                              f.DialogResult = DialogResult.Cancel
                                                          End Sub
-                 click("MessageOfTheDayToolStripMenuItem")
+                 ClickMenu(frm, "MessageOfTheDayToolStripMenuItem")
                  Assert.NotEqual("No messages are available.", strInstructions)
                  Assert.Equal({"301", "0", "1"}, MetricRecords().Last().Skip(2))
 
@@ -66,13 +65,13 @@ Public Class MainWindowTests
                                                                  strVersion = f.Controls.Find("lblFrameworkVersion", True)(0).Text
                                                                  f.DialogResult = DialogResult.OK
                                                              End Sub
-                 click("AboutSynergyToolStripMenuItem")
+                 ClickMenu(frm, "AboutSynergyToolStripMenuItem")
                  Assert.Equal("Framework Version " & AssemblyUtil.Instance.getSynergyFrameworkVersion().ToString(), strVersion)
 
                  ' News, Technical Support and FAQ (its menu item is disabled by design) show stand-in
                  ' pages; Mono's WebBrowser draws nothing, so the page is fetched from the address.
-                 click("NewsToolStripMenuItem")
-                 click("TechnicalSupportToolStripMenuItem")
+                 ClickMenu(frm, "NewsToolStripMenuItem")
+                 ClickMenu(frm, "TechnicalSupportToolStripMenuItem")
                  frm.ShowForm(New frmFAQ)
                  Dim pages As frmWebBrowser() = Application.OpenForms.OfType(Of frmWebBrowser)().ToArray()
                  Assert.Equal({"FAQ", "News", "Technical Support"}, pages.Select(Function(f) f.Text).Distinct().OrderBy(Function(s) s))
@@ -85,7 +84,7 @@ Public Class MainWindowTests
                  ' Tools, Check for Updates: the stand-in names nothing newer, so the check says go on.
                  Dim drUpdate As DialogResult = DialogResult.None
                  Dialogs.Answers("Checking for Updates") = Sub(f) AddHandler f.FormClosed, Sub() drUpdate = f.DialogResult
-                 click("CheckForUpdatesToolStripMenuItem")
+                 ClickMenu(frm, "CheckForUpdatesToolStripMenuItem")
                  Assert.Equal(DialogResult.Yes, drUpdate)
              End Sub)
     End Sub

@@ -5,10 +5,6 @@ Imports Xunit
 
 Public Class MetricsAndErrorsTests
 
-    Private Shared Function loaderObject(ByVal strClass As String) As Object
-        Return Type.GetType("com.galdalor.pelnevan.synergy.loader." & strClass & ", GaldaLor Synergy").GetProperty("Instance").GetValue(Nothing)
-    End Function
-
     ''' <summary>
     ''' A plug-in's start is logged; at exit the usage is logged and, for a signed-in user, the log is
     ''' posted to the licence server, whose refusal is logged while the log is kept.
@@ -18,7 +14,7 @@ Public Class MetricsAndErrorsTests
         OnUi(Sub()
                  OpenMainWindow()
                  Assert.Equal(LoginUtil.LoginResult.SUCCESS, LoginUtil.Instance.login("alice", "synergy"))
-                 Invoke(loaderObject("SynergyController"), "OnShutdown")
+                 Invoke(LoaderObject("SynergyController"), "OnShutdown")
 
                  Dim recs As String()() = MetricRecords()
                  Assert.Contains(recs, Function(r) r(1) = TestPlugin.ID AndAlso r.Skip(2).SequenceEqual({"7", "1", "started"}))
@@ -44,7 +40,7 @@ Public Class MetricsAndErrorsTests
                  Catch e As Exception
                      ex = e
                  End Try
-                 Invoke(loaderObject("SynergyExceptionHandler"), "LogExceptionToMetrics", ex)
+                 Invoke(LoaderObject("SynergyExceptionHandler"), "LogExceptionToMetrics", ex)
                  Dim rec As String() = MetricRecords().Last()
                  Assert.Equal({"com.galdalor.sepo.synergy.SynergyApp", "8", "0", GetType(Host).Assembly.FullName, HttpUtility.UrlEncode(ex.Message)}, rec.Skip(1).Take(5))
                  Assert.Contains("   at Framework.Tests.MetricsAndErrorsTests", HttpUtility.UrlDecode(rec(6)))

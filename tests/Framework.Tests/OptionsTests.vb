@@ -25,7 +25,7 @@ Public Class OptionsTests
                                                   Next
                                                   CType(c("ButtonBar1"), Control).Controls.OfType(Of Button)().First(Function(b) b.Text = "Save All").PerformClick()
                                               End Sub
-                 CType(Member(frm, "OptionsToolStripMenuItem"), ToolStripItem).PerformClick()
+                 ClickMenu(frm, "OptionsToolStripMenuItem")
 
                  Dim ss As SynergySettings = SynergySettings.Instance
                  ss.load()

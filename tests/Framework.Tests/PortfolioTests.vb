@@ -7,10 +7,6 @@ Imports Xunit
 
 Public Class PortfolioTests
 
-    Private Shared Sub clickMenu(ByVal frm As Form, ByVal strItem As String)
-        CType(Member(frm, strItem), ToolStripItem).PerformClick()
-    End Sub
-
     Private Shared Function treeLabels() As String()
         Dim tv As TreeView = Member(frmProjects.Instance, "tvProjects")
         Dim lst As New List(Of String)
@@ -40,26 +36,26 @@ Public Class PortfolioTests
         OnUi(Sub()
                  Dim frm As frmMainSynergy = OpenMainWindow()
                  Dialogs.Answer("My Portfolio", DialogResult.No)
-                 clickMenu(frm, "ClosePortfolioToolStripMenuItem")
+                 ClickMenu(frm, "ClosePortfolioToolStripMenuItem")
                  Dim strDefault As String = Path.Combine(TempDir, "Job3.clv")
                  SynergySettings.Instance.setValue("MyPortfolio", "MyPortfolioDefault", strDefault)
                  SynergySettings.Instance.setValue("MyPortfolio", "MyPortfolioBackupFile", Nothing)
 
-                 clickMenu(frm, "MyPortfolioToolStripMenuItem")
+                 ClickMenu(frm, "MyPortfolioToolStripMenuItem")
                  Assert.True(File.Exists(strDefault))
                  Dim frmP As frmProjects = frmProjects.Instance
                  answerName("Add Project Folder", "Project A")
                  answerName("Add Solution", "Solution B")
-                 clickMenu(frmP, "btnNewFolder")
-                 clickMenu(frmP, "btnNewSolution")
+                 ClickMenu(frmP, "btnNewFolder")
+                 ClickMenu(frmP, "btnNewSolution")
                  Dim astrTree As String() = treeLabels()
                  Assert.Equal({" Project A", "  Solution B"}, astrTree.Skip(1))
                  Assert.True(CType(Member(frmP, "btnSave"), ToolStripItem).Enabled)
-                 clickMenu(frmP, "btnSave")
-                 clickMenu(frm, "ClosePortfolioToolStripMenuItem")
+                 ClickMenu(frmP, "btnSave")
+                 ClickMenu(frm, "ClosePortfolioToolStripMenuItem")
                  Assert.True(frmP.IsDisposed)
 
-                 clickMenu(frm, "MyPortfolioToolStripMenuItem")
+                 ClickMenu(frm, "MyPortfolioToolStripMenuItem")
                  Assert.NotSame(frmP, frmProjects.Instance)
                  Assert.Equal(astrTree, treeLabels())
                  Assert.Equal("My Portfolio -- " & strDefault, frmProjects.Instance.Text)
@@ -83,7 +79,7 @@ Public Class PortfolioTests
                  modXmlUtil.Save_Zipped_XML(strFile, root.toXML(""))
                  Dialogs.Answer("Confirm Import", DialogResult.Yes)
 
-                 Dim controller As Object = Type.GetType("com.galdalor.pelnevan.synergy.loader.SynergyController, GaldaLor Synergy").GetProperty("Instance").GetValue(Nothing)
+                 Dim controller As Object = LoaderObject("SynergyController")
                  Invoke(controller, "OnStartupNextInstance", New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)({strFile}), False))
 
                  Assert.Contains(" Imported Solution", treeLabels())

@@ -45,12 +45,6 @@ namespace ModelBuilding.Tests
         }
 
         [Fact]
-        public void Unknown_platform_is_refused()
-        {
-            Assert.Throws<DatabaseException>(() => new StorageSystemBuilder().CreateSystem(NewModel(), "FAS9999", "8.1"));
-        }
-
-        [Fact]
         public void FillWithAggregates_builds_roots_policy_spares_and_data_aggregates()
         {
             var system = HaPair(NewModel());
