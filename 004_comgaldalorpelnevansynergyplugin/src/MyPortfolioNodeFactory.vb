@@ -34,7 +34,11 @@ Public Class MyPortfolioNodeFactory
     Public Function createNode(ByVal strXml As String) As MyPortfolioNode
         Dim doc As New XmlDocument
         doc.LoadXml(strXml)
-        Return MyPortfolioNode.fromXmlElement(doc.DocumentElement)
+        Return createNode(doc.DocumentElement)
+    End Function
+
+    Public Function createNode(ByVal el As XmlElement) As MyPortfolioNode
+        Return MyPortfolioNode.fromXmlElement(el)
     End Function
 
     ''' <summary>

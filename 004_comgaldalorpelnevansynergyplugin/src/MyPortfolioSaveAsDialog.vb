@@ -67,7 +67,7 @@ Public Class MyPortfolioSaveAsDialog
         PortfolioLocation = If(tvPortfolio.SelectedNode Is Nothing, Nothing, New MyPortfolioLocation(CType(tvPortfolio.SelectedNode.Tag, MyPortfolioNode)))
     End Sub
 
-    Friend Shared Function isContainer(ByVal node As MyPortfolioNode) As Boolean
+    Public Shared Function isContainer(ByVal node As MyPortfolioNode) As Boolean
         Return TypeOf node Is MyPortfolioRoot OrElse TypeOf node Is MyPortfolioFolder OrElse TypeOf node Is MyPortfolioSolution
     End Function
 
@@ -76,10 +76,8 @@ Public Class MyPortfolioSaveAsDialog
     ''' </summary>
     Friend Shared Sub addTreeNodes(ByVal nodes As TreeNodeCollection, ByVal node As MyPortfolioNode, ByVal accept As Func(Of MyPortfolioNode, Boolean))
         If node Is Nothing OrElse Not accept(node) Then Return
-        Dim tn As TreeNode = nodes.Add(node.Label)
-        tn.Tag = node
-        tn.ImageIndex = node.ImageIndex
-        tn.SelectedImageIndex = node.SelectedImageIndex
+        Dim tn As TreeNode = MyPortfolioNodeFactory.Instance.createTreeNode(node, Nothing, True, False)
+        nodes.Add(tn)
         If isContainer(node) Then
             For Each child As MyPortfolioNode In node.Children
                 addTreeNodes(tn.Nodes, child, accept)
@@ -87,7 +85,7 @@ Public Class MyPortfolioSaveAsDialog
         End If
     End Sub
 
-    Friend Shared Function findTreeNode(ByVal nodes As TreeNodeCollection, ByVal node As MyPortfolioNode) As TreeNode
+    Public Shared Function findTreeNode(ByVal nodes As TreeNodeCollection, ByVal node As MyPortfolioNode) As TreeNode
         If node Is Nothing Then Return Nothing
         For Each tn As TreeNode In nodes
             If tn.Tag Is node Then Return tn

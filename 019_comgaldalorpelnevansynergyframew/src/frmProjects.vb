@@ -74,7 +74,7 @@ Public Class frmProjects
     ''' </summary>
     Private Function readPortfolio(ByVal strPath As String) As MyPortfolioRoot
         Try
-            Return TryCast(MyPortfolioNodeFactory.Instance.createNode(modXmlUtil.Load_Zipped_XML(strPath).OuterXml), MyPortfolioRoot)
+            Return TryCast(MyPortfolioNodeFactory.Instance.createNode(modXmlUtil.Load_Zipped_XML(strPath).DocumentElement), MyPortfolioRoot)
         Catch ex As Exception
             Return Nothing
         End Try
@@ -299,7 +299,7 @@ Public Class frmProjects
         Dim tnRoot As TreeNode = addTreeNode(mpRoot, Nothing)
         tvProjects.Nodes.Add(tnRoot)
         tvProjects.ExpandAll()
-        tvProjects.SelectedNode = If(findTreeNode(tnRoot, mpSelect), tnRoot)
+        tvProjects.SelectedNode = If(MyPortfolioSaveAsDialog.findTreeNode(tvProjects.Nodes, mpSelect), tnRoot)
         tvProjects.EndUpdate()
     End Sub
 
@@ -311,19 +311,6 @@ Public Class frmProjects
             Next
         End If
         Return tn
-    End Function
-
-    Private Function findTreeNode(ByVal tn As TreeNode, ByVal mpNode As MyPortfolioNode) As TreeNode
-        If tn.Tag Is mpNode Then
-            Return tn
-        End If
-        For Each tnChild As TreeNode In tn.Nodes
-            Dim tnFound As TreeNode = findTreeNode(tnChild, mpNode)
-            If tnFound IsNot Nothing Then
-                Return tnFound
-            End If
-        Next
-        Return Nothing
     End Function
 
     Private ReadOnly Property SelectedPortfolioNode() As MyPortfolioNode
@@ -351,7 +338,7 @@ Public Class frmProjects
 
         btnOpen.Enabled = TypeOf mpNode Is MyPortfolioDataRootNode
         btnDelete.Enabled = mpNode IsNot mpRoot
-        btnNewFolder.Enabled = TypeOf mpNode Is MyPortfolioRoot OrElse TypeOf mpNode Is MyPortfolioFolder OrElse TypeOf mpNode Is MyPortfolioSolution
+        btnNewFolder.Enabled = MyPortfolioSaveAsDialog.isContainer(mpNode)
         btnNewSolution.Enabled = btnNewFolder.Enabled
     End Sub
 
