@@ -35,10 +35,10 @@ public class ModuleWeaver : BaseModuleWeaver
 
     public override void Execute()
     {
-        var classes = ModuleDefinition.GetTypes().Where(t => t.IsClass && t.BaseType != null).ToList();
-        foreach (var type in classes.Where(IsAspectClass))
+        var classes = ModuleDefinition.GetTypes().Where(t => t.IsClass && t.BaseType != null && IsAspectClass(t)).ToList();
+        foreach (var type in classes)
             Prepare(type);
-        foreach (var type in classes.Where(IsAspectClass))
+        foreach (var type in classes)
             WeaveSetters(type);
     }
 
