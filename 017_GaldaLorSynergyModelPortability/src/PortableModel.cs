@@ -203,7 +203,7 @@ namespace GaldaLor.Synergy.Model.Portability
         public partial class ShelfRow
         {
             public DM.ShelfRow ShelfModel =>
-                IsDM_ShelfIdNull() ? null : (DM.ShelfRow)Model.DataManagerBasics.Shelf.Rows.Find(DM_ShelfId);
+                IsDM_ShelfIdNull() ? null : Model.DataManagerBasics.Shelf.FindByShelfId(DM_ShelfId);
 
             /// <summary>
             /// Fills every bay of the shelf with a spare drive of the catalogue part number given.

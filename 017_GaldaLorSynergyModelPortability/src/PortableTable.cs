@@ -1,60 +1,25 @@
 /*
- * Shared base of PortableModel's typed tables and rows, in place of the per-column code the typed
- * DataSet generator writes. A table is made from its name and a column list such as
- * "ShelfId:Int32 Name IsEmbedded:Boolean" (a System type name; none means String); its first column
- * is the primary key, numbered 1, 2, 3... as rows are added. Rows read their columns by name (an
- * unset text or object column reads as null) and reach parents and children through
+ * Shared base of PortableModel's typed tables and rows. A table is a CatalogueTable (022: made from
+ * its name and a column list such as "ShelfId:Int32 Name IsEmbedded:Boolean", first column the
+ * primary key) whose key is numbered 1, 2, 3... as rows are added. Rows read their columns by name
+ * (an unset text or object column reads as null) and reach parents and children through
  * PortableModel's named relations.
  */
 using System;
 using System.Data;
 using System.Linq;
-using System.Reflection;
+using GaldaLor.Synergy.Data;
 
 namespace GaldaLor.Synergy.Model.Portability
 {
-    public abstract class PortableTable<TRow> : TypedTableBase<TRow> where TRow : DataRow
+    public abstract class PortableTable<TRow> : CatalogueTable<TRow> where TRow : DataRow
     {
-        protected PortableTable(string name, string columns)
+        protected PortableTable(string name, string columns) : base(name, columns)
         {
-            TableName = name;
-            foreach (var spec in columns.Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries))
-            {
-                var parts = spec.Split(':');
-                Columns.Add(parts[0], parts.Length == 1 ? typeof(string) : Type.GetType("System." + parts[1], true));
-            }
             var key = Columns[0];
             key.AutoIncrement = true;
             key.AutoIncrementSeed = 1;
             key.AutoIncrementStep = 1;
-            key.AllowDBNull = false;
-            PrimaryKey = new[] { key };
-        }
-
-        public int Count
-        {
-            get { return Rows.Count; }
-        }
-
-        public TRow this[int index]
-        {
-            get { return (TRow)Rows[index]; }
-        }
-
-        protected override Type GetRowType()
-        {
-            return typeof(TRow);
-        }
-
-        protected override DataRow NewRowFromBuilder(DataRowBuilder builder)
-        {
-            return (TRow)Activator.CreateInstance(typeof(TRow), BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public,
-                                                  null, new object[] { builder }, null);
-        }
-
-        protected override DataTable CreateInstance()
-        {
-            return (DataTable)Activator.CreateInstance(GetType());
         }
     }
 

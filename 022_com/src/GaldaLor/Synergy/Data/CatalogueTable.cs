@@ -1,5 +1,5 @@
 /*
- * Shared base of DM's typed tables and rows, in place of the per-column code the typed DataSet
+ * Shared base of DM's (and, through PortableTable, PortableModel's) typed tables and rows, in place of the per-column code the typed DataSet
  * generator writes. A table is made from its name and a column list such as
  * "DriveId:Int32 PartNumber EOA:DateTime" (a System type name; none means String), and its first
  * column is the primary key. Rows read their columns by name, throwing StrongTypingException for a

@@ -493,7 +493,6 @@ namespace GaldaLor.Synergy.Data
 			public bool IsRackUnitsNull() => IsNull("RackUnits");
 			public DateTime EOA => Get<DateTime>("EOA");
 			public bool IsEOANull() => IsNull("EOA");
-			public PlatformModelRow[] GetPlatformModelRows() => Children<PlatformModelRow>("FK_Shelf_PlatformModel");
 			public BoundPlatformOSShelfRow[] GetBoundPlatformOSShelfRows() => Children<BoundPlatformOSShelfRow>("FK_BoundPlatformShelfLimit_Shelf");
 			public BoundShelfDriveRow[] GetBoundShelfDriveRows() => Children<BoundShelfDriveRow>("FK_BoundShelf_Shelf");
 			public BoundEnvShelfDriveRow[] GetBoundEnvShelfDriveRows() => Children<BoundEnvShelfDriveRow>("Shelf_BoundEnvShelfDrive");
