@@ -12,7 +12,7 @@ rm -rf tests/results && mkdir -p tests/results
 status=0
 for dll in tests/*.Tests/bin/Debug/*.Tests.dll; do
   name=$(basename "$dll" .dll)
-  MONO_IOMAP=all xvfb-run -a mono "$runner" "$dll" -noshadow -xml "tests/results/$name.xml" || status=1
+  MONO_IOMAP=all xvfb-run -a mono "$runner" "$dll" -noshadow -xml "tests/results/$name.xml" || { echo "$name: the runner exited with $?"; status=1; }
 done
 python3 - <<'PY' || status=1
 import glob, xml.etree.ElementTree as ET

@@ -36,6 +36,11 @@ Friend Module Host
                 t.SetApartmentState(ApartmentState.STA)
                 t.Start()
                 ready.WaitOne()
+                ' Mono ends a run with exit code 1 now and then while this thread still pumps: end it first.
+                AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                                    uiControl.BeginInvoke(New Action(AddressOf Application.ExitThread))
+                                                                    t.Join(5000)
+                                                                End Sub
             End If
         End SyncLock
         Dim err As Exception = Nothing
