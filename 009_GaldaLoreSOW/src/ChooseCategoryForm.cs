@@ -13,7 +13,6 @@ using System.Windows.Forms;
 using GaldaLor.eSOW.Manager;
 using GaldaLor.eSOW.Library;
 using GaldaLor.eSOW.Entity;
-using GaldaLor.eSow.Entity;
 using GaldaLor.eSOW.UserControls;
 using GaldaLor.eSOW.Schema;
 

@@ -3,6 +3,8 @@
  */
 using System;
 using System.Windows.Forms;
+using RichTextBox = GaldaLor.eSOW.ControlLibrary.RichTextBox;
+using FontSize = GaldaLor.eSOW.ControlLibrary.FontSize;
 
 namespace GaldaLor.eSOW
 {

@@ -8,9 +8,7 @@ using System.Windows.Forms;
 
 using GaldaLor.eSOW.Library;
 using GaldaLor.eSOW.Schema;
-using GaldaLor.eSOW.Schema.project;
-using GaldaLor.eSOW.Schema.wbs;
-using GaldaLor.eSOW.Schema.xml;
+using static GaldaLor.eSOW.Schema.wbs;
 
 namespace GaldaLor.eSOW
 {
@@ -18,9 +16,7 @@ namespace GaldaLor.eSOW
     {
         #region private fields
         private static Icon defaultIcon = null;
-        private static string dragColName = "";
         private static StringBuilder sbInputData = new StringBuilder();
-        private static string taskID = "";
         #endregion
 
         #region public fields
@@ -28,7 +24,6 @@ namespace GaldaLor.eSOW
         /// Being static, these tables persist across control instances, so selections stay visible
         /// to other classes.
         /// </summary>
-        public static subtaskDataTable selectedSubTasks = new subtaskDataTable ();
         public static deliverableDataTable selectedDeliverables = new deliverableDataTable();
         public static deliverableDataTable adhoc_deliverable = new deliverableDataTable();
         /// <summary>

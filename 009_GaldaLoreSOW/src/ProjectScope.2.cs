@@ -21,6 +21,7 @@ using Syncfusion.Grouping;
 using System.Data;
 using GaldaLor.eSOW.Schema;
 using GaldaLor.eSOW.Library;
+using Enumerations = GaldaLor.eSOW.Library.Enumerations;
 using System.Linq;
 using GaldaLor.eSOW.Entity;
 using GaldaLor.eSOW.Manager;

@@ -12,10 +12,8 @@ using System;
 using System.Data;
 using System.Drawing;
 using System.Windows.Forms;
-using GaldaLor.eSOW.Entity.ScopeRequest;
 using GaldaLor.eSOW.Library;
 using GaldaLor.eSOW.Schema;
-using SynergyCommon;
 using Syncfusion.Windows.Forms.Grid.Grouping;
 using Syncfusion.Windows.Forms.Grid;
 using Syncfusion.Windows.Forms.Tools;
@@ -24,7 +22,6 @@ using Syncfusion.Windows.Forms.Chart;
 using TextBox = System.Windows.Forms.TextBox;
 using System.Data.SqlClient;
 using GaldaLor.eSOW.Manager;
-using Aspose.Cells;
 
 namespace GaldaLor.eSOW
 {

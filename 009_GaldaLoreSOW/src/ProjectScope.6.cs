@@ -25,7 +25,6 @@ using GaldaLor.eSOW.UserControls;
 using Syncfusion.Windows.Forms.Grid;
 using Syncfusion.Windows.Forms.Grid.Grouping;
 using Syncfusion.Grouping;
-using Syncfusion.Collections;
 using Syncfusion.Windows.Forms;
 using Syncfusion.Windows.Forms.Tools;
 #endregion

@@ -20,7 +20,6 @@ using System.Collections.Generic;
 using Syncfusion.Windows.Forms.Grid.Grouping;
 using Syncfusion.Grouping;
 using Syncfusion.Windows.Forms.Tools;
-using GaldaLor.SynergyPluginAPI;
 using Library = GaldaLor.eSOW.Library;
 using Manager = GaldaLor.eSOW.Manager;
 using Schema = GaldaLor.eSOW.Schema;
@@ -37,10 +36,6 @@ namespace GaldaLor.eSOW
         /// </summary>
         private static string dragColName = "";
 
-        /// <summary>
-        /// gets or sets the selected subTask
-        /// </summary>
-        public static Schema.wbs.subtaskDataTable selectedSubTasks = null;
 
         #endregion Properties
 
@@ -970,6 +965,36 @@ namespace GaldaLor.eSOW
             }
             catch (Exception ex)
             { gen.WriteExceptionLog(ex); }  
+        }
+
+        /// <summary>
+        /// A click on a record of the task grid shows that record's details.
+        /// </summary>
+        private void grdWbsTask_TableControlCellClick(object sender, GridTableControlCellClickEventArgs e)
+        {
+            try
+            {
+                PoulateSelectedRecordInRightSection(grdWbsTask);
+            }
+            catch (Exception ex)
+            {
+                gen.WriteExceptionLog(ex);
+            }
+        }
+
+        /// <summary>
+        /// A click on a record of the deliverable grid shows that record's details.
+        /// </summary>
+        private void grdDeliverables_TableControlCellClick(object sender, GridTableControlCellClickEventArgs e)
+        {
+            try
+            {
+                PoulateSelectedRecordInRightSection(grdDeliverables);
+            }
+            catch (Exception ex)
+            {
+                gen.WriteExceptionLog(ex);
+            }
         }
 
         /// <summary>

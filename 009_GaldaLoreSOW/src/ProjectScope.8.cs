@@ -19,37 +19,11 @@ using Syncfusion.Windows.Forms.Grid;
 using Syncfusion.Windows.Forms;
 using Syncfusion.Windows.Forms.Tools;
 using Syncfusion.Grouping;
-using Syncfusion.Shared;
 using Syncfusion.Windows.Forms.Chart;
-using GaldaLor.eSOW.ChartCreator;
 using GaldaLor.eSOW.UserControls;
-using reference = GaldaLor.eSOW.Schema.reference;
-using ET = GaldaLor.eSOW.Library.ErrorTracker;
-using Logger = GaldaLor.eSOW.Library.Logger;
 
-using cdd=GaldaLor.eSOW.Schema.core;
-using eSOWextracted = GaldaLor.eSOW.Schema.wbs.esow_extended;
-using cldExtended = GaldaLor.eSOW.Schema.cld.cld_extended;
-using CostWbsExtended = GaldaLor.eSOW.Schema.wbs.cost_extended;
-using cid = GaldaLor.eSOW.Schema.customer;
-using csd = GaldaLor.eSOW.Schema.core;
-using cod = GaldaLor.eSOW.Schema.cost_out;
-using cad = GaldaLor.eSOW.Schema.wbs.cp_abstract;
-using cd = GaldaLor.eSOW.Schema.wbs.cp_detail;
-using dd = GaldaLor.eSOW.Schema.wbs.deliverables;
-using eed = GaldaLor.eSOW.Schema.wbs.esow_extended;
-using lod = GaldaLor.eSOW.Schema.wbs.loe;
-using od = GaldaLor.eSOW.Schema.wbs.order;
-using oed = GaldaLor.eSOW.Schema.wbs.order_extended;
-using pmd = GaldaLor.eSOW.Schema.wbs.pricing_method;
-using proposal = GaldaLor.eSOW.Schema.wbs.proposal;
-using pud = GaldaLor.eSOW.Schema.wbs.pricing_unit;
-using sud = GaldaLor.eSOW.Schema.wbs.subtask;
-using tad = GaldaLor.eSOW.Schema.wbs.tasks;
-using wd = GaldaLor.eSOW.Schema.wbs.wbs;
-using wed = GaldaLor.eSOW.Schema.wbs.wbs_extended;
-using wwd = GaldaLor.eSOW.Schema.wbs.work_week;
 using syncfusion = Syncfusion.Windows.Forms;
+using RichTextBox = GaldaLor.eSOW.ControlLibrary.RichTextBox;
 
 namespace GaldaLor.eSOW
 {

@@ -17,7 +17,7 @@ using GaldaLor.eSOW.Entity;
 using GaldaLor.eSOW.Library;
 using GaldaLor.eSOW.Library.Enumerations;
 using GaldaLor.eSOW.Manager;
-using GaldaLor.eSOW.Schema.wbs;
+using static GaldaLor.eSOW.Schema.wbs;
 using Syncfusion.Windows.Forms;
 using Syncfusion.Windows.Forms.Grid;
 using Syncfusion.Windows.Forms.Grid.Grouping;

@@ -17,15 +17,12 @@ using GaldaLor.eSOW.Entity;
 using GaldaLor.eSOW.Library;
 using GaldaLor.eSOW.Library.Enumerations;
 using GaldaLor.eSOW.Manager;
-using GaldaLor.eSOW.Reports;
 using GaldaLor.eSOW.Schema;
 using Syncfusion.Windows.Forms.Grid;
 using Syncfusion.Windows.Forms.Grid.Grouping;
 using Syncfusion.Windows.Forms.Tools;
-using SynergyFramework.Core;
-using SynergyFramework.Core.Session;
-using SynergyFramework.UI.Utilities;
 using TreeNodeAdv = Syncfusion.Windows.Forms.Tools.TreeNodeAdv;
+using RichTextBox = GaldaLor.eSOW.ControlLibrary.RichTextBox;
 
 namespace GaldaLor.eSOW
 {

@@ -20,10 +20,10 @@ using Syncfusion.Windows.Forms.Chart;
 using GaldaLor.eSOW.Manager;
 using GaldaLor.eSOW.Schema;
 using GaldaLor.eSOW.Library;
+using Enumerations = GaldaLor.eSOW.Library.Enumerations;
 using GaldaLor.eSOW.Entity;
-using GaldaLor.eSOW.Entity.ProjectExceptions;
-using GaldaLor.eSOW.Entity.ShellParametersManager;
-using GaldaLor.eSOW.Entity.Financial;
+using static GaldaLor.eSOW.Entity.ProjectExceptions;
+using static GaldaLor.eSOW.Entity.Financial;
 
 namespace GaldaLor.eSOW
 {

@@ -99,6 +99,13 @@ Public Class frmProjects
     End Sub
 
     ''' <summary>
+    ''' Writes the open portfolio to its own file (the path in Tag).
+    ''' </summary>
+    Public Sub saveMyPortfolio()
+        saveMyPortfolio(tvProjects, CStr(Tag))
+    End Sub
+
+    ''' <summary>
     ''' Only the default portfolio has a backup; the crash recovery copies it back over the default.
     ''' The backup setting is filled on first use.
     ''' </summary>

@@ -147,6 +147,14 @@ namespace GaldaLor.eSOW.Library
         public static SES_Global sesGlobal;
 
         /// <summary>
+        /// ControlSetting with font, focus colours and required-field colours all applied.
+        /// </summary>
+        public void ControlSetting(Control control)
+        {
+            this.ControlSetting(control, false, false, false);
+        }
+
+        /// <summary>
         /// ControlSetting
         /// </summary>
         /// <param name="control">ControlSetting</param>

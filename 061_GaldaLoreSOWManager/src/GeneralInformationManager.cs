@@ -11,13 +11,9 @@ using System;
 using System.Data;
 using GaldaLor.eSOW.Library;
 using System.IO;
-using GaldaLor.eSOW.Library.Datastructure;
-using GaldaLor.eSOW.DataAccessInterface;
 using GaldaLor.eSOW.DataAccessComponent;
 using GaldaLor.eSOW.Schema;
 using System.Text;
-using GaldaLor.eSOW.Library.SeedData;
-using GaldaLor.eSOW.Library.SerializeUtility;
 namespace GaldaLor.eSOW.Manager
 {
     public class GeneralInformationManager

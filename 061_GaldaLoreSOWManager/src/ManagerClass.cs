@@ -9,7 +9,6 @@ using System.Security.Cryptography;
 using GaldaLor.eSOW.Library;
 using GaldaLor.eSOW.Schema;
 using GaldaLor.eSOW.Entity;
-using GaldaLor.eSOW.EntityManager;
 
 namespace GaldaLor.eSOW.Manager
 {

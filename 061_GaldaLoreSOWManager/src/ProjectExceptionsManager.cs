@@ -11,11 +11,7 @@ using System.Data;
 using System.IO;
 using System.Xml.Xsl;
 using GaldaLor.eSOW.Library;
-using GaldaLor.eSOW.Library.Datastructure;
-using GaldaLor.eSOW.Library.SeedData;
-using GaldaLor.eSOW.DataAccessInterface;
 using GaldaLor.eSOW.DataAccessComponent;
-using GaldaLor.eSOW.Library.SerializeUtility;
 using GaldaLor.eSOW.Schema;
 
 namespace GaldaLor.eSOW.Manager

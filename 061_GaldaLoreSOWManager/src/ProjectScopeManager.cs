@@ -17,6 +17,7 @@ using System.IO;
 using GaldaLor.eSOW.DataAccessComponent;
 using GaldaLor.eSOW.Schema;
 using GaldaLor.eSOW.Library;
+using Enumerations = GaldaLor.eSOW.Library.Enumerations;
 using System.Xml;
 using System.Collections;
 using System.Security;

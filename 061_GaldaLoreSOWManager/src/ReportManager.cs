@@ -147,7 +147,7 @@ namespace GaldaLor.eSOW.Manager
         {
             get
             {
-                return Common.GetBasePath + FilePath.VALDERA_SOW_Legal_FILE_PATH;
+                return Common.GetBasePath + FilePath.USPS_SOW_Legal_FILE_PATH;
             }
         }
 

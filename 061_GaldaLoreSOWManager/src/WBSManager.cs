@@ -19,6 +19,7 @@ using System.Data;
 using GaldaLor.eSOW.Schema;
 using GaldaLor.eSOW.DataAccessComponent;
 using GaldaLor.eSOW.Library;
+using Enumerations = GaldaLor.eSOW.Library.Enumerations;
 
 
 namespace GaldaLor.eSOW.Manager

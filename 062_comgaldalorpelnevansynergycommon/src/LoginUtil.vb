@@ -38,6 +38,9 @@ Public Class LoginUtil
         PARTNER = 4
         OEM = 8
         CUSTOMER = 16
+        ' The names plug-ins written for the portal's user roles use.
+        INTERNAL_USER = EMPLOYEE
+        CHANNEL_PARTNER_USER = PARTNER
     End Enum
 
     ''' <summary>

@@ -1,3 +1,6 @@
+using RichTextBox = GaldaLor.eSOW.ControlLibrary.RichTextBox;
+using FontSize = GaldaLor.eSOW.ControlLibrary.FontSize;
+
 namespace GaldaLor.eSOW.UserControls
 {
     partial class EditorWindow

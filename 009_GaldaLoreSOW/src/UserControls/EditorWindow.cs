@@ -7,6 +7,7 @@ using System.Windows.Forms;
 using System.Xml;
 using System.Text.RegularExpressions;
 using GaldaLor.eSOW.Library;
+using RichTextBox = GaldaLor.eSOW.ControlLibrary.RichTextBox;
 
 namespace GaldaLor.eSOW.UserControls
 {

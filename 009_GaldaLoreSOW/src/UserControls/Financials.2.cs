@@ -19,7 +19,6 @@ using Syncfusion.Drawing;
 using Syncfusion.Windows.Forms.Grid;
 using Syncfusion.Windows.Forms.Grid.Grouping;
 using System.Collections.Generic;
-using SynergyCommon;
 using GaldaLor.eSOW.Entity;
 using GaldaLor.eSOW.ControlLibrary;
 

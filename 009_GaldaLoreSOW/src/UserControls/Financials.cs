@@ -25,8 +25,6 @@ using GaldaLor.eSOW.Manager;
 using GaldaLor.eSOW.Schema;
 using Syncfusion.Windows.Forms.Chart;
 using System.Collections.Generic;
-using SynergyPluginAPI;
-using SynergyFramework.Core;
 using Syncfusion.Windows.Forms;
 using Syncfusion.Grouping;
 using Syncfusion.Drawing;

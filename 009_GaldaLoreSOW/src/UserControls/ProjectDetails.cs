@@ -21,7 +21,6 @@ using GaldaLor.eSOW.Entity;
 using GaldaLor.eSOW.ControlLibrary;
 using Syncfusion.Windows.Forms.Grid;
 using System.Collections.Specialized;
-using GaldaLor.eSOW.Library.Presenter;
 using GaldaLor.eSOW.Manager;
 using System.Diagnostics;
 using ProjectDetailsEntity = GaldaLor.eSOW.Entity.ProjectDetails;

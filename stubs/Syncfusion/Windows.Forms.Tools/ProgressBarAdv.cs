@@ -37,6 +37,7 @@ namespace Syncfusion.Windows.Forms.Tools
         public Color[] MultipleColors { get; set; }
         public int SegmentWidth { get; set; }
         public bool TextVisible { get; set; }
+        public ProgressBarTextStyles TextStyle { get; set; }
         public bool ThemesEnabled { get; set; }
         public Color TubeStartColor { get; set; }
         public Color TubeEndColor { get; set; }

@@ -1,6 +1,8 @@
 // Stand-in for Syncfusion Windows Forms Tools (Syncfusion.Windows.Forms.Tools): TreeNodeAdv and its collection.
 using System.Collections;
+using System.Drawing;
 using System.Windows.Forms;
+using Syncfusion.Drawing;
 
 namespace Syncfusion.Windows.Forms.Tools
 {
@@ -17,6 +19,28 @@ namespace Syncfusion.Windows.Forms.Tools
         }
 
         public new TreeNodeAdvCollection Nodes { get; }
+
+        public CheckState CheckState => Checked ? CheckState.Checked : CheckState.Unchecked;
+
+        public bool HasChildren => base.Nodes.Count > 0;
+
+        /// <summary>Text shown when the mouse rests on the node.</summary>
+        public string HelpText
+        {
+            get => ToolTipText;
+            set => ToolTipText = value;
+        }
+
+        public BrushInfo Background
+        {
+            get => new BrushInfo(BackColor);
+            set => BackColor = value == null ? Color.Empty : value.BackColor;
+        }
+
+        public Rectangle TextAndImageBounds => Bounds;
+
+        /// <summary>Where images to the right of the text start.</summary>
+        public int RightImagesX => Bounds.Right;
 
         /// <summary>Images from the tree's LeftImageList shown before the text; the first is drawn.</summary>
         public int[] LeftImageIndices
@@ -37,6 +61,8 @@ namespace Syncfusion.Windows.Forms.Tools
         }
 
         public TreeNodeAdv this[int index] => (TreeNodeAdv)nodes[index];
+
+        public int Count => nodes.Count;
 
         public int Add(TreeNodeAdv node) => nodes.Add(node);
 

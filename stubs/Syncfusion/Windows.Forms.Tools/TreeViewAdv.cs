@@ -7,15 +7,62 @@ namespace Syncfusion.Windows.Forms.Tools
 {
     /// <summary>
     /// A right click selects the node under the mouse and raises ShowContextMenu with the screen point.
+    /// AfterInteractiveChecks follows every change of a node's check box.
     /// </summary>
     public class TreeViewAdv : TreeView, ISupportInitialize
     {
         public TreeViewAdv()
         {
             Nodes = new TreeNodeAdvCollection(base.Nodes);
+            AfterCheck += (s, e) => AfterInteractiveChecks?.Invoke(this, new TreeNodeAdvEventArgs(e.Node as TreeNodeAdv));
+            DrawNode += (s, e) =>
+            {
+                e.DrawDefault = true;
+                if (e.Node is TreeNodeAdv node) AfterNodePaint?.Invoke(this, new TreeNodeAdvPaintEventArgs(node, e.Graphics, e.Bounds));
+            };
         }
 
         public event ShowContextMenuEventHandler ShowContextMenu;
+        public event TreeNodeAdvEventHandler AfterInteractiveChecks;
+        public event TreeNodeAdvPaintEventHandler AfterNodePaint;
+
+        public bool ShowCheckBoxes
+        {
+            get => CheckBoxes;
+            set => CheckBoxes = value;
+        }
+
+        /// <summary>Checking a node does not check its children here; the handlers of AfterInteractiveChecks do.</summary>
+        public bool InteractiveCheckBoxes { get; set; }
+
+        public AccelerateScrollingBehavior AccelerateScrolling { get; set; }
+
+        /// <summary>With owner drawing, AfterNodePaint follows the drawing of each node.</summary>
+        public bool OwnerDrawNodes
+        {
+            get => DrawMode != TreeViewDrawMode.Normal;
+            set => DrawMode = value ? TreeViewDrawMode.OwnerDrawText : TreeViewDrawMode.Normal;
+        }
+
+        public bool VScroll
+        {
+            get => Scrollable;
+            set => Scrollable = value;
+        }
+
+        /// <summary>0 scrolls to the first node.</summary>
+        public int VScrollPos
+        {
+            get => TopNode == null ? 0 : TopNode.Index;
+            set { if (value == 0 && base.Nodes.Count > 0) TopNode = base.Nodes[0]; }
+        }
+
+        /// <summary>The highlighted node.</summary>
+        public TreeNodeAdv ActiveNode
+        {
+            get => SelectedNode;
+            set => SelectedNode = value;
+        }
 
         public new TreeNodeAdvCollection Nodes { get; }
 

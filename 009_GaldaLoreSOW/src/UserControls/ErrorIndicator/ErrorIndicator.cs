@@ -12,6 +12,7 @@ using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
 using GaldaLor.eSOW.Library;
+using Enumerations = GaldaLor.eSOW.Library.Enumerations;
 using System.Drawing.Drawing2D;
 
 namespace GaldaLor.eSOW.UserControls.ErrorIndicator

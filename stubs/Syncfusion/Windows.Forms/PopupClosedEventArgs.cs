@@ -1,0 +1,19 @@
+// Stand-in for Syncfusion Essential Studio (Syncfusion.Windows.Forms): the closing of a drop-down or popup.
+using System;
+
+namespace Syncfusion.Windows.Forms
+{
+    public delegate void PopupClosedEventHandler(object sender, PopupClosedEventArgs e);
+
+    public enum PopupCloseType { Done, Canceled, Deactivated }
+
+    public class PopupClosedEventArgs : EventArgs
+    {
+        public PopupClosedEventArgs(PopupCloseType popupCloseType)
+        {
+            PopupCloseType = popupCloseType;
+        }
+
+        public PopupCloseType PopupCloseType { get; }
+    }
+}
