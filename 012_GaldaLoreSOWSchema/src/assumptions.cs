@@ -48,14 +48,12 @@ public partial class assumptions : global::System.Data.DataSet {
         public junctionDataTable() {
             this.TableName = "junction";
             this.Columns.Add("id", typeof(string));
-            this.Columns.Add("assumptionid", typeof(string));
-            this.Columns.Add("language", typeof(string));
+            this.Columns.Add("country_id", typeof(string));
             this.Columns.Add("text", typeof(string));
             this.PrimaryKey = new global::System.Data.DataColumn[] { this.idColumn };
         }
         public global::System.Data.DataColumn idColumn { get { return this.Columns["id"]; } }
-        public global::System.Data.DataColumn assumptionidColumn { get { return this.Columns["assumptionid"]; } }
-        public global::System.Data.DataColumn languageColumn { get { return this.Columns["language"]; } }
+        public global::System.Data.DataColumn country_idColumn { get { return this.Columns["country_id"]; } }
         public global::System.Data.DataColumn textColumn { get { return this.Columns["text"]; } }
         public int Count { get { return this.Rows.Count; } }
         public junctionRow this[int index] { get { return (junctionRow)this.Rows[index]; } }
@@ -72,12 +70,9 @@ public partial class assumptions : global::System.Data.DataSet {
         private junctionDataTable tablejunction;
         internal junctionRow(global::System.Data.DataRowBuilder rb) : base(rb) { this.tablejunction = (junctionDataTable)this.Table; }
         public string id { get { return (string)this[this.tablejunction.idColumn]; } set { this[this.tablejunction.idColumn] = value; } }
-        public string assumptionid { get { try { return (string)this[this.tablejunction.assumptionidColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'assumptionid' in table 'junction' is DBNull.", e); } } set { this[this.tablejunction.assumptionidColumn] = value; } }
-        public bool IsassumptionidNull() { return this.IsNull(this.tablejunction.assumptionidColumn); }
-        public void SetassumptionidNull() { this[this.tablejunction.assumptionidColumn] = global::System.Convert.DBNull; }
-        public string language { get { try { return (string)this[this.tablejunction.languageColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'language' in table 'junction' is DBNull.", e); } } set { this[this.tablejunction.languageColumn] = value; } }
-        public bool IslanguageNull() { return this.IsNull(this.tablejunction.languageColumn); }
-        public void SetlanguageNull() { this[this.tablejunction.languageColumn] = global::System.Convert.DBNull; }
+        public string country_id { get { try { return (string)this[this.tablejunction.country_idColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'country_id' in table 'junction' is DBNull.", e); } } set { this[this.tablejunction.country_idColumn] = value; } }
+        public bool Iscountry_idNull() { return this.IsNull(this.tablejunction.country_idColumn); }
+        public void Setcountry_idNull() { this[this.tablejunction.country_idColumn] = global::System.Convert.DBNull; }
         public string text { get { try { return (string)this[this.tablejunction.textColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'text' in table 'junction' is DBNull.", e); } } set { this[this.tablejunction.textColumn] = value; } }
         public bool IstextNull() { return this.IsNull(this.tablejunction.textColumn); }
         public void SettextNull() { this[this.tablejunction.textColumn] = global::System.Convert.DBNull; }

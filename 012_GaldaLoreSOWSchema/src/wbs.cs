@@ -359,15 +359,15 @@ namespace GaldaLor.eSOW.Schema {
             public subtask_junctionDataTable() {
                 this.TableName = "subtask_junction";
                 this.Columns.Add("id", typeof(string));
-                this.Columns.Add("subtaskid", typeof(string));
-                this.Columns.Add("language", typeof(string));
+                this.Columns.Add("subtask_id", typeof(string));
+                this.Columns.Add("country_id", typeof(string));
                 this.Columns.Add("desc_short", typeof(string));
                 this.Columns.Add("desc_long", typeof(string));
                 this.PrimaryKey = new global::System.Data.DataColumn[] { this.idColumn };
             }
             public global::System.Data.DataColumn idColumn { get { return this.Columns["id"]; } }
-            public global::System.Data.DataColumn subtaskidColumn { get { return this.Columns["subtaskid"]; } }
-            public global::System.Data.DataColumn languageColumn { get { return this.Columns["language"]; } }
+            public global::System.Data.DataColumn subtask_idColumn { get { return this.Columns["subtask_id"]; } }
+            public global::System.Data.DataColumn country_idColumn { get { return this.Columns["country_id"]; } }
             public global::System.Data.DataColumn desc_shortColumn { get { return this.Columns["desc_short"]; } }
             public global::System.Data.DataColumn desc_longColumn { get { return this.Columns["desc_long"]; } }
             public int Count { get { return this.Rows.Count; } }
@@ -385,12 +385,12 @@ namespace GaldaLor.eSOW.Schema {
             private subtask_junctionDataTable tablesubtask_junction;
             internal subtask_junctionRow(global::System.Data.DataRowBuilder rb) : base(rb) { this.tablesubtask_junction = (subtask_junctionDataTable)this.Table; }
             public string id { get { return (string)this[this.tablesubtask_junction.idColumn]; } set { this[this.tablesubtask_junction.idColumn] = value; } }
-            public string subtaskid { get { try { return (string)this[this.tablesubtask_junction.subtaskidColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'subtaskid' in table 'subtask_junction' is DBNull.", e); } } set { this[this.tablesubtask_junction.subtaskidColumn] = value; } }
-            public bool IssubtaskidNull() { return this.IsNull(this.tablesubtask_junction.subtaskidColumn); }
-            public void SetsubtaskidNull() { this[this.tablesubtask_junction.subtaskidColumn] = global::System.Convert.DBNull; }
-            public string language { get { try { return (string)this[this.tablesubtask_junction.languageColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'language' in table 'subtask_junction' is DBNull.", e); } } set { this[this.tablesubtask_junction.languageColumn] = value; } }
-            public bool IslanguageNull() { return this.IsNull(this.tablesubtask_junction.languageColumn); }
-            public void SetlanguageNull() { this[this.tablesubtask_junction.languageColumn] = global::System.Convert.DBNull; }
+            public string subtask_id { get { try { return (string)this[this.tablesubtask_junction.subtask_idColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'subtask_id' in table 'subtask_junction' is DBNull.", e); } } set { this[this.tablesubtask_junction.subtask_idColumn] = value; } }
+            public bool Issubtask_idNull() { return this.IsNull(this.tablesubtask_junction.subtask_idColumn); }
+            public void Setsubtask_idNull() { this[this.tablesubtask_junction.subtask_idColumn] = global::System.Convert.DBNull; }
+            public string country_id { get { try { return (string)this[this.tablesubtask_junction.country_idColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'country_id' in table 'subtask_junction' is DBNull.", e); } } set { this[this.tablesubtask_junction.country_idColumn] = value; } }
+            public bool Iscountry_idNull() { return this.IsNull(this.tablesubtask_junction.country_idColumn); }
+            public void Setcountry_idNull() { this[this.tablesubtask_junction.country_idColumn] = global::System.Convert.DBNull; }
             public string desc_short { get { try { return (string)this[this.tablesubtask_junction.desc_shortColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'desc_short' in table 'subtask_junction' is DBNull.", e); } } set { this[this.tablesubtask_junction.desc_shortColumn] = value; } }
             public bool Isdesc_shortNull() { return this.IsNull(this.tablesubtask_junction.desc_shortColumn); }
             public void Setdesc_shortNull() { this[this.tablesubtask_junction.desc_shortColumn] = global::System.Convert.DBNull; }
@@ -403,16 +403,14 @@ namespace GaldaLor.eSOW.Schema {
             public deliverable_junctionDataTable() {
                 this.TableName = "deliverable_junction";
                 this.Columns.Add("id", typeof(string));
-                this.Columns.Add("subtaskid", typeof(string));
-                this.Columns.Add("deliverableid", typeof(string));
-                this.Columns.Add("language", typeof(string));
+                this.Columns.Add("deliverable_id", typeof(string));
+                this.Columns.Add("country_id", typeof(string));
                 this.Columns.Add("desc", typeof(string));
                 this.PrimaryKey = new global::System.Data.DataColumn[] { this.idColumn };
             }
             public global::System.Data.DataColumn idColumn { get { return this.Columns["id"]; } }
-            public global::System.Data.DataColumn subtaskidColumn { get { return this.Columns["subtaskid"]; } }
-            public global::System.Data.DataColumn deliverableidColumn { get { return this.Columns["deliverableid"]; } }
-            public global::System.Data.DataColumn languageColumn { get { return this.Columns["language"]; } }
+            public global::System.Data.DataColumn deliverable_idColumn { get { return this.Columns["deliverable_id"]; } }
+            public global::System.Data.DataColumn country_idColumn { get { return this.Columns["country_id"]; } }
             public global::System.Data.DataColumn descColumn { get { return this.Columns["desc"]; } }
             public int Count { get { return this.Rows.Count; } }
             public deliverable_junctionRow this[int index] { get { return (deliverable_junctionRow)this.Rows[index]; } }
@@ -429,15 +427,12 @@ namespace GaldaLor.eSOW.Schema {
             private deliverable_junctionDataTable tabledeliverable_junction;
             internal deliverable_junctionRow(global::System.Data.DataRowBuilder rb) : base(rb) { this.tabledeliverable_junction = (deliverable_junctionDataTable)this.Table; }
             public string id { get { return (string)this[this.tabledeliverable_junction.idColumn]; } set { this[this.tabledeliverable_junction.idColumn] = value; } }
-            public string subtaskid { get { try { return (string)this[this.tabledeliverable_junction.subtaskidColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'subtaskid' in table 'deliverable_junction' is DBNull.", e); } } set { this[this.tabledeliverable_junction.subtaskidColumn] = value; } }
-            public bool IssubtaskidNull() { return this.IsNull(this.tabledeliverable_junction.subtaskidColumn); }
-            public void SetsubtaskidNull() { this[this.tabledeliverable_junction.subtaskidColumn] = global::System.Convert.DBNull; }
-            public string deliverableid { get { try { return (string)this[this.tabledeliverable_junction.deliverableidColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'deliverableid' in table 'deliverable_junction' is DBNull.", e); } } set { this[this.tabledeliverable_junction.deliverableidColumn] = value; } }
-            public bool IsdeliverableidNull() { return this.IsNull(this.tabledeliverable_junction.deliverableidColumn); }
-            public void SetdeliverableidNull() { this[this.tabledeliverable_junction.deliverableidColumn] = global::System.Convert.DBNull; }
-            public string language { get { try { return (string)this[this.tabledeliverable_junction.languageColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'language' in table 'deliverable_junction' is DBNull.", e); } } set { this[this.tabledeliverable_junction.languageColumn] = value; } }
-            public bool IslanguageNull() { return this.IsNull(this.tabledeliverable_junction.languageColumn); }
-            public void SetlanguageNull() { this[this.tabledeliverable_junction.languageColumn] = global::System.Convert.DBNull; }
+            public string deliverable_id { get { try { return (string)this[this.tabledeliverable_junction.deliverable_idColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'deliverable_id' in table 'deliverable_junction' is DBNull.", e); } } set { this[this.tabledeliverable_junction.deliverable_idColumn] = value; } }
+            public bool Isdeliverable_idNull() { return this.IsNull(this.tabledeliverable_junction.deliverable_idColumn); }
+            public void Setdeliverable_idNull() { this[this.tabledeliverable_junction.deliverable_idColumn] = global::System.Convert.DBNull; }
+            public string country_id { get { try { return (string)this[this.tabledeliverable_junction.country_idColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'country_id' in table 'deliverable_junction' is DBNull.", e); } } set { this[this.tabledeliverable_junction.country_idColumn] = value; } }
+            public bool Iscountry_idNull() { return this.IsNull(this.tabledeliverable_junction.country_idColumn); }
+            public void Setcountry_idNull() { this[this.tabledeliverable_junction.country_idColumn] = global::System.Convert.DBNull; }
             public string desc { get { try { return (string)this[this.tabledeliverable_junction.descColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'desc' in table 'deliverable_junction' is DBNull.", e); } } set { this[this.tabledeliverable_junction.descColumn] = value; } }
             public bool IsdescNull() { return this.IsNull(this.tabledeliverable_junction.descColumn); }
             public void SetdescNull() { this[this.tabledeliverable_junction.descColumn] = global::System.Convert.DBNull; }
@@ -447,14 +442,14 @@ namespace GaldaLor.eSOW.Schema {
             public task_junctionDataTable() {
                 this.TableName = "task_junction";
                 this.Columns.Add("id", typeof(string));
-                this.Columns.Add("taskid", typeof(string));
-                this.Columns.Add("language", typeof(string));
+                this.Columns.Add("task_id", typeof(string));
+                this.Columns.Add("country_id", typeof(string));
                 this.Columns.Add("desc_long", typeof(string));
                 this.PrimaryKey = new global::System.Data.DataColumn[] { this.idColumn };
             }
             public global::System.Data.DataColumn idColumn { get { return this.Columns["id"]; } }
-            public global::System.Data.DataColumn taskidColumn { get { return this.Columns["taskid"]; } }
-            public global::System.Data.DataColumn languageColumn { get { return this.Columns["language"]; } }
+            public global::System.Data.DataColumn task_idColumn { get { return this.Columns["task_id"]; } }
+            public global::System.Data.DataColumn country_idColumn { get { return this.Columns["country_id"]; } }
             public global::System.Data.DataColumn desc_longColumn { get { return this.Columns["desc_long"]; } }
             public int Count { get { return this.Rows.Count; } }
             public task_junctionRow this[int index] { get { return (task_junctionRow)this.Rows[index]; } }
@@ -471,12 +466,12 @@ namespace GaldaLor.eSOW.Schema {
             private task_junctionDataTable tabletask_junction;
             internal task_junctionRow(global::System.Data.DataRowBuilder rb) : base(rb) { this.tabletask_junction = (task_junctionDataTable)this.Table; }
             public string id { get { return (string)this[this.tabletask_junction.idColumn]; } set { this[this.tabletask_junction.idColumn] = value; } }
-            public string taskid { get { try { return (string)this[this.tabletask_junction.taskidColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'taskid' in table 'task_junction' is DBNull.", e); } } set { this[this.tabletask_junction.taskidColumn] = value; } }
-            public bool IstaskidNull() { return this.IsNull(this.tabletask_junction.taskidColumn); }
-            public void SettaskidNull() { this[this.tabletask_junction.taskidColumn] = global::System.Convert.DBNull; }
-            public string language { get { try { return (string)this[this.tabletask_junction.languageColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'language' in table 'task_junction' is DBNull.", e); } } set { this[this.tabletask_junction.languageColumn] = value; } }
-            public bool IslanguageNull() { return this.IsNull(this.tabletask_junction.languageColumn); }
-            public void SetlanguageNull() { this[this.tabletask_junction.languageColumn] = global::System.Convert.DBNull; }
+            public string task_id { get { try { return (string)this[this.tabletask_junction.task_idColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'task_id' in table 'task_junction' is DBNull.", e); } } set { this[this.tabletask_junction.task_idColumn] = value; } }
+            public bool Istask_idNull() { return this.IsNull(this.tabletask_junction.task_idColumn); }
+            public void Settask_idNull() { this[this.tabletask_junction.task_idColumn] = global::System.Convert.DBNull; }
+            public string country_id { get { try { return (string)this[this.tabletask_junction.country_idColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'country_id' in table 'task_junction' is DBNull.", e); } } set { this[this.tabletask_junction.country_idColumn] = value; } }
+            public bool Iscountry_idNull() { return this.IsNull(this.tabletask_junction.country_idColumn); }
+            public void Setcountry_idNull() { this[this.tabletask_junction.country_idColumn] = global::System.Convert.DBNull; }
             public string desc_long { get { try { return (string)this[this.tabletask_junction.desc_longColumn]; } catch (global::System.InvalidCastException e) { throw new global::System.Data.StrongTypingException("The value for column 'desc_long' in table 'task_junction' is DBNull.", e); } } set { this[this.tabletask_junction.desc_longColumn] = value; } }
             public bool Isdesc_longNull() { return this.IsNull(this.tabletask_junction.desc_longColumn); }
             public void Setdesc_longNull() { this[this.tabletask_junction.desc_longColumn] = global::System.Convert.DBNull; }

@@ -103,10 +103,11 @@ namespace GaldaLor.eSOW.Library.Enumerations
         ADHOC_SUBTASK_LIB = AdhocSubtask,
         AdHocLibrary = AdhocSubtask,
         AdhocLibarySubTask = AdhocSubtask,
-        /// <summary>An ad hoc subtask of this project only (also the target that opens the subtask details for a new one).</summary>
+        /// <summary>An ad hoc subtask of this project only (also the target that opens the subtask details for a new one).
+        /// Enum.GetName must give an ad hoc name for it (ProjectManager flags ad hoc subtasks by name): the order below does.</summary>
         ADHOC_SUBTASK_NEW = 7,
-        AdHoc_SubTask_New = ADHOC_SUBTASK_NEW,
         LIB_SUBTASK = ADHOC_SUBTASK_NEW,
+        AdHoc_SubTask_New = ADHOC_SUBTASK_NEW,
         /// <summary>The ad hoc node of the task tree: all ad hoc library subtasks.</summary>
         AdHocParentNode = 8,
         AdhocSubtaskLibAll = AdHocParentNode,

@@ -24,12 +24,4 @@ namespace Syncfusion.Grouping
 
         public bool IsSelected() => owner.IsSelected(this);
     }
-
-    /// <summary>The grid that shows records and keeps their selection.</summary>
-    internal interface IRecordOwner
-    {
-        void SetSelected(Record record, bool selected);
-
-        bool IsSelected(Record record);
-    }
 }

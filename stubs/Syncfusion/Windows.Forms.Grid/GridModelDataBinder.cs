@@ -1,5 +1,4 @@
 // Stand-in for Syncfusion Essential Studio (Syncfusion.Windows.Forms.Grid): the columns a data-bound grid shows.
-using System.Collections.Generic;
 using System.Data;
 using System.Linq;
 
@@ -35,12 +34,5 @@ namespace Syncfusion.Windows.Forms.Grid
             }
             grid.BuildColumns();
         }
-    }
-
-    public class GridInternalColumns : List<GridBoundColumn>
-    {
-        public GridBoundColumn this[string mappingName] => this.FirstOrDefault(c => c.MappingName == mappingName);
-
-        internal int IndexOf(string mappingName) => FindIndex(c => c.MappingName == mappingName);
     }
 }

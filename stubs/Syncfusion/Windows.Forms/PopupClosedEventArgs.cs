@@ -5,8 +5,6 @@ namespace Syncfusion.Windows.Forms
 {
     public delegate void PopupClosedEventHandler(object sender, PopupClosedEventArgs e);
 
-    public enum PopupCloseType { Done, Canceled, Deactivated }
-
     public class PopupClosedEventArgs : EventArgs
     {
         public PopupClosedEventArgs(PopupCloseType popupCloseType)
