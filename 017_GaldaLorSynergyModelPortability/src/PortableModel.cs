@@ -126,6 +126,7 @@ namespace GaldaLor.Synergy.Model.Portability
                 system = StorageSystem.NewStorageSystemRow();
                 system.ImportedModel = model;
                 system.IsImported = true;
+                system.HasIOExpansionModule = false;
                 StorageSystem.AddStorageSystemRow(system);
                 if (hasPartner)
                     AddController(system, null).ImportedSystemID = partnerSystemId;

@@ -8,11 +8,11 @@
  */
 using System.Linq;
 using System.Text.RegularExpressions;
-using Synergy.AsupParsing.Expressions;
-using VolumeRow = com.galdalor.pelnevan.synergy.ModelPortability.PortableModel.VolumeRow;
-using QtreeRow = com.galdalor.pelnevan.synergy.ModelPortability.PortableModel.QtreeRow;
+using GaldaLor.Synergy.Asup.Parsing.Expressions;
+using VolumeRow = GaldaLor.Synergy.Model.Portability.PortableModel.VolumeRow;
+using QtreeRow = GaldaLor.Synergy.Model.Portability.PortableModel.QtreeRow;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParseQtreeStatus : ParsesAsupSections
     {
@@ -44,6 +44,8 @@ namespace Synergy.AsupParsing
             volumeName = match.Groups["vol"].Value;
             qtreeName = match.Groups["tree"].Value;
             securityStyle = match.Groups["style"].Value;
+            if (IsTraditional(volumeName))
+                return;
 
             var volumeID = InsertVolumeRowIfNotExistAndReturnVolumeId();
             // A tree name made only of spaces neither sets the volume's style, which needs an

@@ -1,8 +1,8 @@
 /*
  * Walks the aggregate status section as a three-state machine that builds Aggregate rows and links
  * Volume rows to them. LookForAggregateDetails waits for an aggregate header and captures name,
- * state, status and options into fields. It fails on a failed aggregate and refuses one that is
- * not online or is traditional. LookForAggregateStatusAndOptions then appends continuation status
+ * state, status and options into fields. It fails on a failed aggregate, refuses one that is not
+ * online, and lists a traditional one for the parser's warning and skips it. LookForAggregateStatusAndOptions then appends continuation status
  * and option text until the volume list line appears. At that point the aggregate row is found or
  * added, and each listed volume is found or created and given this aggregate's ID.
  * LookForVolumeDetails keeps reading volume names until a plex line returns control to the header
@@ -11,10 +11,11 @@
 using System;
 using System.Text.RegularExpressions;
 using System.Linq;
+using System.Data;
 
-using com.galdalor.pelnevan.synergy.ModelPortability.PortableModel;
+using static GaldaLor.Synergy.Model.Portability.PortableModel;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesAggrStatus : ParsesAsupSections
     {
@@ -68,17 +69,22 @@ namespace Synergy.AsupParsing
             FailParsingIfAggregateStatusIsFailed();
             CheckForParsingRefusal();
 
+            // A traditional volume's aggregate is listed for the parser's warning and its block is
+            // skipped.
+            if(aggregateStatus.Contains("trad"))
+            {
+                Parser.TraditionalAggregatesList[aggregateName] = string.Empty;
+                return;
+            }
+
             NextLineHandler = LookForAggregateStatusAndOptions;
         }
 
         private void CheckForParsingRefusal()
         {
-            // The state test ignores case, but the status test is a case-sensitive substring
-            // match, so any status containing trad is refused.
+            // The state test ignores case.
             if(aggregateState.ToLower() != "online")
                 throw Messenger.MakeRefusalException("aggregate in restricted, iron_restricted, or offline state ({0} is {1})", aggregateName, aggregateState);
-            else if(aggregateStatus.Contains("trad"))
-                throw Messenger.MakeRefusalException("traditional volumes not supported. aggregate: {0} status: {1})", aggregateName, aggregateStatus);
         }
 
         private void FailParsingIfAggregateStatusIsFailed()

@@ -9,11 +9,11 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using Synergy.AsupParsing.Expressions;
-using ControllerRow = com.galdalor.pelnevan.synergy.ModelPortability.PortableModel.ControllerRow;
-using StorageSystemRow = com.galdalor.pelnevan.synergy.ModelPortability.PortableModel.StorageSystemRow;
+using GaldaLor.Synergy.Asup.Parsing.Expressions;
+using ControllerRow = GaldaLor.Synergy.Model.Portability.PortableModel.ControllerRow;
+using StorageSystemRow = GaldaLor.Synergy.Model.Portability.PortableModel.StorageSystemRow;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     internal class ParsesAsupInfo : ParsesAsupSections
     {
@@ -85,7 +85,7 @@ namespace Synergy.AsupParsing
             // The Expressions namespace is spelled out because inside this class the bare name
             // AsupInfo means the property. Only lines that split into exactly two pieces are kept;
             // other lines are skipped.
-            keyAndValue = Synergy.AsupParsing.Expressions.AsupInfo.LineSplitter.Split(line).ToList();
+            keyAndValue = Expressions.AsupInfo.LineSplitter.Split(line).ToList();
             if (keyAndValue.Count == 2)
             {
                 AsupInfo[keyAndValue[0]] = keyAndValue[1].TrimEnd();

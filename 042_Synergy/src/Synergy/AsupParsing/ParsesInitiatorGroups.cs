@@ -10,9 +10,9 @@
 using System;
 using System.Text.RegularExpressions;
 using System.Linq;
-using com.galdalor.pelnevan.synergy.ModelPortability.PortableModel;
+using static GaldaLor.Synergy.Model.Portability.PortableModel;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesInitiatorGroups : ParsesAsupSections
     {

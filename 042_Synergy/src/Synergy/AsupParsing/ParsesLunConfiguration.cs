@@ -9,10 +9,10 @@
  */
 using System;
 using System.Collections.Generic;
-using com.galdalor.pelnevan.synergy.ModelPortability.PortableModel;
+using static GaldaLor.Synergy.Model.Portability.PortableModel;
 using System.Text.RegularExpressions;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesLunConfiguration : ParsesAsupSections
     {

@@ -4,9 +4,9 @@
  */
 using System;
 using System.Text.RegularExpressions;
-using com.galdalor.pelnevan.synergy.ModelPortability;
+using GaldaLor.Synergy.Model.Portability;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesOptions : ParsesAsupSections
     {

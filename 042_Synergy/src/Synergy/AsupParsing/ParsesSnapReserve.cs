@@ -7,9 +7,9 @@
 using System;
 using System.Text.RegularExpressions;
 using System.Linq;
-using com.galdalor.pelnevan.synergy.ModelPortability.PortableModel;
+using static GaldaLor.Synergy.Model.Portability.PortableModel;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesSnapReserve : ParsesAsupSections
     {
@@ -46,6 +46,8 @@ namespace Synergy.AsupParsing
                 return;
 
             volName = match.Groups["vol"].Value;
+            if(IsTraditional(volName))
+                return;
             string snapReserve = match.Groups["snapreserve"].Value;
 
             if(!string.IsNullOrEmpty(snapReserve))

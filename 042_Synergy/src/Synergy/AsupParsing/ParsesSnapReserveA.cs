@@ -7,10 +7,11 @@
 using System;
 using System.Text.RegularExpressions;
 using System.Linq;
+using System.Data;
 
-using com.galdalor.pelnevan.synergy.ModelPortability.PortableModel;
+using static GaldaLor.Synergy.Model.Portability.PortableModel;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesSnapReserveA : ParsesAsupSections
     {
@@ -47,6 +48,8 @@ namespace Synergy.AsupParsing
                 return;
 			
             aggregateName = match.Groups["aggr"].Value;
+            if(IsTraditional(aggregateName))
+                return;
             string snapReserve = match.Groups["snapreserve"].Value;
 			
             if(!string.IsNullOrEmpty(snapReserve))

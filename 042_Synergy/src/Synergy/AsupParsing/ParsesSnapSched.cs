@@ -9,10 +9,11 @@
 using System;
 using System.Text.RegularExpressions;
 using System.Linq;
+using System.Data;
 
-using com.galdalor.pelnevan.synergy.ModelPortability.PortableModel;
+using static GaldaLor.Synergy.Model.Portability.PortableModel;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesSnapSched : ParsesAsupSections
     {
@@ -50,6 +51,8 @@ namespace Synergy.AsupParsing
             // Example: a type capture of " Volume " becomes volume and goes to the volume branch.
             string type = match.Groups["type"].Value.Trim().ToLower();
             snapSched = match.Groups["snapsched"].Value.Trim();
+            if(IsTraditional(match.Groups["name"].Value.Trim()))
+                return;
 
             if(type.Equals("volume"))
             {

@@ -4,9 +4,9 @@
  * pattern are ignored.
  */
 using System;
-using com.galdalor.pelnevan.synergy.ModelPortability;
+using GaldaLor.Synergy.Model.Portability;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesSoftwareLicenses : ParsesAsupSections
     {

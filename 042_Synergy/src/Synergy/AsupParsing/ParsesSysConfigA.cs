@@ -10,9 +10,9 @@
 using System;
 using System.Text.RegularExpressions;
 using System.Collections.Generic;
-using com.galdalor.pelnevan.synergy.ModelPortability.PortableModel;
+using static GaldaLor.Synergy.Model.Portability.PortableModel;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesSysConfigA : ParsesAsupSections
     {
@@ -41,6 +41,10 @@ namespace Synergy.AsupParsing
             if (match.Success)
             {
                 currentChannel = match.Groups["channel"].Value;
+                if (match.Groups["slot"].Value == "0")
+                {
+                    this.SendingController.AddOnBoardPortsInformation(currentChannel, match.Groups["adapter_type"].Value.Trim());
+                }
                 this.NextLineHandler = LookForDiskDetails;
             }
         }

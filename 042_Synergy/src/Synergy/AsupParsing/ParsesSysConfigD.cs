@@ -8,10 +8,10 @@
 using System;
 using System.Collections.Generic;
 using System.Text.RegularExpressions;
-using Synergy.AsupParsing.Expressions;
-using DiskDriveRow = com.galdalor.pelnevan.synergy.ModelPortability.PortableModel.DiskDriveRow;
+using GaldaLor.Synergy.Asup.Parsing.Expressions;
+using DiskDriveRow = GaldaLor.Synergy.Model.Portability.PortableModel.DiskDriveRow;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesSysConfigD : ParsesAsupSections
     {

@@ -8,14 +8,14 @@
  */
 using System.Collections.Generic;
 using System.Text.RegularExpressions;
-using Synergy.AsupParsing.Expressions;
-using DiskDriveRow = com.galdalor.pelnevan.synergy.ModelPortability.PortableModel.DiskDriveRow;
-using ShelfRow = com.galdalor.pelnevan.synergy.ModelPortability.PortableModel.ShelfRow;
-using ShelfModuleRow = com.galdalor.pelnevan.synergy.ModelPortability.PortableModel.ShelfModuleRow;
-using StorageSystemRow = com.galdalor.pelnevan.synergy.ModelPortability.PortableModel.StorageSystemRow;
-using ControllerRow = com.galdalor.pelnevan.synergy.ModelPortability.PortableModel.ControllerRow;
+using GaldaLor.Synergy.Asup.Parsing.Expressions;
+using DiskDriveRow = GaldaLor.Synergy.Model.Portability.PortableModel.DiskDriveRow;
+using ShelfRow = GaldaLor.Synergy.Model.Portability.PortableModel.ShelfRow;
+using ShelfModuleRow = GaldaLor.Synergy.Model.Portability.PortableModel.ShelfModuleRow;
+using StorageSystemRow = GaldaLor.Synergy.Model.Portability.PortableModel.StorageSystemRow;
+using ControllerRow = GaldaLor.Synergy.Model.Portability.PortableModel.ControllerRow;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesSysConfigM : ParsesAsupSections
     {

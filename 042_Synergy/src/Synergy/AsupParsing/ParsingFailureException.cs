@@ -6,7 +6,7 @@ using System;
 using System.Runtime.Serialization;
 using System.Security.Permissions;
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
 	[System.Serializable()]
 	public class ParsingFailureException : ParsingException

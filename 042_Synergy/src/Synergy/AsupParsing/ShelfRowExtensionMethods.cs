@@ -11,12 +11,12 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Collections;
 
-using com.galdalor.pelnevan.synergy.ModelPortability.PortableModel;
-using com.galdalor.pelnevan.synergy.dbapi20;
-using com.galdalor.pelnevan.synergy.ModelPortability;
+using static GaldaLor.Synergy.Model.Portability.PortableModel;
+using GaldaLor.Synergy.Data;
+using GaldaLor.Synergy.Model.Portability;
 
 
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public static class ShelfRowExtensionMethods
    {

@@ -1,7 +1,7 @@
 /*
  * Declares a callback type that receives one line of text.
  */
-namespace Synergy.AsupParsing
+namespace GaldaLor.Synergy.Asup.Parsing
 {
     public delegate void LineHandler(string line);
 }

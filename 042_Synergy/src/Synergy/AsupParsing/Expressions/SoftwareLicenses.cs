@@ -4,7 +4,7 @@
  */
 using System.Text.RegularExpressions;
 
-namespace Synergy.AsupParsing.Expressions
+namespace GaldaLor.Synergy.Asup.Parsing.Expressions
 {
     public static class SoftwareLicenses
     {

@@ -3,7 +3,7 @@
  */
 using System.Text.RegularExpressions;
 
-namespace Synergy.AsupParsing.Expressions
+namespace GaldaLor.Synergy.Asup.Parsing.Expressions
 {
     public static class SysConfigA
     {

@@ -6,7 +6,7 @@
  */
 using System.Text.RegularExpressions;
 
-namespace Synergy.AsupParsing.Expressions
+namespace GaldaLor.Synergy.Asup.Parsing.Expressions
 {
     /// <summary>
     /// LineSplitter therefore reduces to the single character '!', and "!Item!S!M!F!" splits into

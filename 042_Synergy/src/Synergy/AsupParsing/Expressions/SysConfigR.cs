@@ -7,7 +7,7 @@
 using System.Text.RegularExpressions;
 
 
-namespace Synergy.AsupParsing.Expressions
+namespace GaldaLor.Synergy.Asup.Parsing.Expressions
 {
     /// <summary>
     /// DiskMatcher needs one of the listed role words, then device, HA channel, shelf and bay;

@@ -13,7 +13,11 @@ namespace GaldaLor.Synergy.Asup.Parsing
             Error = 2,
             Refusal = 3,
             Crash = 4,
-            Success = 5
+            Success = 5,
+            Informational = 6,
+            Pedantic = 7,
+            Severe = 8,
+            FatalError = 9
         }
 
         public string AsupID { get; set; }

@@ -65,7 +65,7 @@ namespace GaldaLor.Synergy.Asup.Parsing
 
         private void CreateUnknownSysVersionKeyForSC200ModelIfNotFound(Dictionary<string, string> foundValues)
         {
-            if (!foundValues.ContainsKey("sys_version") && foundValues["sys_model"] == "SC200")
+            if (!foundValues.ContainsKey("sys_version") && foundValues.ContainsKey("sys_model") && foundValues["sys_model"] == "SC200")
             {
                 foundValues.Add("sys_version", "unknown");
             }

@@ -8,8 +8,9 @@
  * tried for that line. When the OS version has no exact entry, nearby versions are searched
  * downward and then upward, and a warning names the substitute.
  */
-using GaldaLor.Synergy.Asup.Parsing.Expressions.SysConfigHardwareIds;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Asup.Parsing.Expressions.SysConfigHardwareIds;
+using GaldaLor.Synergy.Data;
+using static GaldaLor.Synergy.Data.DM;
 using GaldaLor.Synergy.Model.Portability;
 using System;
 using System.Collections.Generic;

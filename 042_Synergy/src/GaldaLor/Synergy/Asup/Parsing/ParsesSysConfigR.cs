@@ -7,7 +7,7 @@
  * aggregate and then plex detection, so a new header switches state. The current values live in
  * fields and carry from line to line, so each disk belongs to the most recent headers.
  */
-using GaldaLor.Synergy.Asup.Parsing.Expressions.SysConfigR;
+using static GaldaLor.Synergy.Asup.Parsing.Expressions.SysConfigR;
 using GaldaLor.Synergy.Model.Portability;
 using GaldaLor.Synergy.Asup.Parsing;
 using System;

@@ -4,7 +4,7 @@
  * existing DiskDrive rows and grows as new rows are added, so a repeated serial reuses one row. A
  * disk whose serial is unavailable only raises a warning.
  */
-using GaldaLor.Synergy.Asup.Parsing.Expressions.UnownedDisks;
+using static GaldaLor.Synergy.Asup.Parsing.Expressions.UnownedDisks;
 using GaldaLor.Synergy.Model.Portability;
 using System;
 using System.Collections.Generic;
