@@ -19,7 +19,7 @@ namespace GaldaLor.Synergy.Asup.Parsing
             this.content = content;
         }
 
-        public AsupParser Parser { get; private set; }
+        protected AsupParser Parser { get; private set; }
 
         protected PortableModel PortableModel
         {

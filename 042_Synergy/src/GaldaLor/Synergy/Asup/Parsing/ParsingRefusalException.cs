@@ -2,7 +2,6 @@
  * Thrown when a report is readable but describes a system the parser declines.
  */
 using System;
-using System.Runtime.Serialization;
 
 namespace GaldaLor.Synergy.Asup.Parsing
 {
@@ -15,16 +14,6 @@ namespace GaldaLor.Synergy.Asup.Parsing
     {
         public ParsingRefusalException(string message)
             : base(message)
-        {
-        }
-
-        public ParsingRefusalException(string message, Exception inner)
-            : base(message, inner)
-        {
-        }
-
-        protected ParsingRefusalException(SerializationInfo info, StreamingContext context)
-            : base(info, context)
         {
         }
     }
