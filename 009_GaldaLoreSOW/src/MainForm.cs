@@ -2821,8 +2821,8 @@ namespace GaldaLor.eSOW
             // warning, depending on whether both, only the first, or only the second are missing.
             try
             {
-                string outlookPath = "\\Outlook.Application\\CurVer";
-                string excelPath = "\\Excel.Application\\CurVer";
+                string outlookPath = "Outlook.Application\\CurVer";
+                string excelPath = "Excel.Application\\CurVer";
                 // Opened read-only. Only whether the keys exist is used, and the returned handles
                 // are not read.
                 RegistryKey outlookKey = Registry.ClassesRoot.OpenSubKey(outlookPath, false);

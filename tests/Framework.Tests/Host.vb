@@ -139,6 +139,11 @@ Friend Module Host
     Private bMainOpen As Boolean = False
 
     ''' <summary>
+    ''' The entitlements the signed-in user holds when the main window opens; a plug-in's tests add theirs first.
+    ''' </summary>
+    Public ReadOnly Entitlements As New List(Of String) From {"synergy_base"}
+
+    ''' <summary>
     ''' Opens the main window as it opens once the licence gate has passed: activation valid and the
     ''' base entitlement granted. Only test code puts that state in place.
     ''' </summary>
@@ -146,7 +151,7 @@ Friend Module Host
         Dim frm As frmMainSynergy = frmMainSynergy.Instance
         If Not bMainOpen Then
             bMainOpen = True
-            LoginUtil.Instance.setUserTypeAndEntitlements("Employee", New List(Of String) From {"synergy_base"})
+            LoginUtil.Instance.setUserTypeAndEntitlements("Employee", Entitlements)
             Member(frm, "bValidActivation") = True
             SynergySettings.Instance.setValue("MyPortfolio", "MyPortfolioDefault", Path.Combine(TempDir, "Default.clv"))
             frm.Show()

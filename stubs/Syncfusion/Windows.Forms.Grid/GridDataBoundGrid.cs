@@ -114,7 +114,7 @@ namespace Syncfusion.Windows.Forms.Grid
         /// <summary>Deletes the records from row fromRow to row toRow.</summary>
         public void DeleteRecordsAtRowIndex(int fromRow, int toRow)
         {
-            for (int row = Math.Min(toRow, Model.RowCount); row >= Math.Max(1, fromRow); row--)
+            for (int row = Math.Min(toRow, list.Count); row >= Math.Max(1, fromRow); row--)
             {
                 list[row - 1].Delete();
             }
@@ -140,6 +140,7 @@ namespace Syncfusion.Windows.Forms.Grid
             if (col == 0) return string.Empty;
             GridBoundColumn column = Binder.InternalColumns[col - 1];
             if (row == 0) return column.HeaderText;
+            if (row > list.Count) return null;
             DataRowView record = list[row - 1];
             return record.Row.Table.Columns.Contains(column.MappingName) ? record[column.MappingName] : null;
         }
@@ -154,6 +155,7 @@ namespace Syncfusion.Windows.Forms.Grid
                 view.Columns[col - 1].HeaderText = column.HeaderText;
                 return;
             }
+            if (row > list.Count) return;
             DataRowView record = list[row - 1];
             DataColumn dataColumn = record.Row.Table.Columns[column.MappingName];
             record[column.MappingName] = value == null || value is DBNull ? (object)DBNull.Value
@@ -230,7 +232,7 @@ namespace Syncfusion.Windows.Forms.Grid
 
         private void View_CellClick(object sender, DataGridViewCellEventArgs e)
         {
-            if (e.ColumnIndex >= 0 && e.RowIndex >= 0 && e.RowIndex < Model.RowCount)
+            if (e.ColumnIndex >= 0 && e.RowIndex >= 0 && list != null && e.RowIndex < list.Count)
             {
                 string cellType = StyleOf(e.ColumnIndex).CellType;
                 if (cellType == GridCellTypeName.CheckBox)

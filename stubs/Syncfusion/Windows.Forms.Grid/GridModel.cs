@@ -21,7 +21,8 @@ namespace Syncfusion.Windows.Forms.Grid
 
         public event GridRowColSizeEventHandler QueryColWidth;
 
-        public int RowCount => grid.List == null ? 0 : grid.List.Count;
+        /// <summary>The records, and the row for a new record when the grid shows one.</summary>
+        public int RowCount => grid.List == null ? 0 : grid.List.Count + (grid.View.AllowUserToAddRows ? 1 : 0);
 
         public int ColCount => grid.Binder.InternalColumns.Count;
 

@@ -10,7 +10,7 @@ namespace Syncfusion.Windows.Forms.Grid
             this.grid = grid;
         }
 
-        /// <summary>One per record row.</summary>
+        /// <summary>One per row (see GridModel.RowCount).</summary>
         public int Count => grid.Model.RowCount;
     }
 }

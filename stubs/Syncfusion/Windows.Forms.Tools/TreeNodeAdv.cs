@@ -20,6 +20,9 @@ namespace Syncfusion.Windows.Forms.Tools
 
         public new TreeNodeAdvCollection Nodes { get; }
 
+        /// <summary>Nodes at the top of a tree have the tree's Root as parent; a node in no tree has none.</summary>
+        public new TreeNodeAdv Parent => base.Parent as TreeNodeAdv ?? (TreeView as TreeViewAdv)?.Root;
+
         public CheckState CheckState => Checked ? CheckState.Checked : CheckState.Unchecked;
 
         public bool HasChildren => base.Nodes.Count > 0;

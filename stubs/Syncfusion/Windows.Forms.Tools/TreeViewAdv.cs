@@ -66,6 +66,9 @@ namespace Syncfusion.Windows.Forms.Tools
 
         public new TreeNodeAdvCollection Nodes { get; }
 
+        /// <summary>The parent of the top-level nodes (not itself shown).</summary>
+        public TreeNodeAdv Root { get; } = new TreeNodeAdv();
+
         public new TreeNodeAdv SelectedNode
         {
             get => base.SelectedNode as TreeNodeAdv;
