@@ -119,16 +119,16 @@ namespace GaldaLor.eSOW.Library.Enumerations
         ZERO_LEVEL_ADHOC = 10,
         AdminTaskAdHocSubTask = ZERO_LEVEL_ADHOC,
         NO_SUBTASK_ADHOC_USER_CREATED = ZERO_LEVEL_ADHOC,
-        /// <summary>A deliverable of the catalogue (every catalogue deliverable is given this source when the catalogue loads).</summary>
+        /// <summary>A deliverable of the catalogue (every catalogue deliverable is given this source when the catalogue loads; the deliverables tree shows these).</summary>
         WBSDeliverable = 11,
         AdHocDel = WBSDeliverable,
+        AdHocDeliverable = WBSDeliverable,
         WBS_DELIVERABLE = WBSDeliverable,
         WBS_DELIVERABLE_LCL = WBSDeliverable,
         WBS_DOCUMENT = WBSDeliverable,
         DeliverableName = WBSDeliverable,
         /// <summary>An ad hoc deliverable of the user's library.</summary>
         AdhocDeliverable = 12,
-        AdHocDeliverable = AdhocDeliverable,
         AdhocLibrary = AdhocDeliverable,
         LIB_DELIVERABLE = AdhocDeliverable,
         ADHOC_DELIVERABLE_LIB = AdhocDeliverable,

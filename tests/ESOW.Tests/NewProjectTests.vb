@@ -87,4 +87,50 @@ Public Class NewProjectTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ScopeTakesCatalogueAndAdHocItemsInOrderAndSumsThemUp()
+        OnUi(Sub()
+                 Dim frm As MainForm = OpenEsow()
+                 ShowTab(frm, "tbPagePrjScope")
+                 Dim scope As ProjectScope = Member(frm, "ucProjectScope")
+                 Dim manager As Manager.ProjectScopeManager = CType(Member(frm, "_managerClass"), Manager.ManagerClass).Project_Scope_Manager
+                 Dim tree As Syncfusion.Windows.Forms.Tools.TreeViewAdv = Find(Of Syncfusion.Windows.Forms.Tools.TreeViewAdv)(scope, "treeViewWbs")
+                 Assert.Equal({"Assessment", "Implementation"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+                 ' A subtask, then a whole task (its two subtasks).
+                 tree.Nodes(0).Nodes(0).Nodes(0).Nodes(0).Checked = True
+                 tree.Nodes(1).Nodes(0).Nodes(0).Checked = True
+                 Assert.Equal({"Collect inventory", "Rack and cable", "Configure volumes"}, manager.scopeSubTasks.Select(Function(r) r.name))
+                 ' An ad hoc subtask (6 hours, twice) kept in the user's library, and an ad hoc deliverable for it.
+                 CType(Member(scope, "addAdhocSubTask"), ToolStripItem).PerformClick()
+                 Find(Of TextBox)(scope, "txtName").Text = "Site survey"
+                 Pick(Find(Of ComboBox)(scope, "cmbResourceType"), "ARC")
+                 Find(Of TextBox)(scope, "txtConstantHours").Text = "6"
+                 Find(Of TextBox)(scope, "txtMultiplier").Text = "2"
+                 Find(Of CheckBox)(scope, "chkSaveInLib").Checked = True
+                 Find(Of Button)(scope, "btnSave").PerformClick()
+                 Dim survey As wbs.subtaskRow = manager.scopeSubTasks.Single(Function(r) r.name = "Site survey")
+                 Assert.Equal({"ADHOC", "12", "3"}, {survey.group, survey.total.ToString(), survey.resource_type})
+                 CType(Member(scope, "addAdhocDeliverable"), ToolStripItem).PerformClick()
+                 Find(Of TextBox)(scope, "txtDeliverableName").Text = "Survey notes"
+                 Pick(Find(Of ComboBox)(scope, "cmbAdhocSubTask"), "Site survey")
+                 Find(Of Button)(scope, "btnDelSave").PerformClick()
+                 Assert.Equal(survey.id, manager.scopeDeliverables.Single(Function(r) r.name = "Survey notes").subtask_id)
+                 ' Configure volumes moves above Rack and cable.
+                 Dim grid As Syncfusion.Windows.Forms.Grid.Grouping.GridGroupingControl = Find(Of Syncfusion.Windows.Forms.Grid.Grouping.GridGroupingControl)(scope, "grdWbsTask")
+                 Dim configure As Syncfusion.Grouping.Record = grid.Table.Records.Single(Function(r) CStr(r.GetValue("name")) = "Configure volumes")
+                 grid.Table.CurrentRecord = configure
+                 configure.SetSelected(True)
+                 CType(Member(scope, "upArrow"), ToolStripItem).PerformClick()
+                 Assert.Equal({"Configure volumes", "Rack and cable"}, manager.scopeSubTasks.Where(Function(r) r.group = "Array Deployment: Install").OrderBy(Function(r) r.index).Select(Function(r) r.name))
+                 ' The summary charts the hours per resource type and task group.
+                 Dim tabs As TabControl = Find(Of TabControl)(scope, "tbProjectScope")
+                 tabs.SelectedTab = Find(Of TabPage)(scope, "tabProjectSummary")
+                 Dim chart As Syncfusion.Windows.Forms.Chart.ChartControl = Find(Of Syncfusion.Windows.Forms.Chart.ChartControl)(scope, "chartSubTasks")
+                 Dim architect As Syncfusion.Windows.Forms.Chart.ChartSeries = chart.Series.Cast(Of Syncfusion.Windows.Forms.Chart.ChartSeries)().Single(Function(x) x.Name = "ARC")
+                 Assert.Equal({"ADHOC 12", "Array Deployment: Install 12"}, architect.Points.Cast(Of Syncfusion.Windows.Forms.Chart.ChartPoint)().Select(Function(p) p.Category & " " & p.Y))
+                 ' An ad hoc subtask.
+                 frm.Close()
+             End Sub)
+    End Sub
+
 End Class
