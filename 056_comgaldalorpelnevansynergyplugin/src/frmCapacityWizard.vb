@@ -144,7 +144,7 @@ Partial Public Class frmCapacityWizard
     ''' Starts as Nothing, so any member access on it before assignment raises a
     ''' NullReferenceException.
     ''' </summary>
-    Private db As dbapi20.DM
+    Private db As DM
     ''' <summary>
     ''' A class-level Dim is Private by default, the same as the fields declared with Private above.
     ''' </summary>

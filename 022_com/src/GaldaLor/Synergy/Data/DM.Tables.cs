@@ -1,6 +1,6 @@
 /*
- * The catalogue DataSet DM: its 27 typed tables, their columns, the 28 named relations that DM.cs
- * binds in InitVars and three vendor relations. Tables and rows follow the typed DataSet
+ * The catalogue DataSet DM: its 28 typed tables, their columns, the 28 named relations that DM.cs
+ * binds in InitVars, three vendor relations and the two of the embedded shelves. Tables and rows follow the typed DataSet
  * generator's naming (DriveDataTable, DriveRow, GetBoundShelfDriveRows, BoundShelfDriveRow.DriveRow...),
  * with only the members callers use.
  */
@@ -55,6 +55,8 @@ namespace GaldaLor.Synergy.Data
 			"Vendor_OperatingSystemFamily Vendor.VendorId OperatingSystemFamily.VendorId",
 			"Vendor_PlatformGroup Vendor.VendorId PlatformGroup.VendorId",
 			"FK_drive_Vendor Vendor.VendorId Drive.VendorId",
+			"PlatformModel_EmbeddedPlatformShelfDetail PlatformModel.PlatformModelId EmbeddedPlatformShelfDetail.PlatformModelId",
+			"FK_BoundEmbeddedPlatform_Shelfs Shelf.ShelfId EmbeddedPlatformShelfDetail.ShelfId",
 		};
 
 		private VendorDataTable tableVendor;
@@ -132,6 +134,7 @@ namespace GaldaLor.Synergy.Data
 				new BoundEnvEmbeddedPlatformDataTable(),
 				new BoundEnvPlatformConfigDataTable(),
 				new BoundEnvShelfDriveDataTable(),
+				new EmbeddedPlatformShelfDetailDataTable(),
 			});
 			foreach (var relation in relations)
 			{
@@ -339,6 +342,7 @@ namespace GaldaLor.Synergy.Data
 			public BoundPlatformOSRow[] GetBoundPlatformOSRows() => Children<BoundPlatformOSRow>("PlatformModel_BoundPlatformOS");
 			public BoundEnvPlatformConfigRow[] GetBoundEnvPlatformConfigRows() => Children<BoundEnvPlatformConfigRow>("PlatformModel_BoundEnvPlatformConfig");
 			public BoundEnvEmbeddedPlatformRow[] GetBoundEnvEmbeddedPlatformRows() => Children<BoundEnvEmbeddedPlatformRow>("PlatformModel_BoundEnvEmbeddedPlatform");
+			public EmbeddedPlatformShelfDetailRow[] GetEmbeddedPlatformShelfDetailRows() => Children<EmbeddedPlatformShelfDetailRow>("PlatformModel_EmbeddedPlatformShelfDetail");
 
 			public VendorRow VendorRow => PlatformFamilyRow.PlatformGroupRow.VendorRow;
 
@@ -515,6 +519,23 @@ namespace GaldaLor.Synergy.Data
 			public string ShelfName => Get<string>("ShelfName");
 			public DriveRow DriveRow => Parent<DriveRow>("FK_Drive_BoundShelfDrive");
 			public ShelfRow ShelfRow => Parent<ShelfRow>("FK_BoundShelf_Shelf");
+		}
+
+		/// <summary>
+		/// The shelves built into a platform model's chassis (internal drives).
+		/// </summary>
+		public class EmbeddedPlatformShelfDetailDataTable : CatalogueTable<EmbeddedPlatformShelfDetailRow>
+		{
+			public EmbeddedPlatformShelfDetailDataTable() : base("EmbeddedPlatformShelfDetail", "BoundEmbeddedPlatformId:Int32 PlatformModelId:Int32 ShelfId:Int32") { }
+			internal EmbeddedPlatformShelfDetailDataTable(DataTable table) : base(table) { }
+		}
+
+		public class EmbeddedPlatformShelfDetailRow : CatalogueRow
+		{
+			internal EmbeddedPlatformShelfDetailRow(DataRowBuilder builder) : base(builder) { }
+
+			public ShelfRow ShelfRow => Parent<ShelfRow>("FK_BoundEmbeddedPlatform_Shelfs");
+			public PlatformModelRow PlatformModelRow => Parent<PlatformModelRow>("PlatformModel_EmbeddedPlatformShelfDetail");
 		}
 
 		public class SwitchDataTable : CatalogueTable<SwitchRow>

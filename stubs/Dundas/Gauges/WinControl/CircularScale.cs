@@ -1,0 +1,7 @@
+// Stand-in for Dundas Gauge for Windows Forms (Dundas.Gauges.WinControl).
+namespace Dundas.Gauges.WinControl
+{
+    public class CircularScale : ScaleBase
+    {
+    }
+}

@@ -1,0 +1,5 @@
+// Stand-in for Dundas Gauge for Windows Forms (Dundas.Gauges.WinControl).
+namespace Dundas.Gauges.WinControl
+{
+    public enum GradientType { None }
+}
