@@ -2,9 +2,11 @@ Imports WeifenLuo.WinFormsUI.Docking
 
 ''' <summary>
 ''' Base of plug-in windows, shown by the framework as tabs of its dock panel. The constructor with
-''' a plug-in keeps it in myPlugin, runs initializeForm (where subclasses build their controls) and
-''' then, when data is given, cloneFromData to fill the form from saved portfolio data. The tab's
-''' context menu offers the two close items that the framework wires up.
+''' a plug-in keeps it in myPlugin and runs initializeForm (where subclasses build their controls);
+''' data given to it fills the form through cloneFromData when the form loads, before its Load
+''' handlers run (a subclass's field initializers run after this constructor and would undo what
+''' cloneFromData set there). The tab's context menu offers the two close items that the framework
+''' wires up.
 ''' </summary>
 Public Class SynergyForm
     Inherits DockContent
@@ -15,6 +17,7 @@ Public Class SynergyForm
     Public mnuCloseAllTabs As ToolStripMenuItem
 
     Private mDefaultFloatingSize As Size = Size.Empty
+    Private mpPendingSource As MyPortfolioDataRootNode
 
     Public Sub New()
         mnuCloseAllButThis = New ToolStripMenuItem("Close All But This")
@@ -27,9 +30,16 @@ Public Class SynergyForm
         Me.New()
         myPlugin = plugin
         initializeForm()
-        If mpSource IsNot Nothing Then
+        mpPendingSource = mpSource
+    End Sub
+
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        If mpPendingSource IsNot Nothing Then
+            Dim mpSource As MyPortfolioDataRootNode = mpPendingSource
+            mpPendingSource = Nothing
             cloneFromData(mpSource)
         End If
+        MyBase.OnLoad(e)
     End Sub
 
     ''' <summary>

@@ -9,16 +9,6 @@ Partial Public Class frmAdHocCapacityVisualizer
 
 #Region "Membervar's"
 
-    ''' <summary>
-    ''' Equals 1.073741824, the number of decimal gigabytes in one binary gibibyte, so multiplying a
-    ''' GiB figure by it converts it to GB.
-    ''' </summary>
-    Public Const GiB2GB As Double = 1073741824 / 1000 ^ 3
-    ''' <summary>
-    ''' Equals 1.048576, the number of decimal megabytes in one mebibyte. It is used to convert the
-    ''' per-disk reserve when base-10 is chosen.
-    ''' </summary>
-    Public Const MiB2MB As Double = 1048576 / 1000 ^ 2
 
 
 #End Region

@@ -242,6 +242,10 @@ Partial Public Class frmAdHocCapacityVisualizer : Inherits com.galdalor.pelnevan
     ''' </summary>
     Declare Auto Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As IntPtr, ByVal lParam As Integer) As IntPtr
     ''' <summary>
+    ''' The message that turns a window's redrawing off (wParam 0) and on again (wParam 1).
+    ''' </summary>
+    Private Const WM_SETREDRAW As Integer = &HB
+    ''' <summary>
     ''' ReleaseDC must receive the same hWnd that was given to GetDC when that DC was obtained.
     ''' </summary>
     Declare Auto Function ReleaseDC Lib "user32.dll" Alias "ReleaseDC" (ByVal hWnd As IntPtr, ByVal hDC As IntPtr) As IntPtr

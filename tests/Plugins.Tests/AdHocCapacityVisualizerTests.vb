@@ -1,0 +1,125 @@
+Imports com.galdalor.pelnevan.synergy.framework
+Imports com.galdalor.pelnevan.synergy.pluginAPI
+Imports com.galdalor.pelnevan.synergy.plugins.adHocCapacityVisualizer
+Imports Dundas.Gauges.WinControl
+Imports ICreate.Controls.Bars
+Imports Xunit
+
+Public Class AdHocCapacityVisualizerTests
+
+    Private Shared Function indicator(ByVal frm As Form, ByVal strGauge As String) As Double
+        Return CType(Member(frm, strGauge), GaugeContainer).NumericIndicators("Indicator1").Value
+    End Function
+
+    Private Shared Sub pick(ByVal frm As Form, ByVal strCombo As String, ByVal strText As String)
+        Dim cb As ComboBox = Member(frm, strCombo)
+        cb.SelectedIndex = cb.FindStringExact(strText)
+        Assert.Equal(strText, cb.Text)
+    End Sub
+
+    Private Shared Sub clickBar(ByVal frm As SynergyForm, ByVal strButton As String)
+        frm.Activate()
+        Dim bb As ButtonBarButton = Member(frm, strButton)
+        bb.Parent.Controls.OfType(Of Button)().Single(Function(b) b.Text = bb.Text).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the number dialog with n.
+    ''' </summary>
+    Private Shared Sub enterNumber(ByVal n As Integer)
+        Dialogs.Answers("Enter Number") = Sub(f)
+                                              CType(f.Controls.Find("nudValue", True)(0), NumericUpDown).Value = n
+                                              CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                          End Sub
+    End Sub
+
+    ''' <summary>
+    ''' Opens the visualizer from the Home page's second tile.
+    ''' </summary>
+    Friend Shared Function Open() As frmAdHocCapacityVisualizer
+        Dim main As frmMainSynergy = OpenMainWindow()
+        ClickMenu(main, "TipsToolStripMenuItem")
+        Dim home As frmTips = Application.OpenForms.OfType(Of frmTips)().Last()
+        CType(Member(home, "PluginCommandLink2"), CommandLink).PerformClick()
+        Dim frm As frmAdHocCapacityVisualizer = Application.OpenForms.OfType(Of frmAdHocCapacityVisualizer)().Last()
+        Assert.Equal(WeifenLuo.WinFormsUI.Docking.DockState.Document, frm.DockState)
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' Picks FAS3140, ONTAP 7.3.1, 300 GB FC drives in two DS14 shelves, RAID-DP.
+    ''' </summary>
+    Friend Shared Sub PickTwoShelves(ByVal frm As frmAdHocCapacityVisualizer)
+        pick(frm, "cbOperatingSystem", "ONTAP 7.3.1")
+        pick(frm, "cbPlatform", "FAS3140")
+        pick(frm, "cbDriveType", "X290A (300GB FC, 15k)")
+        pick(frm, "cbNumberOfDisksPerShelf", "14 Disks (DS14-MK4-FC)")
+        pick(frm, "cbQtyShelves", "2")
+        pick(frm, "cbRAIDType", "RAID-DP")
+    End Sub
+
+    ''' <summary>
+    ''' 28 drives with 2 spares in RAID-DP groups of 16 give 2 groups: 4 parity and 22 data disks; at
+    ''' 272 GiB right-sized per drive and 20% snapshot reserve, 4.207 TiB stay usable. Snapshot
+    ''' reserve, spares and group size then change by number; Print, Export, Copy to My Portfolio,
+    ''' Clone and Reset follow, and the copy reopens from My Portfolio.
+    ''' </summary>
+    <Fact>
+    Public Sub VisualizerCalculatesAndRoundTripsThroughMyPortfolio()
+        OnUi(Sub()
+                 Dim frm As frmAdHocCapacityVisualizer = Open()
+                 Dim strDefaultPlatform As String = CType(Member(frm, "cbPlatform"), ComboBox).Text
+                 PickTwoShelves(frm)
+                 Assert.Equal({28.0, 2.0, 4.0, 22.0}, {indicator(frm, "gcTotalDrives"), indicator(frm, "gcTotalHotSpares"), indicator(frm, "gcTotalParityDrives"), indicator(frm, "gcTotalDataDrives")})
+                 Assert.Equal(8.4, indicator(frm, "gcMarketing"), 6)
+                 Assert.Equal(4.20719, indicator(frm, "gcNetUsable"), 4)
+                 Dim chart As Dundas.Charting.WinControl.Chart = Member(frm, "chartDriveAllocations")
+                 Assert.Equal(22.0, chart.Series("Default").Points(2).YValues(0))
+                 Dim tv As TreeView = Member(frm, "tvAdHocCapacityVisualizer")
+                 Assert.Equal("Platform: FAS3140", CType(tv.Nodes(0).Tag, MyPortfolioDataRootNode).UserSelections.FindChildNodeByType("nodePlatform", False).Label)
+
+                 CType(Member(frm, "nUpDnPctSnapShotReserve"), NumericUpDown).Value = 10
+                 enterNumber(4)
+                 CType(Member(frm, "clHotSpares"), Button).PerformClick()
+                 enterNumber(10)
+                 CType(Member(frm, "clDrivesPerRAIDGroup"), Button).PerformClick()
+                 Assert.Equal({4.0, 6.0, 18.0}, {indicator(frm, "gcTotalHotSpares"), indicator(frm, "gcTotalParityDrives"), indicator(frm, "gcTotalDataDrives")})
+
+                 Dim strReport As String = Nothing
+                 Dialogs.Answers("Ad Hoc Capacity Visualizer: Report") = Sub(f)
+                                                                             strReport = f.Controls.Find("tbNumbers", True)(0).Text
+                                                                             f.DialogResult = DialogResult.Cancel
+                                                                         End Sub
+                 clickBar(frm, "bbPrint")
+                 Assert.Contains("Data Disks: 18", strReport)
+
+                 Dim strXml As String = Path.Combine(TempDir, "AdHoc.xml")
+                 Dialogs.Answers("Export Ad Hoc Capacity Visualization to XML") = Sub(f)
+                                                                                      f.Controls.OfType(Of ComboBox)().Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = strXml
+                                                                                      f.Controls.OfType(Of Button)().Single(Function(b) b.Text = "Save").PerformClick()
+                                                                                  End Sub
+                 clickBar(frm, "bbExportToXML")
+                 Assert.Equal("Platform: FAS3140", XDocument.Load(strXml).Descendants("MyPortfolioNode").First(Function(e) e.@type = "nodePlatform").@label)
+
+                 Dialogs.Answer("Save to My Portfolio", DialogResult.OK)
+                 clickBar(frm, "bbCopyToMyPortfolio")
+                 Dim nForms As Integer = Application.OpenForms.OfType(Of frmAdHocCapacityVisualizer)().Count()
+                 clickBar(frm, "bbClone")
+                 Dim clone As frmAdHocCapacityVisualizer = Application.OpenForms.OfType(Of frmAdHocCapacityVisualizer)().Last()
+                 Assert.Equal(nForms + 1, Application.OpenForms.OfType(Of frmAdHocCapacityVisualizer)().Count())
+                 Assert.Equal(18.0, indicator(clone, "gcTotalDataDrives"))
+
+                 CType(Member(frm, "nUpDnHotSpares"), NumericUpDown).Value = 3
+                 clickBar(frm, "bbResetToOriginalValues")
+                 Assert.Equal(strDefaultPlatform, CType(Member(frm, "cbPlatform"), ComboBox).Text)
+
+                 Dim tvProjects As TreeView = Member(frmProjects.Instance, "tvProjects")
+                 tvProjects.SelectedNode = tvProjects.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).Last(Function(n) n.Text = "Ad Hoc Capacity Visualizer")
+                 ClickMenu(frmProjects.Instance, "btnOpen")
+                 Dim reopened As frmAdHocCapacityVisualizer = Application.OpenForms.OfType(Of frmAdHocCapacityVisualizer)().Last()
+                 Assert.Equal({"FAS3140", "4", "10"}, {CType(Member(reopened, "cbPlatform"), ComboBox).Text, CType(Member(reopened, "nUpDnHotSpares"), NumericUpDown).Text, CType(Member(reopened, "nUpDnDrivesPerRAIDGroup"), NumericUpDown).Text})
+                 Assert.Equal(indicator(clone, "gcNetUsable"), indicator(reopened, "gcNetUsable"))
+             End Sub)
+    End Sub
+
+End Class
