@@ -3,7 +3,6 @@
  * inner exception.
  */
 using System;
-using Synergy.ManageOntap;
 
 namespace Synergy.AsupFetch {
     public class CommandRunnerException : Exception {

@@ -5,7 +5,6 @@
  */
 using System;
 using System.Linq;
-using Synergy.ManageOntap;
 
 namespace Synergy.AsupFetch
 {

@@ -53,7 +53,7 @@ namespace Synergy.AsupFetch
             CommandsBySectionTitle["SNAPVAULT-DESTINATIONS"] = "snapvault destinations";
             CommandsBySectionTitle["SNAPVAULT-SNAP-SCHED"] = "snapvault snap sched";
             CommandsBySectionTitle["OPTIONS"] = "options";
-            CommandsBySectionTitle["CIFS-DOMAININFO "] = "cifs domaininfo";
+            CommandsBySectionTitle["CIFS-DOMAININFO"] = "cifs domaininfo";
             CommandsBySectionTitle["SIS-STAT"] = "sis stat";
             CommandsBySectionTitle["SIS-STAT-L"] = "sis stat -l";
             CommandsBySectionTitle["SIS-STATUS-L"] = "sis status -l";

@@ -1,16 +1,24 @@
 # Stands in for the web servers the VB host program (065/047/019/062/054) calls: update server,
 # context probes, single sign-on form, portal env dump, licence/metrics server (always refuses),
-# and the FAQ/news/message-of-the-day pages. Listens on 127.0.0.1:80 and :443 (TLS) and routes by
-# the Host header; up.sh points the host names at this machine.
+# and the FAQ/news/message-of-the-day pages; for the ASUP parts (052/035) two storage systems'
+# management API, the ASUP repository (a web folder) and the ASUP REST search service (port 4242).
+# Listens on 127.0.0.1:80, :443 (TLS) and :4242 and routes by the Host header; up.sh points the
+# host names at this machine.
 # Usage: serve.py --hosts | serve.py CERTDIR   (CERTDIR holds cert.pem/key.pem; it is deleted once loaded)
-import configparser, http.cookies, http.server, os, secrets, shutil, ssl, sys, threading, urllib.parse
+import base64, configparser, http.cookies, http.server, os, secrets, shutil, ssl, sys, threading, urllib.parse
+import xml.etree.ElementTree as ET
+from xml.sax.saxutils import escape
 
 HERE = os.path.dirname(os.path.abspath(__file__))
 STATIC = {"updates.example": "updates", "synergy.portal.example": "updates",
           "my.portal.example": "pages", "synergy.example": "pages", "motd.synergy.example": "pages",
           "support-portal.example": "pages", "support.portal.example": "pages",
           "support-tst.corp.portal.example": "pages",
-          "login.portal.example": "pages", "loginstage.portal.example": "pages"}
+          "login.portal.example": "pages", "loginstage.portal.example": "pages",
+          "asup-archive.example": "asup"}
+DEVICES = {"filer01.example", "filer02.example"}
+ASUP_API = {"asup-api.example"}
+API_SEARCH = {"filerSerial": "SERIAL_NUMBER", "filerName": "HOST_NAME", "filerSystemID": "SYSTEM_ID"}
 SIGNIN = {"login.portal.example", "loginstage.portal.example"}
 LICENCE = {"metrics.example", "stats.example", "metrics-host.example"}
 COOKIE = "; path=/; domain=.portal.example"
@@ -58,6 +66,10 @@ class Handler(http.server.SimpleHTTPRequestHandler):
             dump = ("HTTP_SM_USERDN: uid={0},ou=internal,o=galdalor.com\nHTTP_LOGIN: {0}\nHTTP_CRMLOGIN: {0}\n"
                     "HTTP_FIRSTNAME: {0}\nHTTP_LASTNAME: User\nHTTP_MAIL: {0}@portal.example\n").format(user)
             return self.reply(200, dump.encode(), [("Content-Type", "text/plain")])
+        if host in DEVICES:
+            return self.device(host, path, body)
+        if host in ASUP_API:
+            return self.asup_api(path)
         if host in STATIC and self.command in ("GET", "HEAD"):
             self.directory = os.path.join(HERE, STATIC[host])
             return http.server.SimpleHTTPRequestHandler.do_GET(self) if self.command == "GET" \
@@ -65,6 +77,43 @@ class Handler(http.server.SimpleHTTPRequestHandler):
         self.reply(404)
 
     do_GET = do_POST = do_HEAD = route
+
+    def device(self, host, path, body):
+        # A storage system's management API (GaldaLor.Manage's NaServer POSTs to /manage): the login
+        # in config.ini, else 401; a system-cli request gets the text of device/<name>/<command>
+        # (spaces and slashes as _), or "<command>: not found" for a command the folder lacks.
+        self.server_version, self.sys_version = "GaldaLor/7.3.1", ""
+        login = "%s:%s" % (cfg.get("device", "user"), cfg.get("device", "password"))
+        if self.headers.get("Authorization") != "Basic " + base64.b64encode(login.encode()).decode():
+            return self.reply(401, headers=[("WWW-Authenticate", 'Basic realm="device"')])
+        if self.command != "POST" or path != "/manage":
+            return self.reply(404)
+        args = [a.text or "" for a in ET.fromstring(body).iter("arg")]
+        name = os.path.join(HERE, "device", host.split(".")[0], "_".join(args).replace("/", "_"))
+        out = open(name).read() if args and os.path.isfile(name) else "%s: not found\n" % " ".join(args)
+        xml = '<manage><results status="passed"><cli-output>%s</cli-output></results></manage>' % escape(out)
+        self.reply(200, xml.encode(), [("Content-Type", "text/xml")])
+
+    def asup_api(self, path):
+        # ASUP REST search service: /filerSerial|filerName|filerSystemID/<q> lists the filers of
+        # filers.xml whose field equals q as <filers><filer .../></filers>; /asups/<SYSTEM_ID> lists
+        # that filer's ASUPs as <asups><asup ...><partner .../></asup></asups>, each with the ASUP
+        # its PARTNER_ASUP_ID names.
+        kind, _, query = path.strip("/").partition("/")
+        query = urllib.parse.unquote(query)
+        filers = ET.parse(os.path.join(HERE, "filers.xml")).getroot()
+        if kind in API_SEARCH:
+            out = ET.Element("filers")
+            out.extend(ET.Element("filer", f.attrib) for f in filers if f.get(API_SEARCH[kind]) == query)
+        elif kind == "asups":
+            out, asups = ET.Element("asups"), {a.get("ASUP_ID"): a for a in filers.iter("asup")}
+            for a in (a for f in filers if f.get("SYSTEM_ID") == query for a in f):
+                asup = ET.SubElement(out, "asup", a.attrib)
+                if a.get("PARTNER_ASUP_ID") in asups:
+                    ET.SubElement(asup, "partner", asups[a.get("PARTNER_ASUP_ID")].attrib)
+        else:
+            return self.reply(404)
+        self.reply(200, ET.tostring(out), [("Content-Type", "text/xml")])
 
 
 def serve(port, context=None):
@@ -76,11 +125,12 @@ def serve(port, context=None):
 
 if __name__ == "__main__":
     if sys.argv[1] == "--hosts":
-        print(" ".join(sorted(set(STATIC) | LICENCE)))
+        print(" ".join(sorted(set(STATIC) | LICENCE | DEVICES | ASUP_API)))
         sys.exit()
     tls = ssl.SSLContext(ssl.PROTOCOL_TLS_SERVER)
     tls.load_cert_chain(os.path.join(sys.argv[1], "cert.pem"), os.path.join(sys.argv[1], "key.pem"))
     shutil.rmtree(sys.argv[1])
     serve(80)
     serve(443, tls)
+    serve(4242)
     threading.Event().wait()
