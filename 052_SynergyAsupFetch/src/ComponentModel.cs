@@ -17,7 +17,16 @@ namespace Synergy.AsupFetch
         ConnectFailure,
         UserRoleLacksRequiredCapability,
         NotAStorageSystem,
-        ApiNotAvailableOnThisTransport
+        ApiNotAvailableOnThisTransport,
+        // Read by 035's controller Test (AsupSystemControl): causes this runner does not report,
+        // and two names for causes above.
+        MissingUsernameOrPassword,
+        CommandExecutionError,
+        TelnetPortIsNotOpen,
+        TransportErrorWhilstSendingMessage,
+        TransportErrorWhilstReceivingResponse,
+        HostUnreachable = NameResolutionFailure,
+        UserAuthenticationFailed = AuthenticationFailed
     }
 
     public interface IDownloadStrings
@@ -33,7 +42,11 @@ namespace Synergy.AsupFetch
         SkipCompressedOnly,
         SkipUsualSuspects,
         LoadSpecifiedSections,
-        LoadOnlySpecifiedSections
+        LoadOnlySpecifiedSections,
+        // 035's wizard (with the sections its parser needs) and 059 (with SYSCONFIG-A) load only
+        // the sections they name, as LoadOnlySpecifiedSections.
+        EventLogs,
+        SkipProprietarySections
     }
 
     public interface IRunCommandsAgainstStorageSystems

@@ -59,6 +59,8 @@ namespace Synergy.AsupFetch
                             new_section_wantage = old_section_wantage && (!is_usual_suspect || optionsdict.ContainsKey(key));
                             break;
                         case SectionSkipOptions.LoadOnlySpecifiedSections:
+                        case SectionSkipOptions.EventLogs:
+                        case SectionSkipOptions.SkipProprietarySections:
                             // Anything not named in SpecifiedSections is cleared, whether or not
                             // it is a usual suspect.
                             new_section_wantage = old_section_wantage && optionsdict.ContainsKey(key);

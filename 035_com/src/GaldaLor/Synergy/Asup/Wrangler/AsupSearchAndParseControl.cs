@@ -15,11 +15,12 @@ using System.Data;
 using System.Linq;
 using System.Windows.Forms;
 using System.Runtime.InteropServices;
-using GaldaLor.Synergy.Asup.Fetch;
+using com.galdalor.pelnevan.synergy.AsupWrangler;
+using Synergy.AsupFetch;
 using GaldaLor.Synergy.Asup.Parsing;
 using GaldaLor.Synergy.Model.Portability;
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 using GaldaLor.Synergy.CommonMath;
 using GaldaLor.Synergy.Metrics;

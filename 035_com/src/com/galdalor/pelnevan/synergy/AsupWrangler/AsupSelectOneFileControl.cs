@@ -44,7 +44,7 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
         }
 
         [System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)]
-        public string Message { get { return errorMessage; } set { errorMessage = value; } }
+        public string Message { get { return errorMessage; } set { errorMessage = value; MessageLabel.Text = value; } }
 
         private void PathBox_TextChanged(object sender, EventArgs e)
         {

@@ -24,6 +24,15 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
         }
 
         public event EventHandler<EventArgs> StorageSystemConfigured;
+
+        /// <summary>
+        /// Raised with false when either controller's Test starts and with true when it has ended.
+        /// </summary>
+        public event Action<bool> IsBusyInSystemTesting
+        {
+            add { asupSystemControl1.IsBusyInSystemTesting += value; asupSystemControl2.IsBusyInSystemTesting += value; }
+            remove { asupSystemControl1.IsBusyInSystemTesting -= value; asupSystemControl2.IsBusyInSystemTesting -= value; }
+        }
         public bool ConfiguredSuccessfully { get; private set; }
 
         public List<StorageSystemAccessDetails> StorageSystems

@@ -23,6 +23,11 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
 
         public event EventHandler<EventArgs> SystemsConfigured;
 
+        /// <summary>
+        /// Raised with false when a Test starts and with true when it has ended.
+        /// </summary>
+        public event Action<bool> IsBusyInSystemTesting;
+
         public bool StorageSystemConfiguredSuccessfully { get; private set; }
 
         private string transport;
@@ -107,6 +112,7 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
 
         private void TestButton1_Click(object sender, EventArgs e)
         {
+            if (IsBusyInSystemTesting != null) IsBusyInSystemTesting(false);
             // configure the StorageSystem correctly
             if (CheckStorageSystemsConfiguration())
             {
@@ -115,6 +121,7 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
                 StorageSystemConfiguredSuccessfully = true;
                 OnSystemConfigured();
             }
+            if (IsBusyInSystemTesting != null) IsBusyInSystemTesting(true);
         }
 
         private bool CheckStorageSystemsConfiguration()
