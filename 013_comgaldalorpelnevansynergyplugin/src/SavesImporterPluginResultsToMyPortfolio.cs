@@ -14,7 +14,7 @@ using System.Windows.Forms;
 
 using com.galdalor.pelnevan.synergy.pluginAPI;
 using com.galdalor.pelnevan.synergy.plugins.importer;
-using GaldaLor.Synergy.Asup.Fetch;
+using Synergy.AsupFetch;
 using GaldaLor.Synergy.Asup.Wrangler;
 using GaldaLor.Synergy.Core.ModelSupport;
 using GaldaLor.Synergy.Model.Translation;
@@ -40,7 +40,7 @@ namespace com.galdalor.pelnevan.synergy.plugins.importer
         /// Report entries: the first one supplies the source, date and comment, and every one is
         /// listed under Asup Details, so at least one entry must be present when saving.
         /// </summary>
-        private IEnumerable<GaldaLor.Synergy.Asup.Fetch.AsupMetaData> provider;
+        private IEnumerable<Synergy.AsupFetch.AsupMetaData> provider;
 
         /// <summary>
         /// First storage system of the scenario, or null; it is read again on every save, so later
@@ -51,7 +51,7 @@ namespace com.galdalor.pelnevan.synergy.plugins.importer
         private IPluginContext owner;
 
 
-        public SavesImporterPluginResultsToMyPortfolio(ImporterPlugin plugin, ScenarioModel scenarioModel, IEnumerable<GaldaLor.Synergy.Asup.Fetch.AsupMetaData> provider, IPluginContext owner)
+        public SavesImporterPluginResultsToMyPortfolio(ImporterPlugin plugin, ScenarioModel scenarioModel, IEnumerable<Synergy.AsupFetch.AsupMetaData> provider, IPluginContext owner)
         {
             this.nodeFactory = MyPortfolioNodeFactory.Instance;
 

@@ -10,10 +10,11 @@ using System;
 
 using com.galdalor.pelnevan.synergy.pluginAPI;
 
-using GaldaLor.Synergy.Asup.Fetch;
+using Synergy.AsupFetch;
 using GaldaLor.Synergy.Asup.Parsing;
 using GaldaLor.Synergy.Asup.Parsing.SanityChecks;
 using GaldaLor.Synergy.Asup.Wrangler;
+using com.galdalor.pelnevan.synergy.AsupWrangler;
 using System.Windows.Forms;
 using System.Data;
 using System.IO;

@@ -13,7 +13,7 @@ namespace GaldaLor.Synergy.SEA
     using System.Windows;
     using System.Windows.Input;
 
-    using GaldaLor.Synergy.Asup.Fetch;
+    using global::Synergy.AsupFetch;
     using GaldaLor.Synergy.Asup.Wrangler;
     using GaldaLor.Synergy.Common.Utility;
     using GaldaLor.Synergy.Core.ViewModelSupport;

@@ -12,7 +12,7 @@ namespace GaldaLor.Synergy.SEA
 
     using Telerik.Windows.Controls;
 
-    using GaldaLor.Synergy.Asup.Fetch;
+    using global::Synergy.AsupFetch;
     using GaldaLor.Synergy.Common.Utility;
     using GaldaLor.Synergy.Model.Portability;
     using GaldaLor.Synergy.SEA.Model;

@@ -10,7 +10,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows;
 using GaldaLor.Synergy.MyPortfolio.Interface.Utility;
-using GaldaLor.Synergy.Asup.Fetch;
+using Synergy.AsupFetch;
 using GaldaLor.Synergy.Asup.Wrangler;
 using GaldaLor.Synergy.Common.Utility;
 using GaldaLor.Synergy.Core.ViewModelSupport;

@@ -4,7 +4,7 @@
  * disks and licenses whose controller's imported system ID matches. All work happens in the
  * constructor, so the collection is complete once construction returns.
  */
-using GaldaLor.Synergy.Asup.Fetch;
+using Synergy.AsupFetch;
 using System;
 using System.Collections;
 using System.Collections.Generic;

@@ -13,7 +13,7 @@ using System.Linq;
 using System.IO;
 using GaldaLor.Synergy.SEA.Model;
 using GaldaLor.Synergy.Model.Portability;
-using GaldaLor.Synergy.Asup.Fetch;
+using Synergy.AsupFetch;
 
 namespace GaldaLor.Synergy.SEA.Plugin
 {
