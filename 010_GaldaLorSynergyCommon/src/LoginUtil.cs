@@ -12,6 +12,7 @@ using System;
 using System.Net;
 using System.Text;
 using GaldaLor.Synergy.BootStrap;
+using Crypto = com.galdalor.pelnevan.synergy.bootstrap.Crypto;
 
 using GaldaLor.Synergy.Core;
 using GaldaLor.Synergy.Core.Interfaces;

@@ -10,7 +10,7 @@
 using System;
 using System.Windows;
 using GaldaLor.Synergy.Core.ViewModelSupport;
-using GaldaLor.Synergy.BootStrap;
+using com.galdalor.pelnevan.synergy.bootstrap;
 
 namespace GaldaLor.Synergy.Common
 {

@@ -10,7 +10,7 @@
 using System;
 using System.Management;
 using System.Windows;
-using GaldaLor.Synergy.BootStrap;
+using com.galdalor.pelnevan.synergy.bootstrap;
 using GaldaLor.Synergy.Common.View;
 using GaldaLor.Synergy.Common.Utility;
 

@@ -2,7 +2,7 @@ using System;
 using System.Net;
 using System.Web;
 using System.Text;
-using GaldaLor.Synergy.BootStrap;
+using com.galdalor.pelnevan.synergy.bootstrap;
 using GaldaLor.Synergy.Common;
 
 namespace GaldaLor.Synergy.Metrics

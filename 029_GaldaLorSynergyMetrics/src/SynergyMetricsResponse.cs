@@ -3,7 +3,7 @@ using System.IO;
 using System.Xml;
 using System.Collections.Generic;
 using System.Web;
-using GaldaLor.Synergy.BootStrap;
+using com.galdalor.pelnevan.synergy.bootstrap;
 using GaldaLor.Synergy.Common;
 
 namespace GaldaLor.Synergy.Metrics

@@ -4,7 +4,7 @@ using System.Windows;
 using System.Windows.Threading;
 using System.Collections.Generic;
 using System.Web;
-using GaldaLor.Synergy.BootStrap;
+using com.galdalor.pelnevan.synergy.bootstrap;
 using GaldaLor.Synergy.Common;
 using GaldaLor.Synergy.Common.View;
 using GaldaLor.Synergy.Metrics.Properties;

@@ -8,6 +8,7 @@ using System.ComponentModel.Composition;
 using System.Reflection;
 using System.Windows.Threading;
 using GaldaLor.Synergy.BootStrap;
+using SupportUtil = com.galdalor.pelnevan.synergy.bootstrap.SupportUtil;
 using GaldaLor.Synergy.Metrics;
 
 namespace GaldaLor.Synergy.Program

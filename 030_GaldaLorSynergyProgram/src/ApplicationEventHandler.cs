@@ -13,6 +13,7 @@ using System.ComponentModel.Composition.Hosting;
 using System.Reflection;
 using System.Windows;
 using GaldaLor.Synergy.BootStrap;
+using BootCommon = com.galdalor.pelnevan.synergy.bootstrap.BootCommon;
 using GaldaLor.Synergy.Common;
 using GaldaLor.Synergy.Metrics;
 using GaldaLor.Synergy.MyPortfolio.Interface.ViewModel;

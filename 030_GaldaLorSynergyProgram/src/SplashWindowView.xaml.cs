@@ -12,6 +12,8 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Windows;
 using GaldaLor.Synergy.BootStrap;
+using AssemblyUtil = com.galdalor.pelnevan.synergy.bootstrap.AssemblyUtil;
+using SupportUtil = com.galdalor.pelnevan.synergy.bootstrap.SupportUtil;
 using GaldaLor.Synergy.Common;
 using GaldaLor.Synergy.Common.Utility;
 using GaldaLor.Synergy.Core.ViewModelSupport;

@@ -3,7 +3,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model {
 	using System.ComponentModel.Composition;
 	using System.IO;
 	using System.Reflection;
-	using BootStrap;
+	using com.galdalor.pelnevan.synergy.bootstrap;
 
 	[Export(typeof(IKnowWhereToSaveMyPortfolio))]
 	public class KnowsWhereToSaveMyPortfolio : IKnowWhereToSaveMyPortfolio {

@@ -35,7 +35,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
         /// Returns the directory name containing the Synergy executable.
         /// </summary>
         /// <returns></returns>
-        public string getApplicationDirectory()
+        public string GetApplicationDirectory()
         {
             Assembly thisAssembly = Assembly.GetEntryAssembly();
             string strLocation = thisAssembly.Location.ToString();
@@ -149,20 +149,40 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
             return strCompany;
         }
 
-        public Version getSynergyVersion()
+        /// <summary>
+        /// Returns the product named in the assembly attributes of the specified assembly, or an
+        /// empty string when the assembly is null or names none.
+        /// </summary>
+        public string GetAssemblyProduct(Assembly assem)
+        {
+            string strProduct = string.Empty;
+            if (assem != null)
+            {
+                object[] arrAttribs = assem.GetCustomAttributes(
+                    typeof(AssemblyProductAttribute), false);
+                if (arrAttribs.Length > 0)
+                {
+                    strProduct = ((AssemblyProductAttribute)arrAttribs[0]).Product;
+                }
+            }
+
+            return strProduct;
+        }
+
+        public Version GetSynergyVersion()
         {
             // The executable is looked up beside the entry assembly; if it is absent, the caller
             // receives 0.0.0.0.
             string strSynergyPath = string.Format(@"{0}\{1}",
-                getApplicationDirectory(), "GaldaLor Synergy.exe");
+                GetApplicationDirectory(), "GaldaLor Synergy.exe");
             Version vVersion = getAssemblyVersion(strSynergyPath);
             return vVersion;
         }
 
-        public Version getSynergyFrameworkVersion()
+        public Version GetSynergyFrameworkVersion()
         {
             string strSynergyPath = string.Format(@"{0}\{1}",
-                getApplicationDirectory(), "SynergyFramework.dll");
+                GetApplicationDirectory(), "SynergyFramework.dll");
             Version vVersion = getAssemblyVersion(strSynergyPath);
             return vVersion;
         }
@@ -188,7 +208,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
 
         public bool isFrameworkLoaded()
         {
-            string strFrameworkPath = string.Format(@"{0}\SynergyFramework.dll", getApplicationDirectory());
+            string strFrameworkPath = string.Format(@"{0}\SynergyFramework.dll", GetApplicationDirectory());
             bool bIsLoaded = isAssemblyLoaded(strFrameworkPath);
             return bIsLoaded;
         }

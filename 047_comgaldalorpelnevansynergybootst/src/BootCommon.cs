@@ -50,10 +50,10 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
             return bHaveRights;
         }
 
-        public bool getDevelopmentMode()
+        public bool GetDevelopmentMode()
         {
             bool bDevelopmentMode = false;
-            Version vSynergy = AssemblyUtil.Instance.getSynergyVersion();
+            Version vSynergy = AssemblyUtil.Instance.GetSynergyVersion();
             if (vSynergy.CompareTo(vDevelopmentVersion) == 0)
             {
                 bDevelopmentMode = true;

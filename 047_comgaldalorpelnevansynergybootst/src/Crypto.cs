@@ -4,7 +4,7 @@
  * current Windows user. Upload encryption makes a fresh random symmetric key per call, wraps that
  * key and its IV with an RSA public key held in the resources, and returns three base64 lines.
  * Stored settings go through the Windows data protection API with entropy taken from this
- * assembly's GUID. So encryptIniValue and decryptIniValue must run under the same user and with
+ * assembly's GUID. So EncryptIniValue and DecryptIniValue must run under the same user and with
  * the same assembly GUID. The single instance is created lazily under a lock.
  */
 using System;
@@ -68,12 +68,12 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
         {
             get
             {
-                // Public key used only to verify signatures in validateHashFromCCL.
+                // Public key used only to verify signatures in ValidateHashFromCCL.
                 return Properties.Resources.CCL_PUBLIC_KEY_XML;
             }
         }
 
-        public string encryptFileForMCL(string strFileName)
+        public string EncryptFileForMCL(string strFileName)
         {
             return encryptFile(strFileName, XmlPublicKeyMCL);
         }
@@ -170,7 +170,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
             return strEncrypt;
         }
 
-        public bool validateHashFromCCL(string strData, byte[] byteSignedHash)
+        public bool ValidateHashFromCCL(string strData, byte[] byteSignedHash)
         {
             RSACryptoServiceProvider enChoice =
                 (RSACryptoServiceProvider)RSACryptoServiceProvider.Create();
@@ -316,7 +316,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
         /// </summary>	
         /// <param name="strValue">Value to encrypt</param>
         /// <returns>Base64 string</returns>
-        public string encryptIniValue(string strValue)
+        public string EncryptIniValue(string strValue)
         {
             string strEncrypted = null;
             if (strValue != null)
@@ -362,13 +362,13 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
         }
 
         /// <summary>
-        /// Decrypt a string that was encrypted using encryptIniValue() and
+        /// Decrypt a string that was encrypted using EncryptIniValue() and
         /// return the resulting value.  If strEncryptedValue is null or an error
         /// occurs, then null is returned.
         /// </summary>
         /// <param name="strEncryptedValue"></param>
         /// <returns></returns>
-        public string decryptIniValue(string strEncryptedValue)
+        public string DecryptIniValue(string strEncryptedValue)
         {
             string strValue = null;
             // Null or empty input returns null without any decryption attempt.
@@ -402,7 +402,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
                     }
 
                     // A blob that decrypts to zero bytes also returns null, mirroring how
-                    // encryptIniValue never stores empty values.
+                    // EncryptIniValue never stores empty values.
                     if (data != null && data.Length > 0)
                     {
                         try 

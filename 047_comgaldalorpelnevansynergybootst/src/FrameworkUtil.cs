@@ -52,7 +52,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
         {
             ISynergyFramework frameworkRV = null;
 
-            string strRootDir = AssemblyUtil.Instance.getApplicationDirectory();
+            string strRootDir = AssemblyUtil.Instance.GetApplicationDirectory();
             string strPath = Path.Combine(strRootDir, "SynergyFramework.dll");
 
             // Load the framework assembly.

@@ -40,7 +40,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
         // Singleton Data
         private static UpdateUtil uuInstance = null;
         private static Object objLock = new Object();
-        private static Version vSynergyVersion = AssemblyUtil.Instance.getSynergyFrameworkVersion();
+        private static Version vSynergyVersion = AssemblyUtil.Instance.GetSynergyFrameworkVersion();
 
         private XmlParseUtil xParse = XmlParseUtil.Instance;
 
@@ -285,7 +285,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
                             String strTitle = Resources.TITLE_PATCH_AVAILABLE;
                             String strMsg = Resources.MSG_PATCH_AVAILABLE_UAC;
                             MessageBox.Show(strMsg, strTitle, MessageBoxButtons.OK, MessageBoxIcon.Information);
-                            String strPath = Path.Combine(AssemblyUtil.Instance.getApplicationDirectory(), "SynergyUpdater.exe");
+                            String strPath = Path.Combine(AssemblyUtil.Instance.GetApplicationDirectory(), "SynergyUpdater.exe");
                             String strParams = (bDeveloperMode) ? "-dev" : null;
                             BootCommon.Instance.runAsAdmin(strPath, strParams, 0);
                             break;
@@ -309,7 +309,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
                     String strMsg = String.Format(Resources.MSG_DOWNLOADING_PATCH, strDescription);
                     bgwWorker.ReportProgress((int)UpdateStatus.DLOAD_PATCH, strMsg);
                 }
-                String strFullFilePath = Path.Combine(AssemblyUtil.Instance.getApplicationDirectory(), strLocalFile);
+                String strFullFilePath = Path.Combine(AssemblyUtil.Instance.GetApplicationDirectory(), strLocalFile);
                 String strTempPath = strFullFilePath + ".bak";
                 if (File.Exists(strTempPath))
                 {
@@ -375,7 +375,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
                 }
                 else
                 {
-                    String strFile = Path.Combine(assy.getApplicationDirectory(), strFileCompare);
+                    String strFile = Path.Combine(assy.GetApplicationDirectory(), strFileCompare);
                     if (!File.Exists(strFile))
                     {
                         nCompare = (bInstallIfMissing) ? -1 : 1;
@@ -424,7 +424,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
                         String strFileRequire = xParse.getChildElementText(xNode, "RequireFile", true);
                         if (strFileRequire != null)
                         {
-                            String strFile = Path.Combine(assy.getApplicationDirectory(), strFileRequire);
+                            String strFile = Path.Combine(assy.GetApplicationDirectory(), strFileRequire);
                             if (!File.Exists(strFile))
                             {
                                 nCompare = 1;

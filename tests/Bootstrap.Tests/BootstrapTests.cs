@@ -14,7 +14,7 @@ public class BootstrapTests
     public void FrameworkIsLookedForBesideTheEntryAssembly()
     {
         string strEntryDir = Path.GetDirectoryName(Assembly.GetEntryAssembly().Location);
-        Assert.Equal(strEntryDir, AssemblyUtil.Instance.getApplicationDirectory());
+        Assert.Equal(strEntryDir, AssemblyUtil.Instance.GetApplicationDirectory());
 
         // No SynergyFramework.dll sits beside the test runner, so the load fails on that path.
         FileNotFoundException ex = Assert.Throws<FileNotFoundException>(() => FrameworkUtil.Instance.Framework);
@@ -24,7 +24,7 @@ public class BootstrapTests
     [Fact]
     public void NoDevelopmentModeWithoutDevVersionOrSwitch()
     {
-        Assert.False(BootCommon.Instance.getDevelopmentMode());
+        Assert.False(BootCommon.Instance.GetDevelopmentMode());
     }
 
     [Fact]
@@ -65,10 +65,10 @@ public class BootstrapTests
     [Fact]
     public void IniValueRoundTripsThroughDataProtection()
     {
-        string strEnc = Crypto.Instance.encryptIniValue("secret");
+        string strEnc = Crypto.Instance.EncryptIniValue("secret");
         Assert.NotEqual("secret", strEnc);
-        Assert.Equal("secret", Crypto.Instance.decryptIniValue(strEnc));
-        Assert.Null(Crypto.Instance.decryptIniValue("not base64!"));
+        Assert.Equal("secret", Crypto.Instance.DecryptIniValue(strEnc));
+        Assert.Null(Crypto.Instance.DecryptIniValue("not base64!"));
     }
 
     [Fact]

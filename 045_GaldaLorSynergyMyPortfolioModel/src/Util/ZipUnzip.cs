@@ -7,7 +7,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 
 	using Ionic.Zip;
 
-	using BootStrap;
+	using com.galdalor.pelnevan.synergy.bootstrap;
 
 	public sealed class ZipUnzip {
 

@@ -2,7 +2,7 @@
  * Fills the about panel's version label once the control has loaded, with text such as "Version "
  * followed by the framework version.
  */
-using GaldaLor.Synergy.BootStrap;
+using com.galdalor.pelnevan.synergy.bootstrap;
 using System;
 using System.ComponentModel;
 using System.Windows;

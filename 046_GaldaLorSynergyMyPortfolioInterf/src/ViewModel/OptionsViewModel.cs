@@ -7,7 +7,7 @@
  * then fires CloseDialogBox. Cancel empties the fields and fires the same command, which the
  * hosting code must assign for closing to do anything.
  */
-using GaldaLor.Synergy.BootStrap;
+using com.galdalor.pelnevan.synergy.bootstrap;
 using GaldaLor.Synergy.Common;
 using GaldaLor.Synergy.Core.Aspects;
 using GaldaLor.Synergy.Core.Interfaces;

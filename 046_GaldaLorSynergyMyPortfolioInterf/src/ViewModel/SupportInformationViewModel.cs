@@ -7,7 +7,7 @@
  * Nothing refreshes after construction, so current data needs a new instance.
  */
 using Microsoft.VisualBasic.Devices;
-using GaldaLor.Synergy.BootStrap;
+using com.galdalor.pelnevan.synergy.bootstrap;
 using GaldaLor.Synergy.Common;
 using GaldaLor.Synergy.Core.ViewModelSupport;
 using GaldaLor.Synergy.Entity.User;
