@@ -13,6 +13,7 @@ using System.Net;
 using System.Text;
 using GaldaLor.Synergy.BootStrap;
 using Crypto = com.galdalor.pelnevan.synergy.bootstrap.Crypto;
+using InternetUtil = com.galdalor.pelnevan.synergy.common.InternetUtil;
 
 using GaldaLor.Synergy.Core;
 using GaldaLor.Synergy.Core.Interfaces;
@@ -576,11 +577,19 @@ namespace GaldaLor.Synergy.Common
         #endregion
 
         #region Login Context
+        /// <summary>
+        /// Partner is another name of External. DetectContext yields Unknown, Internal or External;
+        /// Collaboration and Multidisk are the contexts that My Portfolio maps to a tool's
+        /// framework context of the same name.
+        /// </summary>
         public enum LoginContext
         {
             Unknown = 0,
             Internal = 1,
-            External = 2
+            External = 2,
+            Partner = External,
+            Collaboration = 3,
+            Multidisk = 4
         }
 
         /// <summary>

@@ -4,6 +4,7 @@ using System.Web;
 using System.Text;
 using com.galdalor.pelnevan.synergy.bootstrap;
 using GaldaLor.Synergy.Common;
+using InternetUtil = com.galdalor.pelnevan.synergy.common.InternetUtil;
 
 namespace GaldaLor.Synergy.Metrics
 {
@@ -90,7 +91,7 @@ namespace GaldaLor.Synergy.Metrics
                     httpPostRequest.CookieContainer.Add(LoginUtil.Instance.User.SessionCookie);
                 }
                 String response = String.Empty;
-                HttpWebResponse httpPostResponse = internetUtil.PostHttpData(httpPostRequest, dataBytes, out response);
+                HttpWebResponse httpPostResponse = internetUtil.PostHttpData(httpPostRequest, dataBytes, ref response);
                 if (httpPostResponse != null && String.IsNullOrEmpty(response) == false)
                 {
                     smrResponse = SynergyMetricsResponse.CreateFromString(response);

@@ -1109,5 +1109,65 @@ namespace GaldaLor.Synergy.Resources
             get { return GetImage("CIFS128x128", Resources); }
         }
         #endregion
+
+        #region SDS4_16x16 - property
+
+        /// <summary>
+        /// Gets the icon for Storage Design Studio 4 for 16x16 pixels.
+        /// </summary>
+        /// <value>The icon for Storage Design Studio 4 for 16x16 pixels.</value>
+        public static ImageSource SDS4_16x16
+        {
+            get { return GetImage("SDS4_16x16", Resources); }
+        }
+        #endregion
+
+        #region SDS4_32x32 - property
+
+        /// <summary>
+        /// Gets the icon for Storage Design Studio 4 for 32x32 pixels.
+        /// </summary>
+        /// <value>The icon for Storage Design Studio 4 for 32x32 pixels.</value>
+        public static ImageSource SDS4_32x32
+        {
+            get { return GetImage("SDS4_32x32", Resources); }
+        }
+        #endregion
+
+        #region SDS4_48x48 - property
+
+        /// <summary>
+        /// Gets the icon for Storage Design Studio 4 for 48x48 pixels.
+        /// </summary>
+        /// <value>The icon for Storage Design Studio 4 for 48x48 pixels.</value>
+        public static ImageSource SDS4_48x48
+        {
+            get { return GetImage("SDS4_48x48", Resources); }
+        }
+        #endregion
+
+        #region SDS4_64x64 - property
+
+        /// <summary>
+        /// Gets the icon for Storage Design Studio 4 for 64x64 pixels.
+        /// </summary>
+        /// <value>The icon for Storage Design Studio 4 for 64x64 pixels.</value>
+        public static ImageSource SDS4_64x64
+        {
+            get { return GetImage("SDS4_64x64", Resources); }
+        }
+        #endregion
+
+        #region SDS4_128x128 - property
+
+        /// <summary>
+        /// Gets the icon for Storage Design Studio 4 for 128x128 pixels.
+        /// </summary>
+        /// <value>The icon for Storage Design Studio 4 for 128x128 pixels.</value>
+        public static ImageSource SDS4_128x128
+        {
+            get { return GetImage("SDS4_128x128", Resources); }
+        }
+        #endregion
     }
 }

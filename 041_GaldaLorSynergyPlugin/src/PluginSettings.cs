@@ -13,7 +13,7 @@ namespace GaldaLor.Synergy.Plugin
     /// <summary>
     /// Plugin Settings singleton object
     /// </summary>
-    public class PluginSettings : SettingsFile
+    public class PluginSettings : SettingsFile, IMaintainPluginSettings
     {
         static PluginSettings instance = null;
         static readonly object objLock = new object();

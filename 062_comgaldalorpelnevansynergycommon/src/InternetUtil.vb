@@ -38,7 +38,7 @@ Public Class InternetUtil
     ''' The WebBrowser control reads cookies from the WinINet store, so the cookie is set there.
     ''' Where WinINet is not available the call fails and False is returned.
     ''' </summary>
-    Public Function setWebBrowserControlCookie(ByVal strUrl As String, ByVal strName As String, ByVal strData As String) As Boolean
+    Public Function SetWebBrowserControlCookie(ByVal strUrl As String, ByVal strName As String, ByVal strData As String) As Boolean
         Try
             Return InternetSetCookie(strUrl, strName, strData)
         Catch ex As Exception
@@ -62,7 +62,7 @@ Public Class InternetUtil
     ''' A form POST of intLength bytes with an empty cookie container for the caller to fill.
     ''' Redirects are not followed, because the sign-on result is read from the 302 itself.
     ''' </summary>
-    Public Function createHttpPostRequest(ByVal strUrl As String, ByVal intLength As Integer) As HttpWebRequest
+    Public Function CreateHttpPostRequest(ByVal strUrl As String, ByVal intLength As Integer) As HttpWebRequest
         Dim rqPost As HttpWebRequest = CType(WebRequest.Create(strUrl), HttpWebRequest)
         rqPost.Method = "POST"
         rqPost.ContentType = "application/x-www-form-urlencoded"
@@ -76,7 +76,7 @@ Public Class InternetUtil
     ''' Sends the bytes and reads the body into strResponse. Any failure, including an error
     ''' status, gives Nothing.
     ''' </summary>
-    Public Function postHttpData(ByVal rqPost As HttpWebRequest, ByVal arrData As Byte(), ByRef strResponse As String) As HttpWebResponse
+    Public Function PostHttpData(ByVal rqPost As HttpWebRequest, ByVal arrData As Byte(), ByRef strResponse As String) As HttpWebResponse
         Dim rsPost As HttpWebResponse = Nothing
         Try
             Using stRequest As Stream = rqPost.GetRequestStream()
@@ -96,7 +96,7 @@ Public Class InternetUtil
     ''' GETs the URL, sending the cookie when given, and returns the body, or Nothing on any
     ''' failure.
     ''' </summary>
-    Public Function getHttpResponse(ByVal strUrl As String, ByVal ckCookie As Cookie) As String
+    Public Function GetHttpResponse(ByVal strUrl As String, ByVal ckCookie As Cookie) As String
         Dim strReturn As String = Nothing
         Try
             Dim rqGet As HttpWebRequest = CType(WebRequest.Create(strUrl), HttpWebRequest)
