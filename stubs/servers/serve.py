@@ -1,4 +1,5 @@
-# Stands in for the web servers the VB host program (065/047/019/062/054) calls: update server,
+# Stands in for the web servers the VB host program (065/047/019/062/054) and the WPF program
+# (030/010/029) call: update server,
 # context probes, single sign-on form, portal env dump, licence/metrics server (always refuses),
 # and the FAQ/news/message-of-the-day pages. Listens on 127.0.0.1:80 and :443 (TLS) and routes by
 # the Host header; up.sh points the host names at this machine.
@@ -10,10 +11,12 @@ STATIC = {"updates.example": "updates", "synergy.portal.example": "updates",
           "my.portal.example": "pages", "synergy.example": "pages", "motd.synergy.example": "pages",
           "support-portal.example": "pages", "support.portal.example": "pages",
           "support-tst.corp.portal.example": "pages",
-          "login.portal.example": "pages", "loginstage.portal.example": "pages"}
-SIGNIN = {"login.portal.example", "loginstage.portal.example"}
+          "login.portal.example": "pages", "loginstage.portal.example": "pages",
+          "my.galdalor.example": "pages", "synergy.galdalor.example": "updates",
+          "now.galdalor.example": "pages", "now-tst.corp.galdalor.example": "pages"}
+SIGNIN = {"login.portal.example", "loginstage.portal.example", "login.galdalor.example", "loginstage.galdalor.example"}
+SIGNIN_PATHS = ("/sso_action.html", "/galdalor_action.html", "/oamforms/login.html")
 LICENCE = {"metrics.example", "stats.example", "metrics-host.example"}
-COOKIE = "; path=/; domain=.portal.example"
 sessions = {}  # ObSSOCookie value -> user name
 cfg = configparser.ConfigParser()
 cfg.read(os.path.join(HERE, "config.ini"))
@@ -38,16 +41,17 @@ class Handler(http.server.SimpleHTTPRequestHandler):
             # Licence server: every post is refused with an empty 403, which SynergyMetricsPost
             # counts as a failed post (no signed reply, so no entitlements).
             return self.reply(403)
-        if host in SIGNIN and self.command == "POST" and path == "/sso_action.html":
+        if host in SIGNIN and self.command == "POST" and path in SIGNIN_PATHS:
+            cookie = "; path=/; domain=." + host.split(".", 1)[1]
             form = urllib.parse.parse_qs(body.decode("utf-8"))
             user = form.get("user", [""])[0]
             if user and form.get("password", [""])[0] == cfg.get("signin", "password"):
                 token = secrets.token_hex(16)
                 sessions[token] = user
-                cookies = ["ObSSOCookie=" + token + COOKIE, "ObFormLoginCookie=done" + COOKIE]
+                cookies = ["ObSSOCookie=" + token + cookie, "ObFormLoginCookie=done" + cookie]
                 target = "https://support.portal.example/willows/elproxy"
             else:
-                cookies = ["ObSSOCookie=loggedoutcontinue" + COOKIE]
+                cookies = ["ObSSOCookie=loggedoutcontinue" + cookie]
                 target = "https://%s/sso_action.html" % host
             return self.reply(302, headers=[("Location", target)] + [("Set-Cookie", c) for c in cookies])
         if path == "/NOW/main/envdump.cgi":
@@ -76,7 +80,7 @@ def serve(port, context=None):
 
 if __name__ == "__main__":
     if sys.argv[1] == "--hosts":
-        print(" ".join(sorted(set(STATIC) | LICENCE)))
+        print(" ".join(sorted(set(STATIC) | SIGNIN | LICENCE)))
         sys.exit()
     tls = ssl.SSLContext(ssl.PROTOCOL_TLS_SERVER)
     tls.load_cert_chain(os.path.join(sys.argv[1], "cert.pem"), os.path.join(sys.argv[1], "key.pem"))
