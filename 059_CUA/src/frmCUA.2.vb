@@ -204,6 +204,11 @@ Partial Public Class frmCUA
         Me.mainTabControl.Location = New System.Drawing.Point(3, 68)
         Me.mainTabControl.MinimumSize = New System.Drawing.Size(815, 652)
         Me.mainTabControl.Name = "mainTabControl"
+        ' The tab images the pages name (blank placeholders): Mono's TabPage.ImageKey needs the list.
+        Me.mainTabControl.ImageList = New System.Windows.Forms.ImageList(Me.components)
+        Me.mainTabControl.ImageList.Images.Add("Import.png", New System.Drawing.Bitmap(16, 16))
+        Me.mainTabControl.ImageList.Images.Add("Review.png", New System.Drawing.Bitmap(16, 16))
+        Me.mainTabControl.ImageList.Images.Add("Advise.png", New System.Drawing.Bitmap(16, 16))
         Me.mainTabControl.SelectedIndex = 0
         Me.mainTabControl.Size = New System.Drawing.Size(815, 652)
         Me.mainTabControl.TabIndex = 0

@@ -169,7 +169,7 @@ Partial Public Class frmCUA
 
 
     ''' <summary>
-    ''' Returns the assembly's directory without the trailing backslash. For example, with a
+    ''' Returns the assembly's directory without the trailing separator (a backslash on Windows). For example, with a
     ''' location of C:\p\x.dll the last backslash is at zero-based index 4, and Mid, which is
     ''' 1-based, takes 4 characters and gives C:\p, ready for a "\subfolder" suffix.
     ''' </summary>
@@ -179,7 +179,7 @@ Partial Public Class frmCUA
         assembly = System.Reflection.Assembly.GetExecutingAssembly()
         assemblyDirectory = assembly.Location.ToString
         ' If the path has no backslash, posn is -1 and Mid throws because the length is negative.
-        Dim posn As Integer = assemblyDirectory.LastIndexOf("\")
+        Dim posn As Integer = assemblyDirectory.LastIndexOf(Path.DirectorySeparatorChar)
         assemblyDirectory = Mid(assemblyDirectory, 1, posn)
         Return assemblyDirectory
     End Function

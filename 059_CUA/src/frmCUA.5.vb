@@ -492,17 +492,17 @@ Partial Public Class frmCUA
                     ' as 14. For example, 2 FC shelves of 300 add 28 drives and 300 × 14 × 2 =
                     ' 8400 to capacity.
                     totaladdedDriveCount = totaladdedDriveCount + (14 * upgradeGrid.Rows(row).Cells("Quantity").Value)
-                    addedRawCapacity = addedRawCapacity + ((upgradeGrid.Rows(row).Cells("Capacity").Value * 14) * upgradeGrid.Rows(row).Cells("Quantity").Value)
+                    addedRawCapacity = addedRawCapacity + ((upgradeGrid.Rows(row).Cells("capacity").Value * 14) * upgradeGrid.Rows(row).Cells("Quantity").Value)
 
                 Case "SAS"
                     sasDriveCount = sasDriveCount + upgradeGrid.Rows(row).Cells("Quantity").Value
                     totaladdedDriveCount = totaladdedDriveCount + (20 * upgradeGrid.Rows(row).Cells("Quantity").Value)
-                    addedRawCapacity = addedRawCapacity + ((upgradeGrid.Rows(row).Cells("Capacity").Value * 20) * upgradeGrid.Rows(row).Cells("Quantity").Value)
+                    addedRawCapacity = addedRawCapacity + ((upgradeGrid.Rows(row).Cells("capacity").Value * 20) * upgradeGrid.Rows(row).Cells("Quantity").Value)
 
                 Case "SATA"
                     sataDriveCount = sataDriveCount + upgradeGrid.Rows(row).Cells("Quantity").Value
                     totaladdedDriveCount = totaladdedDriveCount + (14 * upgradeGrid.Rows(row).Cells("Quantity").Value)
-                    addedRawCapacity = addedRawCapacity + ((upgradeGrid.Rows(row).Cells("Capacity").Value * 14) * upgradeGrid.Rows(row).Cells("Quantity").Value)
+                    addedRawCapacity = addedRawCapacity + ((upgradeGrid.Rows(row).Cells("capacity").Value * 14) * upgradeGrid.Rows(row).Cells("Quantity").Value)
             End Select
         Next row
 

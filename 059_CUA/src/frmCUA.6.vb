@@ -551,8 +551,9 @@ Partial Public Class frmCUA
     ''' </summary>
     Private Sub upgradeGrid_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles upgradeGrid.CellValueChanged
 
-        ' Row index -1 is the header row, which has no cell to correct.
-        If e.RowIndex > -1 Then
+        ' Row index -1 is the header row, which has no cell to correct. Only the editable (quantity)
+        ' cells are checked: Mono raises this event too when the Add button fills a new row.
+        If e.RowIndex > -1 AndAlso Not upgradeGrid.Columns(e.ColumnIndex).ReadOnly Then
             Dim value As Object = upgradeGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
             If IsNumeric(value) Then
             Else

@@ -92,7 +92,7 @@ Module sysconfigImport
                     MsgBox("This file does not appear to contain sysconfig output.")
                     Return 0
                 End If
-            Loop Until Left(sysInput, 14) = "GaldaLor Release"
+            Loop Until Left(sysInput, 16) = "GaldaLor Release"
             lineNumber = 1
 
             ' On return, sysInput holds the first line starting with "slot", or the last line read
@@ -353,9 +353,9 @@ Module sysconfigImport
         Dim counter As Integer
         Dim DOT As String
 
-        ' Position 16 is the first character after the 14-character release prefix matched by the
+        ' Position 18 is the first character after the 16-character release prefix matched by the
         ' caller and the space that follows it.
-        counter = 16
+        counter = 18
         DOT = ""
         Do
             DOT = DOT & Mid(currentLine, counter, 1)
@@ -529,7 +529,7 @@ Module sysconfigImport
             Return "FC Host Adapter"
         ElseIf Left(name, 16) = "SAS Host Adapter" Then
             Return "SAS Host Adapter"
-        ElseIf Left(name, 22) = "GaldaLor ATA/IDE Adapter" Then
+        ElseIf Left(name, 24) = "GaldaLor ATA/IDE Adapter" Then
             Return "ATA/IDE Adapter"
         ElseIf Left(name, 5) = "NVRAM" Then
             Return "NVRAM"
@@ -699,9 +699,9 @@ Module sysconfigImport
         ' either with two spaces before the colon or with none. The offset then moves to the end
         ' of the match.
         If InStr(slotText, driveAddress & "  : GALDALOR   ") > 0 Then
-            counter = InStr(slotText, driveAddress & "  : GALDALOR   ") + 14
+            counter = InStr(slotText, driveAddress & "  : GALDALOR   ") + 16
         ElseIf InStr(slotText, driveAddress & ": GALDALOR   ") > 0 Then
-            counter = InStr(slotText, driveAddress & ": GALDALOR   ") + 12
+            counter = InStr(slotText, driveAddress & ": GALDALOR   ") + 14
         Else
             'Drive address we're looking for isn't in the text at all.
         End If

@@ -45,3 +45,22 @@ Namespace My
         End Property
     End Class
 End Namespace
+
+Namespace My
+
+    ''' <summary>
+    ''' My.Settings: the application settings of this plug-in.
+    ''' </summary>
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(), _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()> _
+    Friend Module MySettingsProperty
+
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")> _
+        Friend ReadOnly Property Settings() As Global.CUA.My.MySettings
+            Get
+                Return Global.CUA.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace

@@ -1,0 +1,85 @@
+Imports com.galdalor.pelnevan.synergy.framework
+Imports com.galdalor.pelnevan.synergy.pluginAPI
+Imports CUA
+Imports Xunit
+
+Public Class CapacityUpgradeAdvisorTests
+
+    Private Shared ReadOnly strSysconfig As String = Path.Combine(Path.GetDirectoryName(GetType(CapacityUpgradeAdvisorTests).Assembly.Location), "sysconfig-a.txt")
+
+    Private Shared Function text(ByVal frm As Form, ByVal strControl As String) As String
+        Return CType(Member(frm, strControl), Control).Text
+    End Function
+
+    Private Shared Sub click(ByVal frm As Form, ByVal strButton As String)
+        CType(Member(frm, strButton), Button).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the file dialog titled strTitle with the file strFile.
+    ''' </summary>
+    Friend Shared Sub AnswerFile(ByVal strTitle As String, ByVal strFile As String)
+        Dialogs.Answers(strTitle) = Sub(f)
+                                        f.Controls.OfType(Of ComboBox)().Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = strFile
+                                        f.Controls.OfType(Of Button)().Single(Function(b) b.Text = strTitle).PerformClick()
+                                    End Sub
+    End Sub
+
+    ''' <summary>
+    ''' The Capacity Modeling menu item opens the advisor; a sysconfig -a of a FAS3140 with one
+    ''' DS14 shelf of fourteen 300 GB drives on two ports (multipath) fills the system, slot, loop,
+    ''' shelf and drive views; one more 300 GB shelf on the existing loop is quoted with its shelf
+    ''' cables and power cords.
+    ''' </summary>
+    <Fact>
+    Public Sub AdvisorReadsASysconfigAndQuotesAShelf()
+        OnUi(Sub()
+                 Dim main As frmMainSynergy = OpenMainWindow()
+                 Dim mnu As ToolStripMenuItem = Member(main, "CapacityModelingToolStripMenuItem")
+                 mnu.DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Capacity Upgrade Advisor").PerformClick()
+                 Dim frm As frmCUA = Application.OpenForms.OfType(Of frmCUA)().Last()
+                 Assert.Equal(WeifenLuo.WinFormsUI.Docking.DockState.Document, frm.DockState)
+
+                 AnswerFile("Open", strSysconfig)
+                 click(frm, "openButton")
+                 Assert.Equal({"FAS3140", "7.3.1", "700000123403", "filer03"}, {"systemModel", "release", "serialNumber", "systemName"}.Select(Function(c) text(frm, c)))
+                 Assert.Equal({"1", "3", "2", "2", "1", "14", "420"}, {"usedSlots", "installedPorts", "usedPorts", "Numberofloops", "numberofshelves", "tb_currentDriveCount", "tb_maxDriveCount"}.Select(Function(c) text(frm, c)))
+                 Assert.Contains("#1 Loop: 1 Shelf: 1 Module A: ESH4", text(frm, "shelfText"))
+                 Assert.Contains("#0 Loop: 0, shelf: 1, speed: 15, capacity: 300 serial #: DRV00016", text(frm, "disksText"))
+
+                 CType(Member(frm, "mainTabControl"), TabControl).SelectedTab = Member(frm, "adviseTab")
+                 CType(Member(frm, "driveTypeCombo"), ComboBox).SelectedItem = "FC"
+                 CType(Member(frm, "capacityCombo"), ComboBox).SelectedItem = "300GB / 15K"
+                 click(frm, "addButton")
+                 click(frm, "Advise")
+                 Dim grid As DataGridView = Member(frm, "quoteGrid")
+                 Assert.Equal({"1 974015A-ESH4-QS-R5", "2 X6530-R6", "2 X800-42U-R6"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(0).Value & " " & r.Cells(1).Value))
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Standalone (a plug-in without the host) the advisor offers the ASUP search: filer01 is found in
+    ''' the repository, its ASUP chosen, and its SYSCONFIG-A section read like a file.
+    ''' </summary>
+    <Fact>
+    Public Sub StandaloneAdvisorReadsAnAsupChosenThroughTheWizard()
+        OnUi(Sub()
+                 OpenMainWindow()
+                 Dim frm As frmCUA = New CUAPlugin().openNewForm(Nothing, Nothing)
+                 Dim search As Control = Member(frm, "AsupSearchControl1")
+                 Assert.True(search.Visible)
+                 CType(Member(search, "queryBox"), TextBox).Text = "filer01"
+                 CType(Member(search, "searchButton"), Button).PerformClick()
+                 Dim tree As TreeView = Member(search, "resultsTree")
+                 Dim until As Date = Now.AddSeconds(30)
+                 While tree.Nodes.Count = 0 AndAlso Now < until
+                     Application.DoEvents()
+                 End While
+                 Dim asup As TreeNode = tree.Nodes(0).Nodes(0)
+                 Invoke(tree, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(asup, MouseButtons.Left, 2, 0, 0))
+                 Assert.Equal({"FAS3140HA", "7.3.1", "700000123401", "filer01"}, {"systemModel", "release", "serialNumber", "systemName"}.Select(Function(c) text(frm, c)))
+                 frm.Close()
+             End Sub)
+    End Sub
+
+End Class
