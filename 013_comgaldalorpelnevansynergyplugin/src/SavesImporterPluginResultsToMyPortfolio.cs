@@ -20,7 +20,6 @@ using GaldaLor.Synergy.Core.ModelSupport;
 using GaldaLor.Synergy.Model.Translation;
 using GaldaLor.Synergy.Model.Things;
 using GaldaLor.Synergy.Plugin.Interfaces;
-using GaldaLor.Synergy.SynergyDataModel;
 
 
 
