@@ -122,4 +122,86 @@ Public Class AdHocCapacityVisualizerTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' RAID-DP groups of 2 TB SATA drives: ONTAP 8.x allows 30 TB of data per group (18 drives, capped
+    ''' at SATA's 16) and defaults to 12; ONTAP 7.3 allows 16 TB (9 drives, 11 with parity).
+    ''' </summary>
+    <Fact>
+    Public Sub RaidGroupSizeFollowsTheOntapVersionAndDrive()
+        OnUi(Sub()
+                 Dim frm As frmAdHocCapacityVisualizer = Open()
+                 Dim nud As NumericUpDown = Member(frm, "nUpDnDrivesPerRAIDGroup")
+                 pick(frm, "cbOperatingSystem", "ONTAP 8.1")
+                 pick(frm, "cbPlatform", "FAS3140")
+                 pick(frm, "cbDriveType", "X302A (2000GB SATA, 7k)")
+                 pick(frm, "cbRAIDType", "RAID-4")
+                 pick(frm, "cbRAIDType", "RAID-DP")
+                 Assert.Equal({12D, 16D}, {nud.Value, nud.Maximum})
+                 pick(frm, "cbOperatingSystem", "ONTAP 7.3.1")
+                 pick(frm, "cbRAIDType", "RAID-4")
+                 pick(frm, "cbRAIDType", "RAID-DP")
+                 Assert.Equal({11D, 11D}, {nud.Value, nud.Maximum})
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' SyncMirror is offered once more than one shelf fits; shelves then come in pairs and each half
+    ''' of the drives mirrors the other: 4 DS14 shelves give 28 drives on each side, sized as 28.
+    ''' </summary>
+    <Fact>
+    Public Sub SyncMirrorSplitsTheDrivesIntoMirroredHalves()
+        OnUi(Sub()
+                 Dim frm As frmAdHocCapacityVisualizer = Open()
+                 PickTwoShelves(frm)
+                 pick(frm, "cbRAIDType", "RAID-DP + RAID-1 (SyncMirror)")
+                 Dim cbQty As ComboBox = Member(frm, "cbQtyShelves")
+                 Assert.Equal({"2", "4", "6"}, cbQty.Items.Cast(Of Object)().Take(3).Select(Function(o) o.ToString()))
+                 pick(frm, "cbQtyShelves", "4")
+                 Assert.Equal({28.0, 28.0, 28.0}, {indicator(frm, "gcTotalDrives"), indicator(frm, "gcTotalMirrorDrives"), indicator(frm, "gcSubTotalDrives")})
+                 Assert.True(CType(Member(frm, "gcTotalMirrorDrives"), Control).Visible)
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The FAS2040's built-in shelf holds 12 more drives of the external drive's size: one DS4243 of
+    ''' 24 gives 36 drives, in RAID-DP groups of 16 with 2 spares 6 parity and 28 data.
+    ''' </summary>
+    <Fact>
+    Public Sub InternalDrivesOfAnEmbeddedPlatformCount()
+        OnUi(Sub()
+                 Dim frm As frmAdHocCapacityVisualizer = Open()
+                 pick(frm, "cbOperatingSystem", "ONTAP 7.3.1")
+                 pick(frm, "cbPlatform", "FAS2040")
+                 pick(frm, "cbDriveType", "X291A (450GB SAS, 15k)")
+                 Dim cbInternal As ComboBox = Member(frm, "cbInternalDriveType")
+                 Assert.Equal(1, cbInternal.SelectedIndex)
+                 Assert.Equal("12 disks", CType(Member(frm, "txtInternalCapacity"), Label).Text)
+                 Assert.Equal("24 Disks (DS4243)", CType(Member(frm, "cbNumberOfDisksPerShelf"), ComboBox).Text)
+                 pick(frm, "cbQtyShelves", "1")
+                 Assert.Equal({36.0, 2.0, 6.0, 28.0}, {indicator(frm, "gcTotalDrives"), indicator(frm, "gcTotalHotSpares"), indicator(frm, "gcTotalParityDrives"), indicator(frm, "gcTotalDataDrives")})
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Refusals: the Internal Disks tab of a platform without a built-in shelf goes back to External
+    ''' Disks with a message; saved data naming a platform the catalogue lacks reopens with a warning.
+    ''' </summary>
+    <Fact>
+    Public Sub UnavailableChoicesAreRefusedWithAMessage()
+        OnUi(Sub()
+                 Dim frm As frmAdHocCapacityVisualizer = Open()
+                 PickTwoShelves(frm)
+                 Dim tc As TabControl = Member(frm, "tcDisksPerShelf")
+                 tc.SelectedIndex = 1
+                 Assert.Equal(0, tc.SelectedIndex)
+                 Assert.Equal("Tab is disabled", Dialogs.Seen.Last())
+
+                 Dim data As MyPortfolioDataRootNode = MyPortfolioNodeFactory.Instance.cloneNode(CType(Member(frm, "tvAdHocCapacityVisualizer"), TreeView).Nodes(0).Tag)
+                 data.UserSelections.FindChildNodeByType("nodePlatform", False).TextData = "FAS9999"
+                 Dim plugin As SynergyPlugin = SynergyPluginManager.findPlugin("com.galdalor.sepo.synergy.AdHocCapacityVisualizerPlugin")
+                 plugin.openNewForm(data, Nothing)
+                 Assert.Contains("Problem restoring from My Portfolio", Dialogs.Seen)
+             End Sub)
+    End Sub
+
 End Class

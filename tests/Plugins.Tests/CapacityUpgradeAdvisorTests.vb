@@ -26,6 +26,19 @@ Public Class CapacityUpgradeAdvisorTests
     End Sub
 
     ''' <summary>
+    ''' Opens the advisor from its Capacity Modeling menu item and reads the sysconfig -a file.
+    ''' </summary>
+    Private Shared Function openWithFile(ByVal strFile As String) As frmCUA
+        Dim main As frmMainSynergy = OpenMainWindow()
+        Dim mnu As ToolStripMenuItem = Member(main, "CapacityModelingToolStripMenuItem")
+        mnu.DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Capacity Upgrade Advisor").PerformClick()
+        Dim frm As frmCUA = Application.OpenForms.OfType(Of frmCUA)().Last()
+        AnswerFile("Open", strFile)
+        click(frm, "openButton")
+        Return frm
+    End Function
+
+    ''' <summary>
     ''' The Capacity Modeling menu item opens the advisor; a sysconfig -a of a FAS3140 with one
     ''' DS14 shelf of fourteen 300 GB drives on two ports (multipath) fills the system, slot, loop,
     ''' shelf and drive views; one more 300 GB shelf on the existing loop is quoted with its shelf
@@ -34,14 +47,8 @@ Public Class CapacityUpgradeAdvisorTests
     <Fact>
     Public Sub AdvisorReadsASysconfigAndQuotesAShelf()
         OnUi(Sub()
-                 Dim main As frmMainSynergy = OpenMainWindow()
-                 Dim mnu As ToolStripMenuItem = Member(main, "CapacityModelingToolStripMenuItem")
-                 mnu.DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Capacity Upgrade Advisor").PerformClick()
-                 Dim frm As frmCUA = Application.OpenForms.OfType(Of frmCUA)().Last()
+                 Dim frm As frmCUA = openWithFile(strSysconfig)
                  Assert.Equal(WeifenLuo.WinFormsUI.Docking.DockState.Document, frm.DockState)
-
-                 AnswerFile("Open", strSysconfig)
-                 click(frm, "openButton")
                  Assert.Equal({"FAS3140", "7.3.1", "700000123403", "filer03"}, {"systemModel", "release", "serialNumber", "systemName"}.Select(Function(c) text(frm, c)))
                  Assert.Equal({"1", "3", "2", "2", "1", "14", "420"}, {"usedSlots", "installedPorts", "usedPorts", "Numberofloops", "numberofshelves", "tb_currentDriveCount", "tb_maxDriveCount"}.Select(Function(c) text(frm, c)))
                  Assert.Contains("#1 Loop: 1 Shelf: 1 Module A: ESH4", text(frm, "shelfText"))
@@ -79,6 +86,46 @@ Public Class CapacityUpgradeAdvisorTests
                  Invoke(tree, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(asup, MouseButtons.Left, 2, 0, 0))
                  Assert.Equal({"FAS3140HA", "7.3.1", "700000123401", "filer01"}, {"systemModel", "release", "serialNumber", "systemName"}.Select(Function(c) text(frm, c)))
                  frm.Close()
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' 40 shelves of 1 TB drives (560 TB) exceed the FAS3140's 420 TB: the advice is refused with a
+    ''' message and nothing is quoted.
+    ''' </summary>
+    <Fact>
+    Public Sub AdviceBeyondTheSystemsMaximumIsRefused()
+        OnUi(Sub()
+                 Dim frm As frmCUA = openWithFile(strSysconfig)
+                 CType(Member(frm, "mainTabControl"), TabControl).SelectedTab = Member(frm, "adviseTab")
+                 CType(Member(frm, "itemQuantity"), NumericUpDown).Value = 40
+                 CType(Member(frm, "driveTypeCombo"), ComboBox).SelectedItem = "SATA"
+                 CType(Member(frm, "capacityCombo"), ComboBox).SelectedItem = "1000GB / 7.2K"
+                 click(frm, "addButton")
+                 Dim nSeen As Integer = Dialogs.Seen.Count
+                 click(frm, "Advise")
+                 Assert.Equal(nSeen + 1, Dialogs.Seen.Count)
+                 Assert.Equal(0, CType(Member(frm, "quoteGrid"), DataGridView).Rows.Count)
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A file without sysconfig output leaves the form empty; a platform the catalogue lacks is read
+    ''' but it has no limits (maximum drives) to advise within.
+    ''' </summary>
+    <Fact>
+    Public Sub FilesTheAdvisorCannotAdviseOnAreRefused()
+        OnUi(Sub()
+                 Dim strNotSysconfig As String = Path.Combine(TempDir, "notes.txt")
+                 File.WriteAllText(strNotSysconfig, "no sysconfig here" & vbLf)
+                 Dim frm As frmCUA = openWithFile(strNotSysconfig)
+                 Assert.Equal("", text(frm, "systemModel"))
+
+                 Dim strUnknown As String = Path.Combine(TempDir, "unknown.txt")
+                 File.WriteAllText(strUnknown, File.ReadAllText(strSysconfig).Replace("FAS3140", "FAS9999"))
+                 frm = openWithFile(strUnknown)
+                 Assert.Equal("FAS9999", text(frm, "systemModel"))
+                 Assert.Equal("0", text(frm, "tb_maxDriveCount"))
              End Sub)
     End Sub
 

@@ -77,4 +77,86 @@ Public Class CapacityWizardTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Opens the wizard from its command link and moves to step 2.
+    ''' </summary>
+    Private Shared Function openAtCapacityStep() As frmCapacityWizard
+        Dim main As frmMainSynergy = OpenMainWindow()
+        Dim cgpnl As Control = Member(Member(main, "frmCommandBarPane"), "cgpnlModeling")
+        cgpnl.Controls.OfType(Of CommandLink)().Single(Function(c) c.Text = "Capacity Wizard").PerformClick()
+        Dim frm As frmCapacityWizard = Application.OpenForms.OfType(Of frmCapacityWizard)().Last()
+        click(frm, "clNextStep")
+        Return frm
+    End Function
+
+    Private Shared Sub enterCapacity(ByVal frm As frmCapacityWizard, ByVal n As Integer)
+        Dialogs.Answers("Enter Number") = Sub(f)
+                                              CType(f.Controls.Find("nudValue", True)(0), NumericUpDown).Value = n
+                                              CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                          End Sub
+        Invoke(frm, "gcCapacity_Click", frm, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' 200 TB needs more than the FAS2040's 136 drives with any drive, so it is not listed; on a
+    ''' FAS3140 (420 drives) only 1 TB SATA drives stay few enough, so only SATA can be chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub CapacityDecidesWhichPlatformsAndDriveTypesQualify()
+        OnUi(Sub()
+                 Dim frm As frmCapacityWizard = openAtCapacityStep()
+                 CType(Member(frm, "rbBase10"), RadioButton).Checked = True
+                 enterCapacity(frm, 200)
+                 click(frm, "clNextStep")
+                 Dim lbPlatforms As ListBox = Member(frm, "lbPlatforms")
+                 Dim astrPlatforms As String() = lbPlatforms.Items.Cast(Of Object)().Select(Function(o) o.ToString()).ToArray()
+                 Assert.DoesNotContain("GaldaLor.FAS2040", astrPlatforms)
+                 lbPlatforms.SelectedIndex = Array.IndexOf(astrPlatforms, "GaldaLor.FAS3140")
+                 Assert.Equal({False, False, True}, {"rbFibreChannelDisk", "rbSASDisk", "rbSATADisk"}.Select(Function(rb) CType(Member(frm, rb), RadioButton).Enabled))
+                 Assert.True(CType(Member(frm, "rbSATADisk"), RadioButton).Checked)
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' 1 TiB (base 2: 1.1 TB) on 300 GB FC drives fills one RAID group of 14; on the clustered
+    ''' FAS3140HA that group gets double parity: 5 data, 4 parity, 1 spare.
+    ''' </summary>
+    <Fact>
+    Public Sub ClusteredPlatformWithOneRaidGroupGetsDoubleParity()
+        OnUi(Sub()
+                 Dim frm As frmCapacityWizard = openAtCapacityStep()
+                 CType(Member(frm, "rbBase10"), RadioButton).Checked = True
+                 Assert.Equal("TB", CType(Member(frm, "Label2"), Label).Text)
+                 CType(Member(frm, "rbBase2"), RadioButton).Checked = True
+                 Assert.Equal("TiB", CType(Member(frm, "Label2"), Label).Text)
+                 enterCapacity(frm, 1)
+                 click(frm, "clNextStep")
+                 Dim lbPlatforms As ListBox = Member(frm, "lbPlatforms")
+                 lbPlatforms.SelectedIndex = lbPlatforms.FindStringExact("GaldaLor.FAS3140HA")
+                 click(frm, "clNextStep")
+                 CType(Member(frm, "rbFibreChannelDisk"), RadioButton).Checked = True
+                 click(frm, "clNextStep")
+                 Assert.Equal({5.0, 4.0, 1.0, 10.0}, {indicator(frm, "gcStep5DataDisks"), indicator(frm, "gcStep5ParityDisks"), indicator(frm, "gcStep5SpareDisks"), indicator(frm, "gcStep5TotalDisks")})
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The capacity stays between 1 and the gauge's 1000: the down link stops at 1, the up link at
+    ''' 1000, and a cancelled number dialog changes nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub CapacityStaysBetweenOneAndTheGaugeMaximum()
+        OnUi(Sub()
+                 Dim frm As frmCapacityWizard = openAtCapacityStep()
+                 click(frm, "clCapacityDown")
+                 Assert.Equal(1.0, indicator(frm, "gcCapacity"))
+                 enterCapacity(frm, 1000)
+                 click(frm, "clCapacityUp")
+                 Assert.Equal(1000.0, indicator(frm, "gcCapacity"))
+                 Dialogs.Answer("Enter Number", DialogResult.Cancel)
+                 Invoke(frm, "gcCapacity_Click", frm, EventArgs.Empty)
+                 Assert.Equal(1000.0, indicator(frm, "gcCapacity"))
+             End Sub)
+    End Sub
+
 End Class
