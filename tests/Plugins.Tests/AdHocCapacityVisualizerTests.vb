@@ -60,8 +60,8 @@ Public Class AdHocCapacityVisualizerTests
 
     ''' <summary>
     ''' 28 drives with 2 spares in RAID-DP groups of 16 give 2 groups: 4 parity and 22 data disks; at
-    ''' 272 GiB right-sized per drive and 20% snapshot reserve, 4.207 TiB stay usable. Snapshot
-    ''' reserve, spares and group size then change by number; Print, Export, Copy to My Portfolio,
+    ''' 272 GiB right-sized per drive and 20% snapshot reserve, 4.207 TiB stay usable. The snapshot
+    ''' reserve knob is turned to 50%, spares and group size set by number; Print, Export, Copy to My Portfolio,
     ''' Clone and Reset follow, and the copy reopens from My Portfolio.
     ''' </summary>
     <Fact>
@@ -78,7 +78,8 @@ Public Class AdHocCapacityVisualizerTests
                  Dim tv As TreeView = Member(frm, "tvAdHocCapacityVisualizer")
                  Assert.Equal("Platform: FAS3140", CType(tv.Nodes(0).Tag, MyPortfolioDataRootNode).UserSelections.FindChildNodeByType("nodePlatform", False).Label)
 
-                 CType(Member(frm, "nUpDnPctSnapShotReserve"), NumericUpDown).Value = 10
+                 Invoke(Member(frm, "gcKnobPctSnapShotReserve"), "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 45, 10, 0))
+                 Assert.Equal(50D, CType(Member(frm, "nUpDnPctSnapShotReserve"), NumericUpDown).Value)
                  enterNumber(4)
                  CType(Member(frm, "clHotSpares"), Button).PerformClick()
                  enterNumber(10)

@@ -41,8 +41,9 @@ Public Class CapacityUpgradeAdvisorTests
     ''' <summary>
     ''' The Capacity Modeling menu item opens the advisor; a sysconfig -a of a FAS3140 with one
     ''' DS14 shelf of fourteen 300 GB drives on two ports (multipath) fills the system, slot, loop,
-    ''' shelf and drive views; one more 300 GB shelf on the existing loop is quoted with its shelf
-    ''' cables and power cords.
+    ''' shelf and drive views. Quoted: a 300 GB shelf on the existing loop (shelf-to-shelf cables), a
+    ''' 450 GB shelf on a new loop over the two free ports (optical SFPs and LC cables for both paths),
+    ''' power cords for both, and a quad-port HBA for a third, new loop that no free port is left for.
     ''' </summary>
     <Fact>
     Public Sub AdvisorReadsASysconfigAndQuotesAShelf()
@@ -50,17 +51,20 @@ Public Class CapacityUpgradeAdvisorTests
                  Dim frm As frmCUA = openWithFile(strSysconfig)
                  Assert.Equal(WeifenLuo.WinFormsUI.Docking.DockState.Document, frm.DockState)
                  Assert.Equal({"FAS3140", "7.3.1", "700000123403", "filer03"}, {"systemModel", "release", "serialNumber", "systemName"}.Select(Function(c) text(frm, c)))
-                 Assert.Equal({"1", "3", "2", "2", "1", "14", "420"}, {"usedSlots", "installedPorts", "usedPorts", "Numberofloops", "numberofshelves", "tb_currentDriveCount", "tb_maxDriveCount"}.Select(Function(c) text(frm, c)))
+                 Assert.Equal({"1", "4", "2", "2", "1", "14", "420"}, {"usedSlots", "installedPorts", "usedPorts", "Numberofloops", "numberofshelves", "tb_currentDriveCount", "tb_maxDriveCount"}.Select(Function(c) text(frm, c)))
                  Assert.Contains("#1 Loop: 1 Shelf: 1 Module A: ESH4", text(frm, "shelfText"))
                  Assert.Contains("#0 Loop: 0, shelf: 1, speed: 15, capacity: 300 serial #: DRV00016", text(frm, "disksText"))
 
                  CType(Member(frm, "mainTabControl"), TabControl).SelectedTab = Member(frm, "adviseTab")
-                 CType(Member(frm, "driveTypeCombo"), ComboBox).SelectedItem = "FC"
-                 CType(Member(frm, "capacityCombo"), ComboBox).SelectedItem = "300GB / 15K"
-                 click(frm, "addButton")
+                 For Each row As String() In {({"FC", "300GB / 15K", "Existing"}), ({"FC", "450GB / 15K", "New"}), ({"SATA", "500GB / 7.2K", "New"})}
+                     CType(Member(frm, "driveTypeCombo"), ComboBox).SelectedItem = row(0)
+                     CType(Member(frm, "capacityCombo"), ComboBox).SelectedItem = row(1)
+                     CType(Member(frm, "loopCombo"), ComboBox).SelectedItem = row(2)
+                     click(frm, "addButton")
+                 Next
                  click(frm, "Advise")
                  Dim grid As DataGridView = Member(frm, "quoteGrid")
-                 Assert.Equal({"1 974015A-ESH4-QS-R5", "2 X6530-R6", "2 X800-42U-R6"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(0).Value & " " & r.Cells(1).Value))
+                 Assert.Equal({"1 974015A-ESH4-QS-R5", "1 X54015A-ESH4-QS-R5", "2 X6530-R6", "4 X6539-R6", "2 X6524-R6", "4 X800-42U-R6", "1 X2054B-R6"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(0).Value & " " & r.Cells(1).Value))
              End Sub)
     End Sub
 

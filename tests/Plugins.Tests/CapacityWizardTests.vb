@@ -54,6 +54,9 @@ Public Class CapacityWizardTests
                  Assert.Equal(47 * 0.3, indicator(frm, "gcStep5Raw"), 6)
 
                  click(frm, "clNextStep")
+                 click(frm, "clPreviousStep")
+                 Assert.Equal("Step 5 of 6", lbl.Text)
+                 click(frm, "clNextStep")
                  Assert.Equal("Step 6 of 6", lbl.Text)
                  Dim strReport As String = Nothing
                  Dialogs.Answers("Capacity Wizard: Report") = Sub(f)

@@ -1,5 +1,5 @@
 // Stand-in for Dundas Chart for Windows Forms (Dundas.Charting.WinControl).
 namespace Dundas.Charting.WinControl
 {
-    public enum ChartDashStyle { NotSet, Dash, Solid }
+    public enum ChartDashStyle { Dash, Solid }
 }

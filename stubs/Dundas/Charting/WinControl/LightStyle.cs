@@ -1,5 +1,5 @@
 // Stand-in for Dundas Chart for Windows Forms (Dundas.Charting.WinControl).
 namespace Dundas.Charting.WinControl
 {
-    public enum LightStyle { None, Simplistic, Realistic }
+    public enum LightStyle { Realistic }
 }

@@ -1,5 +1,5 @@
 // Stand-in for Dundas Gauge for Windows Forms (Dundas.Gauges.WinControl).
 namespace Dundas.Gauges.WinControl
 {
-    public enum BackFrameShape { Circular, Rectangular }
+    public enum BackFrameShape { Rectangular }
 }

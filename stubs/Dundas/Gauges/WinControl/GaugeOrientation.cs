@@ -1,5 +1,5 @@
 // Stand-in for Dundas Gauge for Windows Forms (Dundas.Gauges.WinControl).
 namespace Dundas.Gauges.WinControl
 {
-    public enum GaugeOrientation { Auto, Horizontal, Vertical }
+    public enum GaugeOrientation { Auto, Vertical }
 }

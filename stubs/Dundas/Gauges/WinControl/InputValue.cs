@@ -4,6 +4,5 @@ namespace Dundas.Gauges.WinControl
     public class InputValue : INamedElement
     {
         public string Name { get; set; }
-        public double Value { get; set; }
     }
 }
