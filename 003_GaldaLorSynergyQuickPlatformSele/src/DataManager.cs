@@ -36,7 +36,7 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.Util
         }    
         #endregion
 
-        public com.galdalor.pelnevan.synergy.dbapi20.DM DM { get; private set; }
+        public GaldaLor.Synergy.Data.DM DM { get; private set; }
     }
 
 

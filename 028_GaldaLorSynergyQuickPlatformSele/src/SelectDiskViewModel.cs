@@ -12,7 +12,7 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.ViewModel
     using System.Collections.Generic;
     using System.Collections.ObjectModel;
     using System.Linq;
-    using Data.DM;
+    using static Data.DM;
     using CommonMath;
     using Model;
     using Util;

@@ -1,6 +1,6 @@
 /*
  * Wraps a decimal as a TiB quantity. It converts implicitly down to KiB, MiB and GiB by powers of
- * 1024, casts explicitly from decimal, and does TiB-only arithmetic that returns new objects.
+ * 1024, converts implicitly from decimal, and does TiB-only arithmetic that returns new objects.
  */
 using System;
 
@@ -28,7 +28,7 @@ namespace GaldaLor.Synergy.CommonMath.Units
             return new GiB(value.Value * (1024));
         }
 
-        public static explicit operator TiB(decimal value)
+        public static implicit operator TiB(decimal value)
         {
             return new TiB(value);
         }

@@ -16,10 +16,10 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.Model
     using GaldaLor.Synergy.CommonMath;
     using GaldaLor.Synergy.CommonMath.Units;
     using GaldaLor.Synergy.CommonMath.RAID;
-    using GaldaLor.Synergy.CommonMath.FuzzyDriveShelfAndSystemSelectionForNewSystems;
+    using static GaldaLor.Synergy.CommonMath.FuzzyDriveShelfAndSystemSelectionForNewSystems;
     using GaldaLor.Synergy.Resources;
     using Data;
-    using Data.DM;
+    using static Data.DM;
 
     public class DeterminesConformingSystemsByStoragePoolSizeAndBuildOptions : IDetermineConformingSystemsByStoragePoolSizeAndBuildOptions
     {
@@ -32,9 +32,9 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.Model
             // Because of the ascending sort on MaxRawCapacity_GB, the smallest fitting platform is
             // yielded first; the filters below never reorder candidates.
             var resolvedModelInformations = FuzzyDriveShelfAndSystemSelectionForNewSystems.ResolveModelInformation(
-                driveSelection: diskShelfAndOperatingSystemSelections.SelectedDrive,
-                shelfSelection: diskShelfAndOperatingSystemSelections.SelectedShelf,
-                operatingSystemSelection: diskShelfAndOperatingSystemSelections.SelectedOperatingSystem).
+                diskShelfAndOperatingSystemSelections.SelectedDrive,
+                diskShelfAndOperatingSystemSelections.SelectedShelf,
+                diskShelfAndOperatingSystemSelections.SelectedOperatingSystem).
                 OrderBy(modelInfo => modelInfo.BoundPlatform.MaxRawCapacity_GB);
 
             // One selected drive sizes every candidate, so its capacity and type stay the same for
@@ -135,7 +135,7 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.Model
                     MaximumRaw_TB = (int)option.BoundPlatform.MaxRawCapacity_GB / 1000,
                     ModelNumber = option.BoundPlatform.PlatformModelRow.Name,
                     OntapVersion = option.BoundPlatform.OperatingSystemReleaseRow.Version,
-                    Image = PlatformImages.GetPlatformImageByNameWithFallback(option.BoundPlatform.PlatformModelRow.RackUnits, ExtendsPlatformModelRow.GetIdentifiersForImageLookups(option.BoundPlatform.PlatformModelRow))
+                    Image = GetPlatformImage(option.BoundPlatform.PlatformModelRow)
                 };
 
                 // Consumed TB truncates the same way, so 96,000 GB gives 96 and 1,500 GB gives 1.
@@ -172,6 +172,22 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.Model
                     RoughPerformanceInformation = performanceInformation,
                     CreationInformation = driveShelfAndPortCounts.CreationInfo
                 };
+            }
+        }
+
+        /// <summary>
+        /// The platform's picture from the shared platform images (WPF). Where WPF cannot be loaded
+        /// (Mono), the lookup fails and the model carries no picture.
+        /// </summary>
+        private static object GetPlatformImage(PlatformModelRow platformModel)
+        {
+            try
+            {
+                return new Func<object>(() => PlatformImages.GetPlatformImageByNameWithFallback(platformModel.RackUnits, ExtendsPlatformModelRow.GetIdentifiersForImageLookups(platformModel)))();
+            }
+            catch (System.IO.FileNotFoundException)
+            {
+                return null;
             }
         }
 

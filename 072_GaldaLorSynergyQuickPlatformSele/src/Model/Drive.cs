@@ -5,7 +5,7 @@
 namespace GaldaLor.Synergy.QuickPlatformSelector.Model
 {
     using System;
-    using Data.DM;
+    using static Data.DM;
 
     public class Drive
     {

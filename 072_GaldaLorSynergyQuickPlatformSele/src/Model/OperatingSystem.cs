@@ -4,7 +4,7 @@
  */
 namespace GaldaLor.Synergy.QuickPlatformSelector.Model
 {
-    using Data.DM;
+    using static Data.DM;
 
     public class OperatingSystem
     {
