@@ -22,6 +22,12 @@ namespace GaldaLor.Synergy.Model.Things
             outputs = new Dictionary<string, string>();            
         }
 
+        public PreservedToolState(string pluginId, Version pluginVersion, string serializedState)
+            : this(pluginId, pluginVersion)
+        {
+            SerializedState = serializedState;
+        }
+
         public Version PluginVersion
         {
             get { return pluginVersion; }

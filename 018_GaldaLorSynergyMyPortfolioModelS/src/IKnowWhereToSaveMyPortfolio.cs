@@ -5,7 +5,6 @@
 using System;
 
 using GaldaLor.Synergy.MyPortfolio.Model;
-using GaldaLor.Synergy.MyPortfolio.Model.Things;
 
 namespace GaldaLor.Synergy.MyPortfolio.Model.Saver
 {

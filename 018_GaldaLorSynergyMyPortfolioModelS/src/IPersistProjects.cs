@@ -3,7 +3,6 @@
  */
 using System.Collections.Generic;
 
-using GaldaLor.Synergy.MyPortfolio.Model.Things;
 
 namespace GaldaLor.Synergy.MyPortfolio.Model.Saver
 {

@@ -23,7 +23,8 @@ namespace GaldaLor.Synergy.MyPortfolio.Model
             Billing,
             Shipping,
             Both,
-            NotSpecified
+            NotSpecified,
+            Customer
         }
 
         public string Street1 { get; set; }

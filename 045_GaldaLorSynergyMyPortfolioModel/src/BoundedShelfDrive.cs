@@ -3,7 +3,7 @@
  * drive's data. Two pairs count as the same when both rows are equal, whatever their counts, and
  * the hash is built from the same two rows.
  */
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.MyPortfolio.Model
 {

@@ -9,8 +9,10 @@ namespace GaldaLor.Synergy.MyPortfolio.Model {
         [ImportingConstructor]
         public CreatesMyPortfolioFileStorage(IKnowWhereToSaveMyPortfolio whereToSaveMyPortfolio) {
             var folderPath = whereToSaveMyPortfolio.MyPortfolioFolderPath;
+            var backupFolderPath = whereToSaveMyPortfolio.MyPortfolioBackupFolderPath;
             CreateDirectoryIfNecessary(folderPath);
-            MyPortfolioStorage = new StoresNamedFilesInLocalDirectory(folderPath);
+            CreateDirectoryIfNecessary(backupFolderPath);
+            MyPortfolioStorage = new StoresNamedFilesInLocalDirectory(folderPath, backupFolderPath);
         }
 
         private static void CreateDirectoryIfNecessary(string folderPath) {

@@ -26,7 +26,8 @@ namespace GaldaLor.Synergy.MyPortfolio.Model
         {
             Controller,
             ControllerWithInternalDrives,
-            Shelf
+            Shelf,
+            Embedded
         }
 
         /// <summary>

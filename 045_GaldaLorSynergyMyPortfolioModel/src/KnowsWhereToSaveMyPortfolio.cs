@@ -15,5 +15,13 @@ namespace GaldaLor.Synergy.MyPortfolio.Model {
 				return folderPath;
 			}
 		}
+
+		public string MyPortfolioBackupFolderPath {
+			get { return Path.Combine(MyPortfolioFolderPath, "Backup"); }
+		}
+
+		public string MyPortfolioAttachmentsFolderPath {
+			get { return Path.Combine(MyPortfolioFolderPath, "Attachments"); }
+		}
 	}
 }

@@ -31,7 +31,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model {
 		}
 
 		private IEnumerable<Project> LoadOrCreateInternalProjectsCollection() {
-			if (storage.HasFileNamed(MyPortfolioIndexFileName)) {
+			if (storage.HasFileNamed(MyPortfolioIndexFileName, false)) {
 				try {
 					byte[] buffer = storage.LoadFromFile(MyPortfolioIndexFileName);
 
@@ -57,7 +57,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model {
 			InitializeAfterCreationIfNecessary();
 
 			foreach (var scenario in project.Scenarios) {
-				var filePath = storage.GetFileNames().Where(fileName => fileName.Contains(scenario.GUID)).SingleOrDefault();
+				var filePath = storage.GetFileNames(false).Where(fileName => fileName.Contains(scenario.GUID)).SingleOrDefault();
 				if (filePath != null) {
 					File.Delete(filePath);
 				}
@@ -77,7 +77,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model {
 			InitializeAfterCreationIfNecessary();
 			using (var stream = new MemoryStream()) {
 				byte[] buffer = Serializer.SerializeObjectToXMLBytes(projects.ToArray(), null);
-				storage.SaveToFile(MyPortfolioIndexFileName, buffer);
+				storage.SaveToFile(MyPortfolioIndexFileName, buffer, false);
 			}
 		}
 

@@ -1,6 +1,7 @@
 namespace GaldaLor.Synergy.MyPortfolio.Model {
 	using System;
 	using System.ComponentModel.Composition;
+	using System.IO;
 	using System.Linq;
 
 	using Core.ModelSupport;
@@ -14,6 +15,12 @@ namespace GaldaLor.Synergy.MyPortfolio.Model {
 		[ImportingConstructor]
 		public PersistsScenariosToLocalDisk([Import("MyPortfolioFileStorage", typeof(IStoreNamedFiles))] IStoreNamedFiles storage) {
 			this.storage = storage;
+		}
+
+		public bool IsBackup { get; set; }
+
+		public string GetOldestBackupFile(Guid identifier) {
+			return storage.GetFileNames(true).Where(file => file.Contains(identifier.ToString())).OrderBy(File.GetLastWriteTime).FirstOrDefault();
 		}
 
 		public ModelAndSaver LoadScenario(Guid identifier) {
@@ -35,7 +42,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model {
 		private static string GetFileName(Guid identifier) { return String.Format("{0}.scn", identifier.ToString());}
 
 		private bool CheckFileExists(string fileName) {
-			var data = storage.GetFileNames().SingleOrDefault(file => file.Contains(fileName));
+			var data = storage.GetFileNames(false).SingleOrDefault(file => file.Contains(fileName));
 			return !(data == null);
 		}
 
@@ -51,7 +58,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model {
 
 			Action<Guid> saveAction = (identifier) => {
 				var buffer = storage.SerializeBackingStorage();
-				this.storage.SaveToFile(GetFileName(identifier), buffer);
+				this.storage.SaveToFile(GetFileName(identifier), buffer, IsBackup);
 			};
 
 			var saver = new ComposableSaveController(saveAction);

@@ -1,20 +1,35 @@
-namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
+namespace GaldaLor.Synergy.MyPortfolio.Model.Saver.Util {
 	using System;
 	using System.Collections.Generic;
 	using System.IO;
 	using System.Linq;
-	using System.Runtime.Serialization.Formatters.Binary;
 
 	using Ionic.Zip;
 
 	using BootStrap;
+	using GaldaLor.Synergy.MyPortfolio.Model.Util;
 
+	/// <summary>
+	/// A project export (.spz): Manifest.xml, MyPortfolio.xml (the project), one &lt;scenario GUID&gt;.scn
+	/// per scenario file in storage and the attachments chosen for export. After UnZip the archive stays
+	/// open, so the caller can read the scenario entries (Plugins) and the attachments (AttachmentEntries).
+	/// </summary>
 	public sealed class ZipUnzip {
 
-		private static ZipFile zip;
-		public static Dictionary<string, Dictionary<string, object>> Plugins { get; private set; }
+		private ZipFile zip;
+		private readonly string zipFileName;
+		private readonly string password;
+		public Dictionary<string, ZipEntry> Plugins { get; private set; }
+		public List<ZipEntry> AttachmentEntries { get; private set; }
 
-		public static void Zip(string zipFileName, string password, object obj, IStoreNamedFiles storage) {
+		public ZipUnzip(string zipFileName) : this(zipFileName, null) { }
+
+		public ZipUnzip(string zipFileName, string password) {
+			this.zipFileName = zipFileName;
+			this.password = password;
+		}
+
+		public void Zip(object obj, IStoreNamedFiles storage) {
 			try {
 				using (zip = new ZipFile(zipFileName)) {
 					if (!string.IsNullOrEmpty(password)) {
@@ -27,14 +42,14 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 			catch { throw; }
 		}
 
-		private static void AddToZip(object obj, IStoreNamedFiles storage) {
+		private void AddToZip(object obj, IStoreNamedFiles storage) {
 			if (obj is Project) {
 				var project = obj as Project;
 				AddProjectToZip(project, storage);
 			}
 		}
 
-		private static void AddProjectToZip(Project project, IStoreNamedFiles storage) {
+		private void AddProjectToZip(Project project, IStoreNamedFiles storage) {
 			var manifest = CreateManifestObjet(project.GUID);
 		    PersistAndAddToZip(manifest, "Manifest.xml");
 		    PersistAndAddToZip(project, "MyPortfolio.xml");
@@ -43,9 +58,15 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 		        string scenarioFileName = scenario.GUID + ".scn";
 				CheckPluginDataFileForScenarioExistsAndAddToZip(scenarioFileName, storage);
 			}
+
+			foreach (var attachment in project.AttachmentsToExport ?? new List<Attachment>()) {
+				if (File.Exists(attachment.FilePath)) {
+					zip.UpdateFile(attachment.FilePath, string.Empty);
+				}
+			}
 		}
 
-        private static Manifest CreateManifestObjet(string projectGUID) {			
+        private Manifest CreateManifestObjet(string projectGUID) {			
 			var manifest = new Manifest() { 
 				MyPortfolioVersion = "1.0", 
 				ProductVersion = GetSynergyVersion(), 
@@ -54,9 +75,9 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 			return manifest;	
 		}
 
-		private static string GetSynergyVersion() { return AssemblyUtil.Instance.GetSynergyVersion().ToString(); }
+		private string GetSynergyVersion() { return AssemblyUtil.Instance.GetSynergyVersion().ToString(); }
 
-		private static void PersistAndAddToZip(object obj, string fileName) {
+		private void PersistAndAddToZip(object obj, string fileName) {
 			var buffer = Serializer.SeriablizeObjectToXMLString(obj);
 
 			if (CheckIfZipFileContainsEntry(fileName)) {
@@ -67,13 +88,13 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 			}
 		}
 
-		private static bool CheckIfZipFileContainsEntry(string fileName) {
+		private bool CheckIfZipFileContainsEntry(string fileName) {
 			var data = zip.Entries.Where(e => e.FileName == fileName).SingleOrDefault();
 			return !(data == null);
 		}
 
-		private static void CheckPluginDataFileForScenarioExistsAndAddToZip(string scenarioFileName, IStoreNamedFiles storage) {
-			var pluginFile = storage.GetFileNames().SingleOrDefault(fileName => fileName.Contains(scenarioFileName));
+		private void CheckPluginDataFileForScenarioExistsAndAddToZip(string scenarioFileName, IStoreNamedFiles storage) {
+			var pluginFile = storage.GetFileNames(false).SingleOrDefault(fileName => fileName.Contains(scenarioFileName));
 			if (pluginFile != null) {
 				var data = StreamFileContents(pluginFile);
 
@@ -86,7 +107,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 			}
 		}
 
-		private static byte[] StreamFileContents(string fileName) {
+		private byte[] StreamFileContents(string fileName) {
 			var stream = new FileStream(fileName, FileMode.Open, FileAccess.Read);
 			var buffer = new byte[stream.Length];
 			stream.Read(buffer, 0, Convert.ToInt32(stream.Length));
@@ -94,8 +115,8 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 			return buffer;
 		}
 
-		public static bool CheckZipFileIsPasswordProtected(string fileName) {
-			using (zip = ZipFile.Read(fileName)) {
+		public bool CheckZipFileIsPasswordProtected() {
+			using (zip = ZipFile.Read(zipFileName)) {
 				foreach (var e in zip.Entries) {
 					if (e.UsesEncryption) { return true; }
 				}
@@ -103,13 +124,13 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 			return false;
 		}
 
-		public static object UnZip<T>(string fileName, string password) {
+		public object UnZip<T>(string password) {
 			try {
-				using (zip = ZipFile.Read(fileName)) {
-					if (zip != null) {
-						Plugins = new Dictionary<string, Dictionary<string, object>>();
-						return ExtractZipFileContents<T>(password);
-					}
+				zip = ZipFile.Read(zipFileName);
+				if (zip != null) {
+					Plugins = new Dictionary<string, ZipEntry>();
+					AttachmentEntries = new List<ZipEntry>();
+					return ExtractZipFileContents<T>(password);
 				}
 			}
 			catch (BadPasswordException) { throw; }
@@ -118,14 +139,14 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 			return null;
 		}
 
-		private static object ExtractZipFileContents<T>(string password) {
+		private object ExtractZipFileContents<T>(string password) {
 			if (typeof(T) == typeof(Project)) {
 				return ExtractProjectContents(password);
 			}
 			return null;
 		}
 
-		private static Project ExtractProjectContents(string password) {
+		private Project ExtractProjectContents(string password) {
 			Manifest manifest = null;
 			Project project = null;
 			try {
@@ -144,7 +165,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 						continue;
 					}
 
-					if (!CheckScenarioPluginFileDetails(sr.BaseStream, project, e.FileName)) { return null; }
+					if (!CheckScenarioPluginFileDetails(e, project)) { AttachmentEntries.Add(e); }
 				}
 			}
 			catch (BadPasswordException) { throw; }
@@ -152,7 +173,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 			return project;
 		}
 
-		private static Manifest CheckManifestFileDetails(Stream stream) {
+		private Manifest CheckManifestFileDetails(Stream stream) {
 			var manifest = GetPersistedObjectfromZip<Manifest>(stream);
 			
 			if (manifest == null || !string.Equals(manifest.ProductVersion, GetSynergyVersion())) {
@@ -161,7 +182,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 			return manifest;
 		}
 
-		private static Project CheckProjectFileDetails(Stream stream, Manifest manifest) {
+		private Project CheckProjectFileDetails(Stream stream, Manifest manifest) {
 			var project = GetPersistedObjectfromZip<Project>(stream);
 			if (manifest == null || project == null || !string.Equals(project.GUID, manifest.ProjectGUID)) {
 				return null;
@@ -169,18 +190,16 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Util {
 			return project;
 		}
 
-		private static bool CheckScenarioPluginFileDetails(Stream stream, Project project, string fileName) {
-			var scenario = project.Scenarios.Where(s => fileName.Contains(s.GUID)).SingleOrDefault();
+		private bool CheckScenarioPluginFileDetails(ZipEntry entry, Project project) {
+			var scenario = project.Scenarios.Where(s => entry.FileName == s.GUID + ".scn").SingleOrDefault();
 			if (scenario != null) {
-				var formatter = new BinaryFormatter();
-				var data = (Dictionary<string, object>)formatter.Deserialize(stream);
-				Plugins.Add(scenario.GUID, data);
+				Plugins.Add(scenario.GUID, entry);
 				return true;
 			}
 			return false;
 		}
 
-		private static T GetPersistedObjectfromZip<T>(Stream stream) {
+		private T GetPersistedObjectfromZip<T>(Stream stream) {
 			return Serializer.DeserializeObjectFromStream<T>(stream);
 		}
 	}

@@ -1,6 +1,6 @@
 /*
- * Code-behind for the options control, whose XAML holds only an empty Grid; construction just
- * loads that markup.
+ * Code-behind for the options control: construction loads the markup, and the password box's
+ * text goes to the view model.
  */
 using System.Windows.Controls;
 
@@ -14,6 +14,12 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.View
         public OptionsView()
         {
             this.InitializeComponent();
+        }
+
+        // A password box can't be bound, so its text is handed to the view model as it changes.
+        private void Password_PasswordChanged(object sender, System.Windows.RoutedEventArgs e)
+        {
+            ((ViewModel.OptionsViewModel)DataContext).Password = Password.Password;
         }
     }
 }

@@ -11,5 +11,11 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.View
         {
             this.InitializeComponent();
         }
+
+        // A password box can't be bound, so its text is handed to the view model as it changes.
+        private void Password_PasswordChanged(object sender, System.Windows.RoutedEventArgs e)
+        {
+            ((ViewModel.PasswordConfirmationViewModel)DataContext).Password = Password.Password;
+        }
     }
 }

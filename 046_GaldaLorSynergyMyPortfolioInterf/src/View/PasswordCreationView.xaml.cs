@@ -11,5 +11,13 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.View
         {
             this.InitializeComponent();
         }
+
+        // A password box can't be bound, so both texts are handed to the view model as they change.
+        private void Password_PasswordChanged(object sender, System.Windows.RoutedEventArgs e)
+        {
+            var viewModel = (ViewModel.PasswordCreationViewModel)DataContext;
+            viewModel.Password = Password.Password;
+            viewModel.ConfirmPassword = ConfirmPassowrd.Password;
+        }
     }
 }
