@@ -6,7 +6,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model.Saver.Util {
 
 	using Ionic.Zip;
 
-	using BootStrap;
+	using com.galdalor.pelnevan.synergy.bootstrap;
 	using GaldaLor.Synergy.MyPortfolio.Model.Util;
 
 	/// <summary>
