@@ -2,7 +2,6 @@
  * Code-behind for the main portfolio screen, whose grid puts a ribbon bar above three views
  * sharing one workspace row.
  */
-using GaldaLor.Synergy.MyPortfolio.Interface.Presenter;
 using System.Windows;
 using System.Windows.Controls;
 

@@ -21,7 +21,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
     /// View Model class for Address.
     /// </summary>
     [AutoNotifyPropertyChanged]
-    public class AddressViewModel:IHaveOnPropertyChangedMethod
+    public class AddressViewModel:IHaveOnPropertyChangedMethod, INotifyPropertyChanged
     {
         #region Field
         /// <summary>

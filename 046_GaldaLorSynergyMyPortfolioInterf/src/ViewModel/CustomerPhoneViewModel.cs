@@ -18,7 +18,7 @@ using GaldaLor.Synergy.Core.Aspects;
 namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
 {
     [AutoNotifyPropertyChanged]
-    public class CustomerPhoneViewModel : IHaveOnPropertyChangedMethod
+    public class CustomerPhoneViewModel
     {
         
         private Phone phone;

@@ -15,7 +15,7 @@ using System.Linq;
 using GaldaLor.Synergy.Core.Aspects;
 using GaldaLor.Synergy.Core.ViewModelSupport;
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 using GaldaLor.Synergy.Model.Things;
 using GaldaLor.Synergy.MyPortfolio.Model;
 using GaldaLor.Synergy.MyPortfolio.Interface.Utility;

@@ -37,7 +37,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
     /// </summary>
     [AutoNotifyPropertyChanged]
     [Export]
-    public class MyPortfolioRibbonBarViewModel : IHaveOnPropertyChangedMethod
+    public class MyPortfolioRibbonBarViewModel : IHaveOnPropertyChangedMethod, INotifyPropertyChanged
     {
         #region Members
 

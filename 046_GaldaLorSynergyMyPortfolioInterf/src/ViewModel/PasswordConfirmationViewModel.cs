@@ -12,7 +12,6 @@ using System.Linq;
 using System.Runtime.CompilerServices;
 using GaldaLor.Synergy.Core.Aspects;
 using GaldaLor.Synergy.Core.Interfaces;
-using GaldaLor.Synergy.Core.ModelSupport.Data;
 using GaldaLor.Synergy.Core.ViewModelSupport;
 
 

@@ -20,7 +20,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
 // ReSharper restore CheckNamespace
 {
    [AutoNotifyPropertyChanged]
-    public class PasswordCreationViewModel : BaseViewModel,IHaveOnPropertyChangedMethod
+    public class PasswordCreationViewModel : BaseViewModel,IHaveOnPropertyChangedMethod, INotifyPropertyChanged
     {
         #region ::Constructors::
         public PasswordCreationViewModel()
@@ -115,7 +115,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
 
         public new event PropertyChangedEventHandler PropertyChanged;
 
-        protected void OnPropertyChanged(string propertyName)
+        public void OnPropertyChanged(string propertyName)
         {
             // The local copy keeps a handler removed between the null check and the call from
             // causing a null invocation.

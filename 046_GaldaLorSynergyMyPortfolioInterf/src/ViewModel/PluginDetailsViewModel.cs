@@ -8,6 +8,7 @@
 using GaldaLor.Synergy.MyPortfolio.Interface.Properties;
 using GaldaLor.Synergy.MyPortfolio.Interface.Utility;
 using GaldaLor.Synergy.Plugin;
+using GaldaLor.Synergy.Plugin.Interfaces;
 using GaldaLor.Synergy.Core.ViewModelSupport;
 using System.Collections.Generic;
 using System.Windows.Media.Imaging;

@@ -39,7 +39,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
     /// reaches OnPropertyChanged by casting itself to IHaveOnPropertyChangedMethod, an interface it
     /// does not declare in its own source.
     /// </summary>
-    [AutoNotifyPropertyChanged(BaseOnPropertyChanged = "OnPropertyChanged")]
+    [AutoNotifyPropertyChanged]
     public class ScenarioRibbonBarViewModel
     {
         private readonly ICollectPlugins pluginCollector;

@@ -19,7 +19,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel {
     using System.Linq;
     using GaldaLor.Synergy.Plugin.Interfaces;
 
-    public class ScenarioViewModel : IHaveOnPropertyChangedMethod {
+    public class ScenarioViewModel : IHaveOnPropertyChangedMethod, INotifyPropertyChanged {
         /// <summary>
         /// Readonly, so each view model stays bound to one scenario for its lifetime, and the
         /// metadata-backed properties read it without a null check.
@@ -261,7 +261,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel {
         /// Raises PropertyChanged with this object as the sender and does nothing when no handler
         /// is attached.
         /// </summary>
-        protected virtual void OnPropertyChanged(string propertyName) {
+        public virtual void OnPropertyChanged(string propertyName) {
             if (this.PropertyChanged != null) {
                 this.PropertyChanged(this, new PropertyChangedEventArgs(propertyName));
             }

@@ -10,7 +10,6 @@ using Microsoft.VisualBasic.Devices;
 using com.galdalor.pelnevan.synergy.bootstrap;
 using GaldaLor.Synergy.Common;
 using GaldaLor.Synergy.Core.ViewModelSupport;
-using GaldaLor.Synergy.Entity.User;
 using GaldaLor.Synergy.MyPortfolio.Interface.Utility;
 using GaldaLor.Synergy.Metrics;
 using System;
