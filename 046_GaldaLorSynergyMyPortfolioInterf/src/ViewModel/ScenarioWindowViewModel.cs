@@ -94,6 +94,12 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         /// </summary>
         public event EventHandler<PluginSavingStateEventArgs> PluginSavingStateChanged;
 
+        /// <summary>
+        /// Raised with the scenario's GUID when the scenario is saved, so that a PluginOwner passes
+        /// the save on to the older plugins subscribed to it.
+        /// </summary>
+        public event SavePlugin SavePlugin;
+
         public ScenarioViewModel ScenarioView { get; set; }
         public Project Project { get { return this.project; } set { this.project = value; } }
         public ScenarioMetadata Scenario { get { return this.scenario; } set { this.scenario = value; } }
@@ -392,6 +398,10 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         {
             // Lets the open plugin write its changes into the model before the model is saved.
             RequestPluginSave();
+            if (null != this.SavePlugin)
+            {
+                this.SavePlugin(scenarioGuid);
+            }
 
             if (null != this.modelAndSaver && null != this.modelAndSaver.Model)
             {
