@@ -1,0 +1,12 @@
+// Stand-in for Aspose.Words: the main text of a section: paragraphs and tables.
+namespace Aspose.Words
+{
+    public class Body : CompositeNode
+    {
+        public Body(Document document) : base(document)
+        {
+        }
+
+        public override NodeType NodeType => NodeType.Body;
+    }
+}

@@ -1,0 +1,71 @@
+// Stand-in for Aspose.Words: a document read from a Word Open XML package (DocumentFormat.OpenXml)
+// whatever the file's extension: sections, paragraphs, runs, fields, tables and pictures, and its custom
+// properties. Save writes the package back with the same styles and settings; SaveToPdf, PageCount and
+// RenderToScale lay the text out in pages of the sections' size.
+using System.Drawing;
+using System.IO;
+using Aspose.Words.Properties;
+using Aspose.Words.Rendering;
+using Aspose.Words.Reporting;
+
+namespace Aspose.Words
+{
+    public class Document : CompositeNode
+    {
+        private readonly byte[] package;
+
+        public Document(string fileName) : base(null)
+        {
+            Document = this;
+            MailMerge = new MailMerge(this);
+            package = File.ReadAllBytes(fileName);
+            Docx.Read(this, package);
+        }
+
+        public override NodeType NodeType => NodeType.Document;
+
+        public MailMerge MailMerge { get; }
+
+        public CustomDocumentProperties CustomDocumentProperties { get; } = new CustomDocumentProperties();
+
+        public Section FirstSection => (Section)FirstChild;
+
+        public int PageCount => DocumentLayout.Pages(this).Count;
+
+        /// <summary>Shows in each DOCPROPERTY field the value of the custom property it names.</summary>
+        public void UpdateFields()
+        {
+            foreach (var field in Field.In(this))
+                if (field.Type == "DOCPROPERTY" && CustomDocumentProperties[field.Name] is DocumentProperty property)
+                    field.SetResult(this, property.ToString());
+        }
+
+        public void Save(string fileName)
+        {
+            File.WriteAllBytes(fileName, Docx.Write(this, package));
+        }
+
+        public void SaveToPdf(string fileName)
+        {
+            PageWriter.WritePdf(DocumentLayout.Pages(this), fileName);
+        }
+
+        public PageInfo GetPageInfo(int pageIndex) => new PageInfo(DocumentLayout.Pages(this)[pageIndex].Size);
+
+        /// <summary>
+        /// Draws the page (0-based) with its top left corner at (x, y), both in points, scale 1 drawing it
+        /// at its real size; returns the page's size in points.
+        /// </summary>
+        public SizeF RenderToScale(int pageIndex, Graphics graphics, float x, float y, float scale)
+        {
+            var page = DocumentLayout.Pages(this)[pageIndex];
+            var state = graphics.Save();
+            graphics.PageUnit = GraphicsUnit.Point;
+            graphics.TranslateTransform(x, y);
+            graphics.ScaleTransform(scale, scale);
+            PageWriter.Draw(page, graphics);
+            graphics.Restore(state);
+            return page.Size;
+        }
+    }
+}
