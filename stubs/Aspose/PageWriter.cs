@@ -56,8 +56,8 @@ namespace Aspose
                 {
                     if (piece.Length == 0) continue;
                     if (piece == "\r\n" || "\n\r\v\f".Contains(piece)) { if (lineHeight == 0) lineHeight = run.Item2 * 1.2f; newLine(); continue; }
+                    if (piece[0] == ' ') { lineX += piece.Length * run.Item2 * 0.28f; continue; }
                     var size = Measure(piece, run.Item2, run.Item3);
-                    if (piece[0] == ' ') { lineX += size.Width; continue; }
                     if (lineX + size.Width > width && line.Count > 0) newLine();
                     line.Add(new PageItem { Text = piece, FontSize = run.Item2, Bold = run.Item3, Bounds = new RectangleF(x + lineX, 0, size.Width, run.Item2 * 1.2f) });
                     lineX += size.Width;

@@ -101,6 +101,8 @@ namespace Aspose.Words
                     if (runs.Count == 0) runs.Add(Tuple.Create(string.Empty, 11f, false));
                     FlowRuns();
                 }
+                if (lines.Count == 0)
+                    lines.Add(new List<PageItem> { new PageItem { Bounds = new RectangleF(left, 0, 0, y) } });
                 lines[lines.Count - 1].Add(new PageItem { Bounds = new RectangleF(left, y, 0, 6) });
             }
             else if (block is Table table)
