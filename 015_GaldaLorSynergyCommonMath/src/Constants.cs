@@ -31,7 +31,7 @@ namespace GaldaLor.Synergy.CommonMath
         Multiple,
         // Other names callers use for the same types.
         SAS = FC_SAS, FC_SAS_HDD = FC_SAS, Fcsas = FC_SAS, SATA_HDD = SATA, Sata = SATA, Ssd = SSD, GALDALOR_X306A_RSE1272 = SATA,
-        FC = FC_SAS, SAS_FC = FC_SAS, FcHDD = FC_SAS, SataHDD = SATA, NearLineSAS_SATA = SATA
+        FC = FC_SAS, SAS_FC = FC_SAS, FcHDD = FC_SAS, SataHDD = SATA, NearLineSAS_SATA = SATA, FcAl = FC_SAS, FcAlDcm = SATA
     }
 
     /// <summary>

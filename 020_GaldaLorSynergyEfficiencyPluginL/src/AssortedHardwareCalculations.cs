@@ -9,7 +9,7 @@ using System.Collections.Generic;
 using GaldaLor.Synergy.CommonMath;
 using GaldaLor.Synergy.CommonMath.RAID;
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 {
@@ -39,7 +39,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             foreach (BoundPlatformOSRow v in ontapr731orBetter.Platforms.Values) {
                 // A model is kept only if it has a max drive count, is not past its end of
                 // availability, is clustered and holds at least minDrives.
-                if (!(v.IsMaxDriveCountNull() || v.PlatformModelRow.IsPastKnownEndOfAvailability() || !v.PlatformModelRow.IsClustered() || v.MaxDriveCount < minDrives)) {
+                if (!(v.IsMaxDriveCountNull() || v.PlatformModelRow.IsPastKnownEndOfAvailability() || v.PlatformModelRow.IsClustered != "yes" || v.MaxDriveCount < minDrives)) {
                     results.Add(v);
                 }
             }
@@ -55,6 +55,14 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
                 biggestYet = versioned;
             }
             return biggestYet;
+        }
+
+        /// <summary>
+        /// A drive's usable GiB once the per-drive overheads are off its right-sized capacity
+        /// (PerformsRAIDCalculations.PerDiskYieldAfterOverheads).
+        /// </summary>
+        public static decimal ApplyWaflPerDriveOverheads_GiB(decimal rightSizedCapacity_GiB) {
+            return (decimal)PerformsRAIDCalculations.PerDiskYieldAfterOverheads(rightSizedCapacity_GiB);
         }
 
         public static OperatingSystemReleaseRow FindOntap731() {

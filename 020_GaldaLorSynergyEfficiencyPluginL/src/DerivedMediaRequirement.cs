@@ -4,6 +4,7 @@
  * size. Both return new objects and leave the original unchanged.
  */
 using GaldaLor.Synergy.CommonMath;
+using RAID = GaldaLor.Synergy.CommonMath.RAID;
 using System;
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic

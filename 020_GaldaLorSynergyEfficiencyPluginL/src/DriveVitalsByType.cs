@@ -11,7 +11,7 @@ using Decimal = System.Decimal;
 using GiB = GaldaLor.Synergy.CommonMath.Units.GiB;
 using KiB = GaldaLor.Synergy.CommonMath.Units.KiB;
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 {

@@ -9,7 +9,6 @@
  * properties are read-only.
  */
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
-    using GaldaLor.Synergy.EfficiencyPlugin.Data.Entities.CapacitySim;
     using System;
     using System.Collections.Generic;
     using System.ComponentModel;
@@ -441,7 +440,8 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
         private void SetReadonlyAttributeOfProperty(PropertyDescriptor propertyDescriptor, GenericUseCase useCase, bool useCompression)
         {
             ReadOnlyAttribute attribute = (ReadOnlyAttribute)propertyDescriptor.Attributes[typeof(ReadOnlyAttribute)];
-            System.Reflection.FieldInfo field = attribute.GetType().GetField("isReadOnly", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance);
+            System.Reflection.FieldInfo field = attribute.GetType().GetField("isReadOnly", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                ?? attribute.GetType().GetField("<IsReadOnly>k__BackingField", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance); // Mono's name
             field.SetValue(attribute, !useCompression);
         }
 

@@ -3,6 +3,7 @@
  * read.
  */
 using com.galdalor.pelnevan.synergy.dbapi20;
+using GaldaLor.Synergy.Data;
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 {

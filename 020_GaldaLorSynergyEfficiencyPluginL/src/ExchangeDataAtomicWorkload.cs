@@ -7,7 +7,6 @@
 using System;
 
 using GaldaLor.Synergy.CommonMath;
-using GaldaLor.Synergy.Log;
 
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {

@@ -108,7 +108,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 
         IEnumerable<DM.BoundPlatformOSRow> DetermineBoundPlatformsMatchingConstraints()
         {
-            var bmrows = effectivePlatformConstraints.EffectiveRelease.GetBoundPlatformOSRows();
+            IEnumerable<DM.BoundPlatformOSRow> bmrows = effectivePlatformConstraints.EffectiveRelease.GetBoundPlatformOSRows();
 
             // A requested model narrows the candidates to that model id and skips the StorEff
             // support check; otherwise only rows that StorEffCompatibilityTracker supports remain.

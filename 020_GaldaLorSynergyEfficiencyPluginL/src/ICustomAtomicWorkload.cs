@@ -5,7 +5,6 @@
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 {
 	using System.ComponentModel;
-	using SynergyDatabaseInterface;
 	using GaldaLor.Synergy.EfficiencyPlugin.Logic.Localization;
 
 	public interface ICustomAtomicWorkload : IAtomicWorkload, INotifyPropertyChanged

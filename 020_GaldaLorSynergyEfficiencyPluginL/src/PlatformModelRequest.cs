@@ -11,7 +11,7 @@ using System.Linq;
 using System.Text;
 
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 using System.Runtime.Serialization;
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic

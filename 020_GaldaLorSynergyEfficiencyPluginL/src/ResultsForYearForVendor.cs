@@ -8,7 +8,6 @@
  */
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
     using System;
-    using GaldaLor.Synergy.EfficiencyPlugin.Data.Entities.CapacitySim;
     using System.Collections.Generic;
     using System.Collections.ObjectModel;
     using System.Linq;

@@ -4,7 +4,7 @@
  * is limited to zero or one.
  */
 using System;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 {

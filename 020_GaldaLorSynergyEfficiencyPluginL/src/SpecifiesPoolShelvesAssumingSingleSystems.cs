@@ -12,8 +12,8 @@ using System.Collections.Generic;
 using System.Linq;
 using GaldaLor.Synergy.CommonMath;
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.DM;
-using Util = GaldaLor.Synergy.CommonMath.Util;
+using static GaldaLor.Synergy.Data.DM;
+using Util = GaldaLor.Synergy.EfficiencyPlugin.Logic.Util;
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 {

@@ -136,6 +136,10 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
                     return LooksLikeDS4243(shelfRow);
                 case ShelfClass.DS2246:
                     return LooksLikeDS2246(shelfRow);
+                // The catalogue's other classes (none requested, or other tools' shelves) match none here.
+                case ShelfClass.None: case ShelfClass.NotSpecified: case ShelfClass.Undetermined:
+                case ShelfClass.Fc: case ShelfClass.DS224Q: case ShelfClass.DSA:
+                    return false;
                 default:
                     throw new NotImplementedException("Unknown ShelfClass.");
             }

@@ -3,6 +3,7 @@
  * their sizes.
  */
 using GaldaLor.Synergy.CommonMath;
+using RAID = GaldaLor.Synergy.CommonMath.RAID;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
 

@@ -3,7 +3,7 @@
  * data, and the primary drive type follows the use case's disk choice.
  */
 using System;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 {

@@ -377,7 +377,8 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 				// call throws.
 				System.ComponentModel.PropertyDescriptor descriptor = System.ComponentModel.TypeDescriptor.GetProperties(this.GetType())["GaldaLor_UseCompression"];
 				System.ComponentModel.ReadOnlyAttribute attrib = (System.ComponentModel.ReadOnlyAttribute)descriptor.Attributes[typeof(System.ComponentModel.ReadOnlyAttribute)];
-				System.Reflection.FieldInfo fld = attrib.GetType().GetField("isReadOnly", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance);
+				System.Reflection.FieldInfo fld = attrib.GetType().GetField("isReadOnly", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+					?? attrib.GetType().GetField("<IsReadOnly>k__BackingField", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance); // Mono's name
 				fld.SetValue(attrib, !value);
 				this.OnPropertyChanged("CompressionOptionAvailable"); 
 			}

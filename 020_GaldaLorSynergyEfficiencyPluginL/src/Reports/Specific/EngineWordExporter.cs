@@ -18,7 +18,6 @@ using Aspose.Words.Reporting;
 using Dundas.Charting.WinControl;
 using com.galdalor.pelnevan.synergy.plugin.util.aspose;
 using com.galdalor.pelnevan.synergy.plugin.util.dundas;
-using com.galdalor.pelnevan.synergy.plugin.util.excel;
 using GaldaLor.Synergy.EfficiencyPlugin.Reporting;
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific

@@ -7,7 +7,6 @@
  */
 using System.Collections.Generic;
 using System.Linq;
-using GaldaLor.Synergy.EfficiencyPlugin.Logic.ViewModels.Views.SummaryViews;
 using GaldaLor.Synergy.EfficiencyPlugin.Reporting;
 using GaldaLor.Synergy.CommonMath;
 
@@ -73,7 +72,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
         {
             switch (shelfInfo.DriveCapacitySummary.DriveType)
             {
-                case DriveType.Hdd: return 1410;
+                case DriveType.FC_SAS: case DriveType.SATA: return 1410;
                 case DriveType.Ssd: return 1024;
                 default: throw new System.NotImplementedException();
             }

@@ -6,7 +6,6 @@
  */
 using System.Collections.Generic;
 using System.Linq;
-using GaldaLor.Synergy.EfficiencyPlugin.Logic.ViewModels.Views.SummaryViews;
 using GaldaLor.Synergy.EfficiencyPlugin.Reporting;
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific

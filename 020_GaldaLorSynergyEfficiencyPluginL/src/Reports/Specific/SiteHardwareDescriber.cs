@@ -10,6 +10,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using GaldaLor.Synergy.CommonMath;
+using Units = GaldaLor.Synergy.CommonMath.Units;
 using GaldaLor.Synergy.EfficiencyPlugin.Logic.Properties;
 using GaldaLor.Synergy.EfficiencyPlugin.Reporting;
 

@@ -9,5 +9,6 @@ namespace Dundas.Charting.WinControl
         public Color LineColor { get; set; } = Color.Black;
         public Grid MajorGrid { get; } = new Grid();
         public double Maximum { get; set; } = double.NaN;
+        public LabelStyle LabelStyle { get; } = new LabelStyle();
     }
 }

@@ -14,5 +14,10 @@ namespace Dundas.Charting.WinControl
         public Color BackColor { get; set; }
         public Color BorderColor { get; set; }
         public ChartDashStyle BorderStyle { get; set; }
+
+        /// <summary>Works the axes out again; here they are worked out each time the chart is drawn.</summary>
+        public void ReCalc()
+        {
+        }
     }
 }

@@ -5,6 +5,7 @@ namespace Dundas.Charting.WinControl
 {
     public class Grid
     {
+        public bool Enabled { get; set; } = true;
         public Color LineColor { get; set; } = Color.Black;
         public ChartDashStyle LineStyle { get; set; } = ChartDashStyle.Solid;
     }

@@ -10,6 +10,8 @@ namespace Dundas.Charting.WinControl
         public Color BackColor { get; set; }
         public Color BorderColor { get; set; }
         public LegendDocking Docking { get; set; }
+        public bool EquallySpacedItems { get; set; }
+        public float MaxAutoSize { get; set; }
         public Color FontColor { get; set; } = Color.Black;
         public Color ShadowColor { get; set; }
         public int ShadowOffset { get; set; }

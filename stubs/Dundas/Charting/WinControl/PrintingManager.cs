@@ -13,6 +13,12 @@ namespace Dundas.Charting.WinControl
             this.chart = chart;
         }
 
+        /// <summary>Draws the chart into the rectangle of the graphics.</summary>
+        public void PrintPaint(System.Drawing.Graphics graphics, System.Drawing.Rectangle position)
+        {
+            chart.Draw(graphics, position);
+        }
+
         public PrintDocument PrintDocument
         {
             get
