@@ -61,7 +61,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
 
             var derived = new DerivedMediaRequirement( this, size );
             derived.ExpectedDriveType = DriveType.SATA;
-            derived.ExpectedRaidType = Synergy.CommonMath.RAID.RaidType.RAID_4;
+            derived.ExpectedRaidType = Synergy.CommonMath.RAID.RaidType.RAID_DP;
             derived.SiteBasis = site;
 
             return derived;

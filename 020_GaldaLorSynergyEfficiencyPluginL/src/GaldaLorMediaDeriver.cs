@@ -67,7 +67,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
 			var derived = new DerivedMediaRequirement( atomicWorkload, CalculatePrimaryMediaRequirementSize_GiB( atomicWorkload ) ) {
 				SiteBasis = SiteBasis.Production,
 				ExpectedDriveType = this.DetermineRoughDriveTypeBySiteBasisFromOurUseCaseDiskChoice(atomicWorkload.UseCase, SiteBasis.Production),
-				ExpectedRaidType = CM.RAID.RaidType.RAID_4
+				ExpectedRaidType = CM.RAID.RaidType.RAID_DP
 			};
 
 			return derived;
@@ -206,7 +206,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
 
 			var derived = new DerivedMediaRequirement( atomicWorkload, size ) {
 				SiteBasis = SiteBasis.Backup,
-				ExpectedRaidType = CM.RAID.RaidType.RAID_4,
+				ExpectedRaidType = CM.RAID.RaidType.RAID_DP,
 				ExpectedDriveType = this.DetermineRoughDriveTypeBySiteBasisFromOurUseCaseDiskChoice(atomicWorkload.UseCase, SiteBasis.Backup)
 			};
 

@@ -127,8 +127,9 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
         {
             switch (shelfClass)
             {
-                // Any matches DS14 and DS4243 shelves, but not DS2246.
-                case ShelfClass.Any:
+                // Any matches DS14 and DS4243 shelves, but not DS2246; so does None, a request
+                // for no particular class.
+                case ShelfClass.Any: case ShelfClass.None:
                     return LooksLikeDS14(shelfRow) || LooksLikeDS4243(shelfRow);
                 case ShelfClass.DS14:
                     return LooksLikeDS14(shelfRow);
@@ -136,9 +137,8 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
                     return LooksLikeDS4243(shelfRow);
                 case ShelfClass.DS2246:
                     return LooksLikeDS2246(shelfRow);
-                // The catalogue's other classes (none requested, or other tools' shelves) match none here.
-                case ShelfClass.None: case ShelfClass.NotSpecified: case ShelfClass.Undetermined:
-                case ShelfClass.Fc: case ShelfClass.DS224Q: case ShelfClass.DSA:
+                // The catalogue's classes for other tools' shelves match none here.
+                case ShelfClass.Undetermined: case ShelfClass.Fc: case ShelfClass.DS224Q: case ShelfClass.DSA:
                     return false;
                 default:
                     throw new NotImplementedException("Unknown ShelfClass.");
@@ -181,7 +181,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             switch (shelfClass)
             {
                 // Any has no fixed slot count, so it maps to 0; values that are not listed throw.
-                case ShelfClass.Any:
+                case ShelfClass.Any: case ShelfClass.None:
                     return 0;
                 case ShelfClass.DS14:
                     return 14;
