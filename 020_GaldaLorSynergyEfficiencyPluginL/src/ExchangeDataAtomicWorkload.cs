@@ -2,7 +2,7 @@
  * Sizes the mailbox data portion of a mail use case with the same structure as the log workload
  * but with its own coefficients per quota. The growth-adjusted DataSize_GiB feeds generic
  * reporting. DeriveMediaRequirementForVendorForSite bypasses the generic deriver and returns the
- * bare formula result as the whole requirement, on SATA with RAID 4, for whichever site is passed.
+ * bare formula result as the whole requirement, on SATA with RAID-DP, for whichever site is passed.
  */
 using System;
 

@@ -2,7 +2,7 @@
  * Sizes the log portion of a mail use case from a fixed per-thousand-users formula that depends
  * only on the mail quota and the daily snapshot retention count. DataSize_GiB multiplies that
  * figure by 1024 and then applies annual growth. The per-site requirement uses the unmultiplied
- * figure with no savings, snapshot or free-space parts, on SATA drives with RAID 4.
+ * figure with no savings, snapshot or free-space parts, on SATA drives with RAID-DP.
  */
 using System;
 

@@ -3,7 +3,7 @@
  * each. YieldMediaRequirements calls one method per site and drops any site that returns null
  * because its feature is off. Each Determine method first stores that site's SavingRulesForSite in
  * a shared field, and the benefit calculators read that field. The sizes are assembled as
- * MediaRequirementSize_GiB with free space computed last from the running total, and RAID 4 is
+ * MediaRequirementSize_GiB with free space computed last from the running total, and RAID-DP is
  * used throughout.
  */
 using System;
