@@ -17,8 +17,23 @@ namespace GaldaLor.Synergy.Core.ViewModelSupport
     /// <summary>
     /// A base class for view models. Includes support for view model validation.
     /// </summary>
-    public class BaseViewModel : IDataErrorInfo
+    public class BaseViewModel : IDataErrorInfo, INotifyPropertyChanged
     {
+        public event PropertyChangedEventHandler PropertyChanged;
+
+        /// <summary>
+        /// Raises PropertyChanged for the named property; derived view models call it when a value
+        /// that bindings read, such as Error or IsValid, has changed.
+        /// </summary>
+        protected virtual void OnPropertyChanged(string propertyName)
+        {
+            var handler = PropertyChanged;
+            if (handler != null)
+            {
+                handler(this, new PropertyChangedEventArgs(propertyName));
+            }
+        }
+
         /// <summary>
         /// Is the view model configured with valid values?
         /// </summary>

@@ -130,3 +130,18 @@ namespace PostSharp.Extensibility
         public MulticastInheritance Inheritance { get; set; }
     }
 }
+
+namespace PostSharp
+{
+    /// <summary>
+    /// Post.Cast: casts an object to an interface that weaving adds to its class (the woven class
+    /// holds the interface when the cast runs).
+    /// </summary>
+    public static class Post
+    {
+        public static TTarget Cast<TSource, TTarget>(TSource instance) where TSource : class where TTarget : class
+        {
+            return (TTarget)(object)instance;
+        }
+    }
+}

@@ -112,7 +112,7 @@ namespace GaldaLor.Synergy.Common.Utility
         /// <param name="owner">Which window owns this window</param>
         /// <param name="topMost">Whether the Window should always be on top</param>
         public void Show(UserControl view, string title, ImageSource icon, 
-			Window owner, bool topMost)
+			Window owner, bool topMost = false)
         {
 			try
 			{

@@ -1,9 +1,12 @@
 /*
  * Removes a numeric "(n)" suffix and everything after it from a name, leaving other names
- * unchanged. For example, "Plan (2)" gives "Plan ", with the space kept.
+ * unchanged. For example, "Plan (2)" gives "Plan ", with the space kept. TryFindParent finds an
+ * element's nearest ancestor of a type.
  */
 using System;
 using System.Collections.Generic;
+using System.Windows;
+using System.Windows.Media;
 
 
 namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
@@ -36,6 +39,19 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
             }
 
             return name;
+        }
+
+        /// <summary>
+        /// The nearest ancestor of the given type in the visual tree, or null when there is none.
+        /// </summary>
+        public static T TryFindParent<T>(DependencyObject child) where T : DependencyObject
+        {
+            DependencyObject parent = child == null ? null : VisualTreeHelper.GetParent(child);
+            while (parent != null && !(parent is T))
+            {
+                parent = VisualTreeHelper.GetParent(parent);
+            }
+            return parent as T;
         }
 
        

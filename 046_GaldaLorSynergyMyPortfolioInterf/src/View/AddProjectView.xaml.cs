@@ -6,6 +6,7 @@ using System.Windows;
 using System.Windows.Controls;
 using System.Windows.Input;
 using GaldaLor.Synergy.Common.Utility;
+using GaldaLor.Synergy.MyPortfolio.Interface.Utility;
 
 namespace GaldaLor.Synergy.MyPortfolio.Interface.View
 {

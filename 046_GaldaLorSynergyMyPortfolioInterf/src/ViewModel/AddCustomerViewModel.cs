@@ -730,7 +730,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         /// Method to raise property changed event
         /// </summary>
         /// <param name="propertyName">String value of the property</param>
-        protected virtual void OnPropertyChanged(string propertyName)
+        public virtual void OnPropertyChanged(string propertyName)
         {
 
         }

@@ -294,7 +294,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 var sameNameScenario = this.ProjectViewModel.Scenarios.Where(s => string.Compare(s.Scenario.Name.ToLower(), scenario.Name.ToLower()) == 0 && s.Scenario.GUID != scenario.GUID).FirstOrDefault();
                 if (sameNameScenario != null)
                 {
-                    MessageBox.Show(Resources.ScenarioNameExistMsg, Resources.ScenarioNameExistMsgBoxHeading, MessageBoxButton.OK, MessageBoxImage.Error);
+                    MessageBox.Show(Properties.Resources.ScenarioNameExistMsg, Properties.Resources.ScenarioNameExistMsgBoxHeading, MessageBoxButton.OK, MessageBoxImage.Error);
                     FocusScenarioNameTextBox();
                     return true;
                 }

@@ -187,8 +187,8 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
 
 		private void DeleteButtonPressed()
 		{
-			string message = string.IsNullOrEmpty(EmailAdress) ? Resources.DeleteEmailConfirmationMsgNoEmail : string.Format(Resources.DeleteEmailConfirmationMsg, this.EmailAdress);
-			MessageBoxResult msgResult = MessageBox.Show(Application.Current.MainWindow, message, Resources.DeleteEmailConfirmationMsgHeading, MessageBoxButton.YesNo);
+			string message = string.IsNullOrEmpty(EmailAdress) ? Properties.Resources.DeleteEmailConfirmationMsgNoEmail : string.Format(Properties.Resources.DeleteEmailConfirmationMsg, this.EmailAdress);
+			MessageBoxResult msgResult = MessageBox.Show(Application.Current.MainWindow, message, Properties.Resources.DeleteEmailConfirmationMsgHeading, MessageBoxButton.YesNo);
 			if (msgResult == System.Windows.MessageBoxResult.Yes)
 			{
 				// Only the owner's collection changes here; this method doesn't touch the Email

@@ -71,9 +71,9 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         private void DeleteButtonPressed()
         {
             string deleteMsg = string.IsNullOrEmpty(this.PhoneNumber) ? 
-                Resources.DeletePhoneConfirmationMsgNoPhone :
-                 string.Format(Resources.DeletePhoneConfirmationMsg, this.PhoneNumber);
-            MessageBoxResult promptResult = MessageBox.Show(Application.Current.MainWindow, deleteMsg, Resources.DeletePhoneConfirmationMsgHeading, MessageBoxButton.YesNo);
+                Properties.Resources.DeletePhoneConfirmationMsgNoPhone :
+                 string.Format(Properties.Resources.DeletePhoneConfirmationMsg, this.PhoneNumber);
+            MessageBoxResult promptResult = MessageBox.Show(Application.Current.MainWindow, deleteMsg, Properties.Resources.DeletePhoneConfirmationMsgHeading, MessageBoxButton.YesNo);
             if (promptResult == MessageBoxResult.Yes)
             {
                 // Only the view model leaves the parent list; answering No leaves everything

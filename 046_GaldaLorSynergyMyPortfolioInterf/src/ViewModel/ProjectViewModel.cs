@@ -255,7 +255,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         var projectViewModel = projectListViewModel.ChangedFields.ElementAt(0).Key;
         if (projectViewModel != null)
         {
-          var response = MessageBox.Show(Application.Current.MainWindow, string.Format(Resources.ProjectSaveQuestion, projectViewModel.Name), Resources.SaveProjectConfirmationMsgBoxHeading, System.Windows.MessageBoxButton.YesNoCancel);
+          var response = MessageBox.Show(Application.Current.MainWindow, string.Format(Properties.Resources.ProjectSaveQuestion, projectViewModel.Name), Properties.Resources.SaveProjectConfirmationMsgBoxHeading, System.Windows.MessageBoxButton.YesNoCancel);
           // Cancel keeps the edited project selected and leaves its pending changes in place.
           if (response == System.Windows.MessageBoxResult.Cancel)
           {
@@ -275,7 +275,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 projectViewModel.AddEditButtonPressed(isSelected);
               else
               {
-                MessageBox.Show(Application.Current.MainWindow, Resources.ProjectMandatoryFieldMissingMsg, Resources.ProjectMandatoryFieldMissingHeading, MessageBoxButton.OK);
+                MessageBox.Show(Application.Current.MainWindow, Properties.Resources.ProjectMandatoryFieldMissingMsg, Properties.Resources.ProjectMandatoryFieldMissingHeading, MessageBoxButton.OK);
                 if (projectViewModel.ProjectViewModel != null)
                   projectViewModel.ProjectViewModel.Project.IsSelected = true;
                 result = true;
@@ -509,7 +509,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         // On a clash the name is rebuilt from Util.GetIndex plus "(count)", and the rebuilt name
         // is checked again with count increased, so a second clash gets "(2)", a third "(3)",
         // until no match remains.
-        scenarioName = GaldaLor.Synergy.Common.Utility.Util.GetIndex(scenarioName) + "(" + count + ")";
+        scenarioName = Util.GetIndex(scenarioName) + "(" + count + ")";
         scenarioName = CreateNewScenarioName(scenarioName, project, ++count);
       }
 

@@ -59,9 +59,9 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             string scenarioFile = ScenarioFile;
             if (scenarioFile == null)
             {
-                MessageBox.Show(string.Format(Resources.RestoreNonExistingScenarioMsg, Path.GetFileName(backupFile)), "Scenario Recovery", MessageBoxButton.OK, MessageBoxImage.Information);
+                MessageBox.Show(string.Format(Properties.Resources.RestoreNonExistingScenarioMsg, Path.GetFileName(backupFile)), "Scenario Recovery", MessageBoxButton.OK, MessageBoxImage.Information);
             }
-            else if (MessageBox.Show(string.Format(Resources.RestoreExistingScenarioMsg, scenarioFile), "Scenario Recovery", MessageBoxButton.YesNo, MessageBoxImage.Question) == MessageBoxResult.Yes)
+            else if (MessageBox.Show(string.Format(Properties.Resources.RestoreExistingScenarioMsg, scenarioFile), "Scenario Recovery", MessageBoxButton.YesNo, MessageBoxImage.Question) == MessageBoxResult.Yes)
             {
                 RestoreOverScenarioFile(scenarioFile);
             }
