@@ -6,10 +6,6 @@ using System.Diagnostics.CodeAnalysis;
 using System.Windows;
 using System.Windows.Controls;
 using com.galdalor.pelnevan.synergy.pluginAPI;
-using com.galdalor.tulip.barker.capacity;
-using com.galdalor.tulip.capacity;
-using com.galdalor.tulip.constraintsAPI;
-using GaldaLor.Synergy.QuickPlatformSelector.Controller;
 
 namespace GaldaLor.Synergy.QuickPlatformSelector.View
 {

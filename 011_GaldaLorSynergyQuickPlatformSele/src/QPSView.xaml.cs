@@ -3,7 +3,6 @@
  * on the right. Reloading saved portfolio data is passed on to a callback that the host assigns.
  */
 using com.galdalor.pelnevan.synergy.pluginAPI;
-using com.galdalor.tulip.capacity;
 
 namespace GaldaLor.Synergy.QuickPlatformSelector.View
 {

@@ -4,7 +4,6 @@
  */
 using System.Windows;
 using System.Windows.Controls;
-using GaldaLor.Synergy.QuickPlatformSelector.Application;
 
 namespace GaldaLor.Synergy.QuickPlatformSelector.View
 {	

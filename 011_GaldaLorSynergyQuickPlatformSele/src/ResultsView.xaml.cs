@@ -4,8 +4,6 @@
  */
 using System.Windows;
 using System.Windows.Controls;
-using GaldaLor.Synergy.QuickPlatformSelector.Application;
-using GaldaLor.Synergy.QuickPlatformSelector.Controller;
 
 
 namespace GaldaLor.Synergy.QuickPlatformSelector.View

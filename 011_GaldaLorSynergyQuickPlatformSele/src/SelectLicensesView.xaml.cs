@@ -3,7 +3,6 @@
  * state.
  */
 using System.Windows.Controls;
-using GaldaLor.Synergy.QuickPlatformSelector.Application;
 
 
 namespace GaldaLor.Synergy.QuickPlatformSelector.View

@@ -1,6 +1,5 @@
 using System.Windows;
 using System.Windows.Controls;
-using GaldaLor.Synergy.QuickPlatformSelector.Application;
 
 namespace GaldaLor.Synergy.QuickPlatformSelector.View
 {

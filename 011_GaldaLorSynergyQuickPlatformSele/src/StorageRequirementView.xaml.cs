@@ -6,7 +6,6 @@
 using System;
 using System.Windows.Controls;
 using System.Windows.Input;
-using GaldaLor.Synergy.QuickPlatformSelector.Application;
 
 namespace GaldaLor.Synergy.QuickPlatformSelector.View
 {

@@ -16,6 +16,7 @@ using GaldaLor.Synergy.Model.Building;
 using GaldaLor.Synergy.Model.Things;
 using GaldaLor.Synergy.QuickPlatformSelector.Model;
 using GaldaLor.Synergy.QuickPlatformSelector.ViewModel;
+using Shelf = GaldaLor.Synergy.Model.Things.Shelf;
 
 namespace GaldaLor.Synergy.QuickPlatformSelector
 {

@@ -340,7 +340,7 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.ViewModel
         {
             get
             {
-                return GetPortCount(ShelfConnectionType.FibreChannel);
+                return GetPortCount(ShelfConnectionType.FC);
             }
         }
 

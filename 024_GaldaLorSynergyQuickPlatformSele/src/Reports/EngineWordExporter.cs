@@ -156,8 +156,8 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.Reports
 
 			// Port types missing from the consumption dictionary count as zero through
 			// GetPortCount.
-			int ControllerPortCount = GetPortCount(ShelfConnectionType.Fc);
-			int SASPortCount = GetPortCount(ShelfConnectionType.Sas);
+			int ControllerPortCount = GetPortCount(ShelfConnectionType.FC);
+			int SASPortCount = GetPortCount(ShelfConnectionType.SAS);
 
 
 			//Apply values with correct formatting
@@ -179,8 +179,8 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.Reports
 		{
 			int shelves = GatheredResults.Consumption.ConsumedShelvesAndPorts.InternalShelfCount + GatheredResults.Consumption.ConsumedShelvesAndPorts.ExternalShelfCount;
 			int stacks = GatheredResults.Consumption.ConsumedShelvesAndPorts.ExternalStackCount;
-			int ControllerPortCount = GetPortCount(ShelfConnectionType.Fc);
-			int SASPortCount = GetPortCount(ShelfConnectionType.Sas);
+			int ControllerPortCount = GetPortCount(ShelfConnectionType.FC);
+			int SASPortCount = GetPortCount(ShelfConnectionType.SAS);
 
 			int PCICardQty = 0;
 			// One controller-to-shelf cable for each consumed FC or SAS port.

@@ -1,4 +1,6 @@
 // Stand-in for Aspose.Words: the main text of a section: paragraphs and tables.
+using Aspose.Words.Tables;
+
 namespace Aspose.Words
 {
     public class Body : CompositeNode
@@ -8,5 +10,7 @@ namespace Aspose.Words
         }
 
         public override NodeType NodeType => NodeType.Body;
+
+        public TableCollection Tables => new TableCollection(this);
     }
 }

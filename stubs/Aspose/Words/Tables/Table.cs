@@ -8,5 +8,7 @@ namespace Aspose.Words.Tables
         }
 
         public override NodeType NodeType => NodeType.Table;
+
+        public RowCollection Rows => new RowCollection(this);
     }
 }

@@ -7,7 +7,5 @@ namespace GaldaLor.Synergy.Data
 	{
 		FC,
 		SAS,
-		// Other names callers use for the same types.
-		FibreChannel = FC, Fc = FC, Sas = SAS,
 	}
 }
