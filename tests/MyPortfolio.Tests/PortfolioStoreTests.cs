@@ -3,6 +3,7 @@ using System.IO;
 using System.Linq;
 using GaldaLor.Synergy.Core.ModelSupport;
 using GaldaLor.Synergy.Model.Things;
+using GaldaLor.Synergy.MyPortfolio.Interface.ViewModel;
 using GaldaLor.Synergy.MyPortfolio.Model;
 using GaldaLor.Synergy.MyPortfolio.Model.Saver;
 using GaldaLor.Synergy.MyPortfolio.Model.Saver.Util;
@@ -102,26 +103,32 @@ namespace MyPortfolio.Tests
         }
 
         [Fact]
-        public void A_backup_save_goes_to_the_backup_folder_and_leaves_the_scenario_file_alone()
+        public void A_backup_save_leaves_the_scenario_file_and_restoring_it_puts_it_over_that_file()
         {
             using (var portfolio = new TempPortfolio())
             {
+                var projects = portfolio.Projects();
+                var project = TempPortfolio.SampleProject();
+                projects.Add(project);
                 var scenarios = new PersistsScenariosToLocalDisk(portfolio.Storage);
-                var id = Guid.NewGuid();
+                var id = ScenarioId(project);
                 SaveScenarioWithRequirement(scenarios, id, "saved");
                 var open = scenarios.LoadScenario(id);
                 open.Model.Add(new Requirement { Notes = "unsaved" });
-
                 scenarios.IsBackup = true;
                 open.Saver.Save(id);
                 scenarios.IsBackup = false;
-
                 var backup = scenarios.GetOldestBackupFile(id);
                 Assert.Equal(Path.Combine(portfolio.MyPortfolioBackupFolderPath, id + ".scn"), backup);
-                Assert.Equal(new[] { "saved" }, scenarios.LoadScenario(id).Model.Requirements.Select(r => r.Notes));
-                var storage = new SimpleStorageForModels();
-                storage.DeserializeBackingStorage(portfolio.Storage.LoadFromFile(backup));
-                Assert.Equal(2, new ScenarioModel(storage).Requirements.Count());
+                Assert.Single(scenarios.LoadScenario(id).Model.Requirements);
+
+                var list = new ProjectsListViewModel(projects, null, null, portfolio.Storage, portfolio);
+                var restore = new RestoreBackupViewModel(project.Scenarios[0], backup, list, portfolio.Storage);
+                restore.RestoreOverScenarioFile(restore.ScenarioFile);
+
+                Assert.False(File.Exists(backup));
+                Assert.Equal(2, scenarios.LoadScenario(id).Model.Requirements.Count());
+                Assert.True(portfolio.Projects().Projects.Single().Scenarios[0].LastUpdatedDate > DateTime.Now.AddMinutes(-1));
             }
         }
 
