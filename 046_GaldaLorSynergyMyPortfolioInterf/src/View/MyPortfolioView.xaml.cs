@@ -1,6 +1,6 @@
 /*
- * Code-behind for the main portfolio screen, whose grid puts a ribbon bar above three views
- * sharing one workspace row.
+ * Code-behind for the main portfolio screen, whose grid puts a ribbon bar above the project list
+ * and, beside it, the project details or the welcome view.
  */
 using System.Windows;
 using System.Windows.Controls;
