@@ -1,6 +1,5 @@
 /*
- * Windows shell helpers: ShowOpenWithDialog opens the shell's "Open with" dialog for a file, so the
- * user can pick a program for a file type that has none.
+ * Windows shell helpers: the "Open with" dialog for a file that no program is associated with.
  */
 using System.Diagnostics;
 
@@ -8,9 +7,9 @@ namespace GaldaLor.Synergy.Common.Utility
 {
     public static class Win32Helper
     {
-        public static void ShowOpenWithDialog(string path)
+        public static void ShowOpenWithDialog(string fileName)
         {
-            Process.Start("rundll32.exe", "shell32.dll,OpenAs_RunDLL " + path);
+            Process.Start("rundll32.exe", string.Format("shell32.dll,OpenAs_RunDLL {0}", fileName));
         }
     }
 }
