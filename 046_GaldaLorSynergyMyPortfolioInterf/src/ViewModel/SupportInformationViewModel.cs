@@ -7,10 +7,9 @@
  * Nothing refreshes after construction, so current data needs a new instance.
  */
 using Microsoft.VisualBasic.Devices;
-using GaldaLor.Synergy.BootStrap;
+using com.galdalor.pelnevan.synergy.bootstrap;
 using GaldaLor.Synergy.Common;
 using GaldaLor.Synergy.Core.ViewModelSupport;
-using GaldaLor.Synergy.Entity.User;
 using GaldaLor.Synergy.MyPortfolio.Interface.Utility;
 using GaldaLor.Synergy.Metrics;
 using System;
