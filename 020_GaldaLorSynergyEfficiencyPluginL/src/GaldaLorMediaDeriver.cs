@@ -3,7 +3,7 @@
  * each. YieldMediaRequirements calls one method per site and drops any site that returns null
  * because its feature is off. Each Determine method first stores that site's SavingRulesForSite in
  * a shared field, and the benefit calculators read that field. The sizes are assembled as
- * MediaRequirementSize_GiB with free space computed last from the running total, and RAID 4 is
+ * MediaRequirementSize_GiB with free space computed last from the running total, and RAID-DP is
  * used throughout.
  */
 using System;
@@ -67,7 +67,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
 			var derived = new DerivedMediaRequirement( atomicWorkload, CalculatePrimaryMediaRequirementSize_GiB( atomicWorkload ) ) {
 				SiteBasis = SiteBasis.Production,
 				ExpectedDriveType = this.DetermineRoughDriveTypeBySiteBasisFromOurUseCaseDiskChoice(atomicWorkload.UseCase, SiteBasis.Production),
-				ExpectedRaidType = CM.RAID.RaidType.RAID_4
+				ExpectedRaidType = CM.RAID.RaidType.RAID_DP
 			};
 
 			return derived;
@@ -206,7 +206,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
 
 			var derived = new DerivedMediaRequirement( atomicWorkload, size ) {
 				SiteBasis = SiteBasis.Backup,
-				ExpectedRaidType = CM.RAID.RaidType.RAID_4,
+				ExpectedRaidType = CM.RAID.RaidType.RAID_DP,
 				ExpectedDriveType = this.DetermineRoughDriveTypeBySiteBasisFromOurUseCaseDiskChoice(atomicWorkload.UseCase, SiteBasis.Backup)
 			};
 
