@@ -11,7 +11,13 @@ namespace AsupFetch.Tests
     {
         public const string User = "root", Password = "filer-pw";
 
-        public static readonly string Servers = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/servers"));
+        public static readonly string Servers = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(typeof(Device).Assembly.Location), "../../../../stubs/servers"));
+        static readonly string Temporary = Path.Combine(Path.GetTempPath(), "AsupFetch.Tests." + Guid.NewGuid().ToString("N"));
+
+        static Device()
+        {
+            AppDomain.CurrentDomain.ProcessExit += (s, e) => Directory.Delete(Temporary, true);
+        }
 
         /// <summary>What the device answers to a command, e.g. Output("filer01", "sysconfig -a").</summary>
         public static string Output(string host, string command)
@@ -21,7 +27,7 @@ namespace AsupFetch.Tests
 
         public static string NewFolder()
         {
-            var folder = Path.Combine(Path.GetTempPath(), "AsupFetch.Tests." + Guid.NewGuid().ToString("N"));
+            var folder = Path.Combine(Temporary, Guid.NewGuid().ToString("N"));
             Directory.CreateDirectory(folder);
             return folder;
         }

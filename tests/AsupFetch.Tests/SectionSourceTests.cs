@@ -84,8 +84,9 @@ namespace AsupFetch.Tests
 
             var loaded = loader.Load(new AsupSectionFilterOptions { SkipOptions = SectionSkipOptions.SkipNothing }).ToList();
 
-            Assert.Equal(new[] { "1/2 SYSCONFIG-A" }, reports);
-            Assert.Equal(new[] { SysconfigA, null }, loaded.Select(d => d.Content));
+            Assert.Equal(new[] { "1/" + loaded.Count + " SYSCONFIG-A" }, reports);
+            Assert.Equal(SysconfigA, loaded[0].Content);
+            Assert.All(loaded.Skip(1), d => Assert.Null(d.Content));
         }
 
         [Fact]

@@ -1,4 +1,5 @@
 using System;
+using System.IO;
 using System.Reflection;
 using System.Runtime.ExceptionServices;
 using System.Threading;
@@ -13,6 +14,8 @@ namespace AsupWrangler.Tests
     /// </summary>
     static class Ui
     {
+        /// <summary>Holds what a run writes; deleted when the run ends.</summary>
+        public static readonly string TemporaryFolder = Path.Combine(Path.GetTempPath(), "AsupWrangler.Tests." + Guid.NewGuid().ToString("N"));
         static Control ui;
         static SynchronizationContext context;
 
@@ -22,6 +25,7 @@ namespace AsupWrangler.Tests
             {
                 if (ui == null)
                 {
+                    UseTemporaryConfigFolder();
                     var ready = new ManualResetEvent(false);
                     var thread = new Thread(() =>
                     {
@@ -35,7 +39,12 @@ namespace AsupWrangler.Tests
                     thread.Start();
                     ready.WaitOne();
                     // Mono ends a run with exit code 1 now and then while this thread still pumps: end it first.
-                    AppDomain.CurrentDomain.ProcessExit += (s, e) => { ui.BeginInvoke(new Action(Application.ExitThread)); thread.Join(5000); };
+                    AppDomain.CurrentDomain.ProcessExit += (s, e) =>
+                    {
+                        ui.BeginInvoke(new Action(Application.ExitThread));
+                        thread.Join(5000);
+                        Directory.Delete(TemporaryFolder, true);
+                    };
                 }
             }
             Exception error = null;
@@ -48,6 +57,23 @@ namespace AsupWrangler.Tests
             }));
             Assert.True(done.AsyncWaitHandle.WaitOne(60000), "UI thread still busy after a minute");
             if (error != null) ExceptionDispatchInfo.Capture(error).Throw();
+        }
+
+        /// <summary>
+        /// The metrics log goes below a temporary folder (XDG_CONFIG_HOME is read on each use);
+        /// Mono's certificate stores, which trust the stand-in servers, move along.
+        /// </summary>
+        static void UseTemporaryConfigFolder()
+        {
+            var mono = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), ".mono");
+            var config = Directory.CreateDirectory(TemporaryFolder).FullName;
+            foreach (var file in Directory.Exists(mono) ? Directory.GetFiles(mono, "*", SearchOption.AllDirectories) : new string[0])
+            {
+                var copy = Path.Combine(config, ".mono", file.Substring(mono.Length + 1));
+                Directory.CreateDirectory(Path.GetDirectoryName(copy));
+                File.Copy(file, copy);
+            }
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", config);
         }
 
         public static T Get<T>(Func<T> body)

@@ -5,6 +5,7 @@ using System.Linq;
 using System.Windows.Forms;
 using com.galdalor.pelnevan.synergy.AsupWrangler;
 using GaldaLor.Synergy.Asup.Wrangler;
+using GaldaLor.Synergy.Metrics;
 using GaldaLor.Synergy.Model.Portability;
 using Synergy.AsupFetch;
 using Xunit;
@@ -97,8 +98,14 @@ namespace AsupWrangler.Tests
             });
 
             Assert.Equal(new[] { "ResultsAccepted" }, events);
-            Assert.Equal(2, acceptedModel.Controller.Count);
+            Assert.Equal(new[] { "filer01", "filer02" }, acceptedModel.Controller.Select(c => c.Name).OrderBy(n => n));
+            Assert.Equal("FAS3140", acceptedModel.StorageSystem[0].ImportedModel);
             Assert.Equal(new[] { "AE2024030110001", "AE2024030110002" }, acceptedAsups.Select(a => a.ShortIdentifier));
+            // The result is logged to the metrics file, under the fetch method and the system's serial number.
+            var logged = File.ReadAllLines(SynergyMetricsLog.Instance.FileName).Last().Split('\t');
+            Assert.Equal(new[] { "com.galdalor.sepo.synergy.SynergyApp", "401" }, logged.Skip(1).Take(2));
+            Assert.StartsWith("SearchRepository(700000123401) :", logged[4]);
+            Assert.EndsWith(";Sanity check: Passed.;", logged[4]);
         }
 
         [Fact]
@@ -138,8 +145,7 @@ namespace AsupWrangler.Tests
         [Fact]
         public void One_file_of_a_two_controller_system_is_refused_and_Cancel_asks_the_host_to_close()
         {
-            var folder = Path.Combine(Path.GetTempPath(), "AsupWrangler.Tests." + Guid.NewGuid().ToString("N"));
-            Directory.CreateDirectory(folder);
+            var folder = Ui.TemporaryFolder;
             var asup = Path.Combine(folder, "filer01.txt");
             // The console program's own output for one controller.
             var stdout = Console.Out;
