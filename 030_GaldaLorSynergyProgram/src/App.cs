@@ -2,10 +2,12 @@
  * The program's entry: a WPF Application whose life-cycle and error handlers come from MEF over
  * the application folder, where the program, My Portfolio and every tool are built. The framework
  * object is handed to the bootstrap for the libraries that call back into the program, and the
- * first command-line argument is the file to import once My Portfolio is open.
+ * first command-line argument that is no switch (such as -dev) is the file to import once My
+ * Portfolio is open.
  */
 using System;
 using System.ComponentModel.Composition.Hosting;
+using System.Linq;
 using System.Windows;
 using GaldaLor.Synergy.BootStrap;
 using AssemblyUtil = com.galdalor.pelnevan.synergy.bootstrap.AssemblyUtil;
@@ -24,10 +26,7 @@ namespace GaldaLor.Synergy.Program
             app.DispatcherUnhandledException += container.GetExportedValue<IHandleApplicationErrors>().ProcessUnhandledException;
             IHandleApplicationEvents events = container.GetExportedValue<IHandleApplicationEvents>();
             events.BindEvents(app);
-            if (args.Length > 0)
-            {
-                events.FileName = args[0];
-            }
+            events.FileName = args.FirstOrDefault(arg => !arg.StartsWith("-"));
             app.Run();
         }
     }
