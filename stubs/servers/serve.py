@@ -1,10 +1,9 @@
 # Stands in for the web servers the VB host program (065/047/019/062/054) and the WPF program
-# (030/010/029) call: update server,
-# context probes, single sign-on form, portal env dump, licence/metrics server (always refuses),
-# and the FAQ/news/message-of-the-day pages; for the ASUP parts (052/035) two storage systems'
-# management API, the ASUP repository (a web folder) and the ASUP REST search service (port 4242).
-# Listens on 127.0.0.1:80, :443 (TLS) and :4242 and routes by the Host header; up.sh points the
-# host names at this machine.
+# (030/010/029) call: update server, context probes, single sign-on form, portal env dump,
+# licence/metrics server (always refuses), and the FAQ/news/message-of-the-day pages; for the ASUP
+# parts (052/035) two storage systems' management API, the ASUP repository (a web folder) and the
+# ASUP REST search service (port 4242). Listens on 127.0.0.1:80, :443 (TLS) and :4242 and routes
+# by the Host header; up.sh points the host names at this machine.
 # Usage: serve.py --hosts | serve.py CERTDIR   (CERTDIR holds cert.pem/key.pem; it is deleted once loaded)
 import base64, configparser, http.cookies, http.server, os, secrets, shutil, ssl, sys, threading, urllib.parse
 import xml.etree.ElementTree as ET
@@ -19,11 +18,11 @@ STATIC = {"updates.example": "updates", "synergy.portal.example": "updates",
           "my.galdalor.example": "pages", "synergy.galdalor.example": "updates",
           "now.galdalor.example": "pages", "now-tst.corp.galdalor.example": "pages",
           "asup-archive.example": "asup"}
+SIGNIN = {"login.portal.example", "loginstage.portal.example", "login.galdalor.example", "loginstage.galdalor.example"}
+SIGNIN_PATHS = ("/sso_action.html", "/galdalor_action.html", "/oamforms/login.html")
 DEVICES = {"filer01.example", "filer02.example"}
 ASUP_API = {"asup-api.example"}
 API_SEARCH = {"filerSerial": "SERIAL_NUMBER", "filerName": "HOST_NAME", "filerSystemID": "SYSTEM_ID"}
-SIGNIN = {"login.portal.example", "loginstage.portal.example", "login.galdalor.example", "loginstage.galdalor.example"}
-SIGNIN_PATHS = ("/sso_action.html", "/galdalor_action.html", "/oamforms/login.html")
 LICENCE = {"metrics.example", "stats.example", "metrics-host.example"}
 sessions = {}  # ObSSOCookie value -> user name
 cfg = configparser.ConfigParser()

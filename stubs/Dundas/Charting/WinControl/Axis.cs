@@ -7,5 +7,6 @@ namespace Dundas.Charting.WinControl
     {
         public Color LineColor { get; set; } = Color.Black;
         public Grid MajorGrid { get; } = new Grid();
+        public LabelStyle LabelStyle { get; } = new LabelStyle();
     }
 }

@@ -1,0 +1,16 @@
+// Stand-in for Aspose.Words: the main text of a section: paragraphs and tables.
+using Aspose.Words.Tables;
+
+namespace Aspose.Words
+{
+    public class Body : CompositeNode
+    {
+        public Body(Document document) : base(document)
+        {
+        }
+
+        public override NodeType NodeType => NodeType.Body;
+
+        public TableCollection Tables => new TableCollection(this);
+    }
+}
