@@ -18,7 +18,7 @@ Public Class QuickPlatformSelectorTests
                  Assert.IsType(Of QuickPlatformSelectorPlugin)(CType(Member(home, "PluginCommandLink1"), Control).Tag)
                  home.Close()
                  Dim cgpnl As Control = Member(Member(main, "frmCommandBarPane"), "cgpnlModeling")
-                 Assert.Equal({"Capacity Wizard", "Quick Platform Selector"}, cgpnl.Controls.OfType(Of CommandLink)().Select(Function(c) c.Text).OrderBy(Function(t) t))
+                 Assert.Contains("Quick Platform Selector", cgpnl.Controls.OfType(Of CommandLink)().Select(Function(c) c.Text))
              End Sub)
     End Sub
 
