@@ -17,8 +17,6 @@ using System.Collections;
 using System.IO;
 using System.Xml;
 using GaldaLor.Synergy.Model.Things;
-using com.galdalor.pelnevan.synergy.utils;
-using com.galdalor.pelnevan.synergy.constants;
 using com.galdalor.pelnevan.synergy.pluginAPI;
 using GaldaLor.Synergy.Common;
 using GaldaLor.Synergy.Plugin.Interfaces;

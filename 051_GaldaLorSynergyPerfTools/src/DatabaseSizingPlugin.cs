@@ -161,8 +161,8 @@ namespace GaldaLor.Synergy.PerfTools
 
                         // URL for displaying the sizer in the browser.
                         HomePage = new SizingUrlPair(
-                            responseType: "DBSizer/UnifiedDatabase.jsp?responseType=htxml",
-                            redirect: "dbSizer/UnifiedDatabase.jsp"),
+                            relativeInternalUrl: "DBSizer/UnifiedDatabase.jsp?responseType=htxml",
+                            relativePartnerUrl: "dbSizer/UnifiedDatabase.jsp"),
 
                         // Function that examines the HTML from the browser control in the application
                         // and determines the sizer version.

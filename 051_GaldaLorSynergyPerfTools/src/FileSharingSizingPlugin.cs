@@ -140,7 +140,7 @@ namespace GaldaLor.Synergy.PerfTools
             }
             // IndexOf finds the first occurrence, so if the heading appears more than once, only
             // the first one is read.
-            return documentText.Substring(documentText.IndexOf("<h1>GaldaLor CIFS Home Directory Sizer -- Version") + 47, 6).Trim();
+            return documentText.Substring(documentText.IndexOf("<h1>GaldaLor CIFS Home Directory Sizer -- Version") + 49, 6).Trim();
         }
     }
 }

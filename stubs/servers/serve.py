@@ -2,7 +2,8 @@
 # (030/010/029) call: update server, context probes, single sign-on form, portal env dump,
 # licence/metrics server (always refuses), and the FAQ/news/message-of-the-day pages; for the ASUP
 # parts (052/035) two storage systems' management API, the ASUP repository (a web folder) and the
-# ASUP REST search service (port 4242). Listens on 127.0.0.1:80, :443 (TLS) and :4242 and routes
+# ASUP REST search service (port 4242); the three web sizers of 051 (database, CIFS home directories,
+# custom applications) on their internal and partner hosts; BRANOVEL's usage server. Listens on 127.0.0.1:80, :443 (TLS) and :4242 and routes
 # by the Host header; up.sh points the host names at this machine.
 # Usage: serve.py --hosts | serve.py CERTDIR   (CERTDIR holds cert.pem/key.pem; it is deleted once loaded)
 import base64, configparser, http.cookies, http.server, os, secrets, shutil, ssl, sys, threading, urllib.parse
@@ -24,6 +25,26 @@ DEVICES = {"filer01.example", "filer02.example"}
 ASUP_API = {"asup-api.example"}
 API_SEARCH = {"filerSerial": "SERIAL_NUMBER", "filerName": "HOST_NAME", "filerSystemID": "SYSTEM_ID"}
 LICENCE = {"metrics.example", "stats.example", "metrics-host.example"}
+USAGE = {"branovel.example"}
+usage_log = []  # the <data> entries of every usage log BRANOVEL uploaded
+SIZER_HOSTS = {"perf-build.internal.example", "partner-apps.example"}
+# A sizer's page (path in lower case, without the partner host's sizingTools/): the head, the
+# heading the plug-in reads the version from, the root of its result XML, and its inputs (name,
+# label, default, options of a select); fields whose name holds Cap or Size are capacities in TB.
+PLATFORMS = ["FAS2240", "FAS3140", "FAS6280"]
+SIZERS = {
+    "dbsizer/unifieddatabase.jsp": ("<title>Universal Database Sizer 10.2.1</title>", "", "DB_SUGGESTED_CONFIG", [
+        ("customerName", "Customer Name", "Acme", None), ("filerPlatform", "Controller Platform", "FAS3140", PLATFORMS),
+        ("numDstVols", "# of SnapMirror destinations", "1", None), ("smDstCap1", "Destination 1 Capacity (TB)", "12", None)]),
+    "cifssizer/cifsizer.jsp": ("<title>CIFS Home Directory Sizer</title>",
+        "<h1>GaldaLor CIFS Home Directory Sizer -- Version 4.2.1</h1>", "CIFS_RECOMMENDED_CONFIG", [
+        ("customerName", "Customer Name", "Acme", None), ("filerPlatform", "Controller Platform", "FAS3140", PLATFORMS),
+        ("basicWorkloadCount", "# of User Profiles", "1", None), ("basicTotUsersValue_1", "Total Users", "2000", None),
+        ("basicTotCapValue_1", "Total Capacity (TB)", "20", None), ("basicServerCount", "# of Servers", "0", None)]),
+    "customsizer/customsizer.jsp": ("<title>GaldaLor Custom Application Sizer 3.7.10</title>", "", "CAS_SUGGESTED_CONFIG", [
+        ("customerName", "Customer Name", "Acme", None), ("filerPlatform", "Controller Platform", "FAS3140", PLATFORMS),
+        ("basicWorkloadCount", "# of Workloads", "1", None), ("basicTputValue_1", "Throughput Value", "5000", None),
+        ("basicDataSizeValue_1", "Data Size in TB (Usable)", "30", None)])}
 sessions = {}  # ObSSOCookie value -> user name
 cfg = configparser.ConfigParser()
 cfg.read(os.path.join(HERE, "config.ini"))
@@ -73,6 +94,10 @@ class Handler(http.server.SimpleHTTPRequestHandler):
             return self.device(host, path, body)
         if host in ASUP_API:
             return self.asup_api(path)
+        if host in SIZER_HOSTS:
+            return self.sizer(path, body)
+        if host in USAGE:
+            return self.usage(path, body)
         if host in STATIC and self.command in ("GET", "HEAD"):
             self.directory = os.path.join(HERE, STATIC[host])
             return http.server.SimpleHTTPRequestHandler.do_GET(self) if self.command == "GET" \
@@ -118,6 +143,72 @@ class Handler(http.server.SimpleHTTPRequestHandler):
             return self.reply(404)
         self.reply(200, ET.tostring(out), [("Content-Type", "text/xml")])
 
+    def sizer(self, path, body):
+        # A web sizer (051), not its sizing: a GET shows its input form (the second form of the
+        # page, which posts to a new window as the plug-ins expect); the plug-in's replay
+        # "processorType=rehydrate&sizingInput=<xmlapi>…" (UTF-16 for the database sizer, whose
+        # one param dbSizerGlobals holds the inputs as a query string) shows it filled in; a posted
+        # form gives a result page: "Sizing ID:", and in the cell of table synergy_xml the result
+        # XML, one suggested system of the posted platform with a disk per TB of the posted
+        # capacities, and the posted inputs for the unified sizer.
+        key = path.lower().lstrip("/").replace("sizingtools/", "", 1)
+        if key not in SIZERS:
+            return self.reply(404)
+        head, heading, root, fields = SIZERS[key]
+        text = body.decode("utf-16-le" if body[1:2] == b"\0" else "latin-1")
+        if body and not text.startswith("processorType=rehydrate&sizingInput="):
+            posted = dict(urllib.parse.parse_qsl(text))
+            tb = sum(float(v) for k, v in posted.items() if ("Cap" in k or "Size" in k) and v.replace(".", "", 1).isdigit())
+            disks, members = max(6, -int(-tb // 1)), "".join(
+                "<member><name>%s</name><value>%s</value></member>" % (escape(k), escape(v)) for k, v in posted.items())
+            shelves = ("TOTAL_SHELVES_NEEDED" if root.startswith("CIFS") else "SHELVES_NEEDED", -(-disks // 24))
+            config = ("<SUGGESTED_CONFIG><CONFIG_NUM>1</CONFIG_NUM><PLATFORM_NAME>%s</PLATFORM_NAME><NUM_HEADS>2</NUM_HEADS>"
+                      "<DRIVE_TYPE>SAS</DRIVE_TYPE><SYSTEM_UTILIZATION>50</SYSTEM_UTILIZATION></SUGGESTED_CONFIG>"
+                      "<TOTAL_DISK_NEEDED>%d</TOTAL_DISK_NEEDED><DISK_OPS_PER_HOST_OPS>1.2</DISK_OPS_PER_HOST_OPS>"
+                      "<DISK_DETERMINED_BY>Capacity</DISK_DETERMINED_BY><CAPACITY_UTILIZATION>80</CAPACITY_UTILIZATION>"
+                      "<%s>%d</%s>") % ((escape(posted.get("filerPlatform", PLATFORMS[1])), disks) + shelves + shelves[:1])
+            xml = "<%s><%s_INFO>%s</%s_INFO></%s>" % (root, root, config, root, root)
+            if root.startswith("DB"):
+                xml = ("<SIZING_INPUT><PARAMS><PARAM><NAME>dbSizerGlobals</NAME><VALUE>%s</VALUE></PARAM></PARAMS></SIZING_INPUT>"
+                       % escape(urllib.parse.urlencode(posted)) + xml +
+                       "<DB_XML_INPUTS_FOR_UNIFIED_SIZER><methodCall>%s</methodCall></DB_XML_INPUTS_FOR_UNIFIED_SIZER>" % members)
+            elif root.startswith("CAS"):
+                xml += "<CAS_XML_INPUTS_FOR_UNIFIED_SIZER>%s</CAS_XML_INPUTS_FOR_UNIFIED_SIZER>" % members
+            else:
+                xml += "</td></tr><tr><td>XML Inputs for Unified Sizer</td></tr><tr><td>%s" % escape(members)
+            page = '%s<p>Sizing ID: %d</p><table id="synergy_xml"><tr><td>%s</td></tr></table>' % (heading, secrets.randbelow(99999), xml)
+        else:
+            values = {}
+            if body:
+                params = ET.fromstring(text.split("=", 2)[2]).iter("param")
+                values = {p.findtext("name"): ",".join(v.text or "" for v in p.iter("value")) for p in params}
+                values.update(urllib.parse.parse_qsl(values.pop("dbSizerGlobals", "")))
+            rows = "".join('<tr><td>%s</td><td>%s</td></tr>' % (label, (
+                '<select name="%s">%s</select>' % (name, "".join('<option value="%s"%s>%s</option>' % (
+                    o, " selected" if o == values.get(name, default) else "", o) for o in options)) if options else
+                '<input type="text" name="%s" value="%s">' % (name, escape(values.get(name, default), {'"': "&quot;"}))))
+                for name, label, default, options in fields)
+            page = ('%s<form name="help" action="openHelpWindow"></form><form name="sizer" method="post" target="_blank" '
+                    'action="%s"><table>%s</table><input type="submit" value="Estimate"></form>' % (heading, key.split("/")[-1], rows))
+        page = "<html><head>%s</head><body>%s</body></html>" % (head, page)
+        self.reply(200, page.encode("utf-8"), [("Content-Type", "text/html; charset=utf-8")])
+
+    def usage(self, path, body):
+        # BRANOVEL's usage server: the client's probe GET /usermatrix/ping gets a non-empty answer;
+        # POST /usermatrix/upload takes its usage log (<UserMatrix> of <data> entries), keeps the
+        # entries and answers 1, or 0 for anything else, which the client keeps to send again.
+        if path == "/usermatrix/ping":
+            return self.reply(200, b"1", [("Content-Type", "text/plain")])
+        if path != "/usermatrix/upload" or self.command != "POST":
+            return self.reply(404)
+        try:
+            log = ET.fromstring(body)
+        except ET.ParseError:
+            log = None
+        ok = log is not None and log.tag == "UserMatrix"
+        usage_log.extend(log.iter("data") if ok else [])
+        self.reply(200, b"1" if ok else b"0", [("Content-Type", "text/plain")])
+
 
 def serve(port, context=None):
     httpd = http.server.ThreadingHTTPServer(("127.0.0.1", port), Handler)
@@ -128,7 +219,7 @@ def serve(port, context=None):
 
 if __name__ == "__main__":
     if sys.argv[1] == "--hosts":
-        print(" ".join(sorted(set(STATIC) | SIGNIN | LICENCE | DEVICES | ASUP_API)))
+        print(" ".join(sorted(set(STATIC) | SIGNIN | LICENCE | DEVICES | ASUP_API | SIZER_HOSTS | USAGE)))
         sys.exit()
     tls = ssl.SSLContext(ssl.PROTOCOL_TLS_SERVER)
     tls.load_cert_chain(os.path.join(sys.argv[1], "cert.pem"), os.path.join(sys.argv[1], "key.pem"))

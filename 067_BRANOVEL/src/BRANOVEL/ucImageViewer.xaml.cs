@@ -23,8 +23,6 @@ namespace BRANOVEL
     using System.Printing;
     using System.Windows.Controls.Primitives;
     using System.Windows.Media.Effects;
-    using Synergy.Plugins;
-    using Synergy.Controls;
 
     /// <summary>
     /// Interaction logic for ucImageViewer.xaml

@@ -166,8 +166,12 @@ namespace BRANOVEL.BML
            try
            {
                // ContentLength is a long: 0 gives false, and any other value gives true, including
-               // -1 when the server sends no length.
-               isConeected = Convert.ToBoolean(webReq.GetResponse().ContentLength);
+               // -1 when the server sends no length. The response is closed, so that the probe does
+               // not keep one of the few connections to the server that later requests wait for.
+               using (WebResponse probe = webReq.GetResponse())
+               {
+                   isConeected = Convert.ToBoolean(probe.ContentLength);
+               }
            }
            catch (System.Exception ex)
            {

@@ -22,7 +22,7 @@ namespace BRANOVEL.BML
 {
     public class UserMatrixManager
     {
-        public void setUserStatistics(String Action, string sectionalName, string UserName, string UserType, string ReleaseStatus)
+        public void setUserStatistics(String Action, string sectionalName, string UserName = "", string UserType = "", string ReleaseStatus = "")
         {
             // Resolved outside the try, so an exception here reaches the caller instead of the
             // error log.
