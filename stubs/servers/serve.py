@@ -144,8 +144,8 @@ class Handler(http.server.SimpleHTTPRequestHandler):
         self.reply(200, ET.tostring(out), [("Content-Type", "text/xml")])
 
     def sizer(self, path, body):
-        # A web sizer (051), not its sizing: a GET shows its input form (the second form of the
-        # page, which posts to a new window as the plug-ins expect); the plug-in's replay
+        # A web sizer (051), not its sizing: a GET shows its input form (posting to a new window,
+        # as the plug-ins expect; the custom sizer's is the page's second form); the plug-in's replay
         # "processorType=rehydrate&sizingInput=<xmlapi>…" (UTF-16 for the database sizer, whose
         # one param dbSizerGlobals holds the inputs as a query string) shows it filled in; a posted
         # form gives a result page: "Sizing ID:", and in the cell of table synergy_xml the result
@@ -188,8 +188,9 @@ class Handler(http.server.SimpleHTTPRequestHandler):
                     o, " selected" if o == values.get(name, default) else "", o) for o in options)) if options else
                 '<input type="text" name="%s" value="%s">' % (name, escape(values.get(name, default), {'"': "&quot;"}))))
                 for name, label, default, options in fields)
-            page = ('%s<form name="help" action="openHelpWindow"></form><form name="sizer" method="post" target="_blank" '
-                    'action="%s"><table>%s</table><input type="submit" value="Estimate"></form>' % (heading, key.split("/")[-1], rows))
+            first = '<form name="perfstat" action="PerfUpload.jsp"></form>' if root.startswith("CAS") else ""
+            page = ('%s%s<form name="sizer" method="post" target="_blank" action="%s"><table>%s</table>'
+                    '<input type="submit" value="Estimate"></form>') % (heading, first, key.split("/")[-1], rows)
         page = "<html><head>%s</head><body>%s</body></html>" % (head, page)
         self.reply(200, page.encode("utf-8"), [("Content-Type", "text/html; charset=utf-8")])
 

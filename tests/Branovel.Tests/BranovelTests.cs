@@ -24,6 +24,7 @@ public class BranovelTests
     {
         PathManager.executableFilePath = Path.GetDirectoryName(typeof(BranovelTests).Assembly.Location);
         PathManager.dataSpecialFolder = AppData;
+        AppDomain.CurrentDomain.ProcessExit += (s, e) => Directory.Delete(AppData, true);
     }
 
     [Fact]
