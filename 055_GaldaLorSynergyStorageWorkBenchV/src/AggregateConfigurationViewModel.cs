@@ -17,8 +17,6 @@ using GaldaLor.Synergy.StorageWorkBench.Model;
 using System.Windows;
 using GaldaLor.Synergy.Core.Aspects;
 using PostSharp.Aspects;
-using CommonResources;
-using SDI = SynergyDatabaseInterface;
 using DM = GaldaLor.Synergy.Model.Building;
 using GaldaLor.Synergy.StorageWorkBench.Util.Bumble;
 
@@ -191,7 +189,8 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
 
         protected virtual void OnPropertyChanged(string propertyName)
         {
-
+            var handler = PropertyChanged;
+            if (handler != null) handler(this, new System.ComponentModel.PropertyChangedEventArgs(propertyName));
         }
 
         /// <summary>

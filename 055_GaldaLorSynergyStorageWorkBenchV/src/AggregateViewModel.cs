@@ -15,7 +15,6 @@ using System.Windows;
 using GaldaLor.Synergy.Model.Things;
 using GaldaLor.Synergy.Core.ViewModelSupport;
 using GaldaLor.Synergy.StorageWorkBench.Util;
-using GaldaLor.Synergy.CommonResources;
 using GaldaLor.Synergy.CommonMath.Units;
 using GaldaLor.Synergy.Core.Aspects;
 using GaldaLor.Synergy.Core.Interfaces;
@@ -463,7 +462,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
         {
             get
             {
-                return PrimaryDedicatedRootAggrSpace > 0 ? Visibility.Visible : Visibility.Hidden;
+                return (decimal)PrimaryDedicatedRootAggrSpace > 0 ? Visibility.Visible : Visibility.Hidden;
             }
         }
 

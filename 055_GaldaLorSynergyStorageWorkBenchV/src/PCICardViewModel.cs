@@ -17,7 +17,7 @@ using GaldaLor.Synergy.Core.Aspects;
 using GaldaLor.Synergy.Model.Things;
 using GaldaLor.Synergy.StorageWorkBench.Model;
 using GaldaLor.Synergy.Data;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 using GaldaLor.Synergy.Core.Interfaces;
 
 namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
@@ -76,7 +76,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
         private int GetNumberOfPCICards()
         {
             var selectedPlatformModelRow = SelectedSystem.BoundPlatformIfKnown.PlatformModelRow;
-            return !selectedPlatformModelRow.IsClustered() ? selectedPlatformModelRow.PCISlotCount : selectedPlatformModelRow.PCISlotCount / 2;
+            return selectedPlatformModelRow.IsClustered != "yes" ? selectedPlatformModelRow.PCISlotCount : selectedPlatformModelRow.PCISlotCount / 2;
         }
 
         /// <summary>

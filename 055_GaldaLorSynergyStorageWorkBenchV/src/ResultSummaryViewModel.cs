@@ -49,7 +49,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
         /// <summary>
         /// Black only when the status text equals the Assigned enum name; any other text gives Red.
         /// </summary>
-        public string DiskStatusTextColor => Summary.DiskAssignmentStatus.Equals(Enum.GetName(typeof(DiskStatus), DiskStatus.Assigned)) ? "Black" : "Red" ;
+        public string DiskStatusTextColor => Summary.DiskAssignmentStatus.Equals(Enum.GetName(typeof(DiskStatus), DiskStatus.Sufficient)) ? "Black" : "Red" ;
 
         #endregion
 
@@ -115,7 +115,11 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
         #region INotifyPropertyChanged Interface
         public event PropertyChangedEventHandler PropertyChanged;
         // Auto-generated OnPropertyChanged method. 
-        protected virtual void OnPropertyChanged(string propertyName) { }
+        protected virtual void OnPropertyChanged(string propertyName)
+        {
+            var handler = PropertyChanged;
+            if (handler != null) handler(this, new PropertyChangedEventArgs(propertyName));
+        }
         #endregion
 
     }

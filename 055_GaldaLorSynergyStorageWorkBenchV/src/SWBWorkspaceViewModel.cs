@@ -27,7 +27,7 @@ using GaldaLor.Synergy.Model.Building;
 using GaldaLor.Synergy.Core.Interfaces;
 using GaldaLor.Synergy.Core.Aspects;
 using GaldaLor.Synergy.StorageWorkBench.Model;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
 {

@@ -19,7 +19,7 @@ using GaldaLor.Synergy.Core.Interfaces;
 using GaldaLor.Synergy.Core.ViewModelSupport;
 using GaldaLor.Synergy.CommonMath;
 using GaldaLor.Synergy.CommonMath.Units;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 using GaldaLor.Synergy.Model.Building;
 
 using GaldaLor.Synergy.Model.Things;
@@ -564,10 +564,13 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
 
         protected virtual void OnPropertyChanged(string propertyName)
         {
+            var handler = PropertyChanged;
+            if (handler != null) handler(this, new PropertyChangedEventArgs(propertyName));
         }
 
         void IHaveOnPropertyChangedMethod.OnPropertyChanged(string propertyName)
         {
+            OnPropertyChanged(propertyName);
         }
 
         #endregion

@@ -82,11 +82,16 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
         
         protected virtual void OnPropertyChanged(string propertyName)
         {
-            
+            var handler = PropertyChanged;
+            if (handler != null) handler(this, new PropertyChangedEventArgs(propertyName));
         }
         void IHaveOnPropertyChangedMethod.OnPropertyChanged(string propertyName)
         {
-            
+            OnPropertyChanged(propertyName);
+        }
+
+        protected virtual void InitializeAspects()
+        {
         }
         /// <summary>
         /// These accessors forward to the public PropertyChanged event, so handlers added through

@@ -25,7 +25,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
     using GaldaLor.Synergy.Core.Interfaces;
     using GaldaLor.Synergy.Core.ViewModelSupport;
     using GaldaLor.Synergy.Data;
-    using GaldaLor.Synergy.Data.DM;
+    using static GaldaLor.Synergy.Data.DM;
     using GaldaLor.Synergy.Model.Building;
     using GaldaLor.Synergy.Model.Things;
     using GaldaLor.Synergy.Resources;
@@ -111,7 +111,6 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
         /// <summary>
         /// PCI Cards
         /// </summary>
-        [System.Obsolete("Not Implemented")]
         public PCICardViewModel SelectedPCICards { get; set; }
 
         /// <summary>
@@ -938,10 +937,11 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
             
             ((IHaveOnPropertyChangedMethod)this.SelectedAggregates).OnPropertyChanged("IsPartnerVisible");
             // Finally the shelf groups rebuild their selectable shelf drives and capacity summary,
-            // and the sync mirror option status is recomputed.
+            // the sync mirror option status is recomputed, and the PCI slots follow the platform.
             this.SelectedShelfGroups.CreateSupportedShelfDriveCollection();
             this.SelectedShelfGroups.UpdateDiskDriveCapacitySummary();
             this.SelectedOptions.SetSyncmirrorOptionStatus();
+            this.SelectedPCICards.UpdatePCICards();
         }
 
         /// <summary>
@@ -1090,6 +1090,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
             this.AggregateUpdater = new AggregateAutoUpdater(this.SelectedSystem, this.WorkSpaceViewMode.MySWBSetting, this.SelectedOptions);
             this.SelectedShelfGroups = new ShelfSummaryViewModel(this);
             this.SelectedAggregates = new AggregateViewModel(this);
+            this.SelectedPCICards = new PCICardViewModel(this.SelectedSystem);
             this.StorageSummary = new StorageSummaryViewModel(this);
 
             // The platform field is set directly, bypassing the setter's checks and cascade. The

@@ -13,7 +13,7 @@ using System.Windows;
 using System.Windows.Controls;
 using System.Windows.Media.Imaging;
 using System.Xml.Serialization;
-using Core.ModelSupport;
+using GaldaLor.Synergy.Core.ModelSupport;
 using GaldaLor.Synergy.Data;
 using GaldaLor.Synergy.Model.Things;
 using GaldaLor.Synergy.MyPortfolio.Model;

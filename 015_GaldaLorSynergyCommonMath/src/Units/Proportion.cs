@@ -1,7 +1,7 @@
 /*
- * A decimal wrapper limited to the closed range 0 to 1; the constructor and the explicit cast both
- * throw ArgumentOutOfRangeException outside that range, and the implicit cast back to decimal
- * never fails.
+ * A decimal wrapper limited to the closed range 0 to 1; the constructor and the cast from decimal
+ * both throw ArgumentOutOfRangeException outside that range, and the cast back to decimal never
+ * fails. Both casts are implicit, as the callers that assign a decimal reserve use them.
  */
 using System;
 
@@ -26,7 +26,7 @@ namespace GaldaLor.Synergy.CommonMath.Units
       return Value.ToString("p2");
     }
 
-    public static explicit operator Proportion(decimal proportion)
+    public static implicit operator Proportion(decimal proportion)
     {
       return new Proportion(proportion);
     }

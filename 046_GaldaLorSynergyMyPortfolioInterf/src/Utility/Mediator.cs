@@ -1,7 +1,8 @@
 /*
  * Passes messages between the My Portfolio view models, which hold no references to each other: a
- * colleague registers an action under a ViewModelMessages key, and NotifyColleagues calls every
- * action registered under that key, in registration order, with the payload.
+ * colleague registers an action under a message key (a value of My Portfolio's ViewModelMessages,
+ * or of another tool's own message enum, such as the Storage Workbench's), and NotifyColleagues
+ * calls every action registered under that key, in registration order, with the payload.
  */
 using System;
 using System.Collections.Generic;
@@ -12,7 +13,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
     {
         private static readonly Mediator instance = new Mediator();
 
-        private readonly Dictionary<ViewModelMessages, List<Action<object>>> colleagues = new Dictionary<ViewModelMessages, List<Action<object>>>();
+        private readonly Dictionary<Enum, List<Action<object>>> colleagues = new Dictionary<Enum, List<Action<object>>>();
 
         private Mediator()
         {
@@ -23,7 +24,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
             get { return instance; }
         }
 
-        public void Register(Action<object> callback, ViewModelMessages message)
+        public void Register(Action<object> callback, Enum message)
         {
             lock (colleagues)
             {
@@ -35,7 +36,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
             }
         }
 
-        public void NotifyColleagues(ViewModelMessages message, object args)
+        public void NotifyColleagues(Enum message, object args)
         {
             List<Action<object>> callbacks;
             lock (colleagues)

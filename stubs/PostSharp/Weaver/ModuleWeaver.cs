@@ -2,7 +2,9 @@
  * Stands in for PostSharp's build-time weaving of GaldaLor.Synergy.Core.Aspects.AutoNotifyPropertyChangedAttribute,
  * as a Fody weaver. For each class carrying the aspect (on itself, on a base class, or on one of its properties):
  * - if it lacks INotifyPropertyChanged, it gets the PropertyChanged event and a protected virtual
- *   OnPropertyChanged(string); if it lacks IHaveOnPropertyChangedMethod, it gets it, forwarding to OnPropertyChanged;
+ *   OnPropertyChanged(string), unless it declares a PropertyChanged event of its own: then, as PostSharp leaves the
+ *   members a class already has, the interface is given to that event and its own OnPropertyChanged is kept;
+ *   if it lacks IHaveOnPropertyChangedMethod, it gets it, forwarding to OnPropertyChanged;
  * - the setter of each public, writable, declared instance property not marked [SuppressAutoNotification] nor
  *   named in AttributeExclusions is wrapped as the aspect's OnSetValue does: a reference-type value that is the
  *   current value (same reference) returns at once; otherwise the setter runs to its end, then OnPropertyChanged
@@ -111,6 +113,14 @@ public class ModuleWeaver : BaseModuleWeaver
 
     void IntroduceNotification(TypeDefinition type)
     {
+        var own = type.Events.FirstOrDefault(e => e.Name == "PropertyChanged");
+        if (own != null)
+        {
+            own.AddMethod.Attributes |= MethodAttributes.Virtual | MethodAttributes.NewSlot | MethodAttributes.Final;
+            own.RemoveMethod.Attributes |= MethodAttributes.Virtual | MethodAttributes.NewSlot | MethodAttributes.Final;
+            type.Interfaces.Add(new InterfaceImplementation(ModuleDefinition.ImportReference(FindTypeDefinition(Notifying))));
+            return;
+        }
         var handler = ModuleDefinition.ImportReference(FindTypeDefinition("System.ComponentModel.PropertyChangedEventHandler"));
         var field = new FieldDefinition("PropertyChanged", FieldAttributes.Private | FieldAttributes.NotSerialized, handler);
         type.Fields.Add(field);
