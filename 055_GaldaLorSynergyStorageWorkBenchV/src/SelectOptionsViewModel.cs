@@ -4,9 +4,9 @@
  * plug-in saves them with the scenario). RAID group size, spares and snapshot reserve are the
  * system's own policies: an option follows best practice until it is changed, and a change binds a
  * policy of its own to the system. Sync mirroring is the local_syncmirror licence on every
- * controller, open to systems of two controllers that are not embedded. Each change is announced under the
- * property's name; the storage view model then recomputes the summaries, and the aggregate updater
- * rebuilds the automatic aggregates.
+ * controller, open to systems of two controllers that are not embedded. Each change is announced
+ * under the property's name; the storage view model then recomputes the summaries, and the
+ * aggregate updater rebuilds the automatic aggregates.
  */
 using System.Linq;
 using GaldaLor.Synergy.CommonMath.Spares;
