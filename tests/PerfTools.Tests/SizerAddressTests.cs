@@ -29,10 +29,10 @@ public class SizerAddressTests
             Assert.Equal("https://partner-apps.example/sizingTools/customSizer/CustomSizer.jsp",
                 custom.GetEffectiveUrlGivenFrameworkContext());
 
-            // Neither probe answers: no context, no page (the form then says that one must be
-            // logged in).
+            // Offline (every request goes to a proxy that does not exist), neither probe answers:
+            // no context, no page (the form then says that one must be logged in).
             IWebProxy proxy = WebRequest.DefaultWebProxy;
-            WebRequest.DefaultWebProxy = new WebProxy("http://127.0.0.1:9");
+            WebRequest.DefaultWebProxy = new WebProxy("http://offline.invalid");
             try
             {
                 Assert.Null(custom.GetEffectiveUrlGivenFrameworkContext());
