@@ -1,5 +1,7 @@
+using System.IO;
 using System.Linq;
 using GaldaLor.Synergy.EfficiencyPlugin.Logic;
+using GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific;
 using Xunit;
 
 namespace Efficiency.Tests
@@ -10,24 +12,61 @@ namespace Efficiency.Tests
         {
             var engine = EfficiencyEngineFactory.BuildEngine();
             foreach (var preset in presets)
-            {
                 engine.AddUseCase(engine.UseCaseFactories.Single(f => f.Name == preset).MakeUseCase(preset + " 1"));
-            }
             return engine;
         }
 
+        static int Drives(ResultsForYearForVendor results) => results.SummarizeDriveInformation().Sum(d => d.DriveCountSummary.TotalCount);
+
         [Fact]
-        public void Sizes_two_use_cases_for_four_years_and_follows_a_removal()
+        public void Sizes_two_use_cases_for_four_years_into_a_model_and_follows_a_removal()
         {
             var engine = EngineWith("Database", "Virtualization");
             for (int year = 0; year <= 3; year++)
             {
                 var results = engine.GetResultsForYearForGaldaLor(year);
-                Assert.NotNull(results);
-                Assert.NotEmpty(results.Sites);
-                Assert.NotEmpty(results.SummarizeDriveInformation());
+                Assert.Equal(2, results.UseCases.Count);
+                Assert.NotEmpty(results.Sites.SelectMany(s => s.StoragePools));
+                Assert.NotEmpty(results.SummarizeShelfInformation());
                 Assert.NotEmpty(results.SummarizeStorageSystemInformation());
             }
+            var endOfYear3 = engine.GetResultsForYearForGaldaLor(3);
+            Assert.True(Drives(endOfYear3) >= Drives(engine.GetResultsForYearForGaldaLor(0)));
+            var model = ((GaldaLorSiteSolution)endOfYear3.SiteHardwareForAllSites.First()).PortableModel;
+            Assert.NotEmpty(model.StorageSystem);
+
+            engine.RemoveUseCase(engine.UseCases.Single(u => u.Name == "Virtualization 1"), true);
+            var after = engine.GetResultsForYearForGaldaLor(3);
+            Assert.Single(after.UseCases);
+            Assert.True(Drives(after) < Drives(endOfYear3));
+        }
+
+        [Fact]
+        public void A_requirement_too_big_for_one_system_is_sliced_over_several()
+        {
+            var engine = EfficiencyEngineFactory.BuildEngine();
+            var useCase = (GenericUseCase)engine.UseCaseFactories.Single(f => f.Name == "Database").MakeUseCase("Huge");
+            useCase.DataSize_TiB = 1000;
+            engine.AddUseCase(useCase);
+            var systems = engine.GetResultsForYearForGaldaLor(0).SummarizeStorageSystemInformation().Sum(s => s.TotalCount);
+            Assert.True(systems > 1);
+        }
+
+        [Fact]
+        public void A_second_use_case_of_the_same_name_is_refused()
+        {
+            var engine = EngineWith("Database");
+            Assert.Throws<System.ArgumentException>(() => engine.AddUseCase(engine.UseCaseFactories.Single(f => f.Name == "Database").MakeUseCase("Database 1")));
+        }
+
+        [Fact]
+        public void A_chart_copies_as_tab_separated_rows_of_its_series()
+        {
+            var text = new FourYearStorageSystemCount().GetClipboardTextForExcel(EngineWith("Database"));
+            var lines = text.Split(new[] { "\r\n", "\n" }, System.StringSplitOptions.RemoveEmptyEntries);
+            Assert.StartsWith("Name:\t", lines[0]);
+            Assert.Equal(6, lines[2].Split('\t').Length);
+            Assert.Contains(lines.Skip(3), l => l.StartsWith("GaldaLor\t"));
         }
     }
 }

@@ -1,0 +1,57 @@
+using System.IO;
+using System.Linq;
+using GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific;
+using GaldaLor.Synergy.EfficiencyPlugin.Reporting;
+using Xunit;
+
+namespace Efficiency.Tests
+{
+    public class ExportTests
+    {
+        static string TempFile(string extension) => Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() + extension);
+
+        static void AssertPdf(string file)
+        {
+            var bytes = File.ReadAllBytes(file);
+            Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(bytes, 0, 4));
+        }
+
+        [Fact]
+        public void Word_export_holds_the_use_cases_savings_and_eight_charts_and_prints_to_pdf()
+        {
+            var engine = EngineTests.EngineWith("Database", "Virtualization");
+            var exporter = new EngineWordExporter(engine, "StorEffTemplate.doc");
+            string doc = TempFile(".doc"), pdf = TempFile(".pdf");
+            exporter.ExportToWord(doc);
+            exporter.ExportToPDF(pdf);
+
+            var written = new Aspose.Words.Document(doc);
+            var text = written.GetText();
+            Assert.Contains("A. Database 1", text);
+            Assert.Contains("B. Virtualization 1", text);
+            Assert.DoesNotContain("TableStart", text);
+            Assert.Equal(8, written.SelectNodes("//Shape").Count);
+            Assert.NotNull(written.CustomDocumentProperties["3Year.Drive.Saving"]);
+            AssertPdf(pdf);
+        }
+
+        [Fact]
+        public void Slide_export_has_a_chart_slide_per_automatic_chart_and_slides_per_use_case_and_prints_to_pdf()
+        {
+            var engine = EngineTests.EngineWith("Database", "Virtualization");
+            var exporter = new EngineSlideExporter(engine, "StorEffTemplate.ppt", new SlideSubstitutions());
+            string ppt = TempFile(".ppt"), pdf = TempFile(".pdf");
+            exporter.ExportToPowerPoint(ppt);
+            exporter.ExportToPDF(pdf);
+
+            var written = new Aspose.Slides.Presentation(ppt);
+            var charts = SeriesFactoryFinder.FindSortedAutomaticSeriesFactories().Count();
+            // title, graphs, the charts, use case list, summary and details for each use case, hardware, thanks
+            Assert.Equal(2 + charts + 1 + 2 * 2 + 1 + 1, written.Slides.Count);
+            Assert.NotEmpty(written.FindSlidesContainingText("Database 1: Summary"));
+            Assert.NotEmpty(written.FindSlidesContainingText("Virtualization 1: Details"));
+            Assert.Empty(written.FindSlidesContainingText("<_"));
+            AssertPdf(pdf);
+        }
+    }
+}
