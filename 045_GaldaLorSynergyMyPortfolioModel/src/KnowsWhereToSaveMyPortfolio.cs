@@ -3,7 +3,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Model {
 	using System.ComponentModel.Composition;
 	using System.IO;
 	using System.Reflection;
-	using BootStrap;
+	using com.galdalor.pelnevan.synergy.bootstrap;
 
 	[Export(typeof(IKnowWhereToSaveMyPortfolio))]
 	public class KnowsWhereToSaveMyPortfolio : IKnowWhereToSaveMyPortfolio {
@@ -14,6 +14,14 @@ namespace GaldaLor.Synergy.MyPortfolio.Model {
 				var folderPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), productName);
 				return folderPath;
 			}
+		}
+
+		public string MyPortfolioBackupFolderPath {
+			get { return Path.Combine(MyPortfolioFolderPath, "Backup"); }
+		}
+
+		public string MyPortfolioAttachmentsFolderPath {
+			get { return Path.Combine(MyPortfolioFolderPath, "Attachments"); }
 		}
 	}
 }
