@@ -415,7 +415,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
             MyPortfolioDataRootNode root = MakeBlankMyPortfolioDataRootNode();
 
             exporter.PopulateRootNode(root);
-            MyPlugin.ScenarioModel = root.Model.TranslateToScenarioModel(MyPlugin.ScenarioModel);
+            MyPlugin.ScenarioModel = ((GaldaLor.Synergy.Model.Portability.PortableModel)root.Model).TranslateToScenarioModel(MyPlugin.ScenarioModel);
         }
 
         #endregion

@@ -4,23 +4,17 @@ using System.Linq;
 using System.Text;
 using System.Windows.Forms;
 using System.ComponentModel;
-using GaldaLor.Synergy.EfficiencyPlugin.Logic.Services;
 using GaldaLor.Synergy.EfficiencyPlugin.Logic;
-using GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Generic.Table_Modes;
 
 using System.Drawing;
-using GaldaLor.Synergy.EfficiencyPlugin.Logic.Workers;
 using GaldaLor.Synergy.EfficiencyPlugin.Interface.Workbench.Graphs;
 using GaldaLor.Synergy.EfficiencyPlugin.Interface.Workbench.Graphs.Controls;
-using Model.Translation;
-using EfficiencyPlugin;
 using System.Resources;
 using GaldaLor.Synergy.EfficiencyPlugin;
 using Syncfusion.Windows.Forms.Tools.MultiColumnTreeView;
 using Syncfusion.Windows.Forms;
 using Syncfusion.Windows.Forms.Tools;
 using Syncfusion.Drawing;
-using Syncfusion.Styles;
 
 
 

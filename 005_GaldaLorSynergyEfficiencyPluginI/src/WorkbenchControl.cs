@@ -12,7 +12,7 @@ using System.ComponentModel;
 using System.Runtime.InteropServices;
 using GaldaLor.Synergy.Data;
 using GaldaLor.Synergy.EfficiencyPlugin.Logic;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
 {

@@ -1,4 +1,4 @@
-// Stand-in for the ICreate.Controls library: a bar of image buttons; each ButtonBarButton raises Click.
+// Stand-in for the ICreate.Controls library: a bar of image buttons; each ButtonBarButton raises Click, a ButtonBarSeparator leaves a gap.
 using System;
 using System.ComponentModel;
 using System.Drawing;
@@ -22,11 +22,12 @@ namespace ICreate.Controls.Bars
         public int NumberOfDesignTimeItems { get; set; }
         public ButtonBarStyle Style { get; set; }
 
-        internal void Place(Button button, int index)
+        internal void Place(Control control, int index)
         {
-            Controls.Add(button);
-            Controls.SetChildIndex(button, Math.Min(Math.Max(index, 0), Controls.Count - 1));
-            button.Height = Math.Max(button.Height, ClientSize.Height - button.Margin.Vertical);
+            Controls.Add(control);
+            Controls.SetChildIndex(control, Math.Min(Math.Max(index, 0), Controls.Count - 1));
+            control.Height = Math.Max(control.Height, ClientSize.Height - control.Margin.Vertical);
+            if (!(control is Button button)) return;
             if (!HotBackColor.IsEmpty) button.FlatAppearance.MouseOverBackColor = HotBackColor;
             if (!ActiveBackColor.IsEmpty) button.FlatAppearance.MouseDownBackColor = ActiveBackColor;
         }
@@ -65,6 +66,7 @@ namespace ICreate.Controls.Bars
         public string Text { get => button.Text; set => button.Text = value; }
         public Image Image { get => button.Image; set => button.Image = value; }
         public bool Enabled { get => button.Enabled; set => button.Enabled = value; }
+        public bool Visible { get => button.Visible; set => button.Visible = value; }
 
         public ButtonBar Parent
         {

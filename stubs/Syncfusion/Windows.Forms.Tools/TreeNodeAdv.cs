@@ -18,6 +18,14 @@ namespace Syncfusion.Windows.Forms.Tools
             Text = text;
         }
 
+        /// <summary>A node of a MultiColumnTreeView, one sub-item a column.</summary>
+        public TreeNodeAdv(MultiColumnTreeView.TreeNodeAdvSubItem[] subItems) : this()
+        {
+            SubItems = subItems;
+        }
+
+        public MultiColumnTreeView.TreeNodeAdvSubItem[] SubItems { get; } = new MultiColumnTreeView.TreeNodeAdvSubItem[0];
+
         public new TreeNodeAdvCollection Nodes { get; }
 
         public CheckState CheckState => Checked ? CheckState.Checked : CheckState.Unchecked;
@@ -65,6 +73,8 @@ namespace Syncfusion.Windows.Forms.Tools
         public int Count => nodes.Count;
 
         public int Add(TreeNodeAdv node) => nodes.Add(node);
+
+        public void AddRange(TreeNodeAdv[] nodes) => this.nodes.AddRange(nodes);
 
         public void Clear() => nodes.Clear();
 

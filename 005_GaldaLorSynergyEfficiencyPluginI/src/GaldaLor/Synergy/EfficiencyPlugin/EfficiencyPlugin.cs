@@ -1,3 +1,4 @@
+extern alias CommonResources;
 using System;
 using System.ComponentModel.Composition;
 using System.Windows.Controls;
@@ -8,7 +9,7 @@ using GaldaLor.Synergy.EfficiencyPlugin.Interface;
 using GaldaLor.Synergy.Plugin.Interfaces;
 using com.galdalor.pelnevan.synergy.pluginAPI;
 using GaldaLor.Synergy.MyPortfolio.Model;
-using GaldaLor.Synergy.Resources;
+using CommonResources::GaldaLor.Synergy.Resources;
 
 namespace GaldaLor.Synergy.EfficiencyPlugin
 {
