@@ -89,7 +89,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
         private static void Fill(ComboBox box, System.Collections.Generic.IEnumerable<object> items, object selected)
         {
             box.Items.Clear();
-            if (items != null) box.Items.AddRange(items.ToArray());
+            if (items != null) box.Items.AddRange(items.Where(i => i != null).ToArray());
             box.SelectedItem = selected;
         }
     }

@@ -32,6 +32,14 @@ namespace ICreate.Controls.Bars
             if (!ActiveBackColor.IsEmpty) button.FlatAppearance.MouseDownBackColor = ActiveBackColor;
         }
 
+        /// <summary>The buttons keep the bar's height when the bar is sized by its container.</summary>
+        protected override void OnSizeChanged(EventArgs e)
+        {
+            base.OnSizeChanged(e);
+            foreach (Control control in Controls)
+                control.Height = ClientSize.Height - control.Margin.Vertical;
+        }
+
         public void BeginInit() { }
 
         public void EndInit() { }
