@@ -48,7 +48,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
             : this()
         {
             this.Name = name;
-            this.Type = Type;
+            this.Type = name;
             this.DataOntapVersion = this.DataOntapVersion;
         }
 

@@ -133,6 +133,12 @@ namespace GaldaLor.Synergy.Wizard
             return false;
         }
 
+        protected override void OnForeColorChanged(EventArgs e)
+        {
+            base.OnForeColorChanged(e);
+            UpdateState();
+        }
+
         private void Page_Changed(object sender, EventArgs e)
         {
             UpdateState();

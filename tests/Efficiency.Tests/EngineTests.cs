@@ -12,7 +12,12 @@ namespace Efficiency.Tests
         {
             var engine = EfficiencyEngineFactory.BuildEngine();
             foreach (var preset in presets)
-                engine.AddUseCase(engine.UseCaseFactories.Single(f => f.Name == preset).MakeUseCase(preset + " 1"));
+            {
+                // As the wizard makes one: of the preset's type, then named after it.
+                var useCase = engine.UseCaseFactories.Single(f => f.Name == preset).MakeUseCase();
+                useCase.Name = preset + " 1";
+                engine.AddUseCase(useCase);
+            }
             return engine;
         }
 
@@ -50,6 +55,22 @@ namespace Efficiency.Tests
             engine.AddUseCase(useCase);
             var systems = engine.GetResultsForYearForGaldaLor(0).SummarizeStorageSystemInformation().Sum(s => s.TotalCount);
             Assert.True(systems > 1);
+        }
+
+        [Fact]
+        public void Compression_alone_is_not_counted_for_a_database_at_production_on_8_0_1_but_is_for_file_sharing()
+        {
+            var engine = EfficiencyEngineFactory.BuildEngine();
+            IUseCase database = engine.UseCaseFactories.Single(f => f.Name == "Database").MakeUseCase(), sharing = engine.UseCaseFactories.Single(f => f.Name == "File Sharing").MakeUseCase();
+            foreach (var useCase in new[] { database, sharing })
+            {
+                useCase.DataOntapVersion = "8.0.1";
+                useCase.WorkloadProvisioningOptions.GaldaLor_UseDeDuplication = false;
+                useCase.WorkloadProvisioningOptions.GaldaLor_UseCompression = true;
+            }
+            Assert.False(new SavingRulesForSite(database, SiteBasis.Production).Apply().CanConsiderCompression);
+            Assert.True(new SavingRulesForSite(database, SiteBasis.Backup).Apply().CanConsiderCompression);
+            Assert.True(new SavingRulesForSite(sharing, SiteBasis.Production).Apply().CanConsiderCompression);
         }
 
         [Fact]

@@ -1,0 +1,44 @@
+using System.IO;
+using System.Linq;
+using System.Runtime.Serialization.Formatters.Binary;
+using com.galdalor.pelnevan.synergy.pluginAPI;
+using GaldaLor.Synergy.Core.ModelSupport;
+using GaldaLor.Synergy.EfficiencyPlugin.Logic;
+using GaldaLor.Synergy.Model.Portability;
+using GaldaLor.Synergy.Model.Things;
+using GaldaLor.Synergy.Model.Translation;
+using Xunit;
+
+namespace Efficiency.Tests
+{
+    /// <summary>The plug-in's identity as the portfolio nodes read it (the window passes its EfficiencyPlugin).</summary>
+    public class PluginIdentity
+    {
+        public string Id => "GaldaLor.Synergy.EfficiencyPlugin";
+        public string Name => "Storage Efficiency Proposer";
+        public System.Version Version => new System.Version(0, 0, 0, 0);
+    }
+
+    public class PortfolioTests
+    {
+        [Fact]
+        public void Saved_to_my_portfolio_the_engine_comes_back_in_a_new_window_and_its_systems_go_into_the_scenario()
+        {
+            var engine = EngineTests.EngineWith("Database", "Virtualization");
+            var root = MyPortfolioNodeFactory.Instance.createDataRootNode(new PluginIdentity());
+            new MyPortfolioExporter(engine).PopulateRootNode(root);
+
+            // What the window saves and what a new window reads back from the scenario.
+            var saved = (MyPortfolioDataRootNode)MyPortfolioNodeFactory.Instance.createNode(root.toXML(""));
+            Assert.Equal("GaldaLor.Synergy.EfficiencyPlugin", saved.NodeType);
+            var data = saved.UserSelections.FindChildNodeByType("nodeSerializedData", true).ByteData;
+            var restored = (EfficiencyEngine)new BinaryFormatter().Deserialize(new MemoryStream(data));
+            Assert.Equal(engine.UseCases.Select(u => u.Name), restored.UseCases.Select(u => u.Name));
+            Assert.Equal(engine.GetResultsForYearForGaldaLor(3).SummarizeDriveInformation().Sum(d => d.DriveCountSummary.TotalCount),
+                         restored.GetResultsForYearForGaldaLor(3).SummarizeDriveInformation().Sum(d => d.DriveCountSummary.TotalCount));
+
+            var scenario = ((PortableModel)root.Model).TranslateToScenarioModel(new ScenarioModel(new SimpleStorageForModels()));
+            Assert.Equal(engine.GetResultsForYearForGaldaLor(3).SummarizeStorageSystemInformation().Sum(s => s.TotalCount), scenario.StorageSystems.Count);
+        }
+    }
+}
