@@ -164,10 +164,17 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
 				return;
 			MSG msg = new MSG();
 			IntPtr hwnd = this.Handle;
-			do
+			try
 			{
+				do
+				{
+				}
+				while (WorkbenchControl.PeekMessage(ref msg, new HandleRef(this, hwnd), msgMin, msgMax, 1));
 			}
-			while (WorkbenchControl.PeekMessage(ref msg, new HandleRef(this, hwnd), msgMin, msgMax, 1));
+			catch (Exception e) when (e is DllNotFoundException || e is EntryPointNotFoundException)
+			{
+				// Mono has no user32 message queue to drain.
+			}
 		}
 
 		private void TrappedKeyDown(KeyEventArgs e)

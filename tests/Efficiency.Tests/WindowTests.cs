@@ -122,6 +122,15 @@ namespace Efficiency.Tests
                 Assert.Equal(SeriesFactoryFinder.FindSortedAutomaticSeriesFactories().Count, charts.Length);
                 Assert.All(charts, c => Assert.NotEmpty(All<Dundas.Charting.WinControl.Chart>(c).Single().Series));
 
+                StartWizardEventArgs wizard = null;
+                workbench.StartWizard += (s, e) => wizard = e;
+                // Alt+W pressed in the use case list: the key message goes up to the workbench's key preview.
+                var list = All<ListBox>(workbench).Single();
+                var altW = Message.Create(list.Handle, 0x0104 /* WM_SYSKEYDOWN */, (System.IntPtr)(int)(Keys.W | Keys.Alt), System.IntPtr.Zero);
+                typeof(Control).GetMethod("ProcessKeyMessage", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(list, new object[] { altW });
+                Assert.NotNull(wizard);
+                Assert.Null(wizard.UseCase);
+
                 charts[0].ContextMenuStrip.Items[0].PerformClick();
                 Assert.StartsWith("Name:\t", Clipboard.GetText());
             }
