@@ -74,6 +74,15 @@ namespace Efficiency.Tests
         }
 
         [Fact]
+        public void Only_platforms_still_available_that_offer_a_choice_of_shelves_are_sized_on()
+        {
+            var supported = StorEffCompatibilityTracker.SupportedBoundPlatforms.Select(b => b.PlatformModelRow).ToList();
+            Assert.Contains(supported, p => p.Name == "FAS3140HA");
+            Assert.DoesNotContain(supported, p => p.IsPastKnownEndOfAvailability());
+            Assert.DoesNotContain(supported, p => p.Name == "FAS3040HA");
+        }
+
+        [Fact]
         public void A_second_use_case_of_the_same_name_is_refused()
         {
             var engine = EngineWith("Database");
