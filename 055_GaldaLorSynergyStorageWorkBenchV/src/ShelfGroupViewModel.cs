@@ -58,7 +58,14 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
             this.ShelfModelName = shelfGroup.ShelfModelName;
             this.AvailableDriveSelections = myShelfSummaryViewModel.GetShelfSupportedDrives(this.ShelfModelName);
             myDrive = shelfGroup.Drive;
-            this.Image = ShelfImages.GetShelfImageByNameWithFallback(this.MyShelfGroup.Drive.ShelfRow.ShelfName);
+            // Where WPF cannot be loaded (Mono) the lookup fails and the group carries no picture.
+            try
+            {
+                this.Image = new Func<object>(() => ShelfImages.GetShelfImageByNameWithFallback(this.MyShelfGroup.Drive.ShelfRow.ShelfName))();
+            }
+            catch (System.IO.FileNotFoundException)
+            {
+            }
             // Whenever the summary reports new supported drives, the selection list is rebuilt for
             // this shelf model.
             myShelfSummaryViewModel.SupportedDriveUpdated += (sender, args) => UpdateDriveSelection();

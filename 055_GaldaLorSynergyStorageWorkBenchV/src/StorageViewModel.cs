@@ -544,9 +544,16 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
         {
             // The image is looked up from the bound platform's rack units and image identifiers
             // with a fallback, so it must be refreshed after every platform change.
-            this.Image = PlatformImages.GetPlatformImageByNameWithFallback(
+            // Where WPF cannot be loaded (Mono) the lookup fails and the system carries no picture.
+            try
+            {
+                this.Image = new Func<object>(() => PlatformImages.GetPlatformImageByNameWithFallback(
                     this.SelectedSystem.BoundPlatformIfKnown.PlatformModelRow.RackUnits,
-                    this.SelectedSystem.BoundPlatformIfKnown.PlatformModelRow.GetIdentifiersForImageLookups());
+                    this.SelectedSystem.BoundPlatformIfKnown.PlatformModelRow.GetIdentifiersForImageLookups()))();
+            }
+            catch (System.IO.FileNotFoundException)
+            {
+            }
         }
         #endregion
 
