@@ -15,9 +15,10 @@ using Messages = GaldaLor.Synergy.StorageWorkBench.Util.ViewModelMessages;
 namespace StorageWorkBench.Tests
 {
     /// <summary>
-    /// The Storage Workbench's view models and model as far as they load under Mono: the workspace, storage,
-    /// shelf-group, aggregate-dialog and rename view models and the plug-in reach WPF (pictures, message boxes,
-    /// the dispatcher, Visibility fields) as they are built, so the layers below them are tested here.
+    /// The Storage Workbench's view models and model as far as they run under Mono. The workspace, storage and
+    /// shelf-group view models load (their pictures are left out where WPF cannot be loaded); the add-aggregate
+    /// and rename dialogs' view models and the plug-in do not (Visibility fields, WPF members), and every path that
+    /// asks with a message box or reverts through the dispatcher stops there, so those steps are tested below it.
     /// </summary>
     public class StorageWorkBenchTests
     {
@@ -29,6 +30,9 @@ namespace StorageWorkBench.Tests
 
         static StorageSystem HaPair(string platform = "FAS3140HA") =>
             new StorageSystemBuilder().CreateSystem(new ScenarioModel(new SimpleStorageForModels()), platform, "8.1");
+
+        static SWBWorkspaceViewModel Workspace(ScenarioModel scenario = null) =>
+            new SWBWorkspaceViewModel(scenario ?? new ScenarioModel(new SimpleStorageForModels()), new StorageWorkbenchSettings());
 
         static List<string> Changes(INotifyPropertyChanged source)
         {
@@ -70,6 +74,142 @@ namespace StorageWorkBench.Tests
             Assert.Equal(new[] { "FAS2040", "FAS3140" }, GaldaLorSupportedPlatform.GetSupportedStandAloneSystems().Select(p => p.Name));
             Assert.DoesNotContain(dm.PlatformModel["FAS3040HA"], GaldaLorSupportedPlatform.GetGaldaLorSupportPlatform());
             Assert.Equal(new[] { "7.3.1", "8.1" }, GaldaLorSupportedPlatform.GetBoundedPlatformOSRows(dm.PlatformModel["FAS6080HA"]).Select(b => b.Version));
+        }
+
+        [Fact]
+        public void The_workspace_wraps_the_scenario_s_systems_and_builds_each_chosen_platform_on_its_newest_release()
+        {
+            var scenario = new ScenarioModel(new SimpleStorageForModels());
+            StorageSystem existing = new StorageSystemBuilder().CreateSystem(scenario, "FAS3140HA", "7.3.1");
+            var workspace = Workspace(scenario);
+            Assert.Single(workspace.SelectedSystems);
+
+            workspace.SelectedHAPlatform = dm.PlatformModel["FAS6080HA"];
+            workspace.SelectedStandAlonePlatform = dm.PlatformModel["FAS2040"];
+
+            var systems = workspace.SelectedSystems.Select(v => v.SelectedSystem).ToList();
+            Assert.Equal(scenario.StorageSystems, systems);
+            Assert.Equal(new[] { "FAS3140HA 7.3.1", "FAS6080HA 8.1", "FAS2040 8.1" }, systems.Select(s => s.BoundPlatformIfKnown.PlatformModel + " " + s.BoundPlatformIfKnown.Version));
+            // The scenario's unnamed controllers are named too, and no two controllers share a name.
+            var names = systems.SelectMany(s => s.Controllers).Select(c => c.Name).ToList();
+            Assert.Equal(5, names.Distinct().Count(n => !string.IsNullOrEmpty(n)));
+            Assert.Equal(new[] { "8.1", "7.3.1" }, workspace.SelectedSystems[1].SupportedBoundPlatform.Select(b => b.Version));
+
+            // A system the scenario drops leaves the workspace; an empty scenario starts with a FAS6080HA.
+            existing.Delete();
+            Assert.Equal(systems.Skip(1), workspace.SelectedSystems.Select(v => v.SelectedSystem));
+            Assert.Equal("FAS6080HA", Workspace().SelectedSystems.Single().SelectedPlatform.Name);
+        }
+
+        [Fact]
+        public void Internal_drives_fill_the_embedded_shelf_and_a_restored_internal_shelf_can_grow_to_the_maximum()
+        {
+            var workspace = Workspace();
+            workspace.SelectedStandAlonePlatform = dm.PlatformModel["FAS2040"];
+            var embedded = workspace.SelectedSystems.Last();
+            Assert.Equal((0, 0), (workspace.SelectedSystems[0].MaxInternalDisks, workspace.SelectedSystems[0].SupportedInternalDisks.Count));
+            Assert.Equal(new[] { "X291A", "X298A", "X302A" }, embedded.SupportedInternalDisks.Select(d => d.DriveRow.PartNumber));
+
+            // Choosing a drive fills the internal shelf to the platform's maximum.
+            embedded.SelectedInternalDisk = embedded.SupportedInternalDisks[1];
+            Assert.Equal(12, embedded.NumberOfInternalDisks);
+            Assert.Equal(12, embedded.SelectedSystem.AllDrives.Count(d => d.PhysicalModelIfKnown.PartNumber == "X298A"));
+            Assert.Equal(12, embedded.StorageSummary.Summary.DriveCountSummary.TotalCount);
+
+            // A scenario's system with six internal drives opens with them selected; raising the count adds the rest.
+            var scenario = new ScenarioModel(new SimpleStorageForModels());
+            StorageSystem system = new StorageSystemBuilder().CreateSystem(scenario, "FAS2040", "8.1");
+            StorageSystemShelfGroupFactory.AddEmbeddedDrives(system, embedded.SupportedInternalDisks[0], 6, ByHand);
+            var reopened = Workspace(scenario).SelectedSystems.Single();
+            Assert.Equal(("X291A", 6), (reopened.SelectedInternalDisk.DriveRow.PartNumber, reopened.NumberOfInternalDisks));
+            reopened.NumberOfInternalDisks = 12;
+            Assert.Equal(12, system.AllDrives.Count);
+        }
+
+        [Fact]
+        public void Shelves_are_added_by_model_with_their_largest_drive_and_narrow_the_releases_and_platforms_offered()
+        {
+            var storage = Workspace().SelectedSystems.Single();
+            var shelves = storage.SelectedShelfGroups;
+            shelves.AddDS14MK2FCShelfCommand.Execute(null);
+            shelves.AddDS2246ShelfCommand.Execute(null);
+            shelves.AddDS4243ShelfCommand.Execute(null);
+            // A second shelf of the same drive joins its group.
+            shelves.AddDS4243ShelfCommand.Execute(null);
+            Assert.Equal(new[] { "DS14-Mk2-FC X290A 1", "DS2246 X421A 1", "DS4243 X302A 2" },
+                shelves.ShelfGroupViews.Select(g => g.ShelfModelName + " " + g.MyDrive.DriveRow.PartNumber + " " + g.NumberOfShelves));
+
+            // Only release 8.1 of the FAS6080HA takes DS14-Mk2-FC shelves.
+            Assert.Equal(new[] { "8.1" }, storage.SupportedBoundPlatform.Select(b => b.Version));
+            Assert.Equal(new[] { "FAS6080HA" }, storage.SupportedPlatforms.Select(p => p.Name));
+
+            // A group grows by shelves of its drive; fewer than one shelf is ignored.
+            var ds4243 = shelves.ShelfGroupViews[2];
+            ds4243.NumberOfShelves = 4;
+            ds4243.NumberOfShelves = 0;
+            Assert.Equal(4, ds4243.NumberOfShelves);
+            Assert.Equal(14 + 24 + 96, shelves.DiskDriveCapacitySummary.Last().DriveCountAndCapacitySummary.DriveCountSummary.TotalCount);
+
+            shelves.DeleteShelf(shelves.ShelfGroupViews[0]);
+            Assert.Equal(120, storage.SelectedSystem.AllDrives.Count);
+            Assert.Equal(new[] { "8.1", "7.3.1" }, storage.SupportedBoundPlatform.Select(b => b.Version));
+        }
+
+        [Fact]
+        public void Aggregates_built_as_the_dialog_builds_them_show_in_the_controller_s_list_and_go_when_deleted()
+        {
+            var workspace = Workspace();
+            workspace.SelectedHAPlatform = dm.PlatformModel["FAS3140HA"];
+            var storage = workspace.SelectedSystems.Last();
+            var system = storage.SelectedSystem;
+            storage.SelectedShelfGroups.AddDS4243ShelfCommand.Execute(null);
+            storage.SelectedShelfGroups.AddDS4243ShelfCommand.Execute(null);
+            var drive = system.AllDrives.First().CapacitySummary;
+
+            // The dialog's limiter: a 32-bit aggregate holds fewer drives, and a count past the maximum is refused.
+            var limiter = new AggregateLimitFinder(system.BoundPlatformIfKnown, drive) { SelectedAggregateType = AggregateType.B64 };
+            var largest64 = limiter.LargestPossibleDriveCount;
+            limiter.SelectedAggregateType = AggregateType.B32;
+            Assert.True(limiter.LargestPossibleDriveCount < largest64);
+            Assert.Throws<System.ArgumentOutOfRangeException>(() => limiter.SelectedDriveCount = limiter.LargestPossibleDriveCount + 1);
+
+            var aggregates = storage.SelectedAggregates;
+            var builder = new AggregateBuilder(system);
+            var pool = builder.GetDriveGroupsForController(aggregates.PrimaryController).First(g => g.GetOverallDriveSummary().Equals(drive));
+            var aggregate = builder.BuildNewAggregatePlan(pool, limiter.SelectedRaidType, limiter.SelectedRaidSize, limiter.SelectedDriveCount, limiter.SelectedAggregateType)
+                .CreatePlannedAggregateAndPolicySpares("data1");
+            aggregate.SnapReserve = 0.05m;
+            aggregates.AcceptAddAggregate();
+
+            var row = aggregates.PrimaryAggregates.Single();
+            Assert.Equal(("data1", limiter.SelectedDriveCount), (row.AggregateName, aggregate.Drives.Count));
+            Assert.Equal((decimal)aggregates.PrimaryUsableSpace, (decimal)aggregates.TotalUsableSpace);
+            Assert.True((decimal)aggregates.PrimaryUsableSpace > 0);
+            Assert.Empty(aggregates.PartnerAggregates);
+
+            aggregates.DeleteAggregate(row);
+            Assert.Empty(aggregates.PrimaryAggregates);
+            Assert.Equal(0m, (decimal)aggregates.TotalUsableSpace);
+        }
+
+        [Fact]
+        public void Renaming_a_system_names_its_controllers_and_a_name_held_by_another_system_is_taken()
+        {
+            var workspace = Workspace();
+            workspace.SelectedStandAlonePlatform = dm.PlatformModel["FAS2040"];
+            var pair = workspace.SelectedSystems[0];
+            var single = workspace.SelectedSystems[1];
+
+            pair.CanEditName = true;
+            pair.StorageSystemName = @"north\south";
+            single.StorageSystemName = "east";
+
+            Assert.Equal(new[] { "north", "south" }, pair.SelectedSystem.Controllers.Select(c => c.Name));
+            Assert.Equal((@"north\south", false), (pair.StorageSystemName, pair.CanEditName));
+            Assert.Equal("east", single.SelectedSystem.Controllers.Single().Name);
+            Assert.True(single.IsSystemNameExists("south"));
+            Assert.False(pair.IsSystemNameExists("south"));
+            Assert.False(pair.IsSystemNameExists("East"));
         }
 
         [Fact]
