@@ -13,6 +13,7 @@ namespace GaldaLor.Synergy.Plugin
         public static readonly IPluginCategory Workbench = new PluginCategory("Workbench", "CapacityTools");
         public static readonly IPluginCategory Efficiency = new PluginCategory("Efficiency", "CapacityTools");
         public static readonly IPluginCategory Performance = new PluginCategory("Performance", "PerformanceTools");
+        public static readonly IPluginCategory Requirements = new PluginCategory("Requirements", "Requirements");
 
         public static Version GetPluginVersion(this IPlugin plugin)
         {

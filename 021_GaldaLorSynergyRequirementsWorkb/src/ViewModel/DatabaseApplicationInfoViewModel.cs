@@ -14,10 +14,10 @@ using System.Windows;
 using GaldaLor.Synergy.Core.Aspects;
 using GaldaLor.Synergy.Core.Interfaces;
 using GaldaLor.Synergy.Model.Things;
-using GaldaLor.Synergy.RequirementsWorkbench.Resources.Properties;
 
 namespace GaldaLor.Synergy.RequirementsWorkbench.DatabaseApplication.ViewModel
 {
+    using GaldaLor.Synergy.RequirementsWorkbench.Resources.Properties;
     /// <summary>
     /// Only the Application setter raises a change notification explicitly, so every other
     /// notification must come from this attribute.

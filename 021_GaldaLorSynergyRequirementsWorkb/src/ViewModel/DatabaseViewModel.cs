@@ -12,7 +12,7 @@ using GaldaLor.Synergy.RequirementsWorkbench.Interfaces;
 
 namespace GaldaLor.Synergy.RequirementsWorkbench.DatabaseApplication.ViewModel
 {
-    public class DatabaseViewModel : BaseViewModel, IHaveOnPropertyChangedMethod
+    public class DatabaseViewModel : BaseViewModel
     {
         /// <summary>
         /// The setters are private, so each child view model is assigned only in the constructor.

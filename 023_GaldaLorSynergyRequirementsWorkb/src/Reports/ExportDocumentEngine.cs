@@ -411,7 +411,7 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.Plugin.Reports
                 util.SetDocumentProperty(doc, "Profile" + index + "_RandomReadLatency",         app.ContainsKey("RandomReadLatency"+index)      ?   app["RandomReadLatency"+index]      :   "0");
             }
 
-            RemoveUndefinedProfiles(doc, numberOfProfiles, totalProfiles);
+            RemoveUndefinedProfiles(doc, numberOfProfiles + 1, totalProfiles);
 
             //Force repagination of pages
             doc.Range.UpdateFields();

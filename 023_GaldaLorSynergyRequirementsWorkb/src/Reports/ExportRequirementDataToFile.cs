@@ -6,7 +6,6 @@
 using Microsoft.Win32;
 using GaldaLor.Synergy.Model.Things;
 using GaldaLor.Synergy.MyPortfolio.Model;
-using GaldaLor.Synergy.RequirementsWorkbench.Plugin.Export;
 using GaldaLor.Synergy.RequirementsWorkbench.Resources.Properties;
 using Aspose.Words;
 using System.Windows;

@@ -5,7 +5,6 @@
 using System.Windows;
 using System.Windows.Controls;
 using GaldaLor.Synergy.RequirementsWorkbench.Common.ViewModel;
-using GaldaLor.Synergy.RequirementsWorkbench.Common.Interface;
 
 namespace GaldaLor.Synergy.RequirementsWorkbench.Plugin.View
 {

@@ -1,5 +1,5 @@
 /*
- * Code-behind that only loads the welcome view's markup, a grid holding an empty canvas.
+ * Code-behind that only loads the welcome view's markup, a grid holding a canvas with its text.
  */
 using System.Windows;
 using System.Windows.Controls;

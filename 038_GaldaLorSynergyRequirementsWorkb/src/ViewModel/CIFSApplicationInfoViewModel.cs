@@ -11,11 +11,11 @@ using System.Collections.ObjectModel;
 using System.Linq;
 using GaldaLor.Synergy.Common.Utility;
 using GaldaLor.Synergy.Core.Aspects;
-using GaldaLor.Synergy.RequirementsWorkbench.Resources.Properties;
 using GaldaLor.Synergy.Model.Things;
 
 namespace GaldaLor.Synergy.RequirementsWorkbench.CIFSApplication.ViewModel
 {
+    using GaldaLor.Synergy.RequirementsWorkbench.Resources.Properties;
     [AutoNotifyPropertyChanged]
     public class CIFSApplicationInfoViewModel
     {

@@ -13,7 +13,6 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.CustomApplication.ViewModel
     using GaldaLor.Synergy.Common.Utility;
     using GaldaLor.Synergy.Core.Aspects;
     using GaldaLor.Synergy.Model.Things;
-    using GaldaLor.Synergy.RequirementsWorkbench.Common.Utilities;
     using GaldaLor.Synergy.RequirementsWorkbench.Common.ViewModel;
     using GaldaLor.Synergy.RequirementsWorkbench.Interfaces;
     using GaldaLor.Synergy.RequirementsWorkbench.Resources.Properties;

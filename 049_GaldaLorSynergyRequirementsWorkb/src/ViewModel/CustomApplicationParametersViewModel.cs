@@ -20,7 +20,7 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.CustomApplication.ViewModel
     /// The aspect attribute covers the whole class, and no property raises change events by hand.
     /// </summary>
     [AutoNotifyPropertyChanged]
-    public class CustomApplicationParametersViewModel : IHaveOnPropertyChangedMethod
+    public class CustomApplicationParametersViewModel
     {
         #region StringConstant
 

@@ -13,7 +13,6 @@ using System.Linq;
 using System.Windows;
 using GaldaLor.Synergy.Model.Things;
 using System.Collections.ObjectModel;
-using GaldaLor.Synergy.RequirementsWorkbench.Resources.Properties;
 using GaldaLor.Synergy.Common.Utility;
 using GaldaLor.Synergy.Core.Aspects;
 using WindowsApp = System.Windows.Application;
@@ -22,6 +21,7 @@ using GaldaLor.Synergy.Core.Interfaces;
 
 namespace GaldaLor.Synergy.RequirementsWorkbench.ExchangeApplication.ViewModel
 {
+    using GaldaLor.Synergy.RequirementsWorkbench.Resources.Properties;
     [AutoNotifyPropertyChanged]
     public class ExchangeApplicationInfoViewModel
     {

@@ -15,7 +15,6 @@ using System;
 using GaldaLor.Synergy.Core.Aspects;
 using GaldaLor.Synergy.Core.Interfaces;
 using GaldaLor.Synergy.RequirementsWorkbench.Common;
-using GaldaLor.Synergy.Resources.Interfaces;
 using GaldaLor.Synergy.Resources;
 using GaldaLor.Synergy.Model.Things;
 

@@ -1,7 +1,8 @@
 // Stand-in for Aspose.Words: a document read from a Word Open XML package (DocumentFormat.OpenXml)
 // whatever the file's extension: sections, paragraphs, runs, fields, tables and pictures, and its custom
-// properties. Save writes the package back with the same styles and settings; SaveToPdf, PageCount and
-// RenderToScale lay the text out in pages of the sections' size.
+// properties; sections imported from other documents join it with their own formatting. Save writes the
+// package back with the same styles and settings; SaveToPdf, PageCount and RenderToScale lay the text out
+// in pages of the sections' size.
 using System.Drawing;
 using System.IO;
 using Aspose.Words.Properties;
@@ -31,6 +32,21 @@ namespace Aspose.Words
         public Section FirstSection => (Section)FirstChild;
 
         public int PageCount => DocumentLayout.Pages(this).Count;
+
+        public SectionCollection Sections => new SectionCollection(this);
+
+        public Range Range => new Range(this);
+
+        /// <summary>A copy of a node of another document (with its children when isImportChildren) that belongs to this one.</summary>
+        public Node ImportNode(Node srcNode, bool isImportChildren)
+        {
+            var node = srcNode.Clone(isImportChildren);
+            node.Document = this;
+            if (node is CompositeNode composite)
+                foreach (var descendant in composite.Descendants())
+                    descendant.Document = this;
+            return node;
+        }
 
         /// <summary>Shows in each DOCPROPERTY field the value of the custom property it names.</summary>
         public void UpdateFields()
