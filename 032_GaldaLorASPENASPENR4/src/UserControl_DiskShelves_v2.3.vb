@@ -1,7 +1,7 @@
 Imports Syncfusion.Windows.Forms.Grid
 Imports System.Data
 Imports GaldaLor.ASPEN.ASPEN_R4.helper
-Imports GaldaLor.ASPEN.ASPEN_R4.TreeUtils
+Imports CalreRix.TreeUtils
 Imports CalreRix.SDS_Globals
 Imports CalreRix.RDS_process
 Imports Syncfusion.Windows.Forms.Tools

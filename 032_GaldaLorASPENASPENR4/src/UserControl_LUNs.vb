@@ -1,4 +1,4 @@
-Imports GaldaLor.ASPEN.ASPEN_R4.TreeUtils
+Imports CalreRix.TreeUtils
 Imports CalreRix
 Imports CalreRix.FilerDataSet
 Imports CalreRix.WAFL

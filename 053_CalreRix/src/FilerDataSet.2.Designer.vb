@@ -3,7 +3,7 @@ Partial Public Class FilerDataSet
     
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
-    Friend Sub InitVars(ByVal initTable As Boolean)
+    Friend Overloads Sub InitVars(ByVal initTable As Boolean)
         Me.tableStorageSystem = CType(MyBase.Tables("StorageSystem"),StorageSystemDataTable)
         If (initTable = true) Then
             If (Not (Me.tableStorageSystem) Is Nothing) Then

@@ -16,7 +16,35 @@ namespace Syncfusion.Windows.Forms.Tools
             Text = text;
         }
 
+        /// <summary>A tree's Root: a node outside the tree whose children are the tree's top-level nodes.</summary>
+        internal TreeNodeAdv(TreeNodeAdvCollection treeNodes)
+        {
+            Nodes = treeNodes;
+        }
+
         public new TreeNodeAdvCollection Nodes { get; }
+
+        public bool HasChildren => Nodes.Count > 0;
+
+        /// <summary>How Sort orders the child nodes by their text.</summary>
+        public SortOrder SortOrder { get; set; }
+
+        public void Sort()
+        {
+            if (SortOrder == SortOrder.None) return;
+            var children = new System.Collections.Generic.List<TreeNodeAdv>();
+            foreach (TreeNodeAdv child in Nodes) children.Add(child);
+            children.Sort((a, b) => string.Compare(a.Text, b.Text, System.StringComparison.CurrentCulture) * (SortOrder == SortOrder.Descending ? -1 : 1));
+            Nodes.Clear();
+            foreach (TreeNodeAdv child in children) Nodes.Add(child);
+        }
+
+        /// <summary>Moves the node (with its children) to the end of another collection.</summary>
+        public void Move(TreeNodeAdvCollection destination)
+        {
+            Remove();
+            destination.Add(this);
+        }
 
         /// <summary>Images from the tree's LeftImageList shown before the text; the first is drawn.</summary>
         public int[] LeftImageIndices
@@ -37,6 +65,8 @@ namespace Syncfusion.Windows.Forms.Tools
         }
 
         public TreeNodeAdv this[int index] => (TreeNodeAdv)nodes[index];
+
+        public int Count => nodes.Count;
 
         public int Add(TreeNodeAdv node) => nodes.Add(node);
 

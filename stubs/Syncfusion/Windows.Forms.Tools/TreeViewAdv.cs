@@ -13,7 +13,13 @@ namespace Syncfusion.Windows.Forms.Tools
         public TreeViewAdv()
         {
             Nodes = new TreeNodeAdvCollection(base.Nodes);
+            Root = new TreeNodeAdv(Nodes);
         }
+
+        /// <summary>The node above the top-level nodes; it is not shown.</summary>
+        public TreeNodeAdv Root { get; }
+
+        public TreeNodeAdv GetNodeAtPoint(System.Drawing.Point point, bool textOnly) => GetNodeAt(point) as TreeNodeAdv;
 
         public event ShowContextMenuEventHandler ShowContextMenu;
 

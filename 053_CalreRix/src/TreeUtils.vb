@@ -137,7 +137,7 @@ Public Module TreeUtils
     '' Creates a new Node in the specified treeview.
     '' If ParentNodeID = -1, it is directly added to the root. Otherwise it searches the tree for the specifed parent and ten adds it directly to it.
     '' Makes the call to find the parent.  Use the call below if you already have the parent node in hand.
-    Friend Function AddNodeToTree(ByVal NodeName As String, ByVal NodeID As Long, ByVal NewNodeType As NodeType, _
+    Public Function AddNodeToTree(ByVal NodeName As String, ByVal NodeID As Long, ByVal NewNodeType As NodeType, _
                                   ByVal ParentID As Long, ByVal ParentType As NodeType, ByVal TargetTreeView As TreeViewAdv, _
                                   Optional ByVal LeftImage As Integer = -1, Optional ByVal sortTreeView As Boolean = True) As Object
 
@@ -191,7 +191,7 @@ Public Module TreeUtils
     End Function
 
     '' Alternate version of AddNodeToTree.  Passes ParentNode as TreeNodeAdv rather than an ID and type.
-    Friend Function AddNodeToTree(ByVal NodeName As String, ByVal NodeID As Long, ByVal NewNodeType As NodeType, _
+    Public Function AddNodeToTree(ByVal NodeName As String, ByVal NodeID As Long, ByVal NewNodeType As NodeType, _
                                   ByVal ParentNode As TreeNodeAdv, Optional ByVal LeftImage As Integer = -1, _
                                   Optional ByVal sorting As SortOrder = SortOrder.Ascending) As Object
         ' Takes the parent directly, so there is no tree search, no timing and no empty-tree
@@ -226,7 +226,7 @@ Public Module TreeUtils
 
     End Function
 
-    Friend Sub ChangeTreeNode(ByVal NodeID As Long, ByVal TargetNodeType As NodeType, ByVal TargetTreeView As TreeViewAdv, ByVal NewName As String)
+    Public Sub ChangeTreeNode(ByVal NodeID As Long, ByVal TargetNodeType As NodeType, ByVal TargetTreeView As TreeViewAdv, ByVal NewName As String)
 
         ' Starts at the tree's Root rather than at the first top-level node, so the top-level
         ' nodes are reached through Root's own children.
@@ -240,7 +240,7 @@ Public Module TreeUtils
         End If
     End Sub
 
-    Friend Sub ChangeTreeNode(ByVal tn As TreeNodeAdv, ByVal NewName As String)
+    Public Sub ChangeTreeNode(ByVal tn As TreeNodeAdv, ByVal NewName As String)
 
         If Not tn Is Nothing Then
             tn.Text = NewName
@@ -249,7 +249,7 @@ Public Module TreeUtils
         End If
     End Sub
 
-    Friend Sub MoveNode(ByVal SourceNodeID As Long, ByVal SourceNodeType As NodeType, ByVal TargetNodeID As Long, ByVal TargetNodeType As NodeType, _
+    Public Sub MoveNode(ByVal SourceNodeID As Long, ByVal SourceNodeType As NodeType, ByVal TargetNodeID As Long, ByVal TargetNodeType As NodeType, _
                                   ByVal TargetTreeView As TreeViewAdv)
 
         ' Both ends are found by type and ID starting from Root.
@@ -265,7 +265,7 @@ Public Module TreeUtils
         End If
     End Sub
 
-    Friend Sub MoveNode(ByVal SourceNode As TreeNodeAdv, ByVal destParentNode As TreeNodeAdv)
+    Public Sub MoveNode(ByVal SourceNode As TreeNodeAdv, ByVal destParentNode As TreeNodeAdv)
 
         ' Same rule as the ID overload: only a change of parent moves the node.
         If Not SourceNode.Parent Is destParentNode Then
@@ -273,14 +273,14 @@ Public Module TreeUtils
         End If
     End Sub
 
-    Friend Sub DeleteTreeNode(ByVal tn As TreeNodeAdv)
+    Public Sub DeleteTreeNode(ByVal tn As TreeNodeAdv)
         ' A Nothing node is ignored, so the result of a search can be passed straight in.
         If Not tn Is Nothing Then
             tn.Remove()
         End If
     End Sub
 
-    Friend Sub DeleteTreeNodeByID(ByVal NodeID As Long, ByVal TargetNodeType As NodeType, ByVal TargetTreeView As TreeViewAdv)
+    Public Sub DeleteTreeNodeByID(ByVal NodeID As Long, ByVal TargetNodeType As NodeType, ByVal TargetTreeView As TreeViewAdv)
         ' An empty tree, or an ID and type that match no node, leaves the tree unchanged.
         If TargetTreeView.Nodes.Count > 0 Then
             Dim DeleteNode As TreeNodeAdv = FindTreeNodeByID(NodeID, TargetNodeType, TargetTreeView.Nodes(0))
@@ -289,7 +289,7 @@ Public Module TreeUtils
     End Sub
 
     '' Searches up the tree for the desired parent type and returns its ID
-    Friend Function GetParentID(ByVal tn As TreeNodeAdv, ByVal ParentType As NodeType) As Long
+    Public Function GetParentID(ByVal tn As TreeNodeAdv, ByVal ParentType As NodeType) As Long
         If tn Is Nothing Then
             Return -1
         End If

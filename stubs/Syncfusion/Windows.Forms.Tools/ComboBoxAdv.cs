@@ -1,0 +1,12 @@
+// Stand-in for Syncfusion Windows Forms Tools (Syncfusion.Windows.Forms.Tools): ComboBoxAdv on a ComboBox.
+using System.ComponentModel;
+using System.Windows.Forms;
+
+namespace Syncfusion.Windows.Forms.Tools
+{
+    public class ComboBoxAdv : ComboBox, ISupportInitialize
+    {
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+}
