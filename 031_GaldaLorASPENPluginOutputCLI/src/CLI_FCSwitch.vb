@@ -62,7 +62,6 @@ Module CLI_FCSwitch
 
             If helper.IsCiscoSwitch(switchdr.SwitchID) Then
 
-                filerdr = FilerDS.Filer.FindByFilerID(switchdr.FilerID)
                 hostname = helper.GetSwitchNameBySwitchID(switchdr.SwitchID)
                 FileName = hostname & "_switchconfig.txt"
 
@@ -116,7 +115,6 @@ Module CLI_FCSwitch
         For Each switchdr In FilerDS.FCSwitch
 
             If helper.IsCiscoSwitch(switchdr.SwitchID) Then
-                filerdr = FilerDS.Filer.FindByFilerID(switchdr.FilerID)
                 hostname = helper.GetSwitchNameBySwitchID(switchdr.SwitchID)
                 FileName = hostname & "_switchconfig.txt"
 
