@@ -120,7 +120,7 @@ Public Class AutoSaveProject
         If filename IsNot Nothing Then
             Dim dirname As String = System.IO.Path.GetDirectoryName(ASPEN_Util.FixFileName(filename))
             Dim fname As String = System.IO.Path.GetFileName(ASPEN_Util.FixFileName(filename))
-            If System.IO.Directory.Exists(ASPEN_Util.FixFileName(dirname)) = False Then System.IO.Directory.CreateDirectory(ASPEN_Util.FixFileName(dirname))
+            If System.IO.Directory.Exists(dirname) = False Then System.IO.Directory.CreateDirectory(dirname)
         Else
             MsgBox("Filename does not defined for this project")
         End If

@@ -506,8 +506,8 @@ Public Class SDSProject
             Dim dirPath As String = Path.GetDirectoryName(ASPEN_Util.FixFileName(filename))
             Dim baseFileName As String = Path.GetFileName(ASPEN_Util.FixFileName(filename))
 
-            If Not Directory.Exists(ASPEN_Util.FixFileName(dirPath)) Then          ' if the necessary subdirectories do not exist, create them
-                Directory.CreateDirectory(ASPEN_Util.FixFileName(dirPath))
+            If Not Directory.Exists(dirPath) Then          ' if the necessary subdirectories do not exist, create them
+                Directory.CreateDirectory(dirPath)
             End If
         Else
             MsgBox("Filename does not defined for this project")
