@@ -274,11 +274,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Hostname() As String
             Get
-                Try 
+                If Me.IsHostnameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFiler.HostnameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Hostname' in table 'Filer' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFiler.HostnameColumn) = value
@@ -300,11 +300,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ONTAPVersion() As String
             Get
-                Try 
+                If Me.IsONTAPVersionNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFiler.ONTAPVersionColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ONTAPVersion' in table 'Filer' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFiler.ONTAPVersionColumn) = value
@@ -315,11 +315,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ClusterPartner() As String
             Get
-                Try 
+                If Me.IsClusterPartnerNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFiler.ClusterPartnerColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ClusterPartner' in table 'Filer' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFiler.ClusterPartnerColumn) = value
@@ -330,11 +330,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property CFMode() As String
             Get
-                Try 
+                If Me.IsCFModeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFiler.CFModeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CFMode' in table 'Filer' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFiler.CFModeColumn) = value
@@ -375,11 +375,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Cabinet() As String
             Get
-                Try 
+                If Me.IsCabinetNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFiler.CabinetColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Cabinet' in table 'Filer' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFiler.CabinetColumn) = value
@@ -420,11 +420,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property PartnerCabinet() As String
             Get
-                Try 
+                If Me.IsPartnerCabinetNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFiler.PartnerCabinetColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'PartnerCabinet' in table 'Filer' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFiler.PartnerCabinetColumn) = value
@@ -480,11 +480,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SerialNumber() As String
             Get
-                Try 
+                If Me.IsSerialNumberNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFiler.SerialNumberColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SerialNumber' in table 'Filer' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFiler.SerialNumberColumn) = value
@@ -1125,11 +1125,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property DiskType() As String
             Get
-                Try 
+                If Me.IsDiskTypeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableAggregate.DiskTypeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'DiskType' in table 'Aggregate' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableAggregate.DiskTypeColumn) = value
@@ -1140,11 +1140,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property RAIDType() As String
             Get
-                Try 
+                If Me.IsRAIDTypeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableAggregate.RAIDTypeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'RAIDType' in table 'Aggregate' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableAggregate.RAIDTypeColumn) = value
@@ -1215,11 +1215,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property UsableSize() As String
             Get
-                Try 
+                If Me.IsUsableSizeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableAggregate.UsableSizeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'UsableSize' in table 'Aggregate' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableAggregate.UsableSizeColumn) = value
@@ -1230,11 +1230,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SnapLock() As String
             Get
-                Try 
+                If Me.IsSnapLockNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableAggregate.SnapLockColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SnapLock' in table 'Aggregate' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableAggregate.SnapLockColumn) = value
@@ -1290,11 +1290,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expController() As String
             Get
-                Try 
+                If Me.IsexpControllerNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableAggregate.expControllerColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expController' in table 'Aggregate' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableAggregate.expControllerColumn) = value
@@ -2025,11 +2025,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expAggregate() As String
             Get
-                Try 
+                If Me.IsexpAggregateNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFlexVol.expAggregateColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expAggregate' in table 'FlexVol' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFlexVol.expAggregateColumn) = value
@@ -2040,11 +2040,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expSize() As String
             Get
-                Try 
+                If Me.IsexpSizeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFlexVol.expSizeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expSize' in table 'FlexVol' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFlexVol.expSizeColumn) = value
@@ -2055,11 +2055,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expUsableSize() As String
             Get
-                Try 
+                If Me.IsexpUsableSizeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFlexVol.expUsableSizeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expUsableSize' in table 'FlexVol' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFlexVol.expUsableSizeColumn) = value
@@ -2115,11 +2115,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property DeleteOrder() As String
             Get
-                Try 
+                If Me.IsDeleteOrderNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFlexVol.DeleteOrderColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'DeleteOrder' in table 'FlexVol' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFlexVol.DeleteOrderColumn) = value
@@ -2130,11 +2130,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Commitment() As String
             Get
-                Try 
+                If Me.IsCommitmentNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFlexVol.CommitmentColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Commitment' in table 'FlexVol' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFlexVol.CommitmentColumn) = value
@@ -2145,11 +2145,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Trigger() As String
             Get
-                Try 
+                If Me.IsTriggerNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFlexVol.TriggerColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Trigger' in table 'FlexVol' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFlexVol.TriggerColumn) = value
@@ -2160,11 +2160,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Guarantee() As String
             Get
-                Try 
+                If Me.IsGuaranteeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFlexVol.GuaranteeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Guarantee' in table 'FlexVol' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFlexVol.GuaranteeColumn) = value
@@ -2250,11 +2250,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property DeferDelete() As String
             Get
-                Try 
+                If Me.IsDeferDeleteNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFlexVol.DeferDeleteColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'DeferDelete' in table 'FlexVol' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFlexVol.DeferDeleteColumn) = value
@@ -2265,11 +2265,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Prefix() As String
             Get
-                Try 
+                If Me.IsPrefixNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFlexVol.PrefixColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Prefix' in table 'FlexVol' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFlexVol.PrefixColumn) = value
@@ -2280,11 +2280,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property DestroyList() As String
             Get
-                Try 
+                If Me.IsDestroyListNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFlexVol.DestroyListColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'DestroyList' in table 'FlexVol' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFlexVol.DestroyListColumn) = value

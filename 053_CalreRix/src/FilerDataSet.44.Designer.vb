@@ -49,11 +49,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Name() As String
             Get
-                Try 
+                If Me.IsNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableiGroup.NameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Name' in table 'iGroup' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableiGroup.NameColumn) = value
@@ -64,11 +64,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property OSType() As String
             Get
-                Try 
+                If Me.IsOSTypeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableiGroup.OSTypeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'OSType' in table 'iGroup' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableiGroup.OSTypeColumn) = value
@@ -79,11 +79,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Type() As String
             Get
-                Try 
+                If Me.IsTypeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableiGroup.TypeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Type' in table 'iGroup' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableiGroup.TypeColumn) = value
@@ -109,11 +109,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expController() As String
             Get
-                Try 
+                If Me.IsexpControllerNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableiGroup.expControllerColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expController' in table 'iGroup' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableiGroup.expControllerColumn) = value
@@ -306,11 +306,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property PortName() As String
             Get
-                Try 
+                If Me.IsPortNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFilerPort.PortNameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'PortName' in table 'FilerPort' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFilerPort.PortNameColumn) = value
@@ -321,11 +321,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property PortType() As String
             Get
-                Try 
+                If Me.IsPortTypeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFilerPort.PortTypeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'PortType' in table 'FilerPort' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFilerPort.PortTypeColumn) = value
@@ -336,11 +336,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property WWPN() As String
             Get
-                Try 
+                If Me.IsWWPNNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFilerPort.WWPNColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'WWPN' in table 'FilerPort' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFilerPort.WWPNColumn) = value
@@ -351,11 +351,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property PortMode() As String
             Get
-                Try 
+                If Me.IsPortModeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFilerPort.PortModeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'PortMode' in table 'FilerPort' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFilerPort.PortModeColumn) = value
@@ -396,11 +396,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expController() As String
             Get
-                Try 
+                If Me.IsexpControllerNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFilerPort.expControllerColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expController' in table 'FilerPort' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFilerPort.expControllerColumn) = value
@@ -580,11 +580,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property DiskType() As String
             Get
-                Try 
+                If Me.IsDiskTypeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableDiskAllocation.DiskTypeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'DiskType' in table 'DiskAllocation' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableDiskAllocation.DiskTypeColumn) = value
@@ -595,11 +595,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property RawSize() As String
             Get
-                Try 
+                If Me.IsRawSizeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableDiskAllocation.RawSizeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'RawSize' in table 'DiskAllocation' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableDiskAllocation.RawSizeColumn) = value
@@ -640,11 +640,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expController() As String
             Get
-                Try 
+                If Me.IsexpControllerNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableDiskAllocation.expControllerColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expController' in table 'DiskAllocation' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableDiskAllocation.expControllerColumn) = value
@@ -948,11 +948,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Name() As String
             Get
-                Try 
+                If Me.IsNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableVIF.NameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Name' in table 'VIF' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableVIF.NameColumn) = value
@@ -978,11 +978,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property IPAddress() As String
             Get
-                Try 
+                If Me.IsIPAddressNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableVIF.IPAddressColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'IPAddress' in table 'VIF' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableVIF.IPAddressColumn) = value
@@ -993,11 +993,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Netmask() As String
             Get
-                Try 
+                If Me.IsNetmaskNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableVIF.NetmaskColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Netmask' in table 'VIF' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableVIF.NetmaskColumn) = value
@@ -1008,11 +1008,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property DefaultRoute() As String
             Get
-                Try 
+                If Me.IsDefaultRouteNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableVIF.DefaultRouteColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'DefaultRoute' in table 'VIF' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableVIF.DefaultRouteColumn) = value
@@ -1023,11 +1023,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property VIFType() As String
             Get
-                Try 
+                If Me.IsVIFTypeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableVIF.VIFTypeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'VIFType' in table 'VIF' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableVIF.VIFTypeColumn) = value
@@ -1083,11 +1083,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property PartnerAddress() As String
             Get
-                Try 
+                If Me.IsPartnerAddressNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableVIF.PartnerAddressColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'PartnerAddress' in table 'VIF' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableVIF.PartnerAddressColumn) = value
@@ -1098,11 +1098,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expController() As String
             Get
-                Try 
+                If Me.IsexpControllerNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableVIF.expControllerColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expController' in table 'VIF' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableVIF.expControllerColumn) = value
@@ -1113,11 +1113,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expIPSpace() As String
             Get
-                Try 
+                If Me.IsexpIPSpaceNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableVIF.expIPSpaceColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expIPSpace' in table 'VIF' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableVIF.expIPSpaceColumn) = value
@@ -1535,11 +1535,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Hostname() As String
             Get
-                Try 
+                If Me.IsHostnameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableNFSExport.HostnameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Hostname' in table 'NFSExport' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableNFSExport.HostnameColumn) = value
@@ -1565,11 +1565,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expVolume() As String
             Get
-                Try 
+                If Me.IsexpVolumeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableNFSExport.expVolumeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expVolume' in table 'NFSExport' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableNFSExport.expVolumeColumn) = value
@@ -1595,11 +1595,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expQtree() As String
             Get
-                Try 
+                If Me.IsexpQtreeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableNFSExport.expQtreeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expQtree' in table 'NFSExport' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableNFSExport.expQtreeColumn) = value
@@ -1610,11 +1610,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Path() As String
             Get
-                Try 
+                If Me.IsPathNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableNFSExport.PathColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Path' in table 'NFSExport' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableNFSExport.PathColumn) = value
@@ -1625,11 +1625,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ExportString() As String
             Get
-                Try 
+                If Me.IsExportStringNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableNFSExport.ExportStringColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ExportString' in table 'NFSExport' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableNFSExport.ExportStringColumn) = value
@@ -1640,11 +1640,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expFullPath() As String
             Get
-                Try 
+                If Me.IsexpFullPathNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableNFSExport.expFullPathColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expFullPath' in table 'NFSExport' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableNFSExport.expFullPathColumn) = value
@@ -1898,11 +1898,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property DestQtree() As String
             Get
-                Try 
+                If Me.IsDestQtreeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapMirror.DestQtreeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'DestQtree' in table 'SnapMirror' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapMirror.DestQtreeColumn) = value
@@ -1913,11 +1913,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Options() As String
             Get
-                Try 
+                If Me.IsOptionsNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapMirror.OptionsColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Options' in table 'SnapMirror' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapMirror.OptionsColumn) = value
@@ -1958,11 +1958,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property wsize() As String
             Get
-                Try 
+                If Me.IswsizeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapMirror.wsizeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'wsize' in table 'SnapMirror' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapMirror.wsizeColumn) = value
@@ -1973,11 +1973,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property outstanding() As String
             Get
-                Try 
+                If Me.IsoutstandingNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapMirror.outstandingColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'outstanding' in table 'SnapMirror' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapMirror.outstandingColumn) = value
@@ -1988,11 +1988,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SchedMinutes() As String
             Get
-                Try 
+                If Me.IsSchedMinutesNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapMirror.SchedMinutesColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SchedMinutes' in table 'SnapMirror' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapMirror.SchedMinutesColumn) = value
@@ -2003,11 +2003,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SchedHours() As String
             Get
-                Try 
+                If Me.IsSchedHoursNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapMirror.SchedHoursColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SchedHours' in table 'SnapMirror' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapMirror.SchedHoursColumn) = value
@@ -2018,11 +2018,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SchedDOM() As String
             Get
-                Try 
+                If Me.IsSchedDOMNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapMirror.SchedDOMColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SchedDOM' in table 'SnapMirror' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapMirror.SchedDOMColumn) = value
@@ -2033,11 +2033,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SchedDOW() As String
             Get
-                Try 
+                If Me.IsSchedDOWNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapMirror.SchedDOWColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SchedDOW' in table 'SnapMirror' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapMirror.SchedDOWColumn) = value
@@ -2048,11 +2048,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expSrcPath() As String
             Get
-                Try 
+                If Me.IsexpSrcPathNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapMirror.expSrcPathColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expSrcPath' in table 'SnapMirror' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapMirror.expSrcPathColumn) = value
@@ -2063,11 +2063,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expDestPath() As String
             Get
-                Try 
+                If Me.IsexpDestPathNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapMirror.expDestPathColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expDestPath' in table 'SnapMirror' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapMirror.expDestPathColumn) = value
@@ -2078,11 +2078,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expSchedule() As String
             Get
-                Try 
+                If Me.IsexpScheduleNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapMirror.expScheduleColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expSchedule' in table 'SnapMirror' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapMirror.expScheduleColumn) = value
@@ -2386,11 +2386,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property FilerAID() As String
             Get
-                Try 
+                If Me.IsFilerAIDNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableDiskLoop.FilerAIDColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'FilerAID' in table 'DiskLoop' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableDiskLoop.FilerAIDColumn) = value
@@ -2401,11 +2401,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property FilerAPortID() As String
             Get
-                Try 
+                If Me.IsFilerAPortIDNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableDiskLoop.FilerAPortIDColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'FilerAPortID' in table 'DiskLoop' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableDiskLoop.FilerAPortIDColumn) = value
@@ -2416,11 +2416,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property FilerBID() As String
             Get
-                Try 
+                If Me.IsFilerBIDNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableDiskLoop.FilerBIDColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'FilerBID' in table 'DiskLoop' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableDiskLoop.FilerBIDColumn) = value
@@ -2431,11 +2431,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property FilerBPortID() As String
             Get
-                Try 
+                If Me.IsFilerBPortIDNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableDiskLoop.FilerBPortIDColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'FilerBPortID' in table 'DiskLoop' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableDiskLoop.FilerBPortIDColumn) = value
@@ -2446,11 +2446,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property FC_or_ATA() As String
             Get
-                Try 
+                If Me.IsFC_or_ATANull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableDiskLoop.FC_or_ATAColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'FC_or_ATA' in table 'DiskLoop' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableDiskLoop.FC_or_ATAColumn) = value
@@ -2461,11 +2461,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property OutAPortID() As String
             Get
-                Try 
+                If Me.IsOutAPortIDNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableDiskLoop.OutAPortIDColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'OutAPortID' in table 'DiskLoop' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableDiskLoop.OutAPortIDColumn) = value
@@ -2476,11 +2476,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property OutBPortID() As String
             Get
-                Try 
+                If Me.IsOutBPortIDNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableDiskLoop.OutBPortIDColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'OutBPortID' in table 'DiskLoop' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableDiskLoop.OutBPortIDColumn) = value
@@ -2506,11 +2506,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property LoopDescription() As String
             Get
-                Try 
+                If Me.IsLoopDescriptionNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableDiskLoop.LoopDescriptionColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'LoopDescription' in table 'DiskLoop' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableDiskLoop.LoopDescriptionColumn) = value

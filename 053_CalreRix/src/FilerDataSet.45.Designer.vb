@@ -156,11 +156,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Type() As String
             Get
-                Try 
+                If Me.IsTypeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLUN.TypeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Type' in table 'LUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLUN.TypeColumn) = value
@@ -171,11 +171,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Comment() As String
             Get
-                Try 
+                If Me.IsCommentNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLUN.CommentColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Comment' in table 'LUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLUN.CommentColumn) = value
@@ -186,11 +186,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property MappedTo() As String
             Get
-                Try 
+                If Me.IsMappedToNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLUN.MappedToColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'MappedTo' in table 'LUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLUN.MappedToColumn) = value
@@ -201,11 +201,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ResourceGroup() As String
             Get
-                Try 
+                If Me.IsResourceGroupNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLUN.ResourceGroupColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ResourceGroup' in table 'LUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLUN.ResourceGroupColumn) = value
@@ -216,11 +216,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property MountPoint() As String
             Get
-                Try 
+                If Me.IsMountPointNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLUN.MountPointColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'MountPoint' in table 'LUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLUN.MountPointColumn) = value
@@ -246,11 +246,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property PresetValue() As String
             Get
-                Try 
+                If Me.IsPresetValueNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLUN.PresetValueColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'PresetValue' in table 'LUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLUN.PresetValueColumn) = value
@@ -291,11 +291,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expController() As String
             Get
-                Try 
+                If Me.IsexpControllerNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLUN.expControllerColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expController' in table 'LUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLUN.expControllerColumn) = value
@@ -306,11 +306,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expFullPath() As String
             Get
-                Try 
+                If Me.IsexpFullPathNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLUN.expFullPathColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expFullPath' in table 'LUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLUN.expFullPathColumn) = value
@@ -336,11 +336,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expSize() As String
             Get
-                Try 
+                If Me.IsexpSizeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLUN.expSizeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expSize' in table 'LUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLUN.expSizeColumn) = value
@@ -351,11 +351,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property AllocatedPct() As String
             Get
-                Try 
+                If Me.IsAllocatedPctNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLUN.AllocatedPctColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'AllocatedPct' in table 'LUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLUN.AllocatedPctColumn) = value
@@ -366,11 +366,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expFlexVol() As String
             Get
-                Try 
+                If Me.IsexpFlexVolNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLUN.expFlexVolColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expFlexVol' in table 'LUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLUN.expFlexVolColumn) = value
@@ -381,11 +381,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expQTree() As String
             Get
-                Try 
+                If Me.IsexpQTreeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLUN.expQTreeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expQTree' in table 'LUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLUN.expQTreeColumn) = value
@@ -1188,11 +1188,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Hostname() As String
             Get
-                Try 
+                If Me.IsHostnameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHost.HostnameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Hostname' in table 'Host' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHost.HostnameColumn) = value
@@ -1203,11 +1203,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property OS() As String
             Get
-                Try 
+                If Me.IsOSNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHost.OSColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'OS' in table 'Host' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHost.OSColumn) = value
@@ -1218,11 +1218,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property IPAddress() As String
             Get
-                Try 
+                If Me.IsIPAddressNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHost.IPAddressColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'IPAddress' in table 'Host' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHost.IPAddressColumn) = value
@@ -1233,11 +1233,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ClusterGroup() As String
             Get
-                Try 
+                If Me.IsClusterGroupNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHost.ClusterGroupColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ClusterGroup' in table 'Host' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHost.ClusterGroupColumn) = value
@@ -1248,11 +1248,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SnapDrive() As String
             Get
-                Try 
+                If Me.IsSnapDriveNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHost.SnapDriveColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SnapDrive' in table 'Host' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHost.SnapDriveColumn) = value
@@ -1263,11 +1263,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SnapDriveSvcAccount() As String
             Get
-                Try 
+                If Me.IsSnapDriveSvcAccountNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHost.SnapDriveSvcAccountColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SnapDriveSvcAccount' in table 'Host' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHost.SnapDriveSvcAccountColumn) = value
@@ -1846,11 +1846,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property HBADescription() As String
             Get
-                Try 
+                If Me.IsHBADescriptionNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHBA.HBADescriptionColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'HBADescription' in table 'HBA' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHBA.HBADescriptionColumn) = value
@@ -1861,11 +1861,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Transport() As String
             Get
-                Try 
+                If Me.IsTransportNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHBA.TransportColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Transport' in table 'HBA' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHBA.TransportColumn) = value
@@ -1876,11 +1876,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Address() As String
             Get
-                Try 
+                If Me.IsAddressNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHBA.AddressColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Address' in table 'HBA' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHBA.AddressColumn) = value
@@ -1891,11 +1891,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Firmware() As String
             Get
-                Try 
+                If Me.IsFirmwareNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHBA.FirmwareColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Firmware' in table 'HBA' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHBA.FirmwareColumn) = value
@@ -1906,11 +1906,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Driver() As String
             Get
-                Try 
+                If Me.IsDriverNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHBA.DriverColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Driver' in table 'HBA' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHBA.DriverColumn) = value
@@ -1921,11 +1921,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property MultipathDriver() As String
             Get
-                Try 
+                If Me.IsMultipathDriverNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHBA.MultipathDriverColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'MultipathDriver' in table 'HBA' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHBA.MultipathDriverColumn) = value
@@ -1936,11 +1936,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Manufacturer() As String
             Get
-                Try 
+                If Me.IsManufacturerNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHBA.ManufacturerColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Manufacturer' in table 'HBA' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHBA.ManufacturerColumn) = value
@@ -1951,11 +1951,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Model() As String
             Get
-                Try 
+                If Me.IsModelNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHBA.ModelColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Model' in table 'HBA' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHBA.ModelColumn) = value
@@ -1966,11 +1966,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Hostname() As String
             Get
-                Try 
+                If Me.IsHostnameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableHBA.HostnameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Hostname' in table 'HBA' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableHBA.HostnameColumn) = value
@@ -2363,11 +2363,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property CardModel() As String
             Get
-                Try 
+                If Me.IsCardModelNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tablePCICards.CardModelColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CardModel' in table 'PCICards' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tablePCICards.CardModelColumn) = value
@@ -2378,11 +2378,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property CardDescription() As String
             Get
-                Try 
+                If Me.IsCardDescriptionNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tablePCICards.CardDescriptionColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CardDescription' in table 'PCICards' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tablePCICards.CardDescriptionColumn) = value
@@ -2393,11 +2393,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property CardType() As String
             Get
-                Try 
+                If Me.IsCardTypeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tablePCICards.CardTypeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CardType' in table 'PCICards' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tablePCICards.CardTypeColumn) = value

@@ -567,11 +567,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property CompanyName() As String
             Get
-                Try 
+                If Me.IsCompanyNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableProject.CompanyNameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CompanyName' in table 'Project' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableProject.CompanyNameColumn) = value
@@ -582,11 +582,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property CompanyAddress() As String
             Get
-                Try 
+                If Me.IsCompanyAddressNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableProject.CompanyAddressColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CompanyAddress' in table 'Project' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableProject.CompanyAddressColumn) = value
@@ -597,11 +597,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property CompanyCityStatePostal() As String
             Get
-                Try 
+                If Me.IsCompanyCityStatePostalNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableProject.CompanyCityStatePostalColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CompanyCityStatePostal' in table 'Project' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableProject.CompanyCityStatePostalColumn) = value
@@ -612,11 +612,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ProjectName() As String
             Get
-                Try 
+                If Me.IsProjectNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableProject.ProjectNameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ProjectName' in table 'Project' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableProject.ProjectNameColumn) = value
@@ -627,11 +627,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SalesOrderNumber() As String
             Get
-                Try 
+                If Me.IsSalesOrderNumberNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableProject.SalesOrderNumberColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SalesOrderNumber' in table 'Project' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableProject.SalesOrderNumberColumn) = value
@@ -642,11 +642,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property PSAProjectNumber() As String
             Get
-                Try 
+                If Me.IsPSAProjectNumberNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableProject.PSAProjectNumberColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'PSAProjectNumber' in table 'Project' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableProject.PSAProjectNumberColumn) = value
@@ -657,11 +657,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ConsultantName() As String
             Get
-                Try 
+                If Me.IsConsultantNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableProject.ConsultantNameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ConsultantName' in table 'Project' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableProject.ConsultantNameColumn) = value
@@ -672,11 +672,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ConsultantEmail() As String
             Get
-                Try 
+                If Me.IsConsultantEmailNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableProject.ConsultantEmailColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ConsultantEmail' in table 'Project' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableProject.ConsultantEmailColumn) = value
@@ -687,11 +687,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ConsultantPhone() As String
             Get
-                Try 
+                If Me.IsConsultantPhoneNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableProject.ConsultantPhoneColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ConsultantPhone' in table 'Project' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableProject.ConsultantPhoneColumn) = value
@@ -702,11 +702,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ProjectManager() As String
             Get
-                Try 
+                If Me.IsProjectManagerNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableProject.ProjectManagerColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ProjectManager' in table 'Project' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableProject.ProjectManagerColumn) = value
@@ -717,11 +717,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property EngagementSummary() As String
             Get
-                Try 
+                If Me.IsEngagementSummaryNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableProject.EngagementSummaryColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'EngagementSummary' in table 'Project' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableProject.EngagementSummaryColumn) = value
@@ -732,11 +732,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SDSVersionNumber() As String
             Get
-                Try 
+                If Me.IsSDSVersionNumberNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableProject.SDSVersionNumberColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SDSVersionNumber' in table 'Project' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableProject.SDSVersionNumberColumn) = value
@@ -1056,11 +1056,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ACLUserGroup() As String
             Get
-                Try 
+                If Me.IsACLUserGroupNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableACL.ACLUserGroupColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ACLUserGroup' in table 'ACL' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableACL.ACLUserGroupColumn) = value
@@ -1071,11 +1071,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ACLRight() As String
             Get
-                Try 
+                If Me.IsACLRightNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableACL.ACLRightColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ACLRight' in table 'ACL' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableACL.ACLRightColumn) = value
@@ -1086,11 +1086,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expCIFSShare() As String
             Get
-                Try 
+                If Me.IsexpCIFSShareNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableACL.expCIFSShareColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expCIFSShare' in table 'ACL' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableACL.expCIFSShareColumn) = value
@@ -1202,11 +1202,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Name() As String
             Get
-                Try 
+                If Me.IsNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableOptions.NameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Name' in table 'Options' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableOptions.NameColumn) = value
@@ -1217,11 +1217,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Value() As String
             Get
-                Try 
+                If Me.IsValueNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableOptions.ValueColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Value' in table 'Options' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableOptions.ValueColumn) = value
@@ -1351,11 +1351,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property HBADescription() As String
             Get
-                Try 
+                If Me.IsHBADescriptionNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableiGroupMember.HBADescriptionColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'HBADescription' in table 'iGroupMember' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableiGroupMember.HBADescriptionColumn) = value
@@ -1366,11 +1366,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expNodeDescription() As String
             Get
-                Try 
+                If Me.IsexpNodeDescriptionNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableiGroupMember.expNodeDescriptionColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expNodeDescription' in table 'iGroupMember' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableiGroupMember.expNodeDescriptionColumn) = value
@@ -1381,11 +1381,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expIGroup() As String
             Get
-                Try 
+                If Me.IsexpIGroupNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableiGroupMember.expIGroupColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expIGroup' in table 'iGroupMember' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableiGroupMember.expIGroupColumn) = value
@@ -1517,11 +1517,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Name() As String
             Get
-                Try 
+                If Me.IsNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFCSwitch.NameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Name' in table 'FCSwitch' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFCSwitch.NameColumn) = value
@@ -1532,11 +1532,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property IPAddress() As String
             Get
-                Try 
+                If Me.IsIPAddressNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFCSwitch.IPAddressColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'IPAddress' in table 'FCSwitch' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFCSwitch.IPAddressColumn) = value
@@ -1547,11 +1547,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Model() As String
             Get
-                Try 
+                If Me.IsModelNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFCSwitch.ModelColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Model' in table 'FCSwitch' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFCSwitch.ModelColumn) = value
@@ -1562,11 +1562,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Manufacturer() As String
             Get
-                Try 
+                If Me.IsManufacturerNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFCSwitch.ManufacturerColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Manufacturer' in table 'FCSwitch' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFCSwitch.ManufacturerColumn) = value
@@ -1577,11 +1577,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expPortCount() As String
             Get
-                Try 
+                If Me.IsexpPortCountNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFCSwitch.expPortCountColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expPortCount' in table 'FCSwitch' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFCSwitch.expPortCountColumn) = value
@@ -1592,11 +1592,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Cabinet() As String
             Get
-                Try 
+                If Me.IsCabinetNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFCSwitch.CabinetColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Cabinet' in table 'FCSwitch' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFCSwitch.CabinetColumn) = value
@@ -1783,11 +1783,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Name() As String
             Get
-                Try 
+                If Me.IsNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFCSwitchModule.NameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Name' in table 'FCSwitchModule' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFCSwitchModule.NameColumn) = value
@@ -1798,11 +1798,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Slot() As String
             Get
-                Try 
+                If Me.IsSlotNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFCSwitchModule.SlotColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Slot' in table 'FCSwitchModule' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFCSwitchModule.SlotColumn) = value
@@ -1912,11 +1912,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Name() As String
             Get
-                Try 
+                If Me.IsNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFCSwitchPort.NameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Name' in table 'FCSwitchPort' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFCSwitchPort.NameColumn) = value
@@ -1927,11 +1927,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Address() As String
             Get
-                Try 
+                If Me.IsAddressNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFCSwitchPort.AddressColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Address' in table 'FCSwitchPort' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFCSwitchPort.AddressColumn) = value
@@ -1942,11 +1942,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Speed() As String
             Get
-                Try 
+                If Me.IsSpeedNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFCSwitchPort.SpeedColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Speed' in table 'FCSwitchPort' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFCSwitchPort.SpeedColumn) = value
@@ -1957,11 +1957,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property PortType() As String
             Get
-                Try 
+                If Me.IsPortTypeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableFCSwitchPort.PortTypeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'PortType' in table 'FCSwitchPort' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableFCSwitchPort.PortTypeColumn) = value
@@ -2474,11 +2474,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Name() As String
             Get
-                Try 
+                If Me.IsNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableZoneSet.NameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Name' in table 'ZoneSet' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableZoneSet.NameColumn) = value

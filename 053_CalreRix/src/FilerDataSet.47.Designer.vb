@@ -249,11 +249,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Name() As String
             Get
-                Try 
+                If Me.IsNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableZone.NameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Name' in table 'Zone' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableZone.NameColumn) = value
@@ -294,11 +294,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expSwitch() As String
             Get
-                Try 
+                If Me.IsexpSwitchNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableZone.expSwitchColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expSwitch' in table 'Zone' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableZone.expSwitchColumn) = value
@@ -577,11 +577,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property LicenseName() As String
             Get
-                Try 
+                If Me.IsLicenseNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLicense.LicenseNameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'LicenseName' in table 'License' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLicense.LicenseNameColumn) = value
@@ -592,11 +592,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property LicenseKey() As String
             Get
-                Try 
+                If Me.IsLicenseKeyNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableLicense.LicenseKeyColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'LicenseKey' in table 'License' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableLicense.LicenseKeyColumn) = value
@@ -681,11 +681,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property Value() As String
             Get
-                Try 
+                If Me.IsValueNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableRDS_Questionaire.ValueColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Value' in table 'RDS_Questionaire' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableRDS_Questionaire.ValueColumn) = value
@@ -810,11 +810,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property DestQtree() As String
             Get
-                Try 
+                If Me.IsDestQtreeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapVault.DestQtreeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'DestQtree' in table 'SnapVault' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapVault.DestQtreeColumn) = value
@@ -840,11 +840,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expSrcPath() As String
             Get
-                Try 
+                If Me.IsexpSrcPathNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapVault.expSrcPathColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expSrcPath' in table 'SnapVault' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapVault.expSrcPathColumn) = value
@@ -855,11 +855,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expDestPath() As String
             Get
-                Try 
+                If Me.IsexpDestPathNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapVault.expDestPathColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expDestPath' in table 'SnapVault' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapVault.expDestPathColumn) = value
@@ -1075,11 +1075,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SrcPath() As String
             Get
-                Try 
+                If Me.IsSrcPathNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableOSSV.SrcPathColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SrcPath' in table 'OSSV' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableOSSV.SrcPathColumn) = value
@@ -1120,11 +1120,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property DestQtree() As String
             Get
-                Try 
+                If Me.IsDestQtreeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableOSSV.DestQtreeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'DestQtree' in table 'OSSV' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableOSSV.DestQtreeColumn) = value
@@ -1135,11 +1135,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expSrcPath() As String
             Get
-                Try 
+                If Me.IsexpSrcPathNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableOSSV.expSrcPathColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expSrcPath' in table 'OSSV' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableOSSV.expSrcPathColumn) = value
@@ -1150,11 +1150,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expDestPath() As String
             Get
-                Try 
+                If Me.IsexpDestPathNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableOSSV.expDestPathColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expDestPath' in table 'OSSV' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableOSSV.expDestPathColumn) = value
@@ -1339,11 +1339,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SnapName() As String
             Get
-                Try 
+                If Me.IsSnapNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapVaultSnapSchedule.SnapNameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SnapName' in table 'SnapVaultSnapSchedule' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapVaultSnapSchedule.SnapNameColumn) = value
@@ -1369,11 +1369,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SnapSchedule() As String
             Get
-                Try 
+                If Me.IsSnapScheduleNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapVaultSnapSchedule.SnapScheduleColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SnapSchedule' in table 'SnapVaultSnapSchedule' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapVaultSnapSchedule.SnapScheduleColumn) = value
@@ -1399,11 +1399,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expController() As String
             Get
-                Try 
+                If Me.IsexpControllerNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapVaultSnapSchedule.expControllerColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expController' in table 'SnapVaultSnapSchedule' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapVaultSnapSchedule.expControllerColumn) = value
@@ -1414,11 +1414,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expVolume() As String
             Get
-                Try 
+                If Me.IsexpVolumeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapVaultSnapSchedule.expVolumeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expVolume' in table 'SnapVaultSnapSchedule' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapVaultSnapSchedule.expVolumeColumn) = value
@@ -1429,11 +1429,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property expSchedule() As String
             Get
-                Try 
+                If Me.IsexpScheduleNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableSnapVaultSnapSchedule.expScheduleColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'expSchedule' in table 'SnapVaultSnapSchedule' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableSnapVaultSnapSchedule.expScheduleColumn) = value
@@ -1736,11 +1736,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property LocationAB() As String
             Get
-                Try 
+                If Me.IsLocationABNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableShelfStack.LocationABColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'LocationAB' in table 'ShelfStack' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableShelfStack.LocationABColumn) = value
@@ -1751,11 +1751,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property SwitchPortName() As String
             Get
-                Try 
+                If Me.IsSwitchPortNameNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableShelfStack.SwitchPortNameColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SwitchPortName' in table 'ShelfStack' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableShelfStack.SwitchPortNameColumn) = value
@@ -2032,11 +2032,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property ContainerType() As String
             Get
-                Try 
+                If Me.IsContainerTypeNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableApplicationStorage.ContainerTypeColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ContainerType' in table 'ApplicationStorage' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableApplicationStorage.ContainerTypeColumn) = value
@@ -2370,11 +2370,11 @@ Partial Public Class FilerDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Property MappedTo() As String
             Get
-                Try 
+                If Me.IsMappedToNull Then
+                    Return String.Empty
+                Else
                     Return CType(Me(Me.tableIGroupMappedLUN.MappedToColumn),String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'MappedTo' in table 'IGroupMappedLUN' is DBNull.", e)
-                End Try
+                End If
             End Get
             Set
                 Me(Me.tableIGroupMappedLUN.MappedToColumn) = value

@@ -11,7 +11,7 @@ Friend Module Design
         Dim ds As FilerDataSet = proj.FilerDS
         proj.MPProject = New GaldaLor.Synergy.MyPortfolio.Model.Project() With {.CustomerName = strCustomer, .Name = strProject}
 
-        Dim ss As FilerDataSet.StorageSystemRow = ds.StorageSystem.AddStorageSystemRow("cluster1", True, -1, -1, "7.3.1", "FAS3140HA", "", "", "", True, False, False)
+        Dim ss As FilerDataSet.StorageSystemRow = ds.StorageSystem.AddStorageSystemRow("cluster1", True, -1, -1, "7.3.1", "FAS3140HA", "", "", "0", True, False, False)
         Dim f1 As FilerDataSet.FilerRow = AddFiler(ds, ss, "filer1", "filer2", 1)
         Dim f2 As FilerDataSet.FilerRow = AddFiler(ds, ss, "filer2", "filer1", 4)
         ss.PrimaryFilerID = f1.FilerID

@@ -58,4 +58,67 @@ Public Class ProjectTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PortfolioNodeCarriesTheProjectBack()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "Portfolio")
+                 Dim root As com.galdalor.pelnevan.synergy.pluginAPI.MyPortfolioDataRootNode = com.galdalor.pelnevan.synergy.pluginAPI.MyPortfolioNodeFactory.Instance.createDataRootNode(New TestPlugin())
+                 proj.createMyPortfolioDataNode(Nothing, root)
+                 Assert.Equal("Acme", root.Results.FindChildNodeByType("NodeCustomerName", False).TextData)
+                 Assert.Equal("aggr1: Usable Space 4288 GiB", root.Results.FindChildNodeByType("NodeAggr", True).Label)
+
+                 Dim fromBytes As New SDSProject() With {.MPProject = proj.MPProject}
+                 fromBytes.LoadProject(New MemoryStream(root.UserSelections.FindChildNodeByType("nodeSerializedData", False).ByteData), Nothing)
+                 Assert.Equal("lun1", fromBytes.FilerDS.LUN(0).Name)
+                 Assert.Equal(proj.FilerDS.FlexVol(0).Size, fromBytes.FilerDS.FlexVol(0).Size)
+
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TranslatedScenarioLoads()
+        OnUi(Sub()
+                 ' A scenario of the other tools, as the host hands it over: two controllers, two DS4243 shelves.
+                 Dim dm As GaldaLor.Synergy.Data.DM = GaldaLor.Synergy.Data.LazyDataManagerLoader.DataManager
+                 Dim model As New GaldaLor.Synergy.Model.Things.ScenarioModel(New GaldaLor.Synergy.Core.ModelSupport.SimpleStorageForModels())
+                 Dim system As GaldaLor.Synergy.Model.Things.StorageSystem = New GaldaLor.Synergy.Model.Building.StorageSystemBuilder().CreateSystem(model, "FAS3140HA", "8.1") _
+                     .WithExternalShelves(dm.Shelf.Single(Function(s) s.ShelfName = "DS4243"), 2) _
+                     .Containing(dm.Drive.Single(Function(d) d.PartNumber = "X421A"))
+                 Call New GaldaLor.Synergy.Model.Building.AggregateBuilder(system).FillWithAggregates(True)
+
+                 Dim proj As New SDSProject() With {.MPProject = New GaldaLor.Synergy.MyPortfolio.Model.Project() With {.CustomerName = "Acme", .Name = "Scenario"}}
+                 Assert.True(proj.LoadProject(GaldaLor.Synergy.Model.Translation.ExtendsScenarioModel.TranslateToPortableModel(model)))
+                 Assert.Equal(system.Controllers.Select(Function(c) c.Name).OrderBy(Function(n) n), proj.FilerDS.Filer.Select(Function(f) f.Hostname).OrderBy(Function(h) h))
+                 Assert.Equal(system.Controllers.SelectMany(Function(c) c.Aggregates).Select(Function(a) a.Name).OrderBy(Function(n) n), proj.FilerDS.Aggregate.Select(Function(a) a.Name).OrderBy(Function(n) n))
+                 Assert.Equal(2, proj.FilerDS.DiskShelf.Rows.Count)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AutosaveWritesACopyAfterAChange()
+        Dim proj As SDSProject = Nothing
+        Dim strCopy As String = Nothing
+        OnUi(Sub()
+                 proj = NewProject("Acme", "Autosave")
+                 proj.Save_Project_File(SaveFile(proj))
+                 strCopy = Path.Combine(Path.GetDirectoryName(ASPEN_Util.FixFileName(SaveFile(proj))), "RecentSaveFiles", "Acme_Autosave_AutoGenerate.ads")
+             End Sub)
+        SDS_Globals.ASPEN_Settings("OptionAutoSaveProjectIntervals") = 0
+        Dim auto As New AutoSaveProject()
+        auto.AutoSave(proj)
+        Try
+            Threading.Thread.Sleep(500)
+            Assert.False(File.Exists(strCopy))
+            OnUi(Sub() proj.FilerDS.Aggregate(0).Name = "aggr_renamed")
+            Dim sw As Stopwatch = Stopwatch.StartNew()
+            While Not File.Exists(strCopy) AndAlso sw.ElapsedMilliseconds < 20000
+                Threading.Thread.Sleep(100)
+            End While
+            Assert.True(File.Exists(strCopy))
+        Finally
+            auto.CloseAutoSave()
+            SDS_Globals.ASPEN_Settings("OptionAutoSaveProjectIntervals") = 1
+        End Try
+    End Sub
+
 End Class
