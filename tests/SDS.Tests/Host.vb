@@ -21,6 +21,10 @@ Friend Module Host
         Dim err As Exception = Nothing
         Dim ar As IAsyncResult = uiControl.BeginInvoke(Sub()
                                                            Try
+                                                               ' The program's folder holds CalreRix.dll and its plug-in folder; here the
+                                                               ' runner is the program, so CalreRix's My.Application.Info reads CalreRix's folder.
+                                                               Dim app As Object = GetType(SDSProject).Assembly.GetType("CalreRix.My.MyProject").GetProperty("Application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+                                                               GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(app, New ApplicationServices.AssemblyInfo(GetType(SDSProject).Assembly))
                                                                body()
                                                            Catch ex As Exception
                                                                err = ex
@@ -68,6 +72,22 @@ Friend Module Host
                                                             End Try
                                                         End Sub
     End Sub
+
+    ''' <summary>
+    ''' The output plug-in named strName, found as the SDS window finds them: the public classes
+    ''' implementing OutputPluginInterface in the DLLs of ASPEN_Util.GetPluginDirectory().
+    ''' </summary>
+    Public Function OutputPlugin(ByVal strName As String) As Plugin_Interface.OutputPluginInterface
+        For Each strDll As String In Directory.GetFiles(ASPEN_Util.GetPluginDirectory().Replace("\", "/"), "*.dll")
+            For Each t As Type In Reflection.Assembly.LoadFile(strDll).GetTypes()
+                If t.IsPublic AndAlso Not t.IsAbstract AndAlso t.GetInterface("OutputPluginInterface") IsNot Nothing Then
+                    Dim plugin As Plugin_Interface.OutputPluginInterface = CType(Activator.CreateInstance(t), Plugin_Interface.OutputPluginInterface)
+                    If plugin.Name = strName Then Return plugin
+                End If
+            Next
+        Next
+        Return Nothing
+    End Function
 
 End Module
 
