@@ -23,6 +23,65 @@ Public Module ASPEN_Util
         Add
         DisabledSave
         DisabledAdd
+        ' The editors' names for these four states:
+        Update = Save
+        Normal = Save
+        SAVE_Enabled = Save
+        SAVE_Editing = Save
+        Edit = Save
+        No_Edit_Add = Save
+        saveCurrent = Save
+        Modify = Save
+        ModifyObject = Save
+        Modified_Save = Save
+        UpdateActive = Save
+        UpdateExistingObject = Save
+        Change = Save
+        SaveEdit = Save
+        Overwrite = Save
+        dirty = Save
+        Insert = Add
+        AddNew = Add
+        AddNewObject = Add
+        Save_New = Add
+        saveNew = Add
+        SaveAddNew = Add
+        SaveAdd = Add
+        Add_New_After_Save = Add
+        AddActive = Add
+        SAVE_Adding = Add
+        NewStack = Add
+        [New] = Add
+        Disable = DisabledSave
+        DisabledUpdate = DisabledSave
+        UpdateDisabled = DisabledSave
+        UpdateDisable = DisabledSave
+        DuplicateItem = DisabledSave
+        InvalidUpdate = DisabledSave
+        UpdateInvalid = DisabledSave
+        SaveInvalid = DisabledSave
+        SAVE_Disabled = DisabledSave
+        DisableEdit = DisabledSave
+        DisableOnUpdate = DisabledSave
+        DisableOnSave = DisabledSave
+        NotModified_NoSave = DisabledSave
+        NotModified_ErrorExist = DisabledSave
+        Modified_ErrorExist = DisabledSave
+        clean = DisabledSave
+        Warning = DisabledSave
+        None = DisabledSave
+        Edit_Selected = DisabledSave
+        editNew = DisabledSave
+        Delete = DisabledSave
+        DisabledInsert = DisabledAdd
+        DuplicateItem_New = DisabledAdd
+        AddDisabled = DisabledAdd
+        AddDisable = DisabledAdd
+        DisableAdd = DisabledAdd
+        InvalidAdd = DisabledAdd
+        Clear = DisabledAdd
+        Add_Something_New = DisabledAdd
+        addNewStack = DisabledAdd
     End Enum
     ''' <summary>
     ''' The explicit values 0 to 5 fix each member's integer, so the members can be cast to and from
@@ -888,6 +947,51 @@ Public Module ASPEN_Util
             Return False
         End If
         Return True
+    End Function
+    ''' <summary>
+    ''' DS4246 shelves: no MetroCluster, a model that takes SAS shelves and ONTAP 7.3.2 or later, the
+    ''' rules the controller editor checks a DS4246 stack against.
+    ''' </summary>
+    Public Function IsDS4246Controller(ByVal drStorage As FilerDataSet.StorageSystemRow) As Boolean
+        Return IsDS4246Controller(If(drStorage.IsFabricMetroClusterNull, False, drStorage.FabricMetroCluster), If(drStorage.IsStrechMetroClusterNull, False, drStorage.StrechMetroCluster), drStorage.Model, drStorage.ONTAPVersion)
+    End Function
+    Public Function IsDS4246Controller(ByVal IsFMC As Boolean, ByVal ISSMC As Boolean, ByVal model As String, ByVal OnTapVersion As String) As Boolean
+        Return Not IsFMC AndAlso Not ISSMC AndAlso IsDS4246Model(model) AndAlso isValidONTAPVersion(OnTapVersion, "7.3.2")
+    End Function
+    ''' <summary>
+    ''' DS4486 shelves: no MetroCluster, a model that takes SAS shelves and ONTAP 8.1.1 7-Mode or
+    ''' later, the rules the controller editor checks a DS4486 stack against.
+    ''' </summary>
+    Public Function IsDS4486Controller(ByVal drStorage As FilerDataSet.StorageSystemRow) As Boolean
+        Return IsDS4486Controller(If(drStorage.IsFabricMetroClusterNull, False, drStorage.FabricMetroCluster), If(drStorage.IsStrechMetroClusterNull, False, drStorage.StrechMetroCluster), drStorage.Model, drStorage.ONTAPVersion)
+    End Function
+    Public Function IsDS4486Controller(ByVal IsFMC As Boolean, ByVal ISSMC As Boolean, ByVal model As String, ByVal OnTapVersion As String) As Boolean
+        Return Not IsFMC AndAlso Not ISSMC AndAlso IsDS4486Model(model) AndAlso isValidONTAPVersion(OnTapVersion, "8.1.1rc1 7-Mode")
+    End Function
+    ''' <summary>The SAS shelves DS4246 and DS4486 go on the controllers that take DS4243 (and DS2246).</summary>
+    Public Function IsDS4246Model(ByVal Model As String) As Boolean
+        Return IsDS4243Model(Model)
+    End Function
+    Public Function IsDS4486Model(ByVal Model As String) As Boolean
+        Return IsDS4243Model(Model)
+    End Function
+    ''' <summary>Names the SAS shelf types the cluster's controllers cannot take.</summary>
+    Public Function NotValidShelfControllerMessage(ByVal drStorage As FilerDataSet.StorageSystemRow) As String
+        Dim shelves As New List(Of String)
+        If Not IsDS4243Controller(drStorage) Then shelves.Add("DS4243")
+        If Not IsDS2246Controller(drStorage) Then shelves.Add("DS2246")
+        If Not IsDS4246Controller(drStorage) Then shelves.Add("DS4246")
+        If Not IsDS4486Controller(drStorage) Then shelves.Add("DS4486")
+        Return String.Join(", ", shelves) & " shelves are not supported with this controller model, ONTAP version and MetroCluster setting."
+    End Function
+    ''' <summary>The stored (base 10) unit of a size shown in binary units: "GiB" is stored "GB".</summary>
+    Public Function GetBase10UnitLabel(ByVal unit As String) As String
+        Return If(unit Is Nothing, Nothing, unit.Replace("iB", "B"))
+    End Function
+    ''' <summary>The binary label a stored unit is shown with: "GB" is shown "GiB".</summary>
+    Public Function GetBase2UnitLabel(ByVal unit As String) As String
+        If unit Is Nothing OrElse unit.EndsWith("iB") OrElse Not unit.EndsWith("B") Then Return unit
+        Return unit.Substring(0, unit.Length - 1) & "iB"
     End Function
     Public Function IsDS4243Model(ByVal Model As String) As Boolean
 
