@@ -17,7 +17,9 @@ Friend Module Design
         ss.PrimaryFilerID = f1.FilerID
         ss.PartnerFilerID = f2.FilerID
 
-        Dim stack As FilerDataSet.ShelfStackRow = ds.ShelfStack.AddShelfStackRow(ss, 1, "DS4243", f1.FilerID, -1, f2.FilerID, -1, -1, -1, False, "A", "")
+        ' Multipath HA cabling: each controller's SAS port 0a into the stack and 0b out of it.
+        Dim p() As Integer = (From f In {f1, f2} From n In {"0a", "0b"} Select ds.FilerPort.AddFilerPortRow(f, n, "SAS", "", "", True, 0).PortID).ToArray()
+        Dim stack As FilerDataSet.ShelfStackRow = ds.ShelfStack.AddShelfStackRow(ss, 1, "DS4243", f1.FilerID, p(0), f2.FilerID, p(2), p(1), p(3), False, "A", "")
         Dim shelf As FilerDataSet.DiskShelfRow = ds.DiskShelf.NewDiskShelfRow()
         shelf.ShelfModel = "DS4243" : shelf.Cabinet = 1 : shelf.CabinetSlot = 10 : shelf.ShelfID = 10
         shelf.Disks = 24 : shelf.DiskType = "450SAS15K" : shelf.StackID = stack.StackID : shelf.ClusterID = ss.ClusterID
@@ -30,6 +32,7 @@ Friend Module Design
         aggr.RAIDType = "RAID-DP" : aggr.RGSize = 14 : aggr.SnapReserve = 5
         ds.Aggregate.AddAggregateRow(aggr)
         If Not bOldFormat Then ds.RaidGroupDisks.AddRaidGroupDisksRow(ds.RaidGroup.AddRaidGroupRow(aggr, 14, 418, False), "450SAS15K", 14)
+        proj.helper.UpdateDiskAllocations(f1.FilerID)
 
         Dim vol As FilerDataSet.FlexVolRow = ds.FlexVol.NewFlexVolRow()
         vol.FilerID = f1.FilerID : vol.AggregateID = aggr.AggregateID : vol.Name = "vol1"
@@ -43,6 +46,13 @@ Friend Module Design
         Dim ig As FilerDataSet.iGroupRow = ds.iGroup.NewiGroupRow()
         ig.FilerID = f1.FilerID : ig.Name = "ig_host1" : ig.OSType = "windows" : ig.Type = "FCP"
         ds.iGroup.AddiGroupRow(ig)
+        Dim host As FilerDataSet.HostRow = ds.Host.NewHostRow()
+        host.Hostname = "host1" : host.OS = "Windows 2008"
+        ds.Host.AddHostRow(host)
+        Dim hba As FilerDataSet.HBARow = ds.HBA.NewHBARow()
+        hba.HostID = host.HostID : hba.HBADescription = "hba0" : hba.Transport = "FCP" : hba.Address = "21:00:00:e0:8b:05:05:04"
+        ds.HBA.AddHBARow(hba)
+        ds.iGroupMember.AddiGroupMemberRow(ig, hba, False)
         Dim lun As FilerDataSet.LUNRow = ds.LUN.NewLUNRow()
         lun.Name = "lun1" : lun.FilerID = f1.FilerID : lun.VolumeID = vol.FlexVolID : lun.iGroupID = ig.iGroupID
         lun.Size = 100 : lun.Unit = "GB" : lun.Type = "windows" : lun.MappedTo = "ig_host1" : lun.PresetValue = "iGroup" : lun.EffectiveSize = 100

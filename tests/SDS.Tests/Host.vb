@@ -41,6 +41,7 @@ Friend Module Host
         SDS_Globals.ASPEN_Settings("DeleteCIFSDefaultHomeShare") = False
         SDS_Globals.ASPEN_Settings("OptionCabinetStartOffset") = 0
         SDS_Globals.ASPEN_Settings("OptionAutoSaveProjectIntervals") = 1
+        SDS_Globals.ASPEN_Settings("WarningAggregateCapacity") = 80
         SDS_Globals.myPluginOwner = Owner
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
