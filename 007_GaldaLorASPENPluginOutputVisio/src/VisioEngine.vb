@@ -186,7 +186,7 @@ Public Module VisioEngine
 
                     ' Draws one rear view per selected filer. The rearView field is replaced on
                     ' each pass.
-                    For Each filer In drStorageSystem
+                    For Each filer As StorageSystemRow In drStorageSystem
 
                         ' The null test must come first, because reading a null column on a typed
                         ' DataSet row throws. A null value falls through to the general rear view.

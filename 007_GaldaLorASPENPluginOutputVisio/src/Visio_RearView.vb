@@ -613,7 +613,7 @@ Public MustInherit Class Visio_RearView
     ''' both endpoints to the chassis. The glue fixes its position, so the drop coordinates do
     ''' not matter and the module follows the chassis when it moves.
     ''' </summary>
-    Public Function make_head_rear_container(ByVal ChassisShape As Shape, ByVal Model As String, ByVal Partner As Boolean) As Shape
+    Public Function make_head_rear_container(ByVal ChassisShape As Shape, ByVal Model As String, Optional ByVal Partner As Boolean = False) As Shape
         Model = CalreRix.ASPEN_Util.ConvertToVisioStencilModelName(Model)
 
         Dim head_type As String

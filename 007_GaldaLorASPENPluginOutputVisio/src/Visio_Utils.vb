@@ -210,7 +210,7 @@ Public Module Visio_Utils
     ''' <param name="myshape">shape object</param>
     ''' <param name="str">string</param>
     ''' <param name="append">true if string needs to be appended to the existing label, else false.</param>
-    Public Sub label_str(ByVal myshape As Shape, ByVal str As String, ByVal append As Boolean)
+    Public Sub label_str(ByVal myshape As Shape, ByVal str As String, Optional ByVal append As Boolean = False)
         Dim start_pt As Long
         Dim label_length As Long
         Dim characters As Characters
