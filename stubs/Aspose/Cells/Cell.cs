@@ -31,6 +31,29 @@ namespace Aspose.Cells
             }
         }
 
+        /// <summary>Puts a text, number or true/false in the cell (null empties it).</summary>
+        public void PutValue(object value)
+        {
+            Set(cell, value);
+        }
+
+        public Style GetStyle()
+        {
+            return Style.From(cell.CellStyle, cell.Sheet.Workbook);
+        }
+
+        public void SetStyle(Style style)
+        {
+            cell.CellStyle = style.ToCellStyle(cell.Sheet.Workbook);
+        }
+
+        /// <summary>The cell at a zero-based row and column, made when it is not there yet.</summary>
+        internal static ICell At(ISheet sheet, int row, int column)
+        {
+            IRow cells = sheet.GetRow(row) ?? sheet.CreateRow(row);
+            return cells.GetCell(column) ?? cells.CreateCell(column);
+        }
+
         internal static void Set(ICell cell, object value)
         {
             if (value == null) cell.SetBlank();

@@ -72,6 +72,32 @@ namespace Aspose.Cells
             return new Range(sheet, first.Row, first.Col, last.Row - first.Row + 1, last.Col - first.Col + 1, null);
         }
 
+        /// <summary>The cell named such as "C2".</summary>
+        public Cell this[string cellName]
+        {
+            get
+            {
+                var reference = new CellReference(cellName);
+                return new Cell(Cell.At(sheet, reference.Row, reference.Col));
+            }
+        }
+
+        public void SetRowHeight(int row, double height)
+        {
+            (sheet.GetRow(row) ?? sheet.CreateRow(row)).HeightInPoints = (float)height;
+        }
+
+        /// <summary>A width in characters.</summary>
+        public void SetColumnWidth(int column, double width)
+        {
+            sheet.SetColumnWidth(column, (int)(width * 256));
+        }
+
+        public void Merge(int firstRow, int firstColumn, int totalRows, int totalColumns)
+        {
+            sheet.AddMergedRegion(new CellRangeAddress(firstRow, firstRow + totalRows - 1, firstColumn, firstColumn + totalColumns - 1));
+        }
+
         public void HideRow(int row)
         {
             (sheet.GetRow(row) ?? sheet.CreateRow(row)).ZeroHeight = true;

@@ -12,12 +12,37 @@ namespace Aspose.Cells
 
         public Workbook() { Book = new HSSFWorkbook(); }
 
-        public WorksheetCollection Worksheets { get { return new WorksheetCollection(this); } }
+        public Worksheets Worksheets { get { return new Worksheets(this); } }
 
         public void Open(string fileName)
         {
             using (var stream = new FileStream(fileName, FileMode.Open, FileAccess.Read))
                 Book = WorkbookFactory.Create(stream);
+        }
+
+        public void Open(Stream stream)
+        {
+            Book = WorkbookFactory.Create(stream);
+        }
+
+        /// <summary>Works out every formula's value; with ignoreError a formula that fails keeps its old value.</summary>
+        public void CalculateFormula(bool ignoreError)
+        {
+            IFormulaEvaluator evaluator = Book.GetCreationHelper().CreateFormulaEvaluator();
+            for (int s = 0; s < Book.NumberOfSheets; s++)
+                foreach (IRow row in Book.GetSheetAt(s))
+                    foreach (ICell cell in row)
+                        if (cell.CellType == CellType.Formula)
+                            try { evaluator.EvaluateFormulaCell(cell); }
+                            catch (System.Exception) when (ignoreError) { }
+        }
+
+        /// <summary>Saves as an Excel 2007 workbook, whatever the file name.</summary>
+        public void Save(string fileName, FileFormatType fileFormatType)
+        {
+            if (!(Book is XSSFWorkbook)) Book = Convert(Book, true);
+            using (var stream = new FileStream(fileName, FileMode.Create, FileAccess.Write))
+                Book.Write(stream, false);
         }
 
         public void Save(string fileName)

@@ -14,6 +14,28 @@ namespace Aspose.Cells
 
         public Cells Cells { get { return new Cells(sheet); } }
 
+        public CommentCollection Comments { get { return new CommentCollection(sheet); } }
+
+        public HyperlinkCollection Hyperlinks { get { return new HyperlinkCollection(sheet); } }
+
+        public bool IsGridlinesVisible
+        {
+            get { return sheet.DisplayGridlines; }
+            set { sheet.DisplayGridlines = value; }
+        }
+
+        /// <summary>Moves the sheet to a zero-based position among the workbook's sheets.</summary>
+        public void Move(int index)
+        {
+            book.SetSheetOrder(sheet.SheetName, index);
+        }
+
+        /// <summary>Widens or narrows each column that holds a value to fit its contents.</summary>
+        public void AutoFitColumns()
+        {
+            for (int c = Cells.MaxDataColumn; c >= 0; c--) sheet.AutoSizeColumn(c);
+        }
+
         public bool IsVisible
         {
             get { return !book.IsSheetHidden(book.GetSheetIndex(sheet)); }

@@ -1,4 +1,4 @@
-// Stand-in for Aspose.Cells.WorksheetCollection: the sheets and named ranges of a workbook.
+// Stand-in for Aspose.Cells.Worksheets: the sheets and named ranges of a workbook.
 using System.Collections;
 using System.Collections.Generic;
 using NPOI.SS.UserModel;
@@ -6,11 +6,11 @@ using NPOI.SS.Util;
 
 namespace Aspose.Cells
 {
-    public class WorksheetCollection : IEnumerable
+    public class Worksheets : IEnumerable
     {
         readonly Workbook workbook;
 
-        internal WorksheetCollection(Workbook workbook) { this.workbook = workbook; }
+        internal Worksheets(Workbook workbook) { this.workbook = workbook; }
 
         IWorkbook Book { get { return workbook.Book; } }
 
@@ -21,6 +21,12 @@ namespace Aspose.Cells
         public Worksheet this[string name]
         {
             get { ISheet sheet = Book.GetSheet(name); return sheet == null ? null : new Worksheet(Book, sheet); }
+        }
+
+        /// <summary>Adds an empty sheet at the end.</summary>
+        public Worksheet Add(string sheetName)
+        {
+            return new Worksheet(Book, Book.CreateSheet(sheetName));
         }
 
         public int ActiveSheetIndex
