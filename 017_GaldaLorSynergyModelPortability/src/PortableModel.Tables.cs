@@ -267,6 +267,8 @@ namespace GaldaLor.Synergy.Model.Portability
             {
                 Columns.Add("VolumeConsumptionInformation", typeof(ConsumptionInformation));
                 Columns.Add("ImportedSnapShotsDetails", typeof(SnapShotInfo[]));
+                // No parser marks clones; a volume is taken to have none (the analyzer reads it for each volume).
+                Columns["HasClone"].DefaultValue = false;
             }
             public VolumeRow NewVolumeRow() => (VolumeRow)NewRow();
             public void AddVolumeRow(VolumeRow row) => Rows.Add(row);

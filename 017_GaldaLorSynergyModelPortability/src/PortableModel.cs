@@ -230,8 +230,13 @@ namespace GaldaLor.Synergy.Model.Portability
 
         public partial class DiskDriveRow
         {
+            /// <summary>
+            /// The catalogue drive: by DM_DriveId, or else (a drive read from an ASUP) the one whose part
+            /// number is the imported model identifier; null when there is none.
+            /// </summary>
             public DM.DriveRow DriveModel =>
-                IsDM_DriveIdNull() ? null : (DM.DriveRow)Model.DataManagerBasics.Drive.Rows.Find(DM_DriveId);
+                !IsDM_DriveIdNull() ? (DM.DriveRow)Model.DataManagerBasics.Drive.Rows.Find(DM_DriveId)
+                : Model.DataManagerBasics.Drive.FirstOrDefault(d => d.PartNumber == ImportedModelIdentifier);
         }
 
         public partial class AggregateDataTable

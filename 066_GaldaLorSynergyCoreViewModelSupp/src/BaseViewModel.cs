@@ -57,10 +57,11 @@ namespace GaldaLor.Synergy.Core.ViewModelSupport
             get
             {
                 // No service provider or extra items are supplied, so validation attributes see
-                // only the instance itself.
+                // only the instance itself. Every attribute of every property is checked (not only
+                // Required), so a value that fails its pattern makes the view model invalid.
                 var context = new ValidationContext(this, serviceProvider: null, items: null);
                 var results = new List<ValidationResult>();
-                var isValid = Validator.TryValidateObject(this, context, results);
+                var isValid = Validator.TryValidateObject(this, context, results, true);
                 if (isValid)
                 {
                     // Returning null tells the binding there is no error.

@@ -17,7 +17,7 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
         {
             get
             {
-                // A new 19-element array is built on every get, so a caller that changes the
+                // A new 26-element array is built on every get, so a caller that changes the
                 // sequence it receives cannot alter what later callers see. Adding a required
                 // section means adding its exact name here.
                 string[] requiredSections = new string[] 
@@ -39,7 +39,16 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
                   "SYSCONFIG-R", 
                   "UNOWNED-DISKS", 
                   "SOFTWARE-LICENSES",
-                  "VOL-STATUS" };
+                  "VOL-STATUS",
+                  // The newer parser's sections (space, snapshots, deduplication), which the
+                  // efficiency analyzer reads.
+                  "STORAGE",
+                  "DF-R",
+                  "DF-S",
+                  "DF-A",
+                  "SNAP-LIST-N",
+                  "SIS-STAT",
+                  "AGGR-SHOW_SPACE" };
 
                 return requiredSections.AsEnumerable();
             }
