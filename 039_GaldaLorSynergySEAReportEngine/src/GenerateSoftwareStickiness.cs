@@ -36,7 +36,7 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
             StorageSystems = storageSystems;
 
             Worksheet sheet = workBook.Worksheets["Software Stickiness"];
-            sheet.Cells["C2"].PutValue(@"""Software Stickiness"" Dashboard for" + customerName);
+            sheet.Cells["C2"].PutValue(@"""Software Stickiness"" Dashboard for " + customerName);
 
             // Every key the report may look up. Licence names outside this list are ignored by the
             // counting loop, and SetStatementInCell shows them as 0 if asked for them.

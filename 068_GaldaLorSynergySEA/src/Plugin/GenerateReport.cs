@@ -90,7 +90,7 @@ namespace GaldaLor.Synergy.SEA.Plugin
 			var totalPath = System.IO.Path.Combine(strPath, fileName + ".xlsx");
 			if (File.Exists(totalPath))
 			{
-				fileName = GaldaLor.Synergy.Common.Utility.Util.GetIndex(fileName) + "(" + count + ")";
+				fileName = GaldaLor.Synergy.MyPortfolio.Interface.Utility.Util.GetIndex(fileName) + "(" + count + ")";
 				fileName = CreateNewFileName(fileName, count = count + 1);
 			}
 			return fileName;
