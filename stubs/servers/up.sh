@@ -1,8 +1,9 @@
 #!/bin/sh
 # Stands in for the live servers and the Windows set-up the VB host program expects: points the
 # server names at this machine (/etc/hosts), makes Mono trust a fresh self-signed certificate,
-# writes the .NET Framework InstallRoot registry value that 065 modMain checks, then starts
-# serve.py in the background and prints its PID (stop it with: kill PID).
+# writes the .NET Framework InstallRoot registry value that 065 modMain checks, makes the Desktop
+# folder that Mono's file dialogs open in, then starts serve.py in the background and prints its
+# PID (stop it with: kill PID).
 set -e
 HERE=$(cd "$(dirname "$0")" && pwd)
 RUN="$(cd "$HERE/../.." && pwd)/run"
@@ -37,6 +38,9 @@ KEY="${MONO_REGISTRY_PATH:-/etc/mono/registry}/LocalMachine/software/microsoft/.
 $SUDO mkdir -p "$KEY"
 printf '<values>\n<value name="InstallRoot"\ntype="string">%s</value>\n</values>\n' "$RUN/dotnet" \
   | $SUDO tee "$KEY/values.xml" >/dev/null
+
+# The user's Desktop folder, where Mono's file dialogs open (without it they refuse every file).
+mkdir -p "$HOME/Desktop"
 
 $SUDO nohup python3 "$HERE/serve.py" "$CERT" > "$RUN/servers.log" 2>&1 &
 PID=$!
