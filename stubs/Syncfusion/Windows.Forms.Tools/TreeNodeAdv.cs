@@ -18,6 +18,32 @@ namespace Syncfusion.Windows.Forms.Tools
             Text = text;
         }
 
+        /// <summary>A tree's Root: a node outside the tree whose children are the tree's top-level nodes.</summary>
+        internal TreeNodeAdv(TreeNodeAdvCollection treeNodes)
+        {
+            Nodes = treeNodes;
+        }
+
+        /// <summary>How Sort orders the child nodes by their text.</summary>
+        public SortOrder SortOrder { get; set; }
+
+        public void Sort()
+        {
+            if (SortOrder == SortOrder.None) return;
+            var children = new System.Collections.Generic.List<TreeNodeAdv>();
+            foreach (TreeNodeAdv child in Nodes) children.Add(child);
+            children.Sort((a, b) => string.Compare(a.Text, b.Text, System.StringComparison.CurrentCulture) * (SortOrder == SortOrder.Descending ? -1 : 1));
+            Nodes.Clear();
+            foreach (TreeNodeAdv child in children) Nodes.Add(child);
+        }
+
+        /// <summary>Moves the node (with its children) to the end of another collection.</summary>
+        public void Move(TreeNodeAdvCollection destination)
+        {
+            Remove();
+            destination.Add(this);
+        }
+
         /// <summary>A node of a MultiColumnTreeView, one sub-item a column.</summary>
         public TreeNodeAdv(MultiColumnTreeView.TreeNodeAdvSubItem[] subItems) : this()
         {
@@ -30,7 +56,7 @@ namespace Syncfusion.Windows.Forms.Tools
 
         public CheckState CheckState => Checked ? CheckState.Checked : CheckState.Unchecked;
 
-        public bool HasChildren => base.Nodes.Count > 0;
+        public bool HasChildren => Nodes.Count > 0;
 
         /// <summary>Text shown when the mouse rests on the node.</summary>
         public string HelpText
