@@ -72,8 +72,6 @@ Friend Module Host
                     File.Copy(strFile, strCopy)
                 Next
                 Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", TempDir)
-                ' Mono's file dialogs start on the desktop and refuse every file name while that folder is missing (as on a fresh machine): give them one below TempDir.
-                File.WriteAllText(Path.Combine(TempDir, "user-dirs.dirs"), "XDG_DESKTOP_DIR=""" & Directory.CreateDirectory(Path.Combine(TempDir, "Desktop")).FullName & """" & vbLf)
                 For Each strOld As String In Directory.GetDirectories(Path.GetTempPath(), "Framework.Tests.*")
                     If Not Process.GetProcesses().Any(Function(p) strOld.EndsWith("." & p.Id)) Then Directory.Delete(strOld, True)
                 Next
