@@ -306,8 +306,8 @@ Public Module VisioEngine
         vizApp = Nothing
 
         ' The path is wrapped in quotes so a folder name with spaces reaches Explorer as one
-        ' argument.
-        System.Diagnostics.Process.Start("explorer.exe", """" & VisioDir & """")
+        ' argument; its trailing backslash is dropped, or it would escape the closing quote.
+        System.Diagnostics.Process.Start("explorer.exe", """" & VisioDir.TrimEnd("\"c) & """")
     End Sub
 
     ''' <summary>

@@ -38,6 +38,9 @@ $SUDO mkdir -p "$KEY"
 printf '<values>\n<value name="InstallRoot"\ntype="string">%s</value>\n</values>\n' "$RUN/dotnet" \
   | $SUDO tee "$KEY/values.xml" >/dev/null
 
+# Windows Explorer, which programs start to show a folder: a stand-in on the PATH.
+$SUDO install -m 755 "$HERE/../Explorer/explorer.exe" /usr/local/bin/explorer.exe
+
 $SUDO nohup python3 "$HERE/serve.py" "$CERT" > "$RUN/servers.log" 2>&1 &
 PID=$!
 for i in 1 2 3 4 5 6 7 8 9 10; do

@@ -21,7 +21,7 @@ Friend Module Design
         Dim p() As Integer = (From f In {f1, f2} From n In {"0a", "0b"} Select ds.FilerPort.AddFilerPortRow(f, n, "SAS", "", "", True, 0).PortID).ToArray()
         Dim stack As FilerDataSet.ShelfStackRow = ds.ShelfStack.AddShelfStackRow(ss, 1, "DS4243", f1.FilerID, p(0), f2.FilerID, p(2), p(1), p(3), False, "A", "")
         Dim shelf As FilerDataSet.DiskShelfRow = ds.DiskShelf.NewDiskShelfRow()
-        shelf.ShelfModel = "DS4243" : shelf.Cabinet = 1 : shelf.CabinetSlot = 10 : shelf.ShelfID = 10
+        shelf.ShelfModel = "DS4243 SAS" : shelf.Cabinet = 1 : shelf.CabinetSlot = 10 : shelf.ShelfID = 10
         shelf.Disks = 24 : shelf.DiskType = "450SAS15K" : shelf.StackID = stack.StackID : shelf.ClusterID = ss.ClusterID
         ds.DiskShelf.AddDiskShelfRow(shelf)
         proj.helper.AddDiskAllocationRow("450SAS15K", f1.FilerID).DisksAssigned = 16
