@@ -74,6 +74,15 @@ Friend Module Host
                                                         End Sub
     End Sub
 
+    ''' <summary>The texts a dialog shows (a message box's message).</summary>
+    Public Function Texts(ByVal c As Control) As String
+        Dim all As String = If(TypeOf c Is Form, "", c.Text)
+        For Each child As Control In c.Controls
+            all &= " " & Texts(child)
+        Next
+        Return all.Trim()
+    End Function
+
     ''' <summary>
     ''' The output plug-in named strName, found as the SDS window finds them: the public classes
     ''' implementing OutputPluginInterface in the DLLs of ASPEN_Util.GetPluginDirectory().
