@@ -21,10 +21,7 @@ Friend Module Host
         Dim err As Exception = Nothing
         Dim ar As IAsyncResult = uiControl.BeginInvoke(Sub()
                                                            Try
-                                                               ' The program's folder holds CalreRix.dll and its plug-in folder; here the
-                                                               ' runner is the program, so CalreRix's My.Application.Info reads CalreRix's folder.
-                                                               Dim app As Object = GetType(SDSProject).Assembly.GetType("CalreRix.My.MyProject").GetProperty("Application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-                                                               GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(app, New ApplicationServices.AssemblyInfo(GetType(SDSProject).Assembly))
+                                                               InProgramFolder()
                                                                body()
                                                            Catch ex As Exception
                                                                err = ex
@@ -32,6 +29,15 @@ Friend Module Host
                                                        End Sub)
         Xunit.Assert.True(ar.AsyncWaitHandle.WaitOne(120000), "UI thread still busy after 2 minutes; dialogs: " & String.Join(", ", Seen))
         If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' The program's folder holds CalreRix.dll and its plug-in folder; here the runner is the
+    ''' program, so CalreRix's My.Application.Info (one per call context) reads CalreRix's folder.
+    ''' </summary>
+    Public Sub InProgramFolder()
+        Dim app As Object = GetType(SDSProject).Assembly.GetType("CalreRix.My.MyProject").GetProperty("Application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(app, New ApplicationServices.AssemblyInfo(GetType(SDSProject).Assembly))
     End Sub
 
     Private Sub Start()
@@ -52,6 +58,7 @@ Friend Module Host
                                                          For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                                                              If f.Modal AndAlso f.Visible AndAlso handled.Add(f) Then
                                                                  Seen.Add(f.Text)
+                                                                 InProgramFolder()
                                                                  If Answers.ContainsKey(f.Text) Then Answers(f.Text)(f) Else f.DialogResult = DialogResult.Cancel
                                                              End If
                                                          Next

@@ -61,4 +61,70 @@ Public Class OutputTests
              End Sub)
     End Sub
 
+    ''' <summary>Every control under c, depth first.</summary>
+    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
+
+    <Fact>
+    Public Sub QuestionnaireIsGeneratedImportedAndEdited()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "RDS")
+                 Dim strFile As String = OutputDir("Acme", "RDS", "RDS_Questionnaire", "Acme_RDS_Questionnaire.xls")
+                 Dim generated As NPOI.SS.UserModel.IWorkbook = Nothing
+                 ' Generate: without the SAN module's iSCSI option and without the SQL backup module.
+                 Answers("RDS+ Questionnaire Options") = Sub(f)
+                                                             CType(All(f).Single(Function(c) c.Name = "ModuleOption_Checkbox_SAN_iSCSI"), CheckBox).Checked = False
+                                                             CType(All(f).Single(Function(c) c.Name = "RDSModule_Checkbox_SQL_BackupVTL"), CheckBox).Checked = False
+                                                             f.DialogResult = DialogResult.OK
+                                                         End Sub
+                 ' Import: the completed file is chosen in the file dialog.
+                 Answers("Import Completed RDS Questionnaire") = Sub(f)
+                                                                     All(f).OfType(Of ComboBox)().Single(Function(c) c.Text = "").Text = strFile
+                                                                     All(f).OfType(Of Button)().Single(Function(b) b.Text = "Open").PerformClick()
+                                                                 End Sub
+                 ' Edit: the site name's answer is changed in the grid.
+                 Answers("Edit Questionnaire Values") = Sub(f)
+                                                            Dim grid As DataGridView = All(f).OfType(Of DataGridView)().Single()
+                                                            Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells("Tag").Value) = "_Site_Name")
+                                                            grid.CurrentCell = row.Cells("Value")
+                                                            grid.BeginEdit(True)
+                                                            grid.EditingControl.Text = "Branch site"
+                                                            grid.EndEdit()
+                                                            f.DialogResult = DialogResult.OK
+                                                        End Sub
+                 ' The start window's buttons open dialogs of their own, which the dialog timer answers once this returns.
+                 Answers("RDS+ Start") = Sub(f) f.BeginInvoke(Sub()
+                                                                  InProgramFolder()
+                                                                  Dim click = Sub(strButton As String) CType(All(f).Single(Function(c) c.Name = strButton), Button).PerformClick()
+                                                                  click("Button1")
+                                                                  Using s As New FileStream(strFile, FileMode.Open, FileAccess.Read)
+                                                                      generated = NPOI.SS.UserModel.WorkbookFactory.Create(s)
+                                                                  End Using
+                                                                  generated.GetSheet("Site Info").GetRow(2).CreateCell(2).SetCellValue("Main site")
+                                                                  generated.GetSheet("SAN").GetRow(2).CreateCell(2).SetCellValue("12")
+                                                                  Using s As New FileStream(strFile, FileMode.Create)
+                                                                      generated.Write(s, False)
+                                                                  End Using
+                                                                  click("Button2")
+                                                                  click("Button3")
+                                                                  f.DialogResult = DialogResult.OK
+                                                              End Sub)
+                 OutputPlugin("RDS+ Questionnaire").Run(proj)
+
+                 ' The generated questionnaire: the unchosen module's sheet is hidden, and so are the tag
+                 ' column and every row tagged with the unchosen option ("iSCSI", "FCP+iSCSI"); "FCP" stays.
+                 Assert.True(generated.IsSheetHidden(generated.GetSheetIndex("SQL_BackupVTL")))
+                 Assert.False(generated.IsSheetHidden(generated.GetSheetIndex("SAN")))
+                 Dim san As NPOI.SS.UserModel.ISheet = generated.GetSheet("SAN")
+                 Assert.Equal({False, True, True}, {san.GetRow(2).ZeroHeight, san.GetRow(3).ZeroHeight, san.GetRow(4).ZeroHeight})
+                 Assert.True(san.IsColumnHidden(0))
+                 ' Imported answers, the site name then edited.
+                 Dim imported As Dictionary(Of String, String) = proj.FilerDS.RDS_Questionaire.ToDictionary(Function(r) r.Tag, Function(r) If(r.IsValueNull, Nothing, r.Value))
+                 Assert.Equal("Branch site", imported("_Site_Name"))
+                 Assert.Equal("12", imported("_SAN_FCHosts"))
+                 Assert.Contains("4 RDS/Acme", Owner.Metrics)
+             End Sub)
+    End Sub
+
 End Class
