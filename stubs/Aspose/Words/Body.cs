@@ -1,4 +1,5 @@
 // Stand-in for Aspose.Words: the main text of a section: paragraphs and tables.
+using System.Linq;
 using Aspose.Words.Tables;
 
 namespace Aspose.Words
@@ -10,6 +11,10 @@ namespace Aspose.Words
         }
 
         public override NodeType NodeType => NodeType.Body;
+
+        public Paragraph FirstParagraph => Children.OfType<Paragraph>().FirstOrDefault();
+
+        public Paragraph LastParagraph => Children.OfType<Paragraph>().LastOrDefault();
 
         public TableCollection Tables => new TableCollection(this);
     }

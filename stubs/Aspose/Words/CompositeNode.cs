@@ -19,6 +19,14 @@ namespace Aspose.Words
 
         public Node LastChild => children.LastOrDefault();
 
+        public override bool IsComposite => true;
+
+        public bool HasChildNodes => children.Count > 0;
+
+        /// <summary>The children (all descendants when isDeep) of that type, in document order.</summary>
+        public NodeCollection GetChildNodes(NodeType nodeType, bool isDeep) =>
+            new NodeCollection((isDeep ? Descendants() : children).Where(n => n.NodeType == nodeType));
+
         public Node AppendChild(Node node) => InsertAt(children.Count, node);
 
         public Node InsertBefore(Node node, Node refNode) => InsertAt(refNode == null ? children.Count : IndexOf(refNode), node);

@@ -19,6 +19,7 @@ namespace Aspose.Words
             Document = this;
             MailMerge = new MailMerge(this);
             package = File.ReadAllBytes(fileName);
+            OriginalFileName = fileName;
             Docx.Read(this, package);
         }
 
@@ -28,17 +29,32 @@ namespace Aspose.Words
 
         public CustomDocumentProperties CustomDocumentProperties { get; } = new CustomDocumentProperties();
 
+        /// <summary>The path the document was opened from.</summary>
+        public string OriginalFileName { get; }
+
         public Section FirstSection => (Section)FirstChild;
+
+        public Section LastSection => (Section)LastChild;
+
+        public SectionCollection Sections => new SectionCollection(this);
+
+        /// <summary>A copy of a node of another document (with its children when isImportChildren), belonging to this one and in no parent yet.</summary>
+        public Node ImportNode(Node srcNode, bool isImportChildren) => ImportNode(srcNode, isImportChildren, ImportFormatMode.UseDestinationStyles);
+
+        public Node ImportNode(Node srcNode, bool isImportChildren, ImportFormatMode importFormatMode)
+        {
+            var copy = srcNode.Clone(isImportChildren);
+            copy.Document = this;
+            if (copy is CompositeNode composite)
+                foreach (var node in composite.Descendants())
+                    node.Document = this;
+            return copy;
+        }
 
         public int PageCount => DocumentLayout.Pages(this).Count;
 
-        /// <summary>Shows in each DOCPROPERTY field the value of the custom property it names.</summary>
-        public void UpdateFields()
-        {
-            foreach (var field in Field.In(this))
-                if (field.Type == "DOCPROPERTY" && CustomDocumentProperties[field.Name] is DocumentProperty property)
-                    field.SetResult(this, property.ToString());
-        }
+        /// <summary>Shows in each DOCPROPERTY field the value of the custom property it names (and in a TOC field the headings, see Range).</summary>
+        public void UpdateFields() => Range.UpdateFields();
 
         public void Save(string fileName)
         {

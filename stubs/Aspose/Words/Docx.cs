@@ -1,7 +1,8 @@
 // Stand-in for Aspose.Words: reads a Word Open XML package into a Document's nodes and writes them back
 // (DocumentFormat.OpenXml). Each node keeps its own formatting elements; text, tabs, breaks, field
-// characters and codes, simple fields, tables and inline pictures are read, the rest of a paragraph's
-// markup (bookmarks, proofing marks) is dropped.
+// characters and codes, simple fields, bookmarks in paragraphs, tables and inline pictures are read, the
+// rest of a paragraph's markup (proofing marks) is dropped. A bookmark name repeated (a mail-merge region
+// copied) is written once, at its first start and the end after it.
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
@@ -137,6 +138,14 @@ namespace Aspose.Words
                     }
                     Flush();
                 }
+                else if (element is W.BookmarkStart bookmarkStart)
+                    paragraph.AppendChild(new BookmarkStart(document, bookmarkStart.Name?.Value ?? string.Empty));
+                else if (element is W.BookmarkEnd bookmarkEnd)
+                {
+                    var name = main.Document.Body.Descendants<W.BookmarkStart>().FirstOrDefault(b => b.Id?.Value == bookmarkEnd.Id?.Value)?.Name?.Value;
+                    if (name != null)
+                        paragraph.AppendChild(new BookmarkEnd(document, name));
+                }
                 else if (element is W.SimpleField simple)
                 {
                     paragraph.AppendChild(new FieldStart(document));
@@ -161,10 +170,11 @@ namespace Aspose.Words
                 var main = word.MainDocumentPart;
                 var body = new W.Body();
                 var sections = document.Children.OfType<Section>().ToList();
+                var bookmarkIds = BookmarkIds(document);
                 foreach (var section in sections)
                 {
                     foreach (var block in section.Body.Children)
-                        body.AppendChild(WriteBlock(main, block));
+                        body.AppendChild(WriteBlock(main, block, bookmarkIds));
                     var properties = section.Format.Select(e => e.CloneNode(true)).OfType<W.SectionProperties>().FirstOrDefault() ?? new W.SectionProperties();
                     if (section == sections[sections.Count - 1])
                         body.AppendChild(properties);
@@ -192,28 +202,54 @@ namespace Aspose.Words
             return stream.ToArray();
         }
 
-        private static OpenXmlElement WriteBlock(MainDocumentPart main, Node node)
+        /// <summary>The id of each bookmark start and end to write: a name's first start and the first end of that name after it.</summary>
+        private static Dictionary<Node, string> BookmarkIds(Document document)
+        {
+            var ids = new Dictionary<Node, string>();
+            var open = new Dictionary<string, string>();
+            var done = new HashSet<string>();
+            foreach (var node in document.Descendants())
+            {
+                if (node is BookmarkStart start && !done.Contains(start.Name) && !open.ContainsKey(start.Name))
+                    ids[start] = open[start.Name] = ids.Count.ToString();
+                else if (node is BookmarkEnd end && open.TryGetValue(end.Name, out var id))
+                {
+                    ids[end] = id;
+                    open.Remove(end.Name);
+                    done.Add(end.Name);
+                }
+            }
+            return ids;
+        }
+
+        private static OpenXmlElement WriteBlock(MainDocumentPart main, Node node, Dictionary<Node, string> bookmarkIds)
         {
             var element = node is Table ? new W.Table() : node is Row ? new W.TableRow() : node is Cell ? new W.TableCell() : (OpenXmlElement)new W.Paragraph();
             foreach (var format in node.Format)
                 element.AppendChild(format.CloneNode(true));
             if (node is Paragraph paragraph)
-                WriteInlines(main, paragraph, element);
+                WriteInlines(main, paragraph, element, bookmarkIds);
             else
             {
                 foreach (var child in ((CompositeNode)node).Children)
-                    element.AppendChild(WriteBlock(main, child));
+                    element.AppendChild(WriteBlock(main, child, bookmarkIds));
                 if (node is Cell && !(element.LastChild is W.Paragraph))
                     element.AppendChild(new W.Paragraph());
             }
             return element;
         }
 
-        private static void WriteInlines(MainDocumentPart main, Paragraph paragraph, OpenXmlElement into)
+        private static void WriteInlines(MainDocumentPart main, Paragraph paragraph, OpenXmlElement into, Dictionary<Node, string> bookmarkIds)
         {
             var inCode = new Stack<bool>();
             foreach (var node in paragraph.Children)
             {
+                if (node is BookmarkStart || node is BookmarkEnd)
+                {
+                    if (bookmarkIds.TryGetValue(node, out var id))
+                        into.AppendChild(node is BookmarkStart start ? new W.BookmarkStart { Name = start.Name, Id = id } : (OpenXmlElement)new W.BookmarkEnd { Id = id });
+                    continue;
+                }
                 var run = new W.Run();
                 switch (node)
                 {

@@ -24,6 +24,22 @@ namespace Aspose.Words
 
         public Node PreviousSibling => ParentNode?.Sibling(this, -1);
 
+        public virtual bool IsComposite => false;
+
+        /// <summary>The node's part of the document: its bookmarks and fields.</summary>
+        public Range Range => new Range(this);
+
+        /// <summary>The node after this one in document order (first child, else next sibling, else an ancestor's next sibling) within rootNode; null after its last.</summary>
+        public Node NextPreOrder(Node rootNode)
+        {
+            if (this is CompositeNode composite && composite.FirstChild != null)
+                return composite.FirstChild;
+            for (var node = this; node != null && node != rootNode; node = node.ParentNode)
+                if (node.NextSibling != null)
+                    return node.NextSibling;
+            return null;
+        }
+
         internal List<OpenXmlElement> Format { get; private set; } = new List<OpenXmlElement>();
 
         public void Remove()

@@ -15,5 +15,7 @@ namespace Aspose.Words
         Row,
         Cell,
         Shape,
+        BookmarkStart,
+        BookmarkEnd,
     }
 }

@@ -46,6 +46,42 @@ namespace Syncfusion.Windows.Forms.Tools
             destination.Add(this);
         }
 
+        /// <summary>Whether the node shows a check box when its tree shows them; the stand-in tree shows the tree's setting.</summary>
+        public bool ShowCheckBox { get; set; } = true;
+
+        /// <summary>A disabled node is greyed; what clicking it does is left to the tree's handlers.</summary>
+        public bool Enabled
+        {
+            get => enabled;
+            set
+            {
+                enabled = value;
+                ForeColor = value ? System.Drawing.Color.Empty : System.Drawing.SystemColors.GrayText;
+            }
+        }
+
+        private bool enabled = true;
+
+        /// <summary>The first child (of a tree's Root, the first top-level node).</summary>
+        public new TreeNodeAdv FirstNode => Nodes.Count > 0 ? Nodes[0] : null;
+
+        public new TreeNodeAdv PrevNode => base.PrevNode as TreeNodeAdv;
+
+        public new TreeNodeAdv NextNode => base.NextNode as TreeNodeAdv;
+
+        /// <summary>Moves the node (with its children) just before (Previous) or after (Next) another node, or to the end of its children (Child).</summary>
+        public void Move(TreeNodeAdv target, NodePositions position)
+        {
+            Remove();
+            if (position == NodePositions.Child)
+            {
+                target.Nodes.Add(this);
+                return;
+            }
+            var siblings = ((TreeNode)target).Parent?.Nodes ?? ((TreeNode)target).TreeView.Nodes;
+            siblings.Insert(target.Index + (position == NodePositions.Next ? 1 : 0), this);
+        }
+
         /// <summary>Images from the tree's LeftImageList shown before the text; the first is drawn.</summary>
         public int[] LeftImageIndices
         {
@@ -71,6 +107,19 @@ namespace Syncfusion.Windows.Forms.Tools
         public int Add(TreeNodeAdv node) => nodes.Add(node);
 
         public void Clear() => nodes.Clear();
+
+        public void Insert(int index, TreeNodeAdv node) => nodes.Insert(index, node);
+
+        /// <summary>Orders these nodes by their text.</summary>
+        public void Sort(SortOrder order)
+        {
+            if (order == SortOrder.None) return;
+            var children = new System.Collections.Generic.List<TreeNodeAdv>();
+            foreach (TreeNodeAdv child in nodes) children.Add(child);
+            children.Sort((a, b) => string.Compare(a.Text, b.Text, System.StringComparison.CurrentCulture) * (order == SortOrder.Descending ? -1 : 1));
+            nodes.Clear();
+            foreach (TreeNodeAdv child in children) nodes.Add(child);
+        }
 
         public IEnumerator GetEnumerator() => nodes.GetEnumerator();
     }

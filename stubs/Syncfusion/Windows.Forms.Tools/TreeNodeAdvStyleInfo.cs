@@ -5,6 +5,7 @@ namespace Syncfusion.Windows.Forms.Tools
     public class TreeNodeAdvStyleInfo
     {
         public bool EnsureDefaultOptionedChild { get; set; }
+        public bool ShowCheckBox { get; set; }
     }
 
     public class StyleNamePair

@@ -25,6 +25,12 @@ namespace Syncfusion.Windows.Forms.Tools
 
         public new TreeNodeAdvCollection Nodes { get; }
 
+        public bool ShowCheckBoxes
+        {
+            get => CheckBoxes;
+            set => CheckBoxes = value;
+        }
+
         public new TreeNodeAdv SelectedNode
         {
             get => base.SelectedNode as TreeNodeAdv;

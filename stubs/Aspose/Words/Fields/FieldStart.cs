@@ -9,6 +9,9 @@ namespace Aspose.Words.Fields
 
         public override NodeType NodeType => NodeType.FieldStart;
 
+        /// <summary>The field's kind, from its code (FieldNone for a code the stand-in does not tell apart).</summary>
+        public FieldType FieldType => Range.TypeOf(this);
+
         public override string GetText() => "\u0013";
     }
 }

@@ -18,6 +18,8 @@ namespace Aspose.Words.Properties
         public DocumentProperty this[string name] =>
             properties.FirstOrDefault(p => string.Equals(p.Name, name, StringComparison.OrdinalIgnoreCase));
 
+        public bool Contains(string name) => this[name] != null;
+
         public DocumentProperty Add(string name, string value)
         {
             var property = new DocumentProperty(name, value);

@@ -32,6 +32,13 @@ namespace Aspose.Words.Reporting
             });
         }
 
+        /// <summary>Each table of the data set in turn, as ExecuteWithRegions(DataTable).</summary>
+        public void ExecuteWithRegions(DataSet dataSet)
+        {
+            foreach (DataTable table in dataSet.Tables)
+                ExecuteWithRegions(table);
+        }
+
         public void ExecuteWithRegions(DataTable table)
         {
             var fields = Field.In(document).Where(f => f.Type == "MERGEFIELD").ToList();
