@@ -185,7 +185,9 @@ Public Module ModularWord
             Else
                 doc.Save(strFilePath)
             End If
-            Process.Start("explorer.exe", saveDir)
+            ' The folder is quoted (it has a space) without its trailing backslash, which would
+            ' otherwise escape the closing quote, as the Visio output does.
+            Process.Start("explorer.exe", """" & saveDir.TrimEnd("\"c) & """")
 
         Catch ie As IO.IOException
             ' Any IOException, including one from creating the folder, receives this same message

@@ -88,7 +88,8 @@ Public Class frmChooseDocModules
         Dim files As String() = System.IO.Directory.GetFiles(DocModuleDir & "\" & Me.ComboBox_Language.SelectedItem, "*.doc", System.IO.SearchOption.AllDirectories)
 
         For Each file In files
-            Dim FullFilename() = file.Split("\")
+            ' Split at either separator: Mono lists the files below the given folder with "/".
+            Dim FullFilename() = file.Split("\"c, "/"c)
             ' Filename(0) is the text before the first dot, so "Title_Page.v2.doc" shows as
             ' "Title_Page".
             Dim Filename() As String = FullFilename(FullFilename.Length - 1).Split(".")
@@ -135,7 +136,7 @@ Public Class frmChooseDocModules
         Dim pp As String
         Dim dirs As String() = System.IO.Directory.GetDirectories(DocModuleDir)
         For Each pp In dirs
-            tempArray = pp.Split("\")
+            tempArray = pp.Split("\"c, "/"c)
             pp = tempArray(tempArray.Length - 1)
             If Not pp.StartsWith(".") Then
                 Me.ComboBox_Language.Items.Add(pp)

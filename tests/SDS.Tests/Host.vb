@@ -11,6 +11,8 @@ Friend Module Host
 
     Public ReadOnly TempDir As String = Path.Combine(Path.GetTempPath(), "SDS.Tests." & Process.GetCurrentProcess().Id)
     Public ReadOnly Seen As New List(Of String)
+    ''' <summary>What each dialog in Seen said (its texts, the buttons' too).</summary>
+    Public ReadOnly Said As New List(Of String)
     Public ReadOnly Answers As New Dictionary(Of String, Action(Of Form))
     Public ReadOnly Owner As New TestPluginContext()
     Private uiControl As Control
@@ -48,6 +50,8 @@ Friend Module Host
         SDS_Globals.ASPEN_Settings("OptionCabinetStartOffset") = 0
         SDS_Globals.ASPEN_Settings("OptionAutoSaveProjectIntervals") = 1
         SDS_Globals.ASPEN_Settings("WarningAggregateCapacity") = 80
+        SDS_Globals.ASPEN_Settings("DefaultOutputLanguage") = "English"
+        SDS_Globals.ASPEN_Settings("OptionSortWordOutput") = False
         SDS_Globals.myPluginOwner = Owner
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
@@ -58,6 +62,7 @@ Friend Module Host
                                                          For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                                                              If f.Modal AndAlso f.Visible AndAlso handled.Add(f) Then
                                                                  Seen.Add(f.Text)
+                                                                 Said.Add(Texts(f))
                                                                  InProgramFolder()
                                                                  If Answers.ContainsKey(f.Text) Then Answers(f.Text)(f) Else f.DialogResult = DialogResult.Cancel
                                                              End If
@@ -81,9 +86,11 @@ Friend Module Host
                                                         End Sub
     End Sub
 
-    ''' <summary>The texts a dialog shows (a message box's message).</summary>
+    ''' <summary>The texts a dialog shows (a message box's message: Mono's draws it, from its field msgbox_text).</summary>
     Public Function Texts(ByVal c As Control) As String
         Dim all As String = If(TypeOf c Is Form, "", c.Text)
+        Dim message As Reflection.FieldInfo = c.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If message IsNot Nothing Then all = CStr(message.GetValue(c))
         For Each child As Control In c.Controls
             all &= " " & Texts(child)
         Next
