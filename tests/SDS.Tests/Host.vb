@@ -29,7 +29,7 @@ Friend Module Host
                                                                err = ex
                                                            End Try
                                                        End Sub)
-        Xunit.Assert.True(ar.AsyncWaitHandle.WaitOne(120000), "UI thread still busy after 2 minutes; dialogs: " & String.Join(", ", Seen))
+        Xunit.Assert.True(ar.AsyncWaitHandle.WaitOne(120000), "UI thread still busy after 2 minutes; dialogs: " & String.Join(", ", Seen.Zip(Said, Function(t, m) t & If(m = "", "", " (" & m & ")"))))
         If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
 
@@ -44,6 +44,8 @@ Friend Module Host
 
     Private Sub Start()
         Directory.CreateDirectory(TempDir)
+        ' Mono's save dialog opens on the desktop folder and cannot leave it when it is missing.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         SDS_Globals.ASPEN_Settings("OutputPath") = Path.Combine(TempDir, "ASPEN").Replace("/", "\")
         SDS_Globals.ASPEN_Settings("OptionSortCLIOutput") = False
         SDS_Globals.ASPEN_Settings("DeleteCIFSDefaultHomeShare") = False
@@ -90,7 +92,7 @@ Friend Module Host
     Public Function Texts(ByVal c As Control) As String
         Dim all As String = If(TypeOf c Is Form, "", c.Text)
         Dim message As Reflection.FieldInfo = c.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        If message IsNot Nothing Then all = CStr(message.GetValue(c))
+        If message IsNot Nothing Then Return CStr(message.GetValue(c))
         For Each child As Control In c.Controls
             all &= " " & Texts(child)
         Next

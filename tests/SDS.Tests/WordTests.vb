@@ -269,4 +269,137 @@ Public Class WordTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PresetsFillTheListAndAnExistingReportIsReplacedOrKept()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewReportProject("Preset")
+                 ' A second volume, added after vol1 but before it by name.
+                 Dim vol1 As FilerDataSet.FlexVolRow = proj.FilerDS.FlexVol.Single()
+                 Dim vol As FilerDataSet.FlexVolRow = proj.FilerDS.FlexVol.NewFlexVolRow()
+                 vol.FilerID = vol1.FilerID : vol.AggregateID = vol1.AggregateID : vol.Name = "avol"
+                 vol.Size = 200 : vol.Unit = "GB" : vol.SnapReserve = 0.2 : vol.AutoSize = False : vol.VolumePreset = "SANFull"
+                 vol.SecurityStyle = "ntfs" : vol.vFilerID = vol1.vFilerID
+                 proj.FilerDS.FlexVol.AddFlexVolRow(vol)
+                 Dim strDir As String = OutputDir("Acme", "Preset", "Word Doc")
+                 Dim strFile As String = Path.Combine(strDir, "RDSPlus_Doc.doc")
+                 Dim volumes = Function(strPath As String) New Report(strPath).Rows.Where(Function(r) r Like "filer1 | aggr1 | * | * GB | *").Select(Function(r) r.Split(New String() {" | "}, StringSplitOptions.None)(2)).ToArray()
+                 Dim san, hardware As String(), sanDisabled As Boolean
+                 Dim unsorted, sorted As String()
+                 Dim nSeen As Integer = Seen.Count
+
+                 RunWordOutput(proj, Sub(d)
+                                         Dim presets As ComboBox = d.Control(Of ComboBox)("ComboBox1")
+                                         presets.SelectedIndex = presets.FindStringExact("SAN Design")
+                                         san = d.Chosen()
+                                         sanDisabled = san.All(Function(m) Not d.Node(d.Left, m).Enabled) AndAlso d.Node(d.Left, "NAS_Shares").Enabled
+                                         d.Button("Generate").PerformClick()
+                                         unsorted = volumes(strFile)
+                                         ' Again, sorted: the report is there, and Yes replaces it.
+                                         Answers("Confirm file replace") = Sub(f) f.DialogResult = DialogResult.Yes
+                                         d.Control(Of CheckBox)("chkSort").Checked = True
+                                         d.Button("Generate").PerformClick()
+                                         sorted = volumes(strFile)
+                                         ' Another preset replaces the list; No to replacing saves the
+                                         ' report where the save dialog says.
+                                         presets.SelectedIndex = presets.FindStringExact("Hardware Only")
+                                         hardware = d.Chosen()
+                                         Answers("Confirm file replace") = Sub(f) f.DialogResult = DialogResult.No
+                                         ' (after the timer has returned: the file dialog may open a message of its own)
+                                         Answers("Save As") = Sub(f) f.BeginInvoke(Sub()
+                                                                                       All(f).OfType(Of ComboBox)().Single(Function(c) c.Text = "RDSPlus_Doc.doc").Text = Path.Combine(strDir, "Hardware.doc")
+                                                                                       All(f).OfType(Of Button)().Single(Function(b) b.Text = "Save").PerformClick()
+                                                                                   End Sub)
+                                         d.Button("Generate").PerformClick()
+                                     End Sub)
+                 Answers.Remove("Confirm file replace")
+                 Answers.Remove("Save As")
+
+                 Assert.Equal({"RDS_Title_Page", "Introduction", "Controllers", "Aggregates", "Volumes", "LUNs", "RDS_Last_Page"}, san)
+                 Assert.True(sanDisabled)
+                 Assert.Equal({"vol1", "avol"}, unsorted)
+                 Assert.Equal({"avol", "vol1"}, sorted)
+                 Assert.Equal({"RDS_Title_Page", "Controllers", "Aggregates", "RDS_Last_Page"}, hardware)
+                 ' The kept report still has its volumes; the one saved beside it has none.
+                 Assert.Equal({"avol", "vol1"}, volumes(strFile))
+                 Assert.DoesNotContain("Volumes", New Report(Path.Combine(strDir, "Hardware.doc")).Paragraphs)
+                 Assert.Contains("Aggregates", New Report(Path.Combine(strDir, "Hardware.doc")).Paragraphs)
+                 Assert.Equal(3, Owner.Metrics.Where(Function(m) m = "3 Preset/Acme").Count())
+                 Assert.Equal(2, Seen.Skip(nSeen).Count(Function(t) t = "Confirm file replace"))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnotherLanguageOffersItsOwnModulesAndCanBeMadeTheDefault()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewReportProject("Sprache")
+                 Dim before, offered, afterPreset As String()
+                 Dim reopened As String = Nothing
+                 Try
+                     RunWordOutput(proj, Sub(d)
+                                             Dim presets As ComboBox = d.Control(Of ComboBox)("ComboBox1")
+                                             presets.SelectedIndex = presets.FindStringExact("Full Design")
+                                             before = d.Chosen()
+                                             d.Control(Of ComboBox)("ComboBox_Language").SelectedItem = "Deutsch"
+                                             offered = d.Offered()
+                                             ' The language change empties the list; the preset keeps only the
+                                             ' modules this language has.
+                                             presets.SelectedIndex = presets.FindStringExact("Full Design")
+                                             afterPreset = d.Chosen()
+                                             d.Button("MakeDefault").PerformClick()
+                                             d.Button("Generate").PerformClick()
+                                         End Sub)
+                     RunWordOutput(proj, Sub(d) reopened = CStr(d.Control(Of ComboBox)("ComboBox_Language").SelectedItem))
+                 Finally
+                     SDS_Globals.ASPEN_Settings("DefaultOutputLanguage") = "English"
+                 End Try
+
+                 Assert.Equal(8, before.Length)
+                 Assert.Equal({"Allgemein: RDS_Last_Page, RDS_Title_Page"}, offered)
+                 Assert.Equal({"RDS_Title_Page", "RDS_Last_Page"}, afterPreset)
+                 Assert.Equal("Deutsch", reopened)
+                 Assert.Equal({"Speicherdesign", "Kunde: Acme", "Projekt: Sprache", "Ende des Dokuments."}, New Report(OutputDir("Acme", "Sprache", "Word Doc", "RDSPlus_Doc.doc")).Paragraphs)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReportErrorsAreShownAndTheViewsTakenOut()
+        OnUi(Sub()
+                 ' The report's folder cannot be made: a file stands in its place.
+                 Dim proj As SDSProject = NewReportProject("Blocked")
+                 Directory.CreateDirectory(OutputDir("Acme", "Blocked"))
+                 File.WriteAllText(OutputDir("Acme", "Blocked", "Word Doc"), "")
+                 Dim tablesBefore As Integer = proj.FilerDS.Tables.Count
+                 Dim nSeen As Integer = Seen.Count
+                 RunWordOutput(proj, Sub(d)
+                                         Dim presets As ComboBox = d.Control(Of ComboBox)("ComboBox1")
+                                         presets.SelectedIndex = presets.FindStringExact("Hardware Only")
+                                         d.Button("Generate").PerformClick()
+                                     End Sub)
+                 ' A language whose title page is no Word document.
+                 Dim strBroken As String = Path.Combine(ASPEN_Util.GetPluginDirectory().Replace("\", "/"), "DocumentModules", "Broken", "General")
+                 Directory.CreateDirectory(strBroken)
+                 Dim proj2 As SDSProject = NewReportProject("Broken")
+                 Try
+                     File.WriteAllText(Path.Combine(strBroken, "RDS_Title_Page.doc"), "not a document")
+                     File.Copy(Path.Combine(strBroken, "../../English/General/RDS_Last_Page.doc"), Path.Combine(strBroken, "RDS_Last_Page.doc"))
+                     RunWordOutput(proj2, Sub(d)
+                                              d.Control(Of ComboBox)("ComboBox_Language").SelectedItem = "Broken"
+                                              d.Add("RDS_Title_Page")
+                                              d.DoubleClickLeft("RDS_Last_Page")
+                                              d.Button("Generate").PerformClick()
+                                          End Sub)
+                 Finally
+                     Directory.Delete(Path.GetDirectoryName(strBroken), True)
+                 End Try
+
+                 Dim messages As String() = Seen.Skip(nSeen).Zip(Said.Skip(nSeen), Function(t, m) t & ": " & m).Where(Function(m) Not m.StartsWith(Chooser)).ToArray()
+                 Assert.Equal({"Output Error: Cannot save document because another process (probably Microsoft Word) already has this file open.",
+                               "Error: The system cannot produce the output. Please try again. If the problem persists, please contact Synergy support team."}, messages)
+                 ' The views added for the merge are gone again, and nothing was written.
+                 Assert.Equal(tablesBefore, proj.FilerDS.Tables.Count)
+                 Assert.False(proj2.FilerDS.Tables.Contains("FlexVolView"))
+                 Assert.False(Directory.Exists(OutputDir("Acme", "Broken", "Word Doc")))
+             End Sub)
+    End Sub
+
 End Class
