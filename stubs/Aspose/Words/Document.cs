@@ -1,7 +1,8 @@
 // Stand-in for Aspose.Words: a document read from a Word Open XML package (DocumentFormat.OpenXml)
 // whatever the file's extension: sections, paragraphs, runs, fields, tables and pictures, and its custom
-// properties. Save writes the package back with the same styles and settings; SaveToPdf, PageCount and
-// RenderToScale lay the text out in pages of the sections' size.
+// properties; sections imported from other documents join it with their own formatting. Save writes the
+// package back with the same styles and settings; SaveToPdf, PageCount and RenderToScale lay the text out
+// in pages of the sections' size.
 using System.Drawing;
 using System.IO;
 using Aspose.Words.Properties;

@@ -7,18 +7,23 @@ namespace Aspose.Words
 {
     public class SectionCollection : IEnumerable<Section>
     {
-        private readonly List<Section> sections;
+        private readonly Document document;
 
         internal SectionCollection(Document document)
         {
-            sections = document.Children.OfType<Section>().ToList();
+            this.document = document;
         }
 
-        public int Count => sections.Count;
+        public int Count => document.Children.Count;
 
-        public Section this[int index] => sections[index];
+        public Section this[int index] => (Section)document.Children[index];
 
-        public IEnumerator<Section> GetEnumerator() => sections.GetEnumerator();
+        public void Add(Node section) => document.AppendChild(section);
+
+        public void RemoveAt(int index) => document.RemoveChild(this[index]);
+
+        /// <summary>The sections as they are when enumeration starts.</summary>
+        public IEnumerator<Section> GetEnumerator() => document.Children.OfType<Section>().ToList().GetEnumerator();
 
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }

@@ -6,6 +6,7 @@ namespace Syncfusion.Windows.Forms.Tools
     {
         public bool EnsureDefaultOptionedChild { get; set; }
         public bool ShowCheckBox { get; set; }
+        public bool InteractiveCheckBox { get; set; }
     }
 
     public class StyleNamePair
