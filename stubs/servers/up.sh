@@ -39,6 +39,9 @@ $SUDO mkdir -p "$KEY"
 printf '<values>\n<value name="InstallRoot"\ntype="string">%s</value>\n</values>\n' "$RUN/dotnet" \
   | $SUDO tee "$KEY/values.xml" >/dev/null
 
+# Windows Explorer, which programs start to show a folder: a stand-in on the PATH.
+$SUDO install -m 755 "$HERE/../Explorer/explorer.exe" /usr/local/bin/explorer.exe
+
 # The user's Desktop folder, where Mono's file dialogs open (without it they refuse every file).
 mkdir -p "$HOME/Desktop"
 
