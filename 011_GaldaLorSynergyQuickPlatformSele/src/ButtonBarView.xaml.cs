@@ -1,6 +1,7 @@
 /*
- * Loads the layout of the button bar, an empty grid. QPSView places it in its bottom row, spanning
- * both columns, and it has no code of its own.
+ * Loads the layout of the button bar: Save to Scenario, Export to Word and Export to PDF, bound to
+ * its window's commands. QPSView places it in its bottom row, spanning both columns; it has no code
+ * of its own.
  */
 using System.Diagnostics.CodeAnalysis;
 using System.Windows;

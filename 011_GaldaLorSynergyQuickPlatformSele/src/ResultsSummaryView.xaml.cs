@@ -1,6 +1,6 @@
 /*
- * Loads the summary tab layout: three stacked, still empty grids for disk, capacity and
- * performance, and hardware information.
+ * Loads the summary tab layout: the chosen platform, then disk, capacity and performance (in TiB or
+ * TB), and hardware information.
  */
 using System.Windows;
 using System.Windows.Controls;

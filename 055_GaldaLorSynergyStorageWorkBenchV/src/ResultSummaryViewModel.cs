@@ -47,7 +47,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
         public string PortStatus { get; set; }
 
         /// <summary>
-        /// Black only when the status text equals the Assigned enum name; any other text gives Red.
+        /// Black only when the status text equals the Sufficient enum name; any other text gives Red.
         /// </summary>
         public string DiskStatusTextColor => Summary.DiskAssignmentStatus.Equals(Enum.GetName(typeof(DiskStatus), DiskStatus.Sufficient)) ? "Black" : "Red" ;
 
