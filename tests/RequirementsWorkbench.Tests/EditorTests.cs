@@ -14,7 +14,7 @@ namespace RequirementsWorkbench.Tests
     /// </summary>
     public class EditorTests
     {
-        static Requirement Saved(string type, params string[] options)
+        internal static Requirement Saved(string type, params string[] options)
         {
             var requirement = new Requirement { RequirementTypeIdentifier = type, ApplicationSpecificRequirements = new OptionDictionary() };
             for (int i = 0; i < options.Length; i += 2)

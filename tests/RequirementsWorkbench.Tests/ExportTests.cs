@@ -25,9 +25,7 @@ namespace RequirementsWorkbench.Tests
     {
         static Requirement Add(ScenarioModel model, string type, params string[] options)
         {
-            var requirement = new Requirement { RequirementTypeIdentifier = type, ApplicationSpecificRequirements = new OptionDictionary() };
-            for (int i = 0; i < options.Length; i += 2)
-                requirement.ApplicationSpecificRequirements[options[i]] = options[i + 1];
+            var requirement = EditorTests.Saved(type, options);
             model.Add(requirement);
             return requirement;
         }
