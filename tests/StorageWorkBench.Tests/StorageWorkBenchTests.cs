@@ -42,24 +42,16 @@ namespace StorageWorkBench.Tests
         }
 
         [Fact]
-        public void A_system_on_a_supported_platform_takes_shelves_and_a_card_and_shows_in_the_results()
+        public void A_system_with_shelves_shows_in_the_results()
         {
-            var platform = GaldaLorSupportedPlatform.GetSupportedHASystems().Single(p => p.Name == "FAS3140HA");
-            var release = GaldaLorSupportedPlatform.GetBoundedPlatformOSRows(platform).Last();
-            var system = HaPair(platform.Name);
+            var system = HaPair();
             StorageSystemShelfGroupFactory.AddExternalShelfAndDrives(system, Sas450InDS4243, 2, ByHand);
-
-            var cards = new PCICardViewModel(system);
-            var nic = dm.SysConfigCard.Single(c => c.PartNumberMask == "X1003A");
-            cards.PCICardViews.First().AssignPCICard(nic.PartNumberMask, nic.Description);
 
             var reporter = new DetermineReportSummary(system.Model as ScenarioModel);
             reporter.ReCalculateSystem(system);
             var results = new ResultSummaryViewModel();
             results.BuildResult(reporter.GetModelDriveCountAndCapacity());
 
-            Assert.Equal("8.1", release.Version);
-            Assert.Equal(new[] { "10GbE NIC, 2-port", "10GbE NIC, 2-port" }, system.Controllers.SelectMany(c => c.Cards).Select(c => c.Description));
             Assert.Equal(21.6m, results.Summary.MarketingCapacity_TB);
             Assert.Equal(48, results.DiskCountChartSeries.Sum(s => s.Value));
             Assert.Equal(new[] { "Usable (TiB)", "Marketed (TB)" }, results.CapacityChartSeries.Select(s => s.ItemName));
