@@ -46,6 +46,12 @@ namespace GaldaLor.Synergy.Core.Aspects
         /// </summary>
         public string[] AttributeExclusions { get; set; }
 
+        /// <summary>
+        /// Whether classes derived from the marked one are woven as well; they always are
+        /// (MulticastInheritance.Strict).
+        /// </summary>
+        public bool Inherited { get; set; }
+
         #region Static
 
         /// <summary>

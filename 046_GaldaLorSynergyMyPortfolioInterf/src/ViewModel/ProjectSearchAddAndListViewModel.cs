@@ -19,7 +19,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
     /// <summary>
     /// ViewModel for drys search button,add project button and project lists showing total number of projects 
     /// </summary>
-    [AutoNotifyPropertyChanged]
+    [AutoNotifyPropertyChanged(Inherited = true)]
     public class ProjectSearchAddAndListViewModel
     {
         #region Constructor
