@@ -1,5 +1,4 @@
 using System.Reflection;
-using GaldaLor.Synergy.Data;
 using GaldaLor.Synergy.Program;
 using Microsoft.Win32;
 using Xunit;
@@ -7,17 +6,13 @@ using Xunit;
 public class LaunchTests
 {
     /// <summary>
-    /// The steps behind the licence gate that load under Mono: the splash loads the product
-    /// catalogue, and once My Portfolio is open the program makes exported projects (.spz) open in
-    /// itself, so that such a file given at launch is imported.
+    /// Once My Portfolio is open the program makes exported projects (.spz) open in itself, so that
+    /// such a file given at launch is imported. (The splash's catalogue load is Catalogue.Tests'.)
     /// </summary>
     [Fact]
-    public void CatalogueLoadsAndExportedProjectsOpenInTheProgram()
+    public void ExportedProjectsOpenInTheProgram()
     {
         Host.Init();
-        IDatabaseManager manager = LazyDataManagerLoader.DataManager;
-        Assert.NotEqual(0, ((System.Data.DataSet)manager).Tables["PlatformModel"].Rows.Count);
-
         RegistryUtil.CheckAndSetFileAssociations();
         using (RegistryKey classes = Registry.CurrentUser.OpenSubKey(@"Software\Classes"))
         {
