@@ -3,8 +3,10 @@
  * and feeds the section's text to NextLineHandler one line at a time, then a null line to say the
  * section has ended. A handler may swap NextLineHandler; the next line goes to the new one.
  */
+using System;
 using System.IO;
 using System.Linq;
+using System.Text.RegularExpressions;
 using GaldaLor.Synergy.Model.Portability;
 
 namespace GaldaLor.Synergy.Asup.Parsing
@@ -104,6 +106,30 @@ namespace GaldaLor.Synergy.Asup.Parsing
         protected static ConsumptionInformation ConsumptionOf(PortableModel.AggregateRow aggregate)
         {
             return aggregate.AggregateConsumptionInformation ?? (aggregate.AggregateConsumptionInformation = new ConsumptionInformation());
+        }
+
+        /// <summary>
+        /// Adds one row of df output (kilobytes) to the figures: a snapshot row gives the snapshot
+        /// reserve and what snapshots use, another row the data used and the space available; both
+        /// add to the totals.
+        /// </summary>
+        protected static void AddDfRow(ConsumptionInformation consumption, Match row, bool snapshot)
+        {
+            long size = Convert.ToInt64(row.Groups["size"].Value);
+            long used = Convert.ToInt64(row.Groups["used"].Value);
+            long avail = Convert.ToInt64(row.Groups["avail"].Value);
+            consumption.TotalSizeIncludingSnapshotReserve += size;
+            consumption.TotalAvailableIncludingSnapshotReserve += avail;
+            if (snapshot)
+            {
+                consumption.SizeOfSnapshotReserve = size;
+                consumption.UsedBySnapshots = used;
+            }
+            else
+            {
+                consumption.UsedByData = used;
+                consumption.AvailableForAdditionalData = avail;
+            }
         }
     }
 }

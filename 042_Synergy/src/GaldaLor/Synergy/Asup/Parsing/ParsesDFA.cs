@@ -2,8 +2,6 @@
  * Reads the DF-A section (kilobytes) into each known aggregate's consumption figures, the
  * aggregate row and its snapshot row as DF-R's volume rows are read.
  */
-using System;
-
 namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesDFA : ParsesAsupSections
@@ -25,23 +23,9 @@ namespace GaldaLor.Synergy.Asup.Parsing
             if (!match.Success) return;
 
             var aggregate = FindAggregate(match.Groups["aggr"].Value);
-            if (aggregate == null) return;
-
-            var consumption = ConsumptionOf(aggregate);
-            long size = Convert.ToInt64(match.Groups["size"].Value);
-            long used = Convert.ToInt64(match.Groups["used"].Value);
-            long avail = Convert.ToInt64(match.Groups["avail"].Value);
-            consumption.TotalSizeIncludingSnapshotReserve += size;
-            consumption.TotalAvailableIncludingSnapshotReserve += avail;
-            if (snapshot.Success)
+            if (aggregate != null)
             {
-                consumption.SizeOfSnapshotReserve = size;
-                consumption.UsedBySnapshots = used;
-            }
-            else
-            {
-                consumption.UsedByData = used;
-                consumption.AvailableForAdditionalData = avail;
+                AddDfRow(ConsumptionOf(aggregate), match, snapshot.Success);
             }
         }
     }

@@ -3,8 +3,6 @@
  * row gives data used, space available and LUN reservation; the snapshot row gives the snapshot
  * reserve and what snapshots use. Both rows add to the totals.
  */
-using System;
-
 namespace GaldaLor.Synergy.Asup.Parsing
 {
     public class ParsesDFR : ParsesAsupSections
@@ -28,25 +26,11 @@ namespace GaldaLor.Synergy.Asup.Parsing
             if (volume == null) return;
 
             var consumption = ConsumptionOf(volume);
-            long size = Convert.ToInt64(match.Groups["size"].Value);
-            long used = Convert.ToInt64(match.Groups["used"].Value);
-            long avail = Convert.ToInt64(match.Groups["avail"].Value);
-            consumption.TotalSizeIncludingSnapshotReserve += size;
-            consumption.TotalAvailableIncludingSnapshotReserve += avail;
-            if (snapshot.Success)
+            AddDfRow(consumption, match, snapshot.Success);
+            long reserved;
+            if (!snapshot.Success && long.TryParse(match.Groups["reserved"].Value, out reserved))
             {
-                consumption.SizeOfSnapshotReserve = size;
-                consumption.UsedBySnapshots = used;
-            }
-            else
-            {
-                consumption.UsedByData = used;
-                consumption.AvailableForAdditionalData = avail;
-                long reserved;
-                if (long.TryParse(match.Groups["reserved"].Value, out reserved))
-                {
-                    consumption.LunReserved = reserved;
-                }
+                consumption.LunReserved = reserved;
             }
         }
     }
