@@ -47,7 +47,6 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
         {
             internal SearchQueryRow(DataRowBuilder builder) : base(builder) { }
             public string QueryString => Get<string>("QueryString");
-            public FoundSystemRow[] GetFoundSystemRows() => Children<FoundSystemRow>("FK_SearchQuery_FoundSystem");
         }
 
         public class FoundSystemDataTable : CatalogueTable<FoundSystemRow>
