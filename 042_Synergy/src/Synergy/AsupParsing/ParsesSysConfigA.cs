@@ -1,11 +1,12 @@
 /*
- * Links disk drive rows already in the portable model to the channel and device number shown in the
- * section, and fills in each drive's vendor and model id. Lines are skipped until a host adapter
- * channel line is found; one in slot 0 is also recorded as an onboard port of the controller. Disk
- * lines are then matched under that channel until a line starting with "Shelf" or "slot" hands
- * control back to the channel search. A disk line that fails alone is retried joined to the line
- * before it, to cope with wrapped output. Drives are found by serial number through a map built
- * once, and an unknown serial stops parsing with a failure exception.
+ * Links disk drive rows already in the portable model to the channel and device number shown in
+ * the section, and fills in each drive's vendor and model id. Lines are skipped until a host
+ * adapter channel line is found (one in slot 0 is also recorded as an onboard port of the controller).
+ * Disk lines are then matched under that channel until a line
+ * starting with "Shelf" or "slot" hands control back to the channel search. A disk line that fails
+ * alone is retried joined to the line before it, to cope with wrapped output. Drives are found by
+ * serial number through a map built once, and an unknown serial stops parsing with a failure
+ * exception.
  */
 using System;
 using System.Text.RegularExpressions;
