@@ -535,7 +535,6 @@ namespace GaldaLor.Synergy.Data
 			internal EmbeddedPlatformShelfDetailRow(DataRowBuilder builder) : base(builder) { }
 
 			public ShelfRow ShelfRow => Parent<ShelfRow>("FK_BoundEmbeddedPlatform_Shelfs");
-			public PlatformModelRow PlatformModelRow => Parent<PlatformModelRow>("PlatformModel_EmbeddedPlatformShelfDetail");
 		}
 
 		public class SwitchDataTable : CatalogueTable<SwitchRow>
