@@ -1,6 +1,6 @@
 /*
- * Packs a data set into bytes for a My Portfolio node and back: its XML (data only, the reading
- * data set brings the schema) through GZip, as SavingAndLoading.ParseMyPortfolioDataRootNode reads it.
+ * Packs a data set into bytes for a My Portfolio node: its XML (data only, the reading data set
+ * brings the schema) through GZip, as SavingAndLoading.ParseMyPortfolioDataRootNode reads it back.
  */
 using System.Data;
 using System.IO;
