@@ -26,6 +26,20 @@ Public Class CapacityUpgradeAdvisorTests
     End Sub
 
     ''' <summary>
+    ''' Searches the ASUP repository with the search control and waits for its results tree to fill.
+    ''' </summary>
+    Friend Shared Function SearchRepository(ByVal search As Control, ByVal strQuery As String) As TreeView
+        CType(Member(search, "queryBox"), TextBox).Text = strQuery
+        CType(Member(search, "searchButton"), Button).PerformClick()
+        Dim tree As TreeView = Member(search, "resultsTree")
+        Dim until As Date = Now.AddSeconds(30)
+        While tree.Nodes.Count = 0 AndAlso Now < until
+            Application.DoEvents()
+        End While
+        Return tree
+    End Function
+
+    ''' <summary>
     ''' Opens the advisor from its Capacity Modeling menu item and reads the sysconfig -a file.
     ''' </summary>
     Private Shared Function openWithFile(ByVal strFile As String) As frmCUA
@@ -79,13 +93,7 @@ Public Class CapacityUpgradeAdvisorTests
                  Dim frm As frmCUA = New CUAPlugin().openNewForm(Nothing, Nothing)
                  Dim search As Control = Member(frm, "AsupSearchControl1")
                  Assert.True(search.Visible)
-                 CType(Member(search, "queryBox"), TextBox).Text = "filer01"
-                 CType(Member(search, "searchButton"), Button).PerformClick()
-                 Dim tree As TreeView = Member(search, "resultsTree")
-                 Dim until As Date = Now.AddSeconds(30)
-                 While tree.Nodes.Count = 0 AndAlso Now < until
-                     Application.DoEvents()
-                 End While
+                 Dim tree As TreeView = SearchRepository(search, "filer01")
                  Dim asup As TreeNode = tree.Nodes(0).Nodes(0)
                  Invoke(tree, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(asup, MouseButtons.Left, 2, 0, 0))
                  Assert.Equal({"FAS3140HA", "7.3.1", "700000123401", "filer01"}, {"systemModel", "release", "serialNumber", "systemName"}.Select(Function(c) text(frm, c)))

@@ -21,14 +21,7 @@ Public Class ImporterTests
                  ClickMenu(main, "ImporterToolStripMenuItem")
                  Dim frm As ImporterForm = Application.OpenForms.OfType(Of ImporterForm)().Last()
                  Assert.Equal(WeifenLuo.WinFormsUI.Docking.DockState.Document, frm.DockState)
-                 Dim search As Control = Member(frm, "searchControl")
-                 CType(Member(search, "queryBox"), TextBox).Text = "filer01"
-                 CType(Member(search, "searchButton"), Button).PerformClick()
-                 Dim tree As TreeView = Member(search, "resultsTree")
-                 Dim until As Date = Now.AddSeconds(30)
-                 While tree.Nodes.Count = 0 AndAlso Now < until
-                     Application.DoEvents()
-                 End While
+                 Dim tree As TreeView = CapacityUpgradeAdvisorTests.SearchRepository(Member(frm, "searchControl"), "filer01")
                  Dialogs.Answer("Save to My Portfolio", DialogResult.OK)
                  Invoke(tree, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(tree.Nodes(0).Nodes(0), MouseButtons.Left, 2, 0, 0))
                  Dim shown As TreeView = Member(frm, "resultsTree")
