@@ -26,7 +26,6 @@ ASUP_API = {"asup-api.example"}
 API_SEARCH = {"filerSerial": "SERIAL_NUMBER", "filerName": "HOST_NAME", "filerSystemID": "SYSTEM_ID"}
 LICENCE = {"metrics.example", "stats.example", "metrics-host.example"}
 USAGE = {"branovel.example"}
-usage_log = []  # the <data> entries of every usage log BRANOVEL uploaded
 SIZER_HOSTS = {"perf-build.internal.example", "partner-apps.example"}
 # A sizer's page (path in lower case, without the partner host's sizingTools/): the head, the
 # heading the plug-in reads the version from, the root of its result XML, and its inputs (name,
@@ -196,8 +195,8 @@ class Handler(http.server.SimpleHTTPRequestHandler):
 
     def usage(self, path, body):
         # BRANOVEL's usage server: the client's probe GET /usermatrix/ping gets a non-empty answer;
-        # POST /usermatrix/upload takes its usage log (<UserMatrix> of <data> entries), keeps the
-        # entries and answers 1, or 0 for anything else, which the client keeps to send again.
+        # POST /usermatrix/upload answers 1 to a usage log (<UserMatrix> of <data> entries), or 0 to
+        # anything else, which the client keeps to send again.
         if path == "/usermatrix/ping":
             return self.reply(200, b"1", [("Content-Type", "text/plain")])
         if path != "/usermatrix/upload" or self.command != "POST":
@@ -207,7 +206,6 @@ class Handler(http.server.SimpleHTTPRequestHandler):
         except ET.ParseError:
             log = None
         ok = log is not None and log.tag == "UserMatrix"
-        usage_log.extend(log.iter("data") if ok else [])
         self.reply(200, b"1" if ok else b"0", [("Content-Type", "text/plain")])
 
 
