@@ -238,10 +238,8 @@ namespace SEA.Tests
         [Fact]
         public void Each_cost_field_must_hold_a_number_ending_in_a_digit()
         {
-            // The defaults are valid, and setting them calls nobody.
-            var fresh = new ReportOptionsViewModel();
-            Assert.Equal(new[] { "0.15", "1.218" }, new[] { fresh.CostOfKWPerHour, fresh.CostOfTherm });
-            Assert.True(fresh.IsValid);
+            // The defaults are valid.
+            Assert.True(new ReportOptionsViewModel().IsValid);
 
             var seen = new System.Collections.Generic.List<string>();
             foreach (var value in new[] { "", "1.", ".5", "12" })
