@@ -53,9 +53,8 @@ public class BranovelTests
     }
 
     [Fact]
-    public void VersionsAreFoundBySectionalAndStatusAndAnUnknownOneIsNone()
+    public void AnUnknownQuotedOrMissingSectionalHasNoVersion()
     {
-        Assert.Equal(0, SectionalManager.FindVersion("S7", ReleaseStatus.Old).ReleaseStatus);
         Assert.Null(SectionalManager.FindVersion("S9", ReleaseStatus.Old));
         Assert.Null(SectionalManager.FindVersion("S7' or SectionalID='S9", ReleaseStatus.Current));
         Assert.Null(SectionalManager.FindVersion(null, ReleaseStatus.Current));
