@@ -1,7 +1,6 @@
 using System.IO;
 using System.Linq;
 using GaldaLor.Synergy.EfficiencyPlugin.Logic;
-using GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific;
 using Xunit;
 
 namespace Efficiency.Tests
@@ -87,16 +86,6 @@ namespace Efficiency.Tests
         {
             var engine = EngineWith("Database");
             Assert.Throws<System.ArgumentException>(() => engine.AddUseCase(engine.UseCaseFactories.Single(f => f.Name == "Database").MakeUseCase("Database 1")));
-        }
-
-        [Fact]
-        public void A_chart_copies_as_tab_separated_rows_of_its_series()
-        {
-            var text = new FourYearStorageSystemCount().GetClipboardTextForExcel(EngineWith("Database"));
-            var lines = text.Split(new[] { "\r\n", "\n" }, System.StringSplitOptions.RemoveEmptyEntries);
-            Assert.StartsWith("Name:\t", lines[0]);
-            Assert.Equal(6, lines[2].Split('\t').Length);
-            Assert.Contains(lines.Skip(3), l => l.StartsWith("GaldaLor\t"));
         }
     }
 }

@@ -131,8 +131,22 @@ namespace Efficiency.Tests
                 Assert.NotNull(wizard);
                 Assert.Null(wizard.UseCase);
 
-                charts[0].ContextMenuStrip.Items[0].PerformClick();
-                Assert.StartsWith("Name:\t", Clipboard.GetText());
+                // A chart's menu copies it as tab-separated rows: name, title, labels, a row a series.
+                charts.Single(c => c.SeriesFactory is FourYearStorageSystemCount).ContextMenuStrip.Items[0].PerformClick();
+                var lines = Clipboard.GetText().Split(new[] { "\r\n", "\n" }, System.StringSplitOptions.RemoveEmptyEntries);
+                Assert.StartsWith("Name:\t", lines[0]);
+                Assert.Equal(6, lines[2].Split('\t').Length);
+                Assert.Contains(lines.Skip(3), l => l.StartsWith("GaldaLor\t"));
+
+                // Pools and sites: the platform chosen in the selector and applied is the one sized on.
+                tabs.SelectedIndex = 2;
+                var selector = All<PlatformSelectionControl>(workbench).Single();
+                var models = All<ComboBox>(selector)[1];
+                var chosen = models.Items.Cast<GaldaLor.Synergy.Data.DM.PlatformModelRow>().Last();
+                models.SelectedItem = chosen;
+                All<Button>(selector).Single().PerformClick();
+                Assert.Same(chosen, engine.PlatformModelRequests.Single().RequestedModel);
+                Assert.All(engine.GetResultsForYearForGaldaLor(0).SummarizeStorageSystemInformation(), s => Assert.Equal(chosen.Name, s.ModelName));
             }
         }
     }
