@@ -133,12 +133,6 @@ namespace GaldaLor.Synergy.Wizard
             return false;
         }
 
-        protected override void OnForeColorChanged(EventArgs e)
-        {
-            base.OnForeColorChanged(e);
-            UpdateState();
-        }
-
         private void Page_Changed(object sender, EventArgs e)
         {
             UpdateState();
@@ -151,7 +145,6 @@ namespace GaldaLor.Synergy.Wizard
             back.Enabled = index > 0;
             next.Enabled = index >= 0 && index < shown.Count - 1;
             finish.Enabled = ActivePage != null && ActivePage.IsFinishPage;
-            wizardStatus.ForeColor = ForeColor;
             wizardStatus.ShowPages(Pages, ActivePage);
         }
     }

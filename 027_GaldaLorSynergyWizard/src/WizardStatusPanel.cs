@@ -40,7 +40,6 @@ namespace GaldaLor.Synergy.Wizard
                     Tag = page,
                     AutoSize = true,
                     MaximumSize = new Size(Width - Padding.Horizontal, 0),
-                    ForeColor = ForeColor,
                     Font = new Font(Font, page == active ? FontStyle.Bold : FontStyle.Regular),
                 });
             }
