@@ -33,10 +33,6 @@ namespace Aspose.Slides
             }
         }
 
-        public override bool Equals(object obj) => obj is Slide other && other.Part == Part;
-
-        public override int GetHashCode() => Part.GetHashCode();
-
         internal Page Render(float width, float height)
         {
             var page = new Page(new SizeF(width, height));

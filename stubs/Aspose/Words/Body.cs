@@ -12,8 +12,6 @@ namespace Aspose.Words
 
         public override NodeType NodeType => NodeType.Body;
 
-        public Paragraph FirstParagraph => Children.OfType<Paragraph>().FirstOrDefault();
-
         public Paragraph LastParagraph => Children.OfType<Paragraph>().LastOrDefault();
 
         public TableCollection Tables => new TableCollection(this);

@@ -31,8 +31,6 @@ namespace Aspose.Words
 
         public Node InsertBefore(Node node, Node refNode) => InsertAt(refNode == null ? children.Count : IndexOf(refNode), node);
 
-        public Node InsertAfter(Node node, Node refNode) => InsertAt(refNode == null ? 0 : IndexOf(refNode) + 1, node);
-
         public Node RemoveChild(Node node)
         {
             children.RemoveAt(IndexOf(node));

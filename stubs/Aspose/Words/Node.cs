@@ -22,8 +22,6 @@ namespace Aspose.Words
 
         public Node NextSibling => ParentNode?.Sibling(this, 1);
 
-        public Node PreviousSibling => ParentNode?.Sibling(this, -1);
-
         public virtual bool IsComposite => false;
 
         /// <summary>The node's part of the document: its bookmarks and fields.</summary>

@@ -11,9 +11,5 @@ namespace Aspose.Words.Rendering
         }
 
         public SizeF SizeInPoints { get; }
-
-        public float WidthInPoints => SizeInPoints.Width;
-
-        public float HeightInPoints => SizeInPoints.Height;
     }
 }
