@@ -1,25 +1,12 @@
 // Stand-in for Aspose.Words: nodes found by SelectNodes.
-using System.Collections;
 using System.Collections.Generic;
-using System.Linq;
 
 namespace Aspose.Words
 {
-    public class NodeList : IEnumerable<Node>
+    public class NodeList : NodeCollection
     {
-        private readonly List<Node> nodes;
-
-        internal NodeList(IEnumerable<Node> nodes)
+        internal NodeList(IEnumerable<Node> nodes) : base(nodes)
         {
-            this.nodes = nodes.ToList();
         }
-
-        public int Count => nodes.Count;
-
-        public Node this[int index] => nodes[index];
-
-        public IEnumerator<Node> GetEnumerator() => nodes.GetEnumerator();
-
-        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 }
