@@ -2,12 +2,11 @@
  * Sizes the mailbox data portion of a mail use case with the same structure as the log workload
  * but with its own coefficients per quota. The growth-adjusted DataSize_GiB feeds generic
  * reporting. DeriveMediaRequirementForVendorForSite bypasses the generic deriver and returns the
- * bare formula result as the whole requirement, on SATA with RAID 4, for whichever site is passed.
+ * bare formula result as the whole requirement, on SATA with RAID-DP, for whichever site is passed.
  */
 using System;
 
 using GaldaLor.Synergy.CommonMath;
-using GaldaLor.Synergy.Log;
 
 
 namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
@@ -57,7 +56,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
 
             var derived = new DerivedMediaRequirement( this, size );
             derived.ExpectedDriveType = DriveType.SATA;
-            derived.ExpectedRaidType = Synergy.CommonMath.RAID.RaidType.RAID_4;
+            derived.ExpectedRaidType = Synergy.CommonMath.RAID.RaidType.RAID_DP;
             derived.SiteBasis = site;
 
             return derived;

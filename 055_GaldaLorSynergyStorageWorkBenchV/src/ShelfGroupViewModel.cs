@@ -18,7 +18,7 @@ using PostSharp;
 using GaldaLor.Synergy.Core.Aspects;
 using GaldaLor.Synergy.Core.Interfaces;
 using GaldaLor.Synergy.Model.Things;
-using GaldaLor.Synergy.Data.DM;
+using static GaldaLor.Synergy.Data.DM;
 using GaldaLor.Synergy.Model.Building;
 using GaldaLor.Synergy.StorageWorkBench.Model;
 using GaldaLor.Synergy.Core.ViewModelSupport;
@@ -58,7 +58,14 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
             this.ShelfModelName = shelfGroup.ShelfModelName;
             this.AvailableDriveSelections = myShelfSummaryViewModel.GetShelfSupportedDrives(this.ShelfModelName);
             myDrive = shelfGroup.Drive;
-            this.Image = ShelfImages.GetShelfImageByNameWithFallback(this.MyShelfGroup.Drive.ShelfRow.ShelfName);
+            // Where WPF cannot be loaded (Mono) the lookup fails and the group carries no picture.
+            try
+            {
+                this.Image = new Func<object>(() => ShelfImages.GetShelfImageByNameWithFallback(this.MyShelfGroup.Drive.ShelfRow.ShelfName))();
+            }
+            catch (System.IO.FileNotFoundException)
+            {
+            }
             // Whenever the summary reports new supported drives, the selection list is rebuilt for
             // this shelf model.
             myShelfSummaryViewModel.SupportedDriveUpdated += (sender, args) => UpdateDriveSelection();

@@ -17,8 +17,23 @@ namespace GaldaLor.Synergy.Core.ViewModelSupport
     /// <summary>
     /// A base class for view models. Includes support for view model validation.
     /// </summary>
-    public class BaseViewModel : IDataErrorInfo
+    public class BaseViewModel : IDataErrorInfo, INotifyPropertyChanged
     {
+        public event PropertyChangedEventHandler PropertyChanged;
+
+        /// <summary>
+        /// Raises PropertyChanged for the named property; derived view models call it when a value
+        /// that bindings read, such as Error or IsValid, has changed.
+        /// </summary>
+        protected virtual void OnPropertyChanged(string propertyName)
+        {
+            var handler = PropertyChanged;
+            if (handler != null)
+            {
+                handler(this, new PropertyChangedEventArgs(propertyName));
+            }
+        }
+
         /// <summary>
         /// Is the view model configured with valid values?
         /// </summary>
@@ -42,10 +57,11 @@ namespace GaldaLor.Synergy.Core.ViewModelSupport
             get
             {
                 // No service provider or extra items are supplied, so validation attributes see
-                // only the instance itself.
+                // only the instance itself. Every attribute of every property is checked (not only
+                // Required), so a value that fails its pattern makes the view model invalid.
                 var context = new ValidationContext(this, serviceProvider: null, items: null);
                 var results = new List<ValidationResult>();
-                var isValid = Validator.TryValidateObject(this, context, results);
+                var isValid = Validator.TryValidateObject(this, context, results, true);
                 if (isValid)
                 {
                     // Returning null tells the binding there is no error.

@@ -14,6 +14,7 @@ namespace Syncfusion.Windows.Forms.Tools
         public TreeViewAdv()
         {
             Nodes = new TreeNodeAdvCollection(base.Nodes);
+            Root = new TreeNodeAdv(Nodes);
             AfterCheck += (s, e) => AfterInteractiveChecks?.Invoke(this, new TreeNodeAdvEventArgs(e.Node as TreeNodeAdv));
             DrawNode += (s, e) =>
             {
@@ -21,6 +22,11 @@ namespace Syncfusion.Windows.Forms.Tools
                 if (e.Node is TreeNodeAdv node) AfterNodePaint?.Invoke(this, new TreeNodeAdvPaintEventArgs(node, e.Graphics, e.Bounds));
             };
         }
+
+        /// <summary>The node above the top-level nodes; it is not shown.</summary>
+        public TreeNodeAdv Root { get; }
+
+        public TreeNodeAdv GetNodeAtPoint(System.Drawing.Point point, bool textOnly) => GetNodeAt(point) as TreeNodeAdv;
 
         public event ShowContextMenuEventHandler ShowContextMenu;
         public event TreeNodeAdvEventHandler AfterInteractiveChecks;
@@ -65,9 +71,6 @@ namespace Syncfusion.Windows.Forms.Tools
         }
 
         public new TreeNodeAdvCollection Nodes { get; }
-
-        /// <summary>The parent of the top-level nodes (not itself shown).</summary>
-        public TreeNodeAdv Root { get; } = new TreeNodeAdv();
 
         public new TreeNodeAdv SelectedNode
         {

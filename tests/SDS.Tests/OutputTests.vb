@@ -1,0 +1,130 @@
+Imports System.Xml.Linq
+Imports Xunit
+
+''' <summary>Jobs 4 to 8: the output plug-ins, found in the plug-in folder, run on a design.</summary>
+Public Class OutputTests
+
+    Private Shared Function OutputDir(ByVal ParamArray parts As String()) As String
+        Return Path.Combine({CStr(SDS_Globals.ASPEN_Settings("OutputPath")).Replace("\", "/")}.Concat(parts).ToArray())
+    End Function
+
+    <Fact>
+    Public Sub CliOutputWritesTheControllersCommands()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "CLI")
+                 OutputPlugin("CLI Output").Run(proj)
+                 Dim lines As String() = File.ReadAllLines(OutputDir("Acme", "CLI", "CLI", "filer1_cmds.txt"))
+                 Assert.Contains("aggr create aggr1  -T FCAL -r 14 -t raid_dp  -R 15000 14@418", lines)
+                 Assert.Contains("vol create vol1 aggr1 500g", lines)
+                 Assert.Contains("qtree security /vol/vol1 unix", lines)
+                 Assert.Contains("lun create -s 100g -t windows /vol/vol1/lun1", lines)
+                 Assert.Contains("lun map /vol/vol1/lun1 ig_host1 0", lines)
+                 Assert.DoesNotContain(File.ReadAllLines(OutputDir("Acme", "CLI", "CLI", "filer2_cmds.txt")), Function(l) l.StartsWith("vol create"))
+                 Assert.Contains("2 CLI/Acme", Owner.Metrics)
+             End Sub)
+    End Sub
+
+    Private Shared Function Shapes(ByVal drawing As XDocument, ByVal strPage As String) As String()
+        Return drawing.Root.Elements("Page").Single(Function(p) p.@name = strPage).Elements("Shape").Select(Function(s) s.@master & ": " & s.<Text>.Value).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub VisioOutputDrawsTheCabinetView()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "Visio")
+                 OutputPlugin("Visio Output").Run(proj)
+                 Dim drawing As XDocument = XDocument.Load(OutputDir("Acme", "Visio", "Visio", "Acme_Visio.vsd"))
+                 Assert.Equal({"Cabinet View"}, drawing.Root.Elements("Page").Select(Function(p) p.@name))
+                 Assert.Equal({"Small Title min margin: ", "42U Cabinet: Cabinet 1", "FAS3140: Hostname: filer1/filer2", "DS4243: Disk Type:"}, Shapes(drawing, "Cabinet View"))
+                 ' The shelf is glued into cabinet slot 10.
+                 Assert.Equal("2:7,24,0", drawing...<Shape>.Single(Function(s) s.@master = "DS4243").<Cell>.Single(Function(c) c.@name = "BeginX").@gluedTo)
+                 Assert.Contains("6 Visio/Acme", Owner.Metrics)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AdvancedVisioOutputAddsRearAndLogicalViews()
+        OnUi(Sub()
+                 SDS_Globals.Feature_Advanced = True
+                 Answers("Visio Output Options") = Sub(f) f.DialogResult = DialogResult.OK
+                 Try
+                     Dim proj As SDSProject = NewProject("Acme", "VisioAdv")
+                     OutputPlugin("Visio Output").Run(proj)
+                     Dim drawing As XDocument = XDocument.Load(OutputDir("Acme", "VisioAdv", "Visio", "Acme_VisioAdv.vsd"))
+                     Assert.Equal({"Cabinet View", "Cabling Diagram for cluster1", "filer1 Logical", "filer2 Logical"}, drawing.Root.Elements("Page").Select(Function(p) p.@name))
+                     Assert.Contains(Shapes(drawing, "Cabling Diagram for cluster1"), Function(s) s.StartsWith("DS4243 SAS empty: ") AndAlso s.Contains("Shelf ID: 10"))
+                     Assert.Equal({"Rectangle: aggr1 (14 x 450SAS15K, RAID-DP)", "Rectangle: vol1 (500 GB)", "Rectangle: lun1 (100 GB)"}, Shapes(drawing, "filer1 Logical").Skip(1))
+                     Assert.Contains("1 VisioAdv/Acme", Owner.Metrics)
+                 Finally
+                     SDS_Globals.Feature_Advanced = False
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>Every control under c, depth first.</summary>
+    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
+
+    <Fact>
+    Public Sub QuestionnaireIsGeneratedImportedAndEdited()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "RDS")
+                 Dim strFile As String = OutputDir("Acme", "RDS", "RDS_Questionnaire", "Acme_RDS_Questionnaire.xls")
+                 Dim generated As NPOI.SS.UserModel.IWorkbook = Nothing
+                 ' Generate: without the SAN module's iSCSI option and without the SQL backup module.
+                 Answers("RDS+ Questionnaire Options") = Sub(f)
+                                                             CType(All(f).Single(Function(c) c.Name = "ModuleOption_Checkbox_SAN_iSCSI"), CheckBox).Checked = False
+                                                             CType(All(f).Single(Function(c) c.Name = "RDSModule_Checkbox_SQL_BackupVTL"), CheckBox).Checked = False
+                                                             f.DialogResult = DialogResult.OK
+                                                         End Sub
+                 ' Import: the completed file is chosen in the file dialog.
+                 Answers("Import Completed RDS Questionnaire") = Sub(f)
+                                                                     All(f).OfType(Of ComboBox)().Single(Function(c) c.Text = "").Text = strFile
+                                                                     All(f).OfType(Of Button)().Single(Function(b) b.Text = "Open").PerformClick()
+                                                                 End Sub
+                 ' Edit: the site name's answer is changed in the grid.
+                 Answers("Edit Questionnaire Values") = Sub(f)
+                                                            Dim grid As DataGridView = All(f).OfType(Of DataGridView)().Single()
+                                                            Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells("Tag").Value) = "_Site_Name")
+                                                            grid.CurrentCell = row.Cells("Value")
+                                                            grid.BeginEdit(True)
+                                                            grid.EditingControl.Text = "Branch site"
+                                                            grid.EndEdit()
+                                                            f.DialogResult = DialogResult.OK
+                                                        End Sub
+                 ' The start window's buttons open dialogs of their own, which the dialog timer answers once this returns.
+                 Answers("RDS+ Start") = Sub(f) f.BeginInvoke(Sub()
+                                                                  InProgramFolder()
+                                                                  Dim click = Sub(strButton As String) CType(All(f).Single(Function(c) c.Name = strButton), Button).PerformClick()
+                                                                  click("Button1")
+                                                                  Using s As New FileStream(strFile, FileMode.Open, FileAccess.Read)
+                                                                      generated = NPOI.SS.UserModel.WorkbookFactory.Create(s)
+                                                                  End Using
+                                                                  generated.GetSheet("Site Info").GetRow(2).CreateCell(2).SetCellValue("Main site")
+                                                                  generated.GetSheet("SAN").GetRow(2).CreateCell(2).SetCellValue("12")
+                                                                  Using s As New FileStream(strFile, FileMode.Create)
+                                                                      generated.Write(s, False)
+                                                                  End Using
+                                                                  click("Button2")
+                                                                  click("Button3")
+                                                                  f.DialogResult = DialogResult.OK
+                                                              End Sub)
+                 OutputPlugin("RDS+ Questionnaire").Run(proj)
+
+                 ' The generated questionnaire: the unchosen module's sheet is hidden, and so are the tag
+                 ' column and every row tagged with the unchosen option ("iSCSI", "FCP+iSCSI"); "FCP" stays.
+                 Assert.True(generated.IsSheetHidden(generated.GetSheetIndex("SQL_BackupVTL")))
+                 Assert.False(generated.IsSheetHidden(generated.GetSheetIndex("SAN")))
+                 Dim san As NPOI.SS.UserModel.ISheet = generated.GetSheet("SAN")
+                 Assert.Equal({False, True, True}, {san.GetRow(2).ZeroHeight, san.GetRow(3).ZeroHeight, san.GetRow(4).ZeroHeight})
+                 Assert.True(san.IsColumnHidden(0))
+                 ' Imported answers, the site name then edited.
+                 Dim imported As Dictionary(Of String, String) = proj.FilerDS.RDS_Questionaire.ToDictionary(Function(r) r.Tag, Function(r) If(r.IsValueNull, Nothing, r.Value))
+                 Assert.Equal("Branch site", imported("_Site_Name"))
+                 Assert.Equal("12", imported("_SAN_FCHosts"))
+                 Assert.Contains("4 RDS/Acme", Owner.Metrics)
+             End Sub)
+    End Sub
+
+End Class
