@@ -34,11 +34,18 @@ Friend Module EsowHost
     ''' Answers the next Save As dialog with strPath.
     ''' </summary>
     Public Sub AnswerSaveAs(ByVal strPath As String)
-        ' Clicked once the answering timer tick has ended, as what follows may show dialogs of its own.
-        Dialogs.Answers("Save As") = Sub(f) f.BeginInvoke(Sub()
-                                                              f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*.")).Text = strPath
-                                                              f.Controls.OfType(Of Button)().Single(Function(b) b.Text = "Save").PerformClick()
-                                                          End Sub)
+        AnswerWith("Save As", Sub(f)
+                                  f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*.")).Text = strPath
+                                  f.Controls.OfType(Of Button)().Single(Function(b) b.Text = "Save").PerformClick()
+                              End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Answers the dialog titled strTitle with what a user does in it (act), once the answering
+    ''' timer tick has ended, as what follows may show dialogs of its own.
+    ''' </summary>
+    Public Sub AnswerWith(ByVal strTitle As String, ByVal act As Action(Of Form))
+        Dialogs.Answers(strTitle) = Sub(f) f.BeginInvoke(Sub() act(f))
     End Sub
 
     ''' <summary>

@@ -133,4 +133,57 @@ Public Class NewProjectTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ExceptionsComeFromTheLibraryOrAdHocAndAreDeletedAndExported()
+        OnUi(Sub()
+                 Dim frm As MainForm = OpenEsow()
+                 Find(Of TextBox)(frm, "txtProjectName").Text = "Exceptions project"
+                 ShowTab(frm, "tbPagePrjExcep")
+                 Dim exceptions As UserControls.ucProjectExceptions = Member(frm, "ucProjectExceptions")
+                 Dim grid As Syncfusion.Windows.Forms.Grid.GridDataBoundGrid = Find(Of Syncfusion.Windows.Forms.Grid.GridDataBoundGrid)(exceptions, "grdListOfExclusion")
+                 ' Both General exclusions from the library.
+                 AnswerWith(Library.Common.ProjectNameWithoutVersion & ":Select Category",
+                            Sub(f)
+                                Pick(Find(Of ComboBox)(f, "ddCategories"), "General")
+                                For Each row As DataGridViewRow In Find(Of DataGridView)(f, "grdRecords").Rows
+                                    row.Cells("Select").Value = True
+                                Next
+                                Find(Of Button)(f, "btnAdd").PerformClick()
+                            End Sub)
+                 CType(Member(exceptions, "tolstripAddRecord"), ToolStripItem).PerformClick()
+                 ' An ad hoc one, which joins the user's ad hoc library.
+                 AnswerWith("Add Ad Hoc Exclusion", Sub(f)
+                                                        Find(Of ComboBox)(f, "cmbCategory").Text = "Site"
+                                                        Find(Of TextBox)(f, "txtText").Text = "Cabling is done by the customer."
+                                                        Find(Of Button)(f, "btnOK").PerformClick()
+                                                    End Sub)
+                 CType(Member(exceptions, "tolStripAddAdHocExclusion"), ToolStripItem).PerformClick()
+                 Dim list As DataTable = grid.DataSource
+                 Assert.Equal({"Work outside business hours is not included.", "Hardware purchase is not included.", "Cabling is done by the customer."},
+                              list.Rows.Cast(Of DataRow)().Select(Function(r) Convert.ToString(r("Exclusion Details"))))
+                 ' The first one leaves the project.
+                 grid.CurrentCell.MoveTo(1, 1)
+                 CType(Member(exceptions, "tolStripBtnDelete"), ToolStripItem).PerformClick()
+                 Dim doc As Xml.XmlDocument = Saved(frm)
+                 Assert.Equal(2, doc.SelectNodes("//listOfExclusions/*").Count)
+                 ' Export to a workbook.
+                 Dim strFile As String = Path.Combine(TempDir, "exceptions.xls")
+                 AnswerSaveAs(strFile)
+                 Invoke(exceptions, "lnkExport_LinkClicked", Nothing, Nothing)
+                 Assert.Contains("Cabling is done by the customer.", File.ReadAllText(strFile))
+                 ' The ad hoc exclusion leaves the user's library.
+                 Dim manager As Manager.ExclusionInclusionManager = Member(exceptions, "manager")
+                 Assert.Single(manager.GetAdHocExclusionData())
+                 AnswerWith(Library.Common.ProjectNameWithoutVersion & ":Delete Adhoc Exclusion",
+                            Sub(f)
+                                Find(Of DataGridView)(f, "dgAdHocGrid").Rows(0).Cells("Select").Value = True
+                                Find(Of Button)(f, "btnDelete").PerformClick()
+                                f.Close()
+                            End Sub)
+                 CType(Member(exceptions, "toolStripBtnAdhocDelete"), ToolStripItem).PerformClick()
+                 Assert.Empty(manager.GetAdHocExclusionData())
+                 frm.Close()
+             End Sub)
+    End Sub
+
 End Class

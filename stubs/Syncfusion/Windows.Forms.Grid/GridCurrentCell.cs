@@ -37,9 +37,10 @@ namespace Syncfusion.Windows.Forms.Grid
             return true;
         }
 
+        /// <summary>Moves to a record's cell; the row for new records is entered by a click (Mono's DataGridView begins a record there).</summary>
         public bool MoveTo(int rowIndex, int colIndex)
         {
-            if (rowIndex < 1 || rowIndex > grid.View.Rows.Count || colIndex < 1 || colIndex > grid.View.Columns.Count || !grid.View.Columns[colIndex - 1].Visible)
+            if (rowIndex < 1 || rowIndex > grid.View.Rows.Count - (grid.View.AllowUserToAddRows ? 1 : 0) || colIndex < 1 || colIndex > grid.View.Columns.Count || !grid.View.Columns[colIndex - 1].Visible)
             {
                 return false;
             }

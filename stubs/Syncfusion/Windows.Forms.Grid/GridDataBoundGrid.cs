@@ -28,7 +28,7 @@ namespace Syncfusion.Windows.Forms.Grid
             view.Dock = DockStyle.Fill;
             view.AutoGenerateColumns = false;
             view.AllowUserToResizeRows = false;
-            view.EditMode = DataGridViewEditMode.EditOnEnter;
+            view.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2;
             view.RowHeadersWidth = 20;
             view.BackgroundColor = SystemColors.Window;
             Controls.Add(view);
@@ -72,7 +72,6 @@ namespace Syncfusion.Windows.Forms.Grid
             {
                 dataSource = value;
                 list = value as DataView ?? (value as DataTable)?.DefaultView;
-                view.DataSource = list;
                 Binder.InitializeColumns();
             }
         }
@@ -172,8 +171,10 @@ namespace Syncfusion.Windows.Forms.Grid
         /// <summary>Shows the internal columns in the DataGridView, as their styles say.</summary>
         internal void BuildColumns()
         {
+            // Mono's DataGridView loses track of its current cell when columns are cleared under bound rows.
+            view.DataSource = null;
             view.Columns.Clear();
-            view.AllowUserToAddRows = EnableAddNew && list != null && list.AllowNew;
+            ShowNewRecordRow();
             foreach (GridBoundColumn bound in Binder.InternalColumns)
             {
                 GridStyleInfo style = bound.StyleInfo;
@@ -205,7 +206,28 @@ namespace Syncfusion.Windows.Forms.Grid
                 if (!style.BackColor.IsEmpty) column.DefaultCellStyle.BackColor = style.BackColor;
                 view.Columns.Add(column);
             }
+            view.DataSource = list;
+            if (list != null)
+            {
+                list.ListChanged -= List_ListChanged;
+                list.ListChanged += List_ListChanged;
+            }
             SizeColumns();
+        }
+
+        /// <summary>
+        /// The row for new records shows once the list holds a record: Mono's DataGridView moves its current
+        /// cell onto that row when code adds the first record to an empty list, which begins a second record.
+        /// </summary>
+        private void ShowNewRecordRow()
+        {
+            bool show = EnableAddNew && list != null && list.AllowNew && list.Count > 0;
+            if (view.AllowUserToAddRows != show) view.AllowUserToAddRows = show;
+        }
+
+        private void List_ListChanged(object sender, ListChangedEventArgs e)
+        {
+            if (sender == list) ShowNewRecordRow();
         }
 
         private void Style_Changed(object sender, EventArgs e)
