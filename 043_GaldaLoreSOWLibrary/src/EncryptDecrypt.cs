@@ -67,11 +67,13 @@ namespace GaldaLor.eSOW.Library
         }
 
         /// <summary>
-        /// The decrypted text of an encrypted file.
+        /// The decrypted text of an encrypted file; a plain XML file as it is.
         /// </summary>
         public static string DecryptFile(string filePath)
         {
-            return Decrypt(File.ReadAllText(filePath));
+            string text = File.ReadAllText(filePath);
+            // The ad hoc libraries are written as plain XML (WriteXml) and read through here as they are.
+            return text.TrimStart().StartsWith("<") ? text : Decrypt(text);
         }
 
         /// <summary>

@@ -186,4 +186,37 @@ Public Class NewProjectTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub FinancialsPriceLabourExpensesRiskAndDiscount()
+        OnUi(Sub()
+                 Dim frm As MainForm = OpenEsow()
+                 ' Labour costs by the sales geo, rates by the zone.
+                 Find(Of ComboBox)(frm, "cmbGeo").SelectedIndex = 0
+                 ShowTab(frm, "tbPagePrjDet")
+                 Pick(Find(Of ComboBox)(frm, "ddZone"), "Sylvania")
+                 ' Rack and cable, Configure volumes: 12 hours of a consultant and 12 of an architect.
+                 ShowTab(frm, "tbPagePrjScope")
+                 Find(Of Syncfusion.Windows.Forms.Tools.TreeViewAdv)(frm, "treeViewWbs").Nodes(1).Nodes(0).Nodes(0).Checked = True
+                 ShowTab(frm, "tbPageFinance")
+                 Dim fin As UserControls.Financials = Member(frm, "ucFinancial")
+                 Find(Of CheckBox)(fin, "chkEnableRiskMitigation").Checked = True
+                 Find(Of TextBox)(fin, "txtCostTravelExpDelCost").Text = "200"
+                 Find(Of TextBox)(fin, "txtRiskTravelExpDelCost").Text = "50"
+                 Find(Of TextBox)(fin, "txtTravelExpenseListPrice").Text = "20"
+                 Dim expenses As Syncfusion.Windows.Forms.Grid.GridDataBoundGrid = Find(Of Syncfusion.Windows.Forms.Grid.GridDataBoundGrid)(fin, "grdExpense")
+                 CType(expenses.DataSource, DataTable).Rows.Add(Nothing, "2", "Hardware", "Rails", "Vendor", "Mounting", "40")
+                 expenses.CurrentCell.MoveTo(1, 6)
+                 Invoke(fin, "grdExpense_CurrentCellChanged", Nothing, Nothing)
+                 Find(Of TextBox)(fin, "txtAntSalesDiscount").Text = "10"
+                 ' Cost 12 x 90 + 12 x 130 + 200 + 50 + 40; price 12 x 140 + 12 x 200 + 250 / 80 % + 40, less 10 %.
+                 Assert.Equal({"2,640", "290", "2,930", "4,080", "312", "4,432", "3,989", "1,059"},
+                              {"lblTotalLaborCost", "lblSubTotalOtherLaborCostDisp", "lblTotalDeliveryCost", "lblTotalLaborListPrice", "lblTravelExpenseListPriceDisp", "lblTotalQuoteListPriceDisp", "lblAntNetQuotePriceAmount", "lblAntNetQuoteMarginAmount"}.Select(Function(n) Find(Of Label)(fin, n).Text))
+                 Assert.Equal("Cost: 2,930", frm.ProjectCost)
+                 Assert.Equal("Estimate: 3,989", frm.ProjectEstimatePrice)
+                 Dim doc As Xml.XmlDocument = Saved(frm)
+                 Assert.Equal({"2,930", "3,989", "true"}, {"costOfDelivery/TotalCost", "AnticipatedNetQuotePrice", "EnableRiskMitigation"}.Select(Function(n) doc.SelectSingleNode("//Financial/" & n).InnerText))
+                 frm.Close()
+             End Sub)
+    End Sub
+
 End Class

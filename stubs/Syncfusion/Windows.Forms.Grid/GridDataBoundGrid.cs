@@ -71,7 +71,14 @@ namespace Syncfusion.Windows.Forms.Grid
             set
             {
                 dataSource = value;
-                list = value as DataView ?? (value as DataTable)?.DefaultView;
+                DataView newList = value as DataView ?? (value as DataTable)?.DefaultView;
+                if (newList != list)
+                {
+                    // Heard before the DataGridView hears of the change (it listens once bound).
+                    if (list != null) list.ListChanged -= List_ListChanging;
+                    if (newList != null) newList.ListChanged += List_ListChanging;
+                }
+                list = newList;
                 Binder.InitializeColumns();
             }
         }
@@ -215,14 +222,19 @@ namespace Syncfusion.Windows.Forms.Grid
             SizeColumns();
         }
 
-        /// <summary>
-        /// The row for new records shows once the list holds a record: Mono's DataGridView moves its current
-        /// cell onto that row when code adds the first record to an empty list, which begins a second record.
-        /// </summary>
         private void ShowNewRecordRow()
         {
-            bool show = EnableAddNew && list != null && list.AllowNew && list.Count > 0;
+            bool show = EnableAddNew && list != null && list.AllowNew;
             if (view.AllowUserToAddRows != show) view.AllowUserToAddRows = show;
+        }
+
+        /// <summary>
+        /// Mono's DataGridView moves its current cell onto the row for new records when code adds the first
+        /// record to an empty list, which begins a second record: that row is hidden until the grid shows the record.
+        /// </summary>
+        private void List_ListChanging(object sender, ListChangedEventArgs e)
+        {
+            if (e.ListChangedType == ListChangedType.ItemAdded && list.Count == 1 && !list[e.NewIndex].IsNew) view.AllowUserToAddRows = false;
         }
 
         private void List_ListChanged(object sender, ListChangedEventArgs e)
