@@ -3,7 +3,8 @@
 # licence/metrics server (always refuses), and the FAQ/news/message-of-the-day pages; for the ASUP
 # parts (052/035) two storage systems' management API, the ASUP repository (a web folder) and the
 # ASUP REST search service (port 4242); the three web sizers of 051 (database, CIFS home directories,
-# custom applications) on their internal and partner hosts; BRANOVEL's usage server. Listens on 127.0.0.1:80, :443 (TLS) and :4242 and routes
+# custom applications) on their internal and partner hosts; BRANOVEL's usage server; eSOW's upload
+# server (its files kept in run/uploads). Listens on 127.0.0.1:80, :443 (TLS) and :4242 and routes
 # by the Host header; up.sh points the host names at this machine.
 # Usage: serve.py --hosts | serve.py CERTDIR   (CERTDIR holds cert.pem/key.pem; it is deleted once loaded)
 import base64, configparser, http.cookies, http.server, os, secrets, shutil, ssl, sys, threading, urllib.parse
@@ -26,6 +27,7 @@ ASUP_API = {"asup-api.example"}
 API_SEARCH = {"filerSerial": "SERIAL_NUMBER", "filerName": "HOST_NAME", "filerSystemID": "SYSTEM_ID"}
 LICENCE = {"metrics.example", "stats.example", "metrics-host.example"}
 USAGE = {"branovel.example"}
+UPLOAD = {"sesadmin.example"}
 SIZER_HOSTS = {"perf-build.internal.example", "partner-apps.example"}
 # A sizer's page (path in lower case, without the partner host's sizingTools/): the head, the
 # heading the plug-in reads the version from, the root of its result XML, and its inputs (name,
@@ -97,6 +99,8 @@ class Handler(http.server.SimpleHTTPRequestHandler):
             return self.sizer(path, body)
         if host in USAGE:
             return self.usage(path, body)
+        if host in UPLOAD:
+            return self.upload(path, body)
         if host in STATIC and self.command in ("GET", "HEAD"):
             self.directory = os.path.join(HERE, STATIC[host])
             return http.server.SimpleHTTPRequestHandler.do_GET(self) if self.command == "GET" \
@@ -208,6 +212,20 @@ class Handler(http.server.SimpleHTTPRequestHandler):
         ok = log is not None and log.tag == "UserMatrix"
         self.reply(200, b"1" if ok else b"0", [("Content-Type", "text/plain")])
 
+    def upload(self, path, body):
+        # eSOW's upload server (um_admin_url + Default.aspx): a GET probe gets a non-empty answer; a
+        # POST ?timestamp&fileName&ipAddress is kept as run/uploads/<fileName> and answered 1.
+        if path != "/Default.aspx":
+            return self.reply(404)
+        if self.command == "POST":
+            name = os.path.basename(urllib.parse.parse_qs(urllib.parse.urlsplit(self.path).query).get("fileName", [""])[0])
+            if not name:
+                return self.reply(200, b"0", [("Content-Type", "text/plain")])
+            os.makedirs(os.path.join(HERE, "..", "..", "run", "uploads"), exist_ok=True)
+            with open(os.path.join(HERE, "..", "..", "run", "uploads", name), "wb") as f:
+                f.write(body)
+        self.reply(200, b"1", [("Content-Type", "text/plain")])
+
 
 def serve(port, context=None):
     httpd = http.server.ThreadingHTTPServer(("127.0.0.1", port), Handler)
@@ -218,7 +236,7 @@ def serve(port, context=None):
 
 if __name__ == "__main__":
     if sys.argv[1] == "--hosts":
-        print(" ".join(sorted(set(STATIC) | SIGNIN | LICENCE | DEVICES | ASUP_API | SIZER_HOSTS | USAGE)))
+        print(" ".join(sorted(set(STATIC) | SIGNIN | LICENCE | DEVICES | ASUP_API | SIZER_HOSTS | USAGE | UPLOAD)))
         sys.exit()
     tls = ssl.SSLContext(ssl.PROTOCOL_TLS_SERVER)
     tls.load_cert_chain(os.path.join(sys.argv[1], "cert.pem"), os.path.join(sys.argv[1], "key.pem"))
