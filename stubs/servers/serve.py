@@ -4,7 +4,8 @@
 # parts (052/035) two storage systems' management API, the ASUP repository (a web folder) and the
 # ASUP REST search service (port 4242); the three web sizers of 051 (database, CIFS home directories,
 # custom applications) on their internal and partner hosts; BRANOVEL's usage server; eSOW's upload
-# server (its files kept in run/uploads). Listens on 127.0.0.1:80, :443 (TLS) and :4242 and routes
+# server (its files kept in run/uploads) and the staff directory (port 10080). Listens on 127.0.0.1:80, :443 (TLS),
+# :4242 and :10080 and routes
 # by the Host header; up.sh points the host names at this machine.
 # Usage: serve.py --hosts | serve.py CERTDIR   (CERTDIR holds cert.pem/key.pem; it is deleted once loaded)
 import base64, configparser, http.cookies, http.server, os, secrets, shutil, ssl, sys, threading, urllib.parse
@@ -28,6 +29,10 @@ API_SEARCH = {"filerSerial": "SERIAL_NUMBER", "filerName": "HOST_NAME", "filerSy
 LICENCE = {"metrics.example", "stats.example", "metrics-host.example"}
 USAGE = {"branovel.example"}
 UPLOAD = {"sesadmin.example"}
+DIRECTORY = {"directory.example", "directory.corp.example"}
+# The staff directory's people (made up): last and first name, e-mail, job title, phone, nickname, user name.
+STAFF = [("Reyes", "Dana", "dana.reyes@galdalor.example", "Solution Architect", "555-0101", "Dana", "dreyes"),
+         ("Okafor", "Chidi", "chidi.okafor@galdalor.example", "Project Manager", "555-0102", "Chidi", "cokafor")]
 SIZER_HOSTS = {"perf-build.internal.example", "partner-apps.example"}
 # A sizer's page (path in lower case, without the partner host's sizingTools/): the head, the
 # heading the plug-in reads the version from, the root of its result XML, and its inputs (name,
@@ -101,6 +106,8 @@ class Handler(http.server.SimpleHTTPRequestHandler):
             return self.usage(path, body)
         if host in UPLOAD:
             return self.upload(path, body)
+        if host in DIRECTORY:
+            return self.directory_(path)
         if host in STATIC and self.command in ("GET", "HEAD"):
             self.directory = os.path.join(HERE, STATIC[host])
             return http.server.SimpleHTTPRequestHandler.do_GET(self) if self.command == "GET" \
@@ -226,6 +233,15 @@ class Handler(http.server.SimpleHTTPRequestHandler):
                 f.write(body)
         self.reply(200, b"1", [("Content-Type", "text/plain")])
 
+    def directory_(self, path):
+        # The staff directory (port 10080): any page answers the internal-network probe; /empSearch
+        # lists STAFF as <CED_PERSON_DATA><PERSON> elements with their fields.
+        fields = ("LAST_NAME", "FIRST_NAME", "EMAIL", "JOB_TITLE", "PHONE_NUM", "NICKNAME", "USERNAME")
+        if path != "/empSearch":
+            return self.reply(200, b"<html><body>Staff directory</body></html>", [("Content-Type", "text/html")])
+        people = "".join("<PERSON>%s</PERSON>" % "".join("<%s>%s</%s>" % (f, escape(v), f) for f, v in zip(fields, p)) for p in STAFF)
+        self.reply(200, ("<CED_PERSON_DATA>%s</CED_PERSON_DATA>" % people).encode(), [("Content-Type", "text/xml")])
+
 
 def serve(port, context=None):
     httpd = http.server.ThreadingHTTPServer(("127.0.0.1", port), Handler)
@@ -236,7 +252,7 @@ def serve(port, context=None):
 
 if __name__ == "__main__":
     if sys.argv[1] == "--hosts":
-        print(" ".join(sorted(set(STATIC) | SIGNIN | LICENCE | DEVICES | ASUP_API | SIZER_HOSTS | USAGE | UPLOAD)))
+        print(" ".join(sorted(set(STATIC) | SIGNIN | LICENCE | DEVICES | ASUP_API | SIZER_HOSTS | USAGE | UPLOAD | DIRECTORY)))
         sys.exit()
     tls = ssl.SSLContext(ssl.PROTOCOL_TLS_SERVER)
     tls.load_cert_chain(os.path.join(sys.argv[1], "cert.pem"), os.path.join(sys.argv[1], "key.pem"))
@@ -244,4 +260,5 @@ if __name__ == "__main__":
     serve(80)
     serve(443, tls)
     serve(4242)
+    serve(10080)
     threading.Event().wait()

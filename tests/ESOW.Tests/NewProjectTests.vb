@@ -32,6 +32,10 @@ Public Class NewProjectTests
                  Assert.Equal({"1", "1", "2", "0"}, {"Geo", "Area", "Region", "District"}.Select(Function(n) doc.SelectSingleNode("//SalesTeamInfo/" & n).InnerText))
                  Assert.Equal("dana@acme.example", doc.SelectSingleNode("//ContactInformation[ContactType='Project Lead']/Email").InnerText)
                  Assert.Equal(" Array refresh", frm.ProjectName.Replace("Project Name:", ""))
+                 ' The contact grid offers the staff directory's people (an internal user's, from the stand-in directory).
+                 Dim directory As AutoPopulateUserControl = CType(Member(frm, "ucGeneralInfo"), UserControls.GeneralInfo).ucCustomerContact
+                 Assert.True(directory.thrd.Join(20000))
+                 Assert.Contains("Reyes, Dana", directory.dtChacheCed.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
                  ' The customer joins the user's list of companies, kept encrypted.
                  Dim strList As String = Library.Common.GetLocalPath & "XMLFiles/CompanyInfo.xml"
                  Assert.DoesNotContain("Acme", File.ReadAllText(strList))
