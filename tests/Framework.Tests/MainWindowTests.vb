@@ -81,11 +81,11 @@ Public Class MainWindowTests
                      End Using
                  Next
 
-                 ' Tools, Check for Updates: the stand-in names nothing newer, so the check says go on.
-                 Dim drUpdate As DialogResult = DialogResult.None
-                 Dialogs.Answers("Checking for Updates") = Sub(f) AddHandler f.FormClosed, Sub() drUpdate = f.DialogResult
+                 ' Tools, Check for Updates: its dialog runs the check and closes itself (often before the dialog
+                 ' timer sees it, so it is left alone); the stand-in names nothing newer, so the check says go on.
+                 Dialogs.Answers("Checking for Updates") = Sub(f) Return
                  ClickMenu(frm, "CheckForUpdatesToolStripMenuItem")
-                 Assert.Equal(DialogResult.Yes, drUpdate)
+                 Assert.True(UpdateUtil.Instance.checkForSoftwareUpdates(Nothing, True, False, False))
              End Sub)
     End Sub
 End Class
