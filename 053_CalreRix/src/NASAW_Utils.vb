@@ -28,15 +28,14 @@ Public Module NASAW_Utils
                                    ByVal Size As Long, ByVal Unit As String, ByVal SnapReserve As Double, ByVal SnapSchedule As String, _
                                    ByVal AutoSize As Boolean, ByVal SIS As Boolean, ByVal FractionalReserve As Double, ByVal SnapshotAutoDelete As Boolean, _
                                    ByVal VolumeAutoGrow As Boolean, ByVal SecurityStyle As String, ByVal ExistingObject As Boolean, ByVal VolumePreset As String) As FilerDataSet.FlexVolRow
-        Dim filers() As DataRow = FilerDS.Filer.Select("Hostname = '" & Hostname.Replace("'", "''") & "'")
-        If filers.Length = 0 Then Return Nothing
-        Dim filer As FilerDataSet.FilerRow = CType(filers(0), FilerDataSet.FilerRow)
-        Dim aggrs() As DataRow = FilerDS.Aggregate.Select("FilerID = " & filer.FilerID & " AND Name = '" & AggregateName.Replace("'", "''") & "'")
-        If aggrs.Length = 0 Then Return Nothing
+        Dim filer As FilerDataSet.FilerRow = New DBHelper(FilerDS).GetFilerRowbyHostname(Hostname)
+        If filer Is Nothing Then Return Nothing
+        Dim aggr As FilerDataSet.AggregateRow = filer.GetAggregateRows().FirstOrDefault(Function(a) a.Name = AggregateName)
+        If aggr Is Nothing Then Return Nothing
 
         Dim vol As FilerDataSet.FlexVolRow = FilerDS.FlexVol.NewFlexVolRow()
         vol.FilerID = filer.FilerID
-        vol.AggregateID = CType(aggrs(0), FilerDataSet.AggregateRow).AggregateID
+        vol.AggregateID = aggr.AggregateID
         vol.Name = VolumeName
         vol.Size = Size
         vol.Unit = Unit
