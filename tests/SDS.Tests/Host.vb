@@ -99,6 +99,16 @@ Friend Module Host
         Return all.Trim()
     End Function
 
+    ''' <summary>A folder or file below the OutputPath setting.</summary>
+    Public Function OutputDir(ByVal ParamArray parts As String()) As String
+        Return Path.Combine({CStr(SDS_Globals.ASPEN_Settings("OutputPath")).Replace("\", "/")}.Concat(parts).ToArray())
+    End Function
+
+    ''' <summary>Every control under c, depth first.</summary>
+    Public Function All(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
+
     ''' <summary>
     ''' The output plug-in named strName, found as the SDS window finds them: the public classes
     ''' implementing OutputPluginInterface in the DLLs of ASPEN_Util.GetPluginDirectory().

@@ -4,10 +4,6 @@ Imports Xunit
 ''' <summary>Jobs 4 to 8: the output plug-ins, found in the plug-in folder, run on a design.</summary>
 Public Class OutputTests
 
-    Private Shared Function OutputDir(ByVal ParamArray parts As String()) As String
-        Return Path.Combine({CStr(SDS_Globals.ASPEN_Settings("OutputPath")).Replace("\", "/")}.Concat(parts).ToArray())
-    End Function
-
     <Fact>
     Public Sub CliOutputWritesTheControllersCommands()
         OnUi(Sub()
@@ -60,11 +56,6 @@ Public Class OutputTests
                  End Try
              End Sub)
     End Sub
-
-    ''' <summary>Every control under c, depth first.</summary>
-    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
-    End Function
 
     <Fact>
     Public Sub QuestionnaireIsGeneratedImportedAndEdited()

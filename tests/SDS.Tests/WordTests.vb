@@ -12,10 +12,6 @@ Public Class WordTests
 
     Private Const Chooser As String = "Choose Document Modules"
 
-    Private Shared Function OutputDir(ByVal ParamArray parts As String()) As String
-        Return Path.Combine({CStr(SDS_Globals.ASPEN_Settings("OutputPath")).Replace("\", "/")}.Concat(parts).ToArray())
-    End Function
-
     ''' <summary>A design whose My Portfolio project has a customer with an address and notes.</summary>
     Private Shared Function NewReportProject(ByVal strProject As String) As SDSProject
         Dim proj As SDSProject = NewProject("Acme", strProject)
@@ -104,10 +100,6 @@ Public Class WordTests
             c.GetType().GetMethod(strMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
         End Sub
     End Class
-
-    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
-    End Function
 
     ''' <summary>
     ''' Runs the Word output; once its dialog shows, work runs in it (after the dialog timer has
