@@ -11,8 +11,7 @@ namespace Microsoft.Office.Interop.Visio
         internal Cell GluedTo { get; private set; }
 
         /// <summary>The value as text: a string formula without its quotes.</summary>
-        public string get_ResultStr(object unitsNameOrCode) { return FormulaU == null ? "" : FormulaU.Trim('"'); }
-        public string ResultStr(object unitsNameOrCode) { return get_ResultStr(unitsNameOrCode); }
+        public string ResultStr(object unitsNameOrCode) { return FormulaU == null ? "" : FormulaU.Trim('"'); }
 
         public void GlueTo(Cell cell) { GluedTo = cell; }
     }

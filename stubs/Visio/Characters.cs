@@ -21,7 +21,7 @@ namespace Microsoft.Office.Interop.Visio
         /// <summary>Puts in the range a field showing a cell's value ("Prop.NetworkName").</summary>
         public void AddCustomFieldU(string formula, short format)
         {
-            Replace(shape.Cells(formula + ".Value").get_ResultStr(""));
+            Replace(shape.Cells(formula + ".Value").ResultStr(""));
         }
 
         void Replace(string text)

@@ -1,16 +1,11 @@
 // Stand-in for Visio's Documents: drawings made from a template, and stencils opened from a file.
-using System.Collections.Generic;
 using System.IO;
 
 namespace Microsoft.Office.Interop.Visio
 {
     public class Documents
     {
-        readonly List<Document> documents = new List<Document>();
-
         internal Document Drawing { get; private set; }
-
-        public int Count { get { return documents.Count; } }
 
         /// <summary>A new drawing with one page, from a template file that must exist.</summary>
         public Document Add(string templateFile)
@@ -18,7 +13,6 @@ namespace Microsoft.Office.Interop.Visio
             CheckExists(templateFile);
             var doc = new Document(templateFile);
             doc.Pages.Add().Name = "Page-1";
-            documents.Add(doc);
             Drawing = doc;
             return doc;
         }
@@ -27,9 +21,7 @@ namespace Microsoft.Office.Interop.Visio
         public Document OpenEx(string fileName, short flags)
         {
             if (Path.GetFileName(fileName) != fileName) CheckExists(fileName);
-            var doc = new Document(fileName);
-            documents.Add(doc);
-            return doc;
+            return new Document(fileName);
         }
 
         static void CheckExists(string fileName)

@@ -10,8 +10,6 @@ namespace Microsoft.Office.Interop.Visio
 
         internal Pages(Document document) { this.document = document; }
 
-        public int Count { get { return All.Count; } }
-
         /// <summary>One-based, as in Visio.</summary>
         public Page this[int index] { get { return All[index - 1]; } }
 

@@ -31,8 +31,7 @@ namespace Microsoft.Office.Interop.Visio
         public Shape Drop(object master, double x, double y) { return Page.Drop(master, x, y); }
 
         /// <summary>The cell at section, row and cell index.</summary>
-        public Cell get_CellsSRC(short section, short row, short column) { return Cell(section + "," + row + "," + column); }
-        public Cell CellsSRC(short section, short row, short column) { return get_CellsSRC(section, row, column); }
+        public Cell CellsSRC(short section, short row, short column) { return Cell(section + "," + row + "," + column); }
 
         /// <summary>The cell of that name ("BeginX", "Prop.ShelfID.Value", "Connections.X1", ...).</summary>
         public Cell CellsU(string name) { return Cell(name); }
