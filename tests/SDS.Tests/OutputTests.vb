@@ -8,15 +8,27 @@ Public Class OutputTests
     Public Sub CliOutputWritesTheControllersCommands()
         OnUi(Sub()
                  Dim proj As SDSProject = NewProject("Acme", "CLI")
+                 ' A second volume, added after vol1 but before it by name.
+                 NASAW_Utils.Create_Flexvol(proj.FilerDS, "filer1", "avol", "aggr1", 200, "GB", 0, "0 0 0", False, False, 0, False, False, "unix", False, "Manual")
                  OutputPlugin("CLI Output").Run(proj)
-                 Dim lines As String() = File.ReadAllLines(OutputDir("Acme", "CLI", "CLI", "filer1_cmds.txt"))
+                 Dim strFile As String = OutputDir("Acme", "CLI", "CLI", "filer1_cmds.txt")
+                 Dim lines As String() = File.ReadAllLines(strFile)
+                 Dim volumes = Function() File.ReadAllLines(strFile).Where(Function(l) l.StartsWith("vol create")).ToArray()
                  Assert.Contains("aggr create aggr1  -T FCAL -r 14 -t raid_dp  -R 15000 14@418", lines)
-                 Assert.Contains("vol create vol1 aggr1 500g", lines)
+                 Assert.Equal({"vol create vol1 aggr1 500g", "vol create avol aggr1 200g"}, volumes())
                  Assert.Contains("qtree security /vol/vol1 unix", lines)
                  Assert.Contains("lun create -s 100g -t windows /vol/vol1/lun1", lines)
                  Assert.Contains("lun map /vol/vol1/lun1 ig_host1 0", lines)
                  Assert.DoesNotContain(File.ReadAllLines(OutputDir("Acme", "CLI", "CLI", "filer2_cmds.txt")), Function(l) l.StartsWith("vol create"))
                  Assert.Contains("2 CLI/Acme", Owner.Metrics)
+                 ' With OptionSortCLIOutput the commands come sorted by name.
+                 SDS_Globals.ASPEN_Settings("OptionSortCLIOutput") = True
+                 Try
+                     OutputPlugin("CLI Output").Run(proj)
+                 Finally
+                     SDS_Globals.ASPEN_Settings("OptionSortCLIOutput") = False
+                 End Try
+                 Assert.Equal({"vol create avol aggr1 200g", "vol create vol1 aggr1 500g"}, volumes())
              End Sub)
     End Sub
 
