@@ -7,7 +7,7 @@ Imports CalreRix
 Imports ErrorCheckEngine
 
 Partial Public Class UserControl_ContainerSummary
-    Inherits CalreRix.SDSBaseUserControl
+    Inherits GaldaLor.ASPEN.ASPEN_R4.SDSBaseUserControl
 
     Public Event ShowController As ShowControllerEventHandler
 

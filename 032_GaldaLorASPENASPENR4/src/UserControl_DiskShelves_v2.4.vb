@@ -463,24 +463,6 @@ Partial Public Class UserControl_DiskShelves_v2
 
 
 
-    ''' <summary>
-    ''' Slot numbering starts at 1; setCabinetSlotProperties uses this as the default slot of every
-    ''' empty shelf.
-    ''' </summary>
-    Public ReadOnly Property startOffSet() As Integer
-        Get
-            Return 1
-        End Get
-    End Property
-
-    ''' <summary>
-    ''' Step size of the six slot controls, fixed at 1, so each arrow click moves one slot.
-    ''' </summary>
-    Public ReadOnly Property increment() As Integer
-        Get
-            Return 1
-        End Get
-    End Property
     Private Sub UserControl_DiskShelves_v2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         setCabinetSlotProperties()
     End Sub

@@ -40,7 +40,7 @@ Partial Public Class UserControl_DiskShelves_v3
         Dim NextStack As Boolean = False
         Dim sCabinetNumber As Long = 0
         'Get the rack count for the controller
-        Dim RackUnit As Long = helper.GetControllerRackUnits(MyBase.Model)
+        Dim RackUnit As Long = helper.GetControllerRackUnits(Model)
 
         ' With the start offset option set to 1, placement begins at slot 1 instead of 0, and the
         ' wrap limit below moves from 40 to 41 to match.
@@ -422,9 +422,9 @@ Partial Public Class UserControl_DiskShelves_v3
         Try
             ' If the limit lookup throws, the platform and OS pair is treated as invalid and the
             ' save is refused.
-            MaxShelves = SynergyDataManager.getInstance.getMaxShelfCount(MyBase.Model, MyBase.OntapVersion, ShelfName)
+            MaxShelves = SynergyDataManager.getInstance.getMaxShelfCount(Model, OntapVersion, ShelfName)
         Catch ex As Exception
-            MsgBox(ASPEN_Util.GetInvalidPlatformOSCombinationMessage(MyBase.Model, MyBase.OntapVersion), _
+            MsgBox(ASPEN_Util.GetInvalidPlatformOSCombinationMessage(Model, OntapVersion), _
                   MsgBoxStyle.OkOnly, ASPEN_Util.GetInvalidPlatformOSCombinationTitle())
             Return False
         End Try
@@ -506,7 +506,7 @@ Partial Public Class UserControl_DiskShelves_v3
             Next
 
         Catch ex As Exception
-            MsgBox(ASPEN_Util.GetInvalidPlatformOSCombinationMessage(MyBase.Model, MyBase.OntapVersion), _
+            MsgBox(ASPEN_Util.GetInvalidPlatformOSCombinationMessage(Model, OntapVersion), _
                                          MsgBoxStyle.OkOnly, ASPEN_Util.GetInvalidPlatformOSCombinationTitle())
         End Try
     End Sub
@@ -573,7 +573,7 @@ Partial Public Class UserControl_DiskShelves_v3
         Dim NextStack As Boolean = False
         Dim sCabinetNumber As Long = 40
         'Get the rack count for the controller
-        Dim RackUnit As Long = helper.GetControllerRackUnits(MyBase.Model)
+        Dim RackUnit As Long = helper.GetControllerRackUnits(Model)
 
         ' With the start offset option set to 1 the first shelf starts at 41 instead of 40. After
         ' a wrap, the counter always restarts at 40.

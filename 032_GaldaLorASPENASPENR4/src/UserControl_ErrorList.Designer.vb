@@ -49,7 +49,7 @@ Partial Class UserControl_ErrorList
         'ErrorListTableBindingSource
         '
         Me.ErrorListTableBindingSource.DataMember = "ErrorListTable"
-        Me.ErrorListTableBindingSource.DataSource = GetType(ASPEN_Utils.ErrorList)
+        Me.ErrorListTableBindingSource.DataSource = GetType(CalreRix.ErrorList)
         '
         'IDDataGridViewTextBoxColumn
         '

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class UserControl_FilerPortsTree
-    Inherits CalreRix.SDSBaseUserControl
+    Inherits GaldaLor.ASPEN.ASPEN_R4.SDSBaseUserControl
 
     'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -1,5 +1,5 @@
 Partial Class UserControl_Filers
-    Inherits GaldaLor.ASPEN.SDSBaseUserControl
+    Inherits GaldaLor.ASPEN.ASPEN_R4.SDSBaseUserControl
 
     Friend WithEvents CheckBox_NFS As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox_CIFS As System.Windows.Forms.CheckBox

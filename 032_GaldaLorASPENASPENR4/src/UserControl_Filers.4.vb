@@ -1,7 +1,7 @@
 Imports GaldaLor.Synergy.Data
 
 Partial Public Class UserControl_Filers
-    Inherits CalreRix.SDSBaseUserControl
+    Inherits GaldaLor.ASPEN.ASPEN_R4.SDSBaseUserControl
 
     ''' <summary>
     ''' Rebuilds everything that depends on the chosen model. It refills the OS version and CF mode

@@ -15,14 +15,6 @@ Partial Public Class UserControl_Filers
     End Sub
 #End Region
 
-    ''' <summary>
-    ''' When the partner cluster is deleted elsewhere, the partner fields here are reset so they do
-    ''' not point at it.
-    ''' </summary>
-    Private Sub PartnerClusterInfo_ClusterDeleted(ByVal sender As Object) Handles PartnerClusterInformation.ClusterDeleted
-        ResetPartner()
-    End Sub
-
 #Region "FMC"
     Public Delegate Sub FMCPortUpdatedEventHandler(ByVal sender As Object, ByVal e As FilerDataSet.FCSwitchRowChangeEvent)
     Public Delegate Sub UpdatedEventHandler(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -56,10 +56,6 @@ Partial Public Class UserControl_Filers
     Friend WithEvents Button_ClearPCI9 As System.Windows.Forms.Button
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents ComboBox_PCI9 As System.Windows.Forms.ComboBox
-    ''' <summary>
-    ''' CurrentRecordID is a public Long and starts at 0 until something assigns it.
-    ''' </summary>
-    Public CurrentRecordID As Long
 
 #Region "Controls and Bindings"
 

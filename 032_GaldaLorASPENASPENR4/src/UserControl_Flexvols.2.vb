@@ -4,7 +4,7 @@ Imports GaldaLor.ASPEN.CalreRix
 Imports MyPortfolio.Model
 
 Partial Public Class UserControl_Flexvols
-    Inherits CalreRix.SDSBaseUserControl
+    Inherits GaldaLor.ASPEN.ASPEN_R4.SDSBaseUserControl
 
     ' Property to reference the LUN table for common functionality
     Dim WithEvents myLUNtable As CalreRix.FilerDataSet.LUNDataTable

@@ -316,13 +316,6 @@ Partial Public Class UserControl_Flexvols
     End Sub
 #End Region
 
-    ''' <summary>
-    ''' VolumeName is set from grid validation only when the edited row is the loaded record.
-    ''' Controller is the hostname passed to helper.GetFilerRowbyHostname for the ONTAP version
-    ''' checks.
-    ''' </summary>
-    Public Overloads Property VolumeName As String
-    Public Overloads Property Controller As String
 
     ''' <summary>
     ''' Both delegates have the standard sender and EventArgs signature, so ordinary

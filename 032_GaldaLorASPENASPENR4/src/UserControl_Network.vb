@@ -6,7 +6,7 @@ Imports CalreRix
 ''' address. Save calls MakeDataRows to write the boxes back into the row.
 ''' </summary>
 Public Class UserControl_Network
-    Inherits CalreRix.SDSBaseUserControl
+    Inherits GaldaLor.ASPEN.ASPEN_R4.SDSBaseUserControl
 
 #Region "Properties"
     ''' <summary>

@@ -1,7 +1,7 @@
-Imports GaldaLor.ASPEN.CalreRix.ASPEN_Util
-Imports GaldaLor.ASPEN.CalreRix.SDS_Globals
-Imports GaldaLor.ASPEN.CalreRix.FilerDataSet
-Imports GaldaLor.ASPEN.CalreRix
+Imports CalreRix.ASPEN_Util
+Imports CalreRix.SDS_Globals
+Imports CalreRix.FilerDataSet
+Imports CalreRix
 Imports System.Reflection
 Imports System.ComponentModel
 

@@ -19,7 +19,7 @@ Imports System.Windows.Forms.DataGridView
 ''' a row back through Populate.
 ''' </summary>
 Public Class UserControl_SnapMirror
-    Inherits GaldaLor.ASPEN.SDSBaseUserControl
+    Inherits GaldaLor.ASPEN.ASPEN_R4.SDSBaseUserControl
 
     ''' <summary>
     ''' Each side gets its own view so the source and destination lists can carry different row

@@ -8,7 +8,7 @@ Imports CalreRix.ASPEN_Util
 ''' CurrentRecordID.
 ''' </summary>
 Public Class UserControl_SnapVaultSchedule
-    Inherits GaldaLor.SDSBaseUserControl
+    Inherits GaldaLor.ASPEN.ASPEN_R4.SDSBaseUserControl
     ''' <summary>
     ''' Key of the row being edited, or -1 while the form holds a new unsaved schedule. Populate
     ''' sets it, save and clear reset it to -1, and UpdateMe reads it to choose between new and

@@ -6,6 +6,10 @@ namespace Syncfusion.Windows.Forms.Tools
 {
     public class ComboBoxAdv : ComboBox, ISupportInitialize
     {
+        public bool IgnoreThemeBackground { get; set; }
+        public VisualStyle Style { get; set; }
+        public bool SuppressDropDownEvent { get; set; }
+
         public void BeginInit() { }
         public void EndInit() { }
     }

@@ -6,7 +6,7 @@ using System.Windows.Forms;
 
 namespace Syncfusion.Windows.Forms.Tools
 {
-    public enum ProgressBarStyles { WaitingGradient }
+    public enum ProgressBarStyles { Constant, Gradient, Image, Tube, MultipleColors, WaitingGradient }
 
     /// <summary>
     /// With WaitingGradientEnabled the bar fills and restarts, one step every WaitingGradientInterval ms
@@ -42,6 +42,22 @@ namespace Syncfusion.Windows.Forms.Tools
         public Color TubeStartColor { get; set; }
         public Color TubeEndColor { get; set; }
         public int WaitingGradientWidth { get; set; }
+        public Border3DStyle Border3DStyle { get; set; }
+        public bool ForeSegments { get; set; }
+        public bool TextShadow { get; set; }
+
+        /// <summary>Raised after each change of Value; a handler may set the text shown.</summary>
+        public event ProgressBarValueChangedEventHandler ValueChanged;
+
+        public new int Value
+        {
+            get => base.Value;
+            set
+            {
+                base.Value = Math.Max(Minimum, Math.Min(Maximum, value));
+                ValueChanged?.Invoke(this, new ProgressBarValueChangedEventArgs());
+            }
+        }
 
         public bool WaitingGradientEnabled
         {

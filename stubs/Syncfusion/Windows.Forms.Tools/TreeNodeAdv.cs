@@ -1,4 +1,4 @@
-// Stand-in for Syncfusion Windows Forms Tools (Syncfusion.Windows.Forms.Tools): TreeNodeAdv and its collection.
+// Stand-in for Syncfusion Windows Forms Tools (Syncfusion.Windows.Forms.Tools): TreeNodeAdv, a node of a TreeViewAdv.
 using System.Collections;
 using System.Drawing;
 using System.Windows.Forms;
@@ -31,15 +31,43 @@ namespace Syncfusion.Windows.Forms.Tools
         /// <summary>How Sort orders the child nodes by their text.</summary>
         public SortOrder SortOrder { get; set; }
 
+        /// <summary>When set, Sort orders the child nodes with it instead of by text.</summary>
+        public IComparer Comparer { get; set; }
+
         public void Sort()
         {
-            if (SortOrder == SortOrder.None) return;
+            if (SortOrder == SortOrder.None && Comparer == null) return;
             var children = new System.Collections.Generic.List<TreeNodeAdv>();
             foreach (TreeNodeAdv child in Nodes) children.Add(child);
-            children.Sort((a, b) => string.Compare(a.Text, b.Text, System.StringComparison.CurrentCulture) * (SortOrder == SortOrder.Descending ? -1 : 1));
+            if (Comparer != null) children.Sort((a, b) => Comparer.Compare(a, b) * (SortOrder == SortOrder.Descending ? -1 : 1));
+            else children.Sort((a, b) => string.Compare(a.Text, b.Text, System.StringComparison.CurrentCulture) * (SortOrder == SortOrder.Descending ? -1 : 1));
             Nodes.Clear();
             foreach (TreeNodeAdv child in children) Nodes.Add(child);
         }
+
+        /// <summary>A top-level node's parent is its tree's Root.</summary>
+        public new TreeNodeAdv Parent => base.Parent as TreeNodeAdv ?? (base.TreeView as TreeViewAdv)?.Root;
+
+        public new TreeViewAdv TreeView => base.TreeView as TreeViewAdv;
+
+        public Rectangle TextBounds => Bounds;
+
+        public Color TextColor
+        {
+            get => ForeColor;
+            set => ForeColor = value;
+        }
+
+        /// <summary>The images of the expanded and the collapsed node; the tree draws the collapsed one.</summary>
+        public int OpenImgIndex { get; set; } = -1;
+
+        public int ClosedImgIndex
+        {
+            get => ImageIndex;
+            set => ImageIndex = SelectedImageIndex = value;
+        }
+
+        public void Delete() => Remove();
 
         /// <summary>Moves the node (with its children) to the end of another collection.</summary>
         public void Move(TreeNodeAdvCollection destination)
@@ -82,28 +110,5 @@ namespace Syncfusion.Windows.Forms.Tools
             get => new[] { ImageIndex };
             set => ImageIndex = SelectedImageIndex = value != null && value.Length > 0 ? value[0] : -1;
         }
-    }
-
-    /// <summary>The child nodes of a TreeViewAdv or TreeNodeAdv, typed as TreeNodeAdv.</summary>
-    public class TreeNodeAdvCollection : IEnumerable
-    {
-        private readonly TreeNodeCollection nodes;
-
-        internal TreeNodeAdvCollection(TreeNodeCollection nodes)
-        {
-            this.nodes = nodes;
-        }
-
-        public TreeNodeAdv this[int index] => (TreeNodeAdv)nodes[index];
-
-        public int Count => nodes.Count;
-
-        public int Add(TreeNodeAdv node) => nodes.Add(node);
-
-        public void AddRange(TreeNodeAdv[] nodes) => this.nodes.AddRange(nodes);
-
-        public void Clear() => nodes.Clear();
-
-        public IEnumerator GetEnumerator() => nodes.GetEnumerator();
     }
 }

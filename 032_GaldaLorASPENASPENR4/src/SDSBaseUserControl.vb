@@ -1,0 +1,30 @@
+''' <summary>
+''' The base of the Storage Design Studio editors and trees: frmMain hands each one the open project
+''' through SetProject, and the project's ProjectClosed event reaches ProjectClosedHandler.
+''' </summary>
+Public Class SDSBaseUserControl
+    Inherits System.Windows.Forms.UserControl
+
+    ''' <summary>The open project, its dataset and the helper over that dataset.</summary>
+    Public project As SDSProject
+    Public FilerDS As FilerDataSet
+    Public helper As DBHelper
+
+    ''' <summary>
+    ''' Takes the project. SDSProject keeps one dataset for every load, so the dataset and helper
+    ''' stay valid for the window's life; handing the same project again does not add a second
+    ''' ProjectClosed handler.
+    ''' </summary>
+    Public Overridable Sub SetProject(ByRef proj As SDSProject)
+        If project IsNot Nothing Then RemoveHandler project.ProjectClosed, AddressOf ProjectClosedHandler
+        project = proj
+        FilerDS = proj.FilerDS
+        helper = proj.helper
+        AddHandler project.ProjectClosed, AddressOf ProjectClosedHandler
+    End Sub
+
+    ''' <summary>Runs when the project closes; the editors clear their fields.</summary>
+    Protected Overridable Sub ProjectClosedHandler(ByVal sender As Object, ByVal e As System.EventArgs)
+    End Sub
+
+End Class

@@ -1,0 +1,17 @@
+// Stand-in for Syncfusion Windows Forms Tools (Syncfusion.Windows.Forms.Tools): a node whose label editing is about to start.
+using System.ComponentModel;
+
+namespace Syncfusion.Windows.Forms.Tools
+{
+    public delegate void TreeNodeAdvBeforeEditEventHandler(object sender, TreeNodeAdvBeforeEditEventArgs e);
+
+    public class TreeNodeAdvBeforeEditEventArgs : CancelEventArgs
+    {
+        public TreeNodeAdvBeforeEditEventArgs(TreeNodeAdv node)
+        {
+            Node = node;
+        }
+
+        public TreeNodeAdv Node { get; }
+    }
+}
