@@ -14,7 +14,8 @@ namespace GaldaLor.Synergy.CommonMath
         Large64Bit,
         // Other names callers use for the same two types.
         Standard = Standard32Bit, ThirtyTwoBit = Standard32Bit, AGGRTYPE__32BIT_V2_NUKED_AGGR = Standard32Bit, Raid4Classic = Standard32Bit,
-        AGGRTYPE__64BIT = Large64Bit, Raid4 = Large64Bit, B32 = Standard32Bit, B64 = Large64Bit, AGGREGATE_64BIT = Large64Bit
+        AGGRTYPE__64BIT = Large64Bit, Raid4 = Large64Bit, B32 = Standard32Bit, B64 = Large64Bit, AGGREGATE_64BIT = Large64Bit,
+        BIT32 = Standard32Bit, BIT64 = Large64Bit
     }
 
     public enum DriveType

@@ -23,6 +23,13 @@ Public Class SDSBaseUserControl
         AddHandler project.ProjectClosed, AddressOf ProjectClosedHandler
     End Sub
 
+    ''' <summary>True while the project loads, when the editors leave the dataset's row events to the load.</summary>
+    Public ReadOnly Property IsProjInitializing() As Boolean
+        Get
+            Return project IsNot Nothing AndAlso project.initializing
+        End Get
+    End Property
+
     ''' <summary>Runs when the project closes; the editors clear their fields.</summary>
     Protected Overridable Sub ProjectClosedHandler(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub

@@ -514,7 +514,6 @@ Public Class UserControl_Aggregates
 
             For Each RaidRow As DataGridViewRow In DataGridView1.Rows
                 Dim rgid As Long
-                Dim disksid As Long
                 Dim rgnum As Int32
                 Dim isNewRG As String
                 Dim disks As Integer
@@ -556,7 +555,7 @@ Public Class UserControl_Aggregates
                         newRGRow = FilerDS.RaidGroup.NewRaidGroupRow()
                         newRGRow.AggregateID = AggregateRow.AggregateID
                         newRGRow.RGSize = CInt(RaidRow.Cells("RaidGroupSize").Value)
-                        newRGRow.ONTAPSizeGB = WAFL.helperGetDiskOntapSize_GB(RaidRow.Cells("DiskSize").Value.ToString, FilerDS, AggregateRow.FilerRow.ClusterID)
+                        newRGRow.ONTAPSizeGB = WAFL.helperGetDiskOntapSize_GB(RaidRow.Cells("DiskSize").Value.ToString, FilerDS)
                         FilerDS.RaidGroup.AddRaidGroupRow(newRGRow)
                         newRGRow.AcceptChanges()
                         ' Remembered for the continuation rows that follow. A row with rgid -1 and
@@ -749,7 +748,7 @@ Public Class UserControl_Aggregates
 
                     If (myPlex0DiskSize.Length > 0) And rg_total_disks > 0 Then
                         total_usable = total_usable + _
-                            WAFL.CalculateDisksUsableSize(controllerClusterId, _
+                            WAFL.CalculateDisksUsableSize( _
                                                     myPlex0DiskSize, rg_total_disks, _
                                                     myRaidGroupSize, RAIDType, _
                                                     SnapReserve, False, FilerDS, "MB", True)
@@ -761,8 +760,8 @@ Public Class UserControl_Aggregates
 
                 Else
                     ' keep the smaller disk model of the raid group
-                    If SynergyDataManager.getInstance.getDiskDrive(myPlex0DiskSize, controllerFiler.Model, controllerFiler.ONTAPVersion).MarketingCapacity_GB > _
-                    SynergyDataManager.getInstance.getDiskDrive(RaidRow.Cells("DiskSize").Value, controllerFiler.Model, controllerFiler.ONTAPVersion).MarketingCapacity_GB Then
+                    If SynergyDataManager.getInstance.getDiskDrive(myPlex0DiskSize).MarketingCapacity_GB > _
+                    SynergyDataManager.getInstance.getDiskDrive(RaidRow.Cells("DiskSize").Value).MarketingCapacity_GB Then
                         ' A group holding two disk models is sized by the smaller one, compared by
                         ' MarketingCapacity_GB. For example, a 600 GB row and a 450 GB row are
                         ' both counted as 450 GB disks.
@@ -775,7 +774,7 @@ Public Class UserControl_Aggregates
                 ' would flush.
                 If RaidRow.Index = DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Displayed) Then
                     total_usable = total_usable + _
-                           WAFL.CalculateDisksUsableSize(controllerClusterId, _
+                           WAFL.CalculateDisksUsableSize( _
                                                       myPlex0DiskSize, rg_total_disks, _
                                                       myRaidGroupSize, RAIDType, _
                                                       SnapReserve, False, FilerDS, "MB", True)
@@ -791,7 +790,7 @@ Public Class UserControl_Aggregates
             ' that is chosen but not yet added, as a preview. SyncMirror is passed here because
             ' the spin box count covers both plexes.
             total_usable = total_usable + _
-                WAFL.CalculateDisksUsableSize(controllerClusterId, _
+                WAFL.CalculateDisksUsableSize( _
                                         DiskModel, DiskCount, _
                                         RGSize, RAIDType, SnapReserve, SyncMirror, FilerDS, "MB", True)
         End If
@@ -1014,7 +1013,7 @@ Public Class UserControl_Aggregates
             If rgDiskModel = "" Or isLastRGExistingobject() Or isLastRGFull() Then
                 CheckBox_newRG.Checked = True
                 CheckBox_newRG.Enabled = False
-            ElseIf WAFL.helperGetDiskOntapSize_GB(CType(rgDiskModel, String), FilerDS, clstrID) = WAFL.helperGetDiskOntapSize_GB(DiskModel, FilerDS, clstrID) Then
+            ElseIf WAFL.helperGetDiskOntapSize_GB(CType(rgDiskModel, String), FilerDS) = WAFL.helperGetDiskOntapSize_GB(DiskModel, FilerDS) Then
                 CheckBox_newRG.Enabled = True
 
             Else
@@ -1396,8 +1395,7 @@ Public Class UserControl_Aggregates
                                                 allocated, _
                                                 ControllerModel, _
                                                 FilerDS, _
-                                                CType(AggrType, SDS_Globals.AggregateType), _
-                                                controllerdClusterId)
+                                                CType(AggrType, SDS_Globals.AggregateType))
 
         Else
             maxDisk = WAFL.MaxinumDisksAllowforAggr(DiskModel, _
@@ -1408,8 +1406,7 @@ Public Class UserControl_Aggregates
                                                 0, _
                                                 ControllerModel, _
                                                 FilerDS, _
-                                                CType(AggrType, SDS_Globals.AggregateType), _
-                                                controllerdClusterId)
+                                                CType(AggrType, SDS_Globals.AggregateType))
 
 
         End If
@@ -1903,9 +1900,9 @@ Public Class UserControl_Aggregates
                 If myDiskModelUsed = "" Then Continue For
 
                 rg_total_disks = RaidRow.Cells("Disks").Value
-                diskCapcity = WAFL.helperGetHighCapacitySize_MB(myDiskModelUsed, FilerDS, controllerdClusterId)
-                ontapDiskRawSizeinGB = WAFL.helperGetDiskRAWSize_GB(myDiskModelUsed, FilerDS, controllerdClusterId)
-                diskRightSizeinMB = WAFL.helperGetDiskRightSize_MB(myDiskModelUsed, FilerDS, controllerdClusterId)
+                diskCapcity = WAFL.helperGetHighCapacitySize_MB(myDiskModelUsed, FilerDS)
+                ontapDiskRawSizeinGB = WAFL.helperGetDiskRAWSize_GB(myDiskModelUsed, FilerDS)
+                diskRightSizeinMB = WAFL.helperGetDiskRightSize_MB(myDiskModelUsed, FilerDS)
                 ' for new raidgroup, take count for system resved disk space
                 ' for existing raidgroup, take whatever the raidgroup size value
                 If RaidRow.Cells("IsNewRG").Value = "N" Then

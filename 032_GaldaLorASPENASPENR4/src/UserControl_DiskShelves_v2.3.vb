@@ -119,7 +119,7 @@ Partial Public Class UserControl_DiskShelves_v2
                 findFC = True
             End If
 
-            dvDriveSizeType = SynergyDataManager.getInstance.getDiskDriveDataView(False, findFC, findATA)
+            dvDriveSizeType = SynergyDataManager.getInstance.getDiskDriveDataView(FilerDS.StorageSystem.FindByClusterID(ComboBox_Controllers.SelectedValue).Model, FilerDS.StorageSystem.FindByClusterID(ComboBox_Controllers.SelectedValue).ONTAPVersion, False, findFC, findATA)
 
 
             Dim tabbleboo As DataTable = dvDriveSizeType.ToTable
@@ -132,7 +132,7 @@ Partial Public Class UserControl_DiskShelves_v2
                 Next
             Next
         Catch ex As Exception
-            ASPEN_Util.HandleEx(ex, True)
+            ASPEN_Util.HandleEx(ex)
         End Try
 
     End Sub
@@ -350,10 +350,10 @@ Partial Public Class UserControl_DiskShelves_v2
                 TreeViewAdv_SwitchPorts_A.Enabled = Not switchPortBBased
                 TreeViewAdv_SwitchPorts_B.Enabled = switchPortBBased
 
-                If Not isShelfStackEmpty(thestack.stackID) Then
+                If Not helper.isShelfStackEmpty(thestack.stackID) Then
 
                     CType(sender, ListBox).DoDragDrop(ListBox_StackList.SelectedItem, DragDropEffects.Copy)
-                ElseIf isShelfStackEmpty(thestack.stackID) Then
+                ElseIf helper.isShelfStackEmpty(thestack.stackID) Then
                     MsgBox("Drag and drop is not allowed when Stack is empty. Please add diskshelf to this stack first. ")
                     Exit Sub
                 End If
@@ -400,10 +400,10 @@ Partial Public Class UserControl_DiskShelves_v2
             TreeViewAdv_SwitchPorts_A.Enabled = Not switchPortBBased
             TreeViewAdv_SwitchPorts_B.Enabled = switchPortBBased
 
-            If Not isShelfStackEmpty(thestack.stackID) Then
+            If Not helper.isShelfStackEmpty(thestack.stackID) Then
 
                 CType(sender, ListBox).DoDragDrop(ListBox_StackList.SelectedItem, DragDropEffects.Copy)
-            ElseIf isShelfStackEmpty(thestack.stackID) Then
+            ElseIf helper.isShelfStackEmpty(thestack.stackID) Then
                 MsgBox("Drag and drop is not allowed when Stack is empty. Please add diskshelf to this stack first. ")
                 Exit Sub
             End If
@@ -507,14 +507,14 @@ Partial Public Class UserControl_DiskShelves_v2
                 ' Every position is checked, including those above maxShelves, so an FMC edit
                 ' removes shelves 3 to 6. Example: an existing shelf 4 is deleted because 4 > 2.
                 For l As Integer = 1 To 6
-                    Dim dSr As FilerDataSet.DiskShelfRow = FindDiskShelfByStackAndShelfID(currentStackID, l)
+                    Dim dSr As FilerDataSet.DiskShelfRow = helper.FindDiskShelfByStackAndShelfID(currentStackID, l)
                     Dim oldDiskType As String
                     ' An existing shelf whose disk type was cleared, or which lies beyond the
                     ' limit, is deleted and its disk allocation for the cluster is removed.
                     If dSr IsNot Nothing AndAlso (DiskTypes(l).SelectedItem Is Nothing Or l > maxShelves) Then
                         oldDiskType = dSr.DiskType
                         dSr.Delete()
-                        RemoveDiskAllocationRow(oldDiskType, ssr.ClusterID)
+                        helper.RemoveDiskAllocationRow(oldDiskType, ssr.ClusterID)
                     ElseIf dSr IsNot Nothing Then
                         oldDiskType = dSr.DiskType
                         Dim diskTypeChanged As Boolean = False
@@ -536,7 +536,7 @@ Partial Public Class UserControl_DiskShelves_v2
                         ' The old type's allocation is removed, then the new type is allocated to
                         ' the primary filer and, if there is one, to the partner.
                         If diskTypeChanged Then
-                            RemoveDiskAllocationRow(oldDiskType, ssr.ClusterID)
+                            helper.RemoveDiskAllocationRow(oldDiskType, ssr.ClusterID)
 
                             Dim strgSys2 As FilerDataSet.StorageSystemRow = FilerDS.StorageSystem.FindByClusterID(ssr.ClusterID)
                             helper.AddDiskAllocationRow(dSr.DiskType, strgSys2.PrimaryFilerID)
@@ -569,7 +569,7 @@ Partial Public Class UserControl_DiskShelves_v2
             UpdateRAWSpace()
 
         Catch ex As Exception
-            CalreRix.ASPEN_Util.HandleEx(ex, True)
+            CalreRix.ASPEN_Util.HandleEx(ex)
         End Try
         RaiseEvent Updated(Me, Nothing)
     End Sub

@@ -163,7 +163,7 @@ Partial Public Class UserControl_DiskShelves_v2
         If ComboBox_Controllers.SelectedValue IsNot Nothing Then
             ' The cluster's total raw capacity comes already formatted as text from the helper,
             ' keyed by the selected cluster ID.
-            TextBox_RAWSpace.Text = helper.getClusterRAWSpaceInFormattedStr(ComboBox_Controllers.SelectedValue)
+            TextBox_RAWSpace.Text = helper.getClusterRAWSpaceInFormattedStr_TB(ComboBox_Controllers.SelectedValue)
         End If
     End Sub
 

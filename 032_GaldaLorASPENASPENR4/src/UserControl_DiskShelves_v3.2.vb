@@ -69,7 +69,7 @@ Partial Public Class UserControl_DiskShelves_v3
     Private Function isDroppable(ByVal dstTreeNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv, ByVal stack As stackItem, ByVal portType As String)
         ' Decides whether a stack end may be dropped on a tree node: filer ports and switch ports
         ' each have their own test, and any other node type is refused.
-        If TreeUtils.GetNodeType(dstTreeNode) = SDS_Enums.TreeNodeType.FilerPort Then
+        If TreeUtils.GetNodeType(dstTreeNode) = NodeType.FilerPort Then
             ' A filer port that the helper reports as used is refused before the stack row is
             ' read.
             If helper.isPortused(TreeUtils.GetNodeID(dstTreeNode)) Then
@@ -98,7 +98,7 @@ Partial Public Class UserControl_DiskShelves_v3
                 Return False
             End If
             Return True
-        ElseIf TreeUtils.GetNodeType(dstTreeNode) = SDS_Enums.TreeNodeType.SwitchPort Then
+        ElseIf TreeUtils.GetNodeType(dstTreeNode) = NodeType.SwitchPort Then
             ' Switch ports are checked against FilerDS.FCSwitchPort by the node's ID; a port with
             ' no row there is refused.
             Dim thePort As FilerDataSet.FCSwitchPortRow = FilerDS.FCSwitchPort.FindByPortID(TreeUtils.GetNodeID(dstTreeNode))

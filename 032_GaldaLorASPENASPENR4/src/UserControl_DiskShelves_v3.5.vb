@@ -45,7 +45,7 @@ Partial Public Class UserControl_DiskShelves_v3
 
         ' Subscribes only after the tables and combo are bound; each further call to SetProject
         ' adds another subscription.
-        AddHandler project.InitializationComplete, AddressOf Onproject_InitializationComplete
+        AddHandler project.InitializationComplete, AddressOf ProjectInitDone
     End Sub
 
 

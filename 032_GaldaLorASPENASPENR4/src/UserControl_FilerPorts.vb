@@ -103,7 +103,7 @@ Public Class UserControl_FilerPorts 'Modeled AFTER UserControl_CacheCardView
 
     End Sub
 
-    Private Sub ProjectInitDone()
+    Private Sub ProjectInitDone(ByVal sender As Object, ByVal e As EventArgs)
         AddHandler ComboBox_Controllers.SelectedIndexChanged, AddressOf ComboBox_Controllers_SelectedIndexChanged
         ' Applies the filter once for whatever cluster the combo shows at this point.
         ComboBox_Controllers_SelectedIndexChanged(Me, Nothing)

@@ -168,7 +168,7 @@ Partial Public Class UserControl_Filers
         While i <= onboardEthernet
             portName = "e0" & ASPEN_Util.NumberTOPortLetter(i)
             If FilerDS.FilerPort.Select("PortName = '" & portName & "' AND FilerID = " & fdr.FilerID).Length = 0 Then
-                FilerDS.FilerPort.AddFilerPortRow(fdr, portName, "Ethernet", "", "", False)
+                FilerDS.FilerPort.AddFilerPortRow(fdr, portName, "Ethernet", "", "", False, 0, "")
             End If
             If FilerDS.NetworkInterface.Select("Name = '" & portName & "' AND FilerID = " & fdr.FilerID).Length = 0 Then
                 FilerDS.NetworkInterface.AddNetworkInterfaceRow(fdr, portName, defaultIPSpaceRow, "", "", Nothing, "", -1, 300)
@@ -238,7 +238,7 @@ Partial Public Class UserControl_Filers
                     ' committed without touching other pending changes.
                     port(0).AcceptChanges()
                 Else
-                    FilerDS.FilerPort.AddFilerPortRow(fdr, portName, "FC", "", portmode, False)
+                    FilerDS.FilerPort.AddFilerPortRow(fdr, portName, "FC", "", portmode, False, 0, "")
                 End If
             Else
                 port = FilerDS.FilerPort.Select("PortName = '" & portName & "' AND FilerID = " & fdr.FilerID)

@@ -105,7 +105,7 @@ Partial Public Class UserControl_FilersTree
                         ' The wizard sets up the relationship between the source volume and the
                         ' new copy. If it returns Nothing, the handler exits at once and skips the
                         ' status text, the Updated events and the selection changes below.
-                        Dim newwindow As SDS_VSMConfig_Wizard = helper.CreateVSM(volume, volume1)
+                        Dim newwindow As FilerDataSet.SnapMirrorRow = helper.CreateVSM(volume, volume1)
                         If (newwindow Is Nothing) Then
                             Exit Sub
                         End If
@@ -268,7 +268,7 @@ Partial Public Class UserControl_FilersTree
                             ' qtree.FlexVolRow is the source volume. The wizard receives the
                             ' destination volume and the new qtree name, and if it returns Nothing
                             ' the whole handler exits.
-                            Dim newwindow As SDS_QSMConfig_Wizard = helper.CreateQSM(qtree.FlexVolRow, CInt(qtree.QtreeID), vol, qtree.Name & destsuffix)
+                            Dim newwindow As FilerDataSet.SnapMirrorRow = helper.CreateQSM(qtree.FlexVolRow, CInt(qtree.QtreeID), vol, qtree.Name & destsuffix)
                             If (newwindow Is Nothing) Then
                                 Exit Sub
                             End If

@@ -108,7 +108,7 @@ Partial Public Class UserControl_FilersTree
         myVIFTable = FilerDS.VIF
         ' Every call adds one more InitializationComplete handler, and nothing in this class
         ' removes it.
-        AddHandler Project.InitializationComplete, AddressOf Me.t
+        AddHandler Project.InitializationComplete, AddressOf Me.ProjectInitDone
 
     End Sub
 

@@ -4,7 +4,7 @@ Imports CalreRix.SDS_Globals
 Imports CalreRix.NASAW_Utils
 Imports CalreRix.TreeUtils
 Imports CalreRix.NodePositions
-Imports CalreRix.NodeAttributes
+Imports NodeAttributes = CalreRix.TreeUtils
 Imports CalreRix.FilerData
 Imports CalreRix.SDS_PostProc
 Imports CalreRix.NodeImages

@@ -413,7 +413,7 @@ Public Class UserControl_LUNs
             fractReserveSizeGB = (gbSize * fr) ' GB
             myLUNEffectiveSizeGB = CalculateLUNEffectiveSize(gbSize, _
                                             GetBase10UnitLabel(LUNUnit), _
-                                            LUNReservation, fr, sc, UnitName:="GB" _
+                                            LUNReservation, fr, sc, OutputUnit:="GB" _
                                             )
         Else
             ' An unreserved LUN shows no fractional reserve space. Its effective size also
@@ -422,8 +422,8 @@ Public Class UserControl_LUNs
             changeSizeGB = gbSize * sc ' GB
             myLUNEffectiveSizeGB = CalculateLUNEffectiveSize(gbSize, _
                                           GetBase10UnitLabel(LUNUnit), _
-                                          LUNReservation, fr, sc, UnitName:="GB", _
-                                          FullyAllocatedPct:=CInt(NumericUpDown_AllocatedPct.Value) _
+                                          LUNReservation, fr, sc, OutputUnit:="GB", _
+                                          AllocatedPct:=CInt(NumericUpDown_AllocatedPct.Value) _
                                           ) ' thin provisioned LUN
         End If
 

@@ -282,7 +282,7 @@ Public Class UserControl_NFS
         End If
     End Sub
     Private Function isDroppable(ByVal SrcTreeNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv, ByVal myType As CalreRix.SDS_Globals.NodeType)
-        If Me.TreeUtils.GetNodeType(SrcTreeNode) = myType Then Return True
+        If TreeUtils.GetNodeType(SrcTreeNode) = myType Then Return True
         Return False
     End Function
     ''' <summary>

@@ -1210,4 +1210,16 @@ Public Module ASPEN_Util
         Return ModelName
     End Function
 
+    ''' <summary>
+    ''' The spare disks TR 3838's balanced sparing rules ask for beside allocatedDisks disks in
+    ''' raidGroups RAID groups; a system on onboard disks alone counts as entry level.
+    ''' </summary>
+    Public Function getTR3838NumberOfBalancedSpareDisks(ByVal allocatedDisks As Long, ByVal raidGroups As Integer, ByVal entryLevel As Boolean) As Integer
+        Dim spares As New GaldaLor.Synergy.CommonMath.Spares.TR3838SpareCountCalculator()
+        spares.DriveCount = CInt(allocatedDisks)
+        spares.RaidGroupCount = raidGroups
+        spares.IsQualifiedEntryLevelSystem = entryLevel
+        Return spares.QualifyingSparesRequired
+    End Function
+
 End Module

@@ -1589,6 +1589,28 @@ Public Class DBHelper
     End Function
 
     ''' <summary>
+    ''' The InternalDiskCount onboard disks of DiskModel leave the cluster: its controllers keep
+    ''' assigned, the primary first, at most the disks of that model its shelves still hold, and a
+    ''' row left with nothing allocated or assigned goes.
+    ''' </summary>
+    Public Sub AdjustDiskAllocationForInternalDisk(ByVal DiskModel As String, ByVal clusterID As Long, ByVal InternalDiskCount As Long)
+        Dim ssRow As FilerDataSet.StorageSystemRow = filerDS.StorageSystem.FindByClusterID(clusterID)
+        Dim remaining As Long = 0
+        For Each shelf As FilerDataSet.DiskShelfRow In ssRow.GetDiskShelfRows()
+            If shelf.DiskType = DiskModel Then remaining += shelf.Disks
+        Next
+        For Each filer As FilerDataSet.FilerRow In ssRow.GetFilerRows()
+            For Each alloc As FilerDataSet.DiskAllocationRow In filer.GetDiskAllocationRows()
+                If alloc.DiskType <> DiskModel Then Continue For
+                alloc.DisksAssigned = CInt(Math.Min(alloc.DisksAssigned, remaining))
+                remaining -= alloc.DisksAssigned
+                If alloc.DisksAssigned = 0 AndAlso alloc.DisksAllocated = 0 Then alloc.Delete()
+            Next
+        Next
+        filerDS.DiskAllocation.AcceptChanges()
+    End Sub
+
+    ''' <summary>
     ''' Acts only when the cluster still has shelves with this disk type. It then deletes that
     ''' type's allocation rows on the primary controller and, if present, the partner. AcceptChanges
     ''' turns the deletions into final removals from the table.

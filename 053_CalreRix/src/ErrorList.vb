@@ -86,10 +86,13 @@ Public Class ErrorList
             End Get
         End Property
 
-        Public ReadOnly Property ObjectName() As String
+        Public Property ObjectName() As String
             Get
                 Return Me("ObjectName").ToString()
             End Get
+            Set(ByVal value As String)
+                Me("ObjectName") = value
+            End Set
         End Property
 
         Public ReadOnly Property ErrorWarning() As String

@@ -206,6 +206,10 @@ Partial Public Class FilerDataSet
         
         Private columnVSeriesLunONTAPSize_MB As Global.System.Data.DataColumn
         
+        Private columnClusterID As Global.System.Data.DataColumn
+        
+        Private columnDrivesCount As Global.System.Data.DataColumn
+        
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Sub New()
@@ -289,6 +293,18 @@ Partial Public Class FilerDataSet
             End Get
         End Property
         
+        Public ReadOnly Property ClusterIDColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnClusterID
+            End Get
+        End Property
+        
+        Public ReadOnly Property DrivesCountColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnDrivesCount
+            End Get
+        End Property
+        
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0"),  _
          Global.System.ComponentModel.Browsable(false)>  _
@@ -363,6 +379,8 @@ Partial Public Class FilerDataSet
             Me.columnVSeriesLunSize_MB = MyBase.Columns("VSeriesLunSize_MB")
             Me.columnCheckSumType = MyBase.Columns("CheckSumType")
             Me.columnVSeriesLunONTAPSize_MB = MyBase.Columns("VSeriesLunONTAPSize_MB")
+            Me.columnClusterID = MyBase.Columns("ClusterID")
+            Me.columnDrivesCount = MyBase.Columns("DrivesCount")
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
@@ -380,6 +398,10 @@ Partial Public Class FilerDataSet
             MyBase.Columns.Add(Me.columnCheckSumType)
             Me.columnVSeriesLunONTAPSize_MB = New Global.System.Data.DataColumn("VSeriesLunONTAPSize_MB", GetType(Long), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnVSeriesLunONTAPSize_MB)
+            Me.columnClusterID = New Global.System.Data.DataColumn("ClusterID", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnClusterID)
+            Me.columnDrivesCount = New Global.System.Data.DataColumn("DrivesCount", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnDrivesCount)
             Me.Constraints.Add(New Global.System.Data.UniqueConstraint("Constraint21", New Global.System.Data.DataColumn() {Me.columnVSeriesLunName}, false))
             Me.Constraints.Add(New Global.System.Data.UniqueConstraint("PK_VSeriesLUNID", New Global.System.Data.DataColumn() {Me.columnVSeriesLUNID}, true))
             Me.columnVSeriesLUNID.AutoIncrement = true

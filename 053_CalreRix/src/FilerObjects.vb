@@ -360,11 +360,27 @@ Public Class ShowSummaryPanelEventArgs
     Public id As Integer
     Public summaryPanel As Integer
 
+    ''' <summary>Panel codes of the container summary, as the storage objects name them.</summary>
+    Public Enum SummaryPanelType
+        Aggregate = 0
+        Volume = 3
+        LUN = 4
+    End Enum
+
     Public Sub New(ByVal id As Integer, ByVal panel As Integer)
         Me.id = id
         Me.summaryPanel = panel
     End Sub
 End Class
+
+''' <summary>The container summary's panel codes under the names the storage tree uses.</summary>
+Public Enum SummaryViews
+    AggregatesView = 0
+    ClusterDetailsView = 1
+    ControllerDetailsView = 2
+    FlexVolView = 3
+    LunView = 4
+End Enum
 
 Public Class ShowCustomerEventArgs
     Inherits EventArgs

@@ -3,16 +3,25 @@ using System.Windows.Forms;
 
 namespace Syncfusion.Windows.Forms.Tools
 {
-    /// <summary>A page with TabVisible off is taken out of its tab control and put back at its place when turned on.</summary>
+    /// <summary>
+    /// A page with TabVisible off stays in its TabControlAdv's TabPages but its tab is not shown;
+    /// TabEnabled enables the page's content.
+    /// </summary>
     public class TabPageAdv : TabPage
     {
         private bool tabVisible = true;
-        private TabControl owner;
-        private int ownerIndex;
+
+        internal TabControlAdv Owner { get; set; }
 
         public bool ThemesEnabled { get; set; }
 
         public System.Drawing.Font TabFont { get; set; }
+
+        public bool TabEnabled
+        {
+            get => Enabled;
+            set => Enabled = value;
+        }
 
         public bool TabVisible
         {
@@ -21,17 +30,8 @@ namespace Syncfusion.Windows.Forms.Tools
             {
                 if (tabVisible == value) return;
                 tabVisible = value;
-                if (!value) Hide(Parent as TabControl);
-                else if (owner != null && !owner.TabPages.Contains(this)) owner.TabPages.Insert(System.Math.Min(ownerIndex, owner.TabPages.Count), this);
+                Owner?.ShowTab(this);
             }
-        }
-
-        internal void Hide(TabControl tabs)
-        {
-            if (tabs == null || !tabs.TabPages.Contains(this)) return;
-            owner = tabs;
-            ownerIndex = tabs.TabPages.IndexOf(this);
-            tabs.TabPages.Remove(this);
         }
     }
 }

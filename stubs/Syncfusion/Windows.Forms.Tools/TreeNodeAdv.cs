@@ -69,6 +69,31 @@ namespace Syncfusion.Windows.Forms.Tools
 
         public void Delete() => Remove();
 
+        public bool Expanded => IsExpanded;
+
+        public void CollapseAll()
+        {
+            foreach (TreeNodeAdv child in Nodes) child.CollapseAll();
+            Collapse();
+        }
+
+        public void ResetBackground() => BackColor = Color.Empty;
+
+        public void ResetTextColor() => ForeColor = Color.Empty;
+
+        /// <summary>Moves the node before or after another node, or to the end of its children.</summary>
+        public void Move(TreeNodeAdv destination, NodePositions position)
+        {
+            if (position == NodePositions.Child)
+            {
+                Move(destination.Nodes);
+                return;
+            }
+            TreeNodeAdvCollection siblings = destination.Parent.Nodes;
+            Remove();
+            siblings.Insert(siblings.IndexOf(destination) + (position == NodePositions.Next ? 1 : 0), this);
+        }
+
         /// <summary>Moves the node (with its children) to the end of another collection.</summary>
         public void Move(TreeNodeAdvCollection destination)
         {

@@ -1,5 +1,6 @@
 // Stand-in for Syncfusion Windows Forms Tools (Syncfusion.Windows.Forms.Tools): a node whose label editing is about to start.
 using System.ComponentModel;
+using System.Windows.Forms;
 
 namespace Syncfusion.Windows.Forms.Tools
 {
@@ -13,5 +14,8 @@ namespace Syncfusion.Windows.Forms.Tools
         }
 
         public TreeNodeAdv Node { get; }
+
+        /// <summary>The editor's text, the node's label to start with; a handler may change it.</summary>
+        public TextBox TextBox { get; } = new TextBox();
     }
 }

@@ -5,36 +5,63 @@ using Syncfusion.Collections;
 
 namespace Syncfusion.Windows.Forms.Tools
 {
-    /// <summary>The child nodes of a TreeViewAdv or TreeNodeAdv, typed as TreeNodeAdv; a view of the tree's own nodes.</summary>
+    /// <summary>
+    /// The child nodes of a TreeViewAdv or TreeNodeAdv, typed as TreeNodeAdv: a view of the tree's own
+    /// nodes. Made with New, it is a plain list of nodes that stay where they are.
+    /// </summary>
     public class TreeNodeAdvCollection : ArrayListExt
     {
         private readonly TreeNodeCollection nodes;
+
+        public TreeNodeAdvCollection()
+        {
+        }
 
         internal TreeNodeAdvCollection(TreeNodeCollection nodes)
         {
             this.nodes = nodes;
         }
 
-        public new TreeNodeAdv this[int index] => (TreeNodeAdv)nodes[index];
+        public new TreeNodeAdv this[int index] => (TreeNodeAdv)(nodes == null ? base[index] : nodes[index]);
 
-        public override int Count => nodes.Count;
+        public override int Count => nodes == null ? base.Count : nodes.Count;
 
-        public int Add(TreeNodeAdv node) => nodes.Add(node);
+        public int Add(TreeNodeAdv node) => nodes == null ? base.Add(node) : nodes.Add(node);
 
-        public void AddRange(TreeNodeAdv[] nodes) => this.nodes.AddRange(nodes);
+        public void AddRange(TreeNodeAdv[] nodes)
+        {
+            if (this.nodes == null) base.AddRange(nodes);
+            else this.nodes.AddRange(nodes);
+        }
 
-        public void Insert(int index, TreeNodeAdv node) => nodes.Insert(index, node);
+        public void Insert(int index, TreeNodeAdv node)
+        {
+            if (nodes == null) base.Insert(index, node);
+            else nodes.Insert(index, node);
+        }
 
-        public void Remove(TreeNodeAdv node) => nodes.Remove(node);
+        public void Remove(TreeNodeAdv node)
+        {
+            if (nodes == null) base.Remove(node);
+            else nodes.Remove(node);
+        }
 
-        public override void RemoveAt(int index) => nodes.RemoveAt(index);
+        public override void RemoveAt(int index)
+        {
+            if (nodes == null) base.RemoveAt(index);
+            else nodes.RemoveAt(index);
+        }
 
-        public int IndexOf(TreeNodeAdv node) => nodes.IndexOf(node);
+        public int IndexOf(TreeNodeAdv node) => nodes == null ? base.IndexOf(node) : nodes.IndexOf(node);
 
-        public bool Contains(TreeNodeAdv node) => nodes.Contains(node);
+        public bool Contains(TreeNodeAdv node) => nodes == null ? base.Contains(node) : nodes.Contains(node);
 
-        public override void Clear() => nodes.Clear();
+        public override void Clear()
+        {
+            if (nodes == null) base.Clear();
+            else nodes.Clear();
+        }
 
-        public override IEnumerator GetEnumerator() => nodes.GetEnumerator();
+        public override IEnumerator GetEnumerator() => nodes == null ? base.GetEnumerator() : nodes.GetEnumerator();
     }
 }

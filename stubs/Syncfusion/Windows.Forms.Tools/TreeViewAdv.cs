@@ -105,7 +105,9 @@ namespace Syncfusion.Windows.Forms.Tools
         {
             base.OnBeforeLabelEdit(e);
             var before = new TreeNodeAdvBeforeEditEventArgs(e.Node as TreeNodeAdv);
+            before.TextBox.Text = e.Node.Text;
             BeforeEdit?.Invoke(this, before);
+            if (before.TextBox.Text != e.Node.Text) e.Node.Text = before.TextBox.Text;
             e.CancelEdit |= before.Cancel;
             if (!e.CancelEdit) editingNode = e.Node as TreeNodeAdv;
         }
