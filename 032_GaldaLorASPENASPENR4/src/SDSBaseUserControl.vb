@@ -5,10 +5,13 @@
 Public Class SDSBaseUserControl
     Inherits System.Windows.Forms.UserControl
 
-    ''' <summary>The open project, its dataset and the helper over that dataset.</summary>
-    Public project As SDSProject
-    Public FilerDS As FilerDataSet
-    Public helper As DBHelper
+    ''' <summary>
+    ''' The open project, its dataset and the helper over that dataset; an empty project of its own
+    ''' until SetProject, so that the editors' constructors may bind to them.
+    ''' </summary>
+    Public project As New SDSProject()
+    Public FilerDS As FilerDataSet = project.FilerDS
+    Public helper As DBHelper = project.helper
 
     ''' <summary>
     ''' Takes the project. SDSProject keeps one dataset for every load, so the dataset and helper
@@ -16,7 +19,7 @@ Public Class SDSBaseUserControl
     ''' ProjectClosed handler.
     ''' </summary>
     Public Overridable Sub SetProject(ByRef proj As SDSProject)
-        If project IsNot Nothing Then RemoveHandler project.ProjectClosed, AddressOf ProjectClosedHandler
+        RemoveHandler project.ProjectClosed, AddressOf ProjectClosedHandler
         project = proj
         FilerDS = proj.FilerDS
         helper = proj.helper

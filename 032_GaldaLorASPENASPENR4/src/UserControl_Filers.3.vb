@@ -729,6 +729,8 @@ Partial Public Class UserControl_Filers
             Next
         Next
 
+        ' The model list is bound once the slot arrays exist, since selecting a model fills them.
+        BindingSource1.DataSource = Me.DM1
         ' Starts with no model selected, so no platform is chosen when the control first loads.
         Combo_Model.SelectedIndex = -1
         TextBox_ONTAPVersion.Visible = False

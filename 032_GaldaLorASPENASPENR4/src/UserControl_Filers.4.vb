@@ -595,8 +595,8 @@ Partial Public Class UserControl_Filers
 
     ''' <summary>
     ''' InitializeComponent must run first, because the lines after it use designer-created
-    ''' components. It then binds BindingSource1 to DM1, keeps a reference to the StorageSystem
-    ''' table, and loads the warning icon for ErrorProvider2.
+    ''' components. It then keeps the catalogue in DM1 (Load binds BindingSource1 to it), a
+    ''' reference to the StorageSystem table, and loads the warning icon for ErrorProvider2.
     ''' </summary>
     Public Sub New()
 
@@ -605,7 +605,6 @@ Partial Public Class UserControl_Filers
 
         ' Add any initialization after the InitializeComponent() call.
         Me.DM1 = CalreRix.SynergyDataManager.getInstance.getDM()
-        BindingSource1.DataSource = Me.DM1
         Me.myStorageSystemTable = FilerDS.StorageSystem
         Me.ErrorProvider2.Icon = System.Drawing.Icon.FromHandle(My.Resources.Resource1.Alert_or_Warning_1_16_n_p.GetHicon())
 

@@ -619,7 +619,6 @@ Partial Class UserControl_Filers
         Me.BindingSource1.DataSource = Me.DM1
         Me.BindingSource1.Filter = "(Name like 'FAS%' Or Name like 'V%') And not Name like 'VTL%' And Name <>'R200' " & _
             "And not Name like '%FMC' And not Name like '%SMC'"
-        Me.BindingSource1.Sort = "Name"
         '
         'DM1
         '
@@ -1725,6 +1724,7 @@ Partial Class UserControl_Filers
         CType(Me.NumericUpDown_FAS2000_Disk, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.BindingSource1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DM1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.BindingSource1.Sort = "Name"
         CType(Me.NumericUpDown_PartnerSlot, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.NumericUpDown_PartnerCabinet, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.NumericUpDown_PrimarySlot, System.ComponentModel.ISupportInitialize).EndInit()

@@ -171,7 +171,7 @@ Public Class UserControl_OSSV
         'puts the OSSVId column at the end
         Me.DataGridView1.Columns("OSSVID").DisplayIndex = FilerDS.OSSV.Columns.Count - 1
         Me.DataGridView1.Columns("OSSVID").MinimumWidth = 2
-        Me.DataGridView1.Columns("OSSVID").Width = 0
+        Me.DataGridView1.Columns("OSSVID").Width = 2
         Me.DataGridView1.Columns("OSSVID").Visible = False
 
         AddHandler project.InitializationComplete, AddressOf Me.ProjInitDone

@@ -318,7 +318,7 @@ Public Class UserControl_SnapMirror
         ' and Button_Delete_Click read it from Cells("SnapMirrorID").
         Me.DataGridView1.Columns.Item("SnapMirrorID").DisplayIndex = Me.FilerDS.SnapMirror.Columns.Count - 1
         Me.DataGridView1.Columns.Item("SnapMirrorID").MinimumWidth = 2
-        Me.DataGridView1.Columns.Item("SnapMirrorID").Width = 0
+        Me.DataGridView1.Columns.Item("SnapMirrorID").Width = 2
         Me.DataGridView1.Columns.Item("SnapMirrorID").Visible = False
 
         ' Called directly because CheckStateChanged does not fire for the initial state; with Sync

@@ -196,7 +196,7 @@ Public Class UserControl_SnapVault
         ' to find the table row.
         DataGridView1.Columns("SnapVaultID").DisplayIndex = FilerDS.SnapVault.Columns.Count - 1
         DataGridView1.Columns("SnapVaultID").MinimumWidth = 2
-        DataGridView1.Columns("SnapVaultID").Width = 0
+        DataGridView1.Columns("SnapVaultID").Width = 2
         DataGridView1.Columns("SnapVaultID").Visible = False
         mySnapVaultTable = FilerDS.SnapVault
 

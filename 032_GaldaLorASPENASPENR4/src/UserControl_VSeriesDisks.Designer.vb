@@ -314,7 +314,6 @@ Partial Class UserControl_VSeriesDisks
         '
         Me.VSeriesLUNBindingSource.DataMember = "VSeriesLUN"
         Me.VSeriesLUNBindingSource.DataSource = GetType(CalreRix.FilerDataSet)
-        Me.VSeriesLUNBindingSource.Sort = "VSeriesLunName"
         '
         'ErrorProvider1
         '

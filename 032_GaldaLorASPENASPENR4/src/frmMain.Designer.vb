@@ -239,12 +239,14 @@ Partial Class frmMain
         Me.Panel_Main.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel_Main.Name = "Panel_Main"
         Me.SplitContainerAdv_Main.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainerAdv_Main.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
         Me.SplitContainerAdv_Main.Name = "SplitContainerAdv_Main"
         Me.SplitContainerAdv_Main.Size = New System.Drawing.Size(1200, 730)
         Me.SplitContainerAdv_Main.SplitterDistance = 280
         Me.SplitContainerAdv_Main.Panel1.Controls.Add(Me.SplitContainerAdv_Left)
         Me.SplitContainerAdv_Main.Panel2.Controls.Add(Me.SplitContainerAdv_Editors)
         Me.SplitContainerAdv_Left.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainerAdv_Left.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
         Me.SplitContainerAdv_Left.Name = "SplitContainerAdv_Left"
         Me.SplitContainerAdv_Left.Orientation = System.Windows.Forms.Orientation.Horizontal
         Me.SplitContainerAdv_Left.Size = New System.Drawing.Size(280, 730)
@@ -268,6 +270,7 @@ Partial Class frmMain
         Me.UserControl_SANTree1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.UserControl_SANTree1.Name = "UserControl_SANTree1"
         Me.SplitContainerAdv_Editors.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainerAdv_Editors.FixedPanel = System.Windows.Forms.FixedPanel.Panel2
         Me.SplitContainerAdv_Editors.Name = "SplitContainerAdv_Editors"
         Me.SplitContainerAdv_Editors.Size = New System.Drawing.Size(916, 730)
         Me.SplitContainerAdv_Editors.SplitterDistance = 640

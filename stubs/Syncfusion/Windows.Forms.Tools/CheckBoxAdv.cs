@@ -1,10 +1,11 @@
 // Stand-in for Syncfusion Windows Forms Tools (Syncfusion.Windows.Forms.Tools): CheckBoxAdv on a CheckBox.
+using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
 
 namespace Syncfusion.Windows.Forms.Tools
 {
-    public class CheckBoxAdv : CheckBox
+    public class CheckBoxAdv : CheckBox, ISupportInitialize
     {
         public Color BorderColor { get; set; }
         public Color GradientStart { get; set; }
@@ -14,5 +15,9 @@ namespace Syncfusion.Windows.Forms.Tools
         public Color ShadowColor { get; set; }
         public Point ShadowOffset { get; set; }
         public bool ThemesEnabled { get; set; }
+
+        public void BeginInit() { }
+
+        public void EndInit() { }
     }
 }
