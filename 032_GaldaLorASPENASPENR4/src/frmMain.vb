@@ -67,6 +67,7 @@ Public Class frmMain
             Dim value As Object = If(stored Is Nothing, Nothing, stored.GetValue(setting.Key))
             ASPEN_Settings(setting.Key) = If(value Is Nothing, setting.Value, Convert.ChangeType(value, setting.Value.GetType()))
         Next
+        CustomerDS.Clear()
         If File.Exists(CustomersFile) Then CustomerDS.ReadXml(CustomersFile)
 
         sdsProject = New SDSProject() With {.MPProject = project}

@@ -395,10 +395,10 @@ Public Module DataSet_Fixes
     End Function
     ''' <summary>
     ''' Writes the running plugin's Major.Minor as the project version when the stamp is missing or
-    ''' differs.
+    ''' differs; a project opened without a plug-in (stand-alone) keeps its stamp.
     ''' </summary>
     Private Sub updateProjectSDSVersionNumber(filerDS As FilerDataSet, prow As FilerDataSet.ProjectRow, plugin As GaldaLor.Synergy.Plugin.Interfaces.IPlugin)
-        If Not prow Is Nothing Then
+        If Not prow Is Nothing AndAlso plugin IsNot Nothing Then
             Dim sdsVersion As Object = getSDSVersion(plugin)
             If prow.IsSDSVersionNumberNull OrElse prow.SDSVersionNumber <> sdsVersion Then
                 prow.SDSVersionNumber = sdsVersion

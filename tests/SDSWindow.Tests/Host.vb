@@ -1,0 +1,117 @@
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+Imports Microsoft.Win32
+Imports StorageDesignStudio.Example
+
+''' <summary>
+''' Starts Storage Design Studio as its example does, on one UI thread whose modal dialogs a timer
+''' answers: by title from Answers, else with Cancel. The user's settings (the registry key frmOptions
+''' saves to) put the output folder below the temp folder; SystemDrive is set as on Windows, so the
+''' project library is &lt;root&gt;ASPEN\Customers.xml.
+''' </summary>
+Friend Module Host
+
+    Public ReadOnly TempDir As String = Path.Combine(Path.GetTempPath(), "SDSWindow.Tests." & Process.GetCurrentProcess().Id)
+    Public ReadOnly Seen As New List(Of String)
+    Public ReadOnly Answers As New Dictionary(Of String, Action(Of Form))
+    Private uiControl As Control
+    Private ReadOnly handled As New HashSet(Of Form)
+
+    Public Sub OnUi(ByVal body As Action)
+        If uiControl Is Nothing Then Start()
+        Dim err As Exception = Nothing
+        Dim ar As IAsyncResult = uiControl.BeginInvoke(Sub()
+                                                           Try
+                                                               ' CalreRix finds its plug-in folder beside itself; here the runner is the program.
+                                                               Dim app As Object = GetType(SDSProject).Assembly.GetType("CalreRix.My.MyProject").GetProperty("Application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+                                                               GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(app, New ApplicationServices.AssemblyInfo(GetType(SDSProject).Assembly))
+                                                               body()
+                                                           Catch ex As Exception
+                                                               err = ex
+                                                           End Try
+                                                       End Sub)
+        Assert.True(ar.AsyncWaitHandle.WaitOne(180000), "UI thread still busy after 3 minutes; dialogs: " & String.Join(", ", Seen))
+        If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
+    End Sub
+
+    Private Sub Start()
+        Directory.CreateDirectory(TempDir)
+        Environment.SetEnvironmentVariable("SystemDrive", "C:")
+        Dim library As String = frmMain.CustomersFile.Replace("\", "/")
+        Dim hadLibrary As Boolean = File.Exists(library)
+        If hadLibrary Then File.Copy(library, Path.Combine(TempDir, "Customers.xml"))
+        Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\GaldaLor\ASPENStorageDesignStudio")
+        key.SetValue("OutputPath", Path.Combine(TempDir, "ASPEN").Replace("/", "\"))
+        key.SetValue("OptionAutoSaveProjectIntervals", 1)
+        key.SetValue("WarningAggregateCapacity", 80)
+        Dim ready As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                uiControl = New Control()
+                                uiControl.CreateControl()
+                                Dim tmr As New Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler tmr.Tick, Sub()
+                                                         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                                             If f.Modal AndAlso f.Visible AndAlso handled.Add(f) Then
+                                                                 Seen.Add(f.Text)
+                                                                 If Answers.ContainsKey(f.Text) Then Answers(f.Text)(f) Else f.DialogResult = DialogResult.Cancel
+                                                             End If
+                                                         Next
+                                                     End Sub
+                                tmr.Start()
+                                ready.Set()
+                                Application.Run()
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        ready.WaitOne()
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                            uiControl.BeginInvoke(New Action(Sub()
+                                                                                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                                                                                     f.Close()
+                                                                                                 Next
+                                                                                                 Application.ExitThread()
+                                                                                             End Sub))
+                                                            t.Join(5000)
+                                                            Registry.CurrentUser.DeleteSubKeyTree("Software\GaldaLor\ASPENStorageDesignStudio", False)
+                                                            If hadLibrary Then File.Copy(Path.Combine(TempDir, "Customers.xml"), library, True) Else File.Delete(library)
+                                                            Try
+                                                                Directory.Delete(TempDir, True)
+                                                            Catch
+                                                            End Try
+                                                        End Sub
+    End Sub
+
+    ''' <summary>The window as the example starts it (a scenario without saved data unless given), shown.</summary>
+    Public Function StartWindow(Optional ByVal context As ExampleContext = Nothing) As frmMain
+        Dim window As frmMain = Example.Start(If(context, New ExampleContext(Nothing)))
+        window.Show()
+        Application.DoEvents()
+        Return window
+    End Function
+
+    ''' <summary>The control of that name in the window or control.</summary>
+    Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return CType(parent.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>The menu item of that name in the window's menus.</summary>
+    Public Function Menu(ByVal window As Form, ByVal name As String) As ToolStripMenuItem
+        Return CType(window.MainMenuStrip.Items.Find(name, True).Single(), ToolStripMenuItem)
+    End Function
+
+    ''' <summary>The design the window's editors work on.</summary>
+    Public Function Design(ByVal window As Form) As SDSProject
+        Return Find(Of SDSBaseUserControl)(window, "UserControl_FilersTree1").project
+    End Function
+
+    ''' <summary>The texts a dialog shows (a message box's message).</summary>
+    Public Function Texts(ByVal c As Control) As String
+        Dim all As String = If(TypeOf c Is Form, "", c.Text)
+        For Each child As Control In c.Controls
+            all &= " " & Texts(child)
+        Next
+        Return all.Trim()
+    End Function
+
+End Module
