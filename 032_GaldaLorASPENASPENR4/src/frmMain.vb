@@ -107,8 +107,12 @@ Public Class frmMain
         SetStatus("Opened " & sdsProject.CustomerName & " " & sdsProject.ProjectName)
     End Sub
 
-    ''' <summary>Opens an .ads project file; the file is saved there again.</summary>
+    ''' <summary>
+    ''' Opens an .ads project file; the file is saved there again. The path is used with
+    ''' backslashes, as the library's paths are (FixFileName would turn a "/" into "__").
+    ''' </summary>
     Public Sub OpenProject(ByVal filename As String)
+        filename = filename.Replace("/", "\")
         CloseProject()
         sdsProject.LoadProject(filename, myPlugin)
         currentFile = filename

@@ -105,6 +105,17 @@ Friend Module Host
         Return Find(Of SDSBaseUserControl)(window, "UserControl_FilersTree1").project
     End Function
 
+    ''' <summary>Calls a control's own (non-public) method, as its event or a menu of its own would.</summary>
+    Public Function Invoke(ByVal target As Object, ByVal method As String, ParamArray ByVal args As Object()) As Object
+        Dim t As Type = target.GetType()
+        Dim found As Reflection.MethodInfo = Nothing
+        While found Is Nothing
+            found = t.GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.DeclaredOnly)
+            t = t.BaseType
+        End While
+        Return found.Invoke(target, args)
+    End Function
+
     ''' <summary>The texts a dialog shows (a message box's message).</summary>
     Public Function Texts(ByVal c As Control) As String
         Dim all As String = If(TypeOf c Is Form, "", c.Text)
