@@ -1,8 +1,9 @@
 #!/bin/sh
 # Stands in for the live servers and the Windows set-up the VB host program expects: points the
 # server names at this machine (/etc/hosts), makes Mono trust a fresh self-signed certificate,
-# writes the .NET Framework InstallRoot registry value that 065 modMain checks, then starts
-# serve.py in the background and prints its PID (stop it with: kill PID).
+# writes the .NET Framework InstallRoot registry value that 065 modMain checks, makes the Desktop
+# folder that Mono's file dialogs open in, then starts serve.py in the background and prints its
+# PID (stop it with: kill PID).
 set -e
 HERE=$(cd "$(dirname "$0")" && pwd)
 RUN="$(cd "$HERE/../.." && pwd)/run"
@@ -40,6 +41,9 @@ printf '<values>\n<value name="InstallRoot"\ntype="string">%s</value>\n</values>
 
 # Windows Explorer, which programs start to show a folder: a stand-in on the PATH.
 $SUDO install -m 755 "$HERE/../Explorer/explorer.exe" /usr/local/bin/explorer.exe
+
+# The user's Desktop folder, where Mono's file dialogs open (without it they refuse every file).
+mkdir -p "$HOME/Desktop"
 
 $SUDO nohup python3 "$HERE/serve.py" "$CERT" > "$RUN/servers.log" 2>&1 &
 PID=$!

@@ -11,6 +11,8 @@ Friend Module Host
 
     Public ReadOnly TempDir As String = Path.Combine(Path.GetTempPath(), "SDS.Tests." & Process.GetCurrentProcess().Id)
     Public ReadOnly Seen As New List(Of String)
+    ''' <summary>What each dialog in Seen said (its texts, the buttons' too).</summary>
+    Public ReadOnly Said As New List(Of String)
     Public ReadOnly Answers As New Dictionary(Of String, Action(Of Form))
     Public ReadOnly Owner As New TestPluginContext()
     Private uiControl As Control
@@ -27,7 +29,7 @@ Friend Module Host
                                                                err = ex
                                                            End Try
                                                        End Sub)
-        Xunit.Assert.True(ar.AsyncWaitHandle.WaitOne(120000), "UI thread still busy after 2 minutes; dialogs: " & String.Join(", ", Seen))
+        Xunit.Assert.True(ar.AsyncWaitHandle.WaitOne(120000), "UI thread still busy after 2 minutes; dialogs: " & String.Join(", ", Seen.Zip(Said, Function(t, m) t & If(m = "", "", " (" & m & ")"))))
         If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
 
@@ -42,12 +44,16 @@ Friend Module Host
 
     Private Sub Start()
         Directory.CreateDirectory(TempDir)
+        ' Mono's save dialog opens on the desktop folder and cannot leave it when it is missing.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         SDS_Globals.ASPEN_Settings("OutputPath") = Path.Combine(TempDir, "ASPEN").Replace("/", "\")
         SDS_Globals.ASPEN_Settings("OptionSortCLIOutput") = False
         SDS_Globals.ASPEN_Settings("DeleteCIFSDefaultHomeShare") = False
         SDS_Globals.ASPEN_Settings("OptionCabinetStartOffset") = 0
         SDS_Globals.ASPEN_Settings("OptionAutoSaveProjectIntervals") = 1
         SDS_Globals.ASPEN_Settings("WarningAggregateCapacity") = 80
+        SDS_Globals.ASPEN_Settings("DefaultOutputLanguage") = "English"
+        SDS_Globals.ASPEN_Settings("OptionSortWordOutput") = False
         SDS_Globals.myPluginOwner = Owner
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
@@ -58,6 +64,7 @@ Friend Module Host
                                                          For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                                                              If f.Modal AndAlso f.Visible AndAlso handled.Add(f) Then
                                                                  Seen.Add(f.Text)
+                                                                 Said.Add(Texts(f))
                                                                  InProgramFolder()
                                                                  If Answers.ContainsKey(f.Text) Then Answers(f.Text)(f) Else f.DialogResult = DialogResult.Cancel
                                                              End If
@@ -81,9 +88,11 @@ Friend Module Host
                                                         End Sub
     End Sub
 
-    ''' <summary>The texts a dialog shows (a message box's message).</summary>
+    ''' <summary>The texts a dialog shows (a message box's message: Mono's draws it, from its field msgbox_text).</summary>
     Public Function Texts(ByVal c As Control) As String
         Dim all As String = If(TypeOf c Is Form, "", c.Text)
+        Dim message As Reflection.FieldInfo = c.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If message IsNot Nothing Then Return CStr(message.GetValue(c))
         For Each child As Control In c.Controls
             all &= " " & Texts(child)
         Next

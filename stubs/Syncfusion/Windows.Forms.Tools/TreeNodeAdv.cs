@@ -101,6 +101,29 @@ namespace Syncfusion.Windows.Forms.Tools
             destination.Add(this);
         }
 
+        /// <summary>Whether the node shows a check box when its tree shows them; the stand-in tree shows the tree's setting.</summary>
+        public bool ShowCheckBox { get; set; } = true;
+
+        /// <summary>A disabled node is greyed; what clicking it does is left to the tree's handlers.</summary>
+        public bool Enabled
+        {
+            get => enabled;
+            set
+            {
+                enabled = value;
+                ForeColor = value ? System.Drawing.Color.Empty : System.Drawing.SystemColors.GrayText;
+            }
+        }
+
+        private bool enabled = true;
+
+        /// <summary>The first child (of a tree's Root, the first top-level node).</summary>
+        public new TreeNodeAdv FirstNode => Nodes.Count > 0 ? Nodes[0] : null;
+
+        public new TreeNodeAdv PrevNode => base.PrevNode as TreeNodeAdv;
+
+        public new TreeNodeAdv NextNode => base.NextNode as TreeNodeAdv;
+
         /// <summary>A node of a MultiColumnTreeView, one sub-item a column.</summary>
         public TreeNodeAdv(MultiColumnTreeView.TreeNodeAdvSubItem[] subItems) : this()
         {

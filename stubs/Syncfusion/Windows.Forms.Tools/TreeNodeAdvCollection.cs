@@ -62,6 +62,17 @@ namespace Syncfusion.Windows.Forms.Tools
             else nodes.Clear();
         }
 
+        /// <summary>Orders these nodes by their text.</summary>
+        public void Sort(SortOrder order)
+        {
+            if (order == SortOrder.None) return;
+            var children = new System.Collections.Generic.List<TreeNodeAdv>();
+            foreach (TreeNodeAdv child in this) children.Add(child);
+            children.Sort((a, b) => string.Compare(a.Text, b.Text, System.StringComparison.CurrentCulture) * (order == SortOrder.Descending ? -1 : 1));
+            Clear();
+            foreach (TreeNodeAdv child in children) Add(child);
+        }
+
         public override IEnumerator GetEnumerator() => nodes == null ? base.GetEnumerator() : nodes.GetEnumerator();
     }
 }
