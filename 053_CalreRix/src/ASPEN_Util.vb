@@ -52,6 +52,8 @@ Public Module ASPEN_Util
         SAVE_Adding = Add
         NewStack = Add
         [New] = Add
+        ' The controller editor's record not yet added (its Modified_ names are for a saved one)
+        NotModified_NoSave = Add
         Disable = DisabledSave
         DisabledUpdate = DisabledSave
         UpdateDisabled = DisabledSave
@@ -64,8 +66,6 @@ Public Module ASPEN_Util
         DisableEdit = DisabledSave
         DisableOnUpdate = DisabledSave
         DisableOnSave = DisabledSave
-        NotModified_NoSave = DisabledSave
-        NotModified_ErrorExist = DisabledSave
         Modified_ErrorExist = DisabledSave
         clean = DisabledSave
         Warning = DisabledSave
@@ -82,6 +82,7 @@ Public Module ASPEN_Util
         Clear = DisabledAdd
         Add_Something_New = DisabledAdd
         addNewStack = DisabledAdd
+        NotModified_ErrorExist = DisabledAdd
     End Enum
     ''' <summary>
     ''' The explicit values 0 to 5 fix each member's integer, so the members can be cast to and from

@@ -13,6 +13,8 @@ Friend Module Host
 
     Public ReadOnly TempDir As String = Path.Combine(Path.GetTempPath(), "SDSWindow.Tests." & Process.GetCurrentProcess().Id)
     Public ReadOnly Seen As New List(Of String)
+    ''' <summary>What the dialogs answered so far said, in order.</summary>
+    Public ReadOnly Said As New List(Of String)
     Public ReadOnly Answers As New Dictionary(Of String, Action(Of Form))
     Private uiControl As Control
     Private ReadOnly handled As New HashSet(Of Form)
@@ -53,6 +55,7 @@ Friend Module Host
                                                          For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                                                              If f.Modal AndAlso f.Visible AndAlso handled.Add(f) Then
                                                                  Seen.Add(f.Text)
+                                                                 Said.Add(Texts(f))
                                                                  If Answers.ContainsKey(f.Text) Then Answers(f.Text)(f) Else f.DialogResult = DialogResult.Cancel
                                                              End If
                                                          Next
@@ -105,6 +108,18 @@ Friend Module Host
         Return Find(Of SDSBaseUserControl)(window, "UserControl_FilersTree1").project
     End Function
 
+    ''' <summary>A control's own (non-public) field, such as a component the designer made.</summary>
+    Public Function Field(Of T)(ByVal target As Object, ByVal name As String) As T
+        Dim type As Type = target.GetType()
+        Dim found As Reflection.FieldInfo = Nothing
+        While found Is Nothing
+            found = type.GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.DeclaredOnly)
+            If found Is Nothing Then found = type.GetField("_" & name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.DeclaredOnly)
+            type = type.BaseType
+        End While
+        Return CType(found.GetValue(target), T)
+    End Function
+
     ''' <summary>Calls a control's own (non-public) method, as its event or a menu of its own would.</summary>
     Public Function Invoke(ByVal target As Object, ByVal method As String, ParamArray ByVal args As Object()) As Object
         Dim t As Type = target.GetType()
@@ -116,13 +131,47 @@ Friend Module Host
         Return found.Invoke(target, args)
     End Function
 
-    ''' <summary>The texts a dialog shows (a message box's message).</summary>
+    ''' <summary>The texts a dialog shows (a message box's message: Mono's draws it, from its field msgbox_text).</summary>
     Public Function Texts(ByVal c As Control) As String
         Dim all As String = If(TypeOf c Is Form, "", c.Text)
+        Dim message As Reflection.FieldInfo = c.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If message IsNot Nothing Then Return CStr(message.GetValue(c))
         For Each child As Control In c.Controls
             all &= " " & Texts(child)
         Next
         Return all.Trim()
+    End Function
+
+    ''' <summary>A new project for the customer Acme, answered in the customer/project dialog, open in the window.</summary>
+    Public Sub NewDesign(ByVal window As frmMain, ByVal project As String)
+        Answers("Customer - Project Information") = Sub(f)
+                                                        Find(Of TextBox)(f, "txtProjectName").Text = project
+                                                        Find(Of Button)(f, "btnSave").PerformClick()
+                                                    End Sub
+        window.NewProject("Acme")
+        Assert.Equal(project, Design(window).ProjectName)
+    End Sub
+
+    ''' <summary>The controller editor, as Add Controller on the storage tree's empty space opens it.</summary>
+    Public Function ControllerEditor(ByVal window As frmMain) As UserControl_Filers
+        Invoke(Find(Of Control)(window, "UserControl_FilersTree1"), "MenuHandler_Add_Controller", Nothing, EventArgs.Empty)
+        Return Find(Of UserControl_Filers)(window, "UserControl_Filers1")
+    End Function
+
+    ''' <summary>Fills the controller editor for an HA pair (the catalogue's FAS3140HA with 8.1 unless told) and presses its button.</summary>
+    Public Sub FillController(ByVal editor As UserControl_Filers, ByVal primary As String, ByVal partner As String, Optional ByVal model As String = "FAS3140HA", Optional ByVal version As String = "8.1")
+        If model IsNot Nothing Then editor.Model = model
+        If version IsNot Nothing Then Find(Of ComboBox)(editor, "ComboBox_OntapVersion").SelectedItem = version
+        Find(Of TextBox)(editor, "TextBox_Hostname").Text = primary
+        Find(Of TextBox)(editor, "TextBox_PartnerHostname").Text = partner
+    End Sub
+
+    ''' <summary>An HA pair added through the controller editor; its storage system.</summary>
+    Public Function AddCluster(ByVal window As frmMain, ByVal primary As String, ByVal partner As String) As FilerDataSet.StorageSystemRow
+        Dim editor As UserControl_Filers = ControllerEditor(window)
+        FillController(editor, primary, partner)
+        Find(Of Button)(editor, "Button_Save").PerformClick()
+        Return Design(window).helper.GetFilerRowbyHostname(primary).StorageSystemRow
     End Function
 
 End Module
