@@ -1725,6 +1725,18 @@ Public Class UserControl_Aggregates
 
     End Sub
     ''' <summary>
+    ''' Adds one grid row with its cells already filled: Mono raises RowsAdded for Rows.Add(values)
+    ''' before it sets the values, and DataGridView1_RowAdded reads the first row's disk size.
+    ''' </summary>
+    Private Sub AddDiskRow(ByVal values As Object())
+        Dim row As DataGridViewRow = CType(DataGridView1.RowTemplate.Clone(), DataGridViewRow)
+        row.CreateCells(DataGridView1)
+        For i As Integer = 0 To row.Cells.Count - 1
+            row.Cells(i).Value = values(i)
+        Next
+        DataGridView1.Rows.Add(row)
+    End Sub
+    ''' <summary>
     ''' Appends grid rows for a batch of disks. Cells go into StringVals in column order: RGID,
     ''' DisksID, RGNumber, DiskSize, Disks, RaidGroupSize, IsNewRG, ExistingObject. With newRG "N"
     ''' outside Populate, the batch first fills the last raid group. The rest is split into groups
@@ -1787,7 +1799,7 @@ Public Class UserControl_Aggregates
                     StringVals(5) = myRGSize
                     StringVals(6) = newRG
                     StringVals(7) = isExisting
-                    DataGridView1.Rows.Add(StringVals)
+                    AddDiskRow(StringVals)
                 End If
                 ' Whatever remains must start new raid groups. A full last group leaves the whole
                 ' batch for them.
@@ -1830,7 +1842,7 @@ Public Class UserControl_Aggregates
             StringVals(5) = myRGSize
             StringVals(6) = newRG
             StringVals(7) = isExisting
-            DataGridView1.Rows.Add(StringVals)
+            AddDiskRow(StringVals)
         Next i
     End Sub
     ''' <summary>

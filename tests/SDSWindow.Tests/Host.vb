@@ -174,4 +174,56 @@ Friend Module Host
         Return Design(window).helper.GetFilerRowbyHostname(primary).StorageSystemRow
     End Function
 
+    ''' <summary>The editor tab that holds the control, selected as a click on the tab does.</summary>
+    Public Function ShowEditor(Of T As Control)(ByVal window As frmMain, ByVal name As String) As T
+        Dim found As T = Find(Of T)(window, name)
+        Find(Of TabControlAdv)(window, "TabControlAdv_Editors").SelectedTab = CType(found.Parent, TabPageAdv)
+        Return found
+    End Function
+
+    ''' <summary>
+    ''' A DS4243 stack of shelves of 24 450SAS15K disks added to the window's first cluster: Add Stack on its
+    ''' node in the disk shelf tree opens the shelf editor, the shelves are placed from the cabinet's top.
+    ''' </summary>
+    Public Sub AddShelves(ByVal window As frmMain, ByVal shelves As Integer)
+        Dim shelfTree As Control = Find(Of Control)(window, "UserControl_DiskShelfTree1")
+        Dim tree As TreeViewAdv = Find(Of TreeViewAdv)(shelfTree, "TreeViewAdv1")
+        tree.SelectedNode = tree.Nodes(0)
+        Invoke(shelfTree, "AddStackHandler", Nothing, EventArgs.Empty)
+        Dim editor As Control = Find(Of Control)(window, "UserControl_DiskShelves_v31")
+        Find(Of TabControlAdv)(editor, "TabControlAdv1").SelectedTab = Find(Of TabPageAdv)(editor, "TabPageAdv_DS4243")
+        For i As Integer = 1 To shelves
+            Find(Of ComboBox)(editor, "ComboBox_DS4243_DiskType_" & i).SelectedItem = "450SAS15K"
+        Next
+        Find(Of Button)(editor, "Button_DS4243_CabinetTop").PerformClick()
+        Find(Of Button)(editor, "Button_DS4243_AddStack").PerformClick()
+    End Sub
+
+    ''' <summary>Disks of the window's first cluster given to its two controllers in the disk allocation editor.</summary>
+    Public Sub AssignDisks(ByVal window As frmMain, ByVal primary As Integer, ByVal partner As Integer)
+        Dim alloc As Control = ShowEditor(Of Control)(window, "UserControl_DiskAllocation1")
+        Dim unassigned As DataGridView = Find(Of DataGridView)(alloc, "DataGridView_Unassigned")
+        unassigned.Rows(0).Selected = True
+        Invoke(alloc, "DataGridView_Unassigned_CellContentClick", unassigned, New DataGridViewCellEventArgs(0, 0))
+        Field(Of NumericUpDown)(alloc, "NumericUpDownExt_PrimaryCount").Value = primary
+        Field(Of NumericUpDown)(alloc, "NumericUpDownExt_PartnerCount").Value = partner
+        Field(Of ButtonAdv)(alloc, "ButtonAdv_PrimaryAdd").PerformClick()
+        unassigned.Rows(0).Selected = True
+        Field(Of ButtonAdv)(alloc, "ButtonAdv_PartnerAdd").PerformClick()
+    End Sub
+
+    ''' <summary>An aggregate of 450SAS15K disks made in the aggregate editor, as Add Aggregate on the controller's node opens it.</summary>
+    Public Function AddAggregate(ByVal window As frmMain, ByVal controller As String, ByVal name As String, ByVal disks As Integer) As FilerDataSet.AggregateRow
+        Dim storage As TreeViewAdv = Find(Of TreeViewAdv)(window, "TreeViewAdv_Storage")
+        storage.SelectedNode = storage.Nodes(0).Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text = controller)
+        Invoke(Find(Of Control)(window, "UserControl_FilersTree1"), "MenuHandler_Add_Aggregate", Nothing, EventArgs.Empty)
+        Dim aggregates As UserControl_Aggregates = Find(Of UserControl_Aggregates)(window, "UserControl_Aggregates1")
+        aggregates.AggregateName = name
+        Dim sizes As ComboBox = Find(Of ComboBox)(aggregates, "ComboBox_DiskSize")
+        sizes.SelectedIndex = sizes.FindStringExact("450SAS15K")
+        aggregates.DiskCount = disks
+        Find(Of Button)(aggregates, "Button_Save").PerformClick()
+        Return Design(window).FilerDS.Aggregate.SingleOrDefault(Function(a) a.Name = name)
+    End Function
+
 End Module

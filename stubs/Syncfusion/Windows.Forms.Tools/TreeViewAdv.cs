@@ -198,6 +198,9 @@ namespace Syncfusion.Windows.Forms.Tools
 
         public new TreeNodeAdvCollection Nodes { get; }
 
+        /// <summary>Whether the tree has nodes (the stand-in's tree holds no child controls of its own to count).</summary>
+        public new bool HasChildren => Nodes.Count > 0;
+
         public new TreeNodeAdv SelectedNode
         {
             get => base.SelectedNode as TreeNodeAdv;
