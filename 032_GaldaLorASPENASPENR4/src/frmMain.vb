@@ -356,9 +356,15 @@ Public Class frmMain
         UserControl_ContainerSummary1.Visible = SummaryToolStripMenuItem.Checked
     End Sub
 
+    ''' <summary>A host ID opens the host; -1 starts a new one.</summary>
     Private Sub ShowHost(ByVal sender As Object, ByVal e As ShowHostEventArgs) Handles UserControl_SANTree1.ShowHost, errorWarning.ShowHost
         ShowEditor(UserControl_Hosts1)
-        UserControl_Hosts1.Populate(sdsProject.FilerDS.Host.FindByHostID(CInt(e.ID)))
+        If e.ID < 0 Then
+            UserControl_Hosts1.Button_Host_Clear.PerformClick()
+            UserControl_Hosts1.FocusHostnameField()
+        Else
+            UserControl_Hosts1.Populate(sdsProject.FilerDS.Host.FindByHostID(CInt(e.ID)))
+        End If
     End Sub
 
     ''' <summary>An HBA ID opens the HBA; -1 starts a new one on the host.</summary>

@@ -226,4 +226,38 @@ Friend Module Host
         Return Design(window).FilerDS.Aggregate.SingleOrDefault(Function(a) a.Name = name)
     End Function
 
+    ''' <summary>The storage tree's node at the path of node texts below the cluster node "fas1/fas2".</summary>
+    Public Function StorageNode(ByVal window As frmMain, ParamArray ByVal path As String()) As TreeNodeAdv
+        Dim node As TreeNodeAdv = Find(Of TreeViewAdv)(window, "TreeViewAdv_Storage").Nodes(0)
+        For Each text As String In path
+            node = node.Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text = text)
+        Next
+        Return node
+    End Function
+
+    ''' <summary>Runs one of the storage tree's context menu items on a node, as the menu does on the selected node.</summary>
+    Public Sub StorageMenu(ByVal window As frmMain, ByVal node As TreeNodeAdv, ByVal handler As String)
+        node.TreeView.SelectedNode = node
+        Invoke(Find(Of Control)(window, "UserControl_FilersTree1"), handler, Nothing, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>A FlexVol of the size in GiB made in the FlexVol editor, as Add Flexvol on the aggregate's node opens it.</summary>
+    Public Sub AddVolume(ByVal window As frmMain, ByVal controller As String, ByVal aggregate As String, ByVal name As String, ByVal size As Integer)
+        StorageMenu(window, StorageNode(window, controller, aggregate), "MenuHandler_Add_Flexvol")
+        Dim volumes As UserControl_Flexvols = Find(Of UserControl_Flexvols)(window, "UserControl_Flexvols1")
+        volumes.VolumeName = name
+        volumes.VolumeSize = size
+        volumes.VolumeUnit = "GiB"
+        Find(Of Button)(volumes, "Button_Save").PerformClick()
+    End Sub
+
+    ''' <summary>The design of jobs 5 to 10: the HA pair fas1/fas2, two shelves, 20 disks each, aggr1 of 16 disks on fas1.</summary>
+    Public Sub BuildPair(ByVal window As frmMain, ByVal project As String)
+        NewDesign(window, project)
+        AddCluster(window, "fas1", "fas2")
+        AddShelves(window, 2)
+        AssignDisks(window, 20, 20)
+        AddAggregate(window, "fas1", "aggr1", 16)
+    End Sub
+
 End Module

@@ -1,0 +1,170 @@
+''' <summary>Job 5: FlexVols, qtrees and LUNs from the storage tree, igroups with hosts' HBAs, copy/paste and delete, summaries.</summary>
+Public Class ContainerTests
+
+    Private Shared Function Texts(ByVal nodes As TreeNodeAdvCollection) As String()
+        Return nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub VolumeQtreeAndLunAreMadeFromTheTreeAndTheLunMappedToAnIgroupOfAHostsHba()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "Containers")
+                     AddVolume(window, "fas1", "aggr1", "vol1", 100)
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1", "vol1"), "MenuHandler_Add_Qtree")
+                     Dim qtrees As UserControl_Qtree = Find(Of UserControl_Qtree)(window, "UserControl_QtreeEditor")
+                     Assert.Equal("fas1", qtrees.Controller)
+                     Assert.Equal("vol1", qtrees.Volume)
+                     qtrees.QtreeName = "q1"
+                     Find(Of Button)(qtrees, "Button_Save").PerformClick()
+
+                     ' A host with an HBA, from the SAN tree.
+                     Dim san As Control = Find(Of Control)(window, "UserControl_SANTree1")
+                     Invoke(san, "add_host_via_menu_handler", Nothing, EventArgs.Empty)
+                     Dim hosts As UserControl_Hosts = Find(Of UserControl_Hosts)(window, "UserControl_Hosts1")
+                     hosts.Hostname = "db1"
+                     hosts.OS = "Solaris"
+                     Find(Of Button)(hosts, "Button_SaveHost").PerformClick()
+                     Dim hostTree As TreeViewAdv = Find(Of TreeViewAdv)(san, "TreeViewAdv_Hosts")
+                     hostTree.SelectedNode = hostTree.Nodes(0)
+                     Invoke(san, "add_hba_via_menu_handler", Nothing, EventArgs.Empty)
+                     hosts.HBAName = "hba0"
+                     hosts.Address = "10:00:00:00:c9:2b:3c:4d"
+                     Find(Of Button)(hosts, "Button_Save_HBA").PerformClick()
+                     Assert.Equal({"hba0"}, Texts(hostTree.Nodes(0).Nodes))
+
+                     ' An igroup on fas1 (Add iGroup on the controller's node), the HBA dropped on it.
+                     Dim igroups As UserControl_iGroups = ShowEditor(Of UserControl_iGroups)(window, "UserControl_iGroups1")
+                     Dim groupTree As TreeViewAdv = Find(Of TreeViewAdv)(igroups, "TreeViewAdv_iGroups")
+                     groupTree.SelectedNode = groupTree.Nodes(0).Nodes(0)
+                     igroups.add_igroup_via_menu_handler(Nothing, EventArgs.Empty)
+                     igroups.iGroupName = "dbgroup"
+                     igroups.OSType = "solaris"
+                     Find(Of Button)(igroups, "Button1_Save").PerformClick()
+                     groupTree.Nodes(0).ExpandAll()
+                     Application.DoEvents()
+                     Dim groupNode As TreeNodeAdv = groupTree.Nodes(0).Nodes(0).Nodes(0)
+                     Dim bounds As Rectangle = groupNode.Bounds
+                     Cursor.Position = groupTree.PointToScreen(New Point(bounds.X + bounds.Width \ 2, bounds.Y + bounds.Height \ 2))
+                     Dim drag As New DragEventArgs(New DataObject("Syncfusion.Windows.Forms.Tools.TreeNodeAdv", hostTree.Nodes(0).Nodes(0)), 0, Control.MousePosition.X, Control.MousePosition.Y, DragDropEffects.All, DragDropEffects.None)
+                     Invoke(igroups, "TreeViewAdv_iGroups_DragEnterAndOver", groupTree, drag)
+                     Assert.Equal(DragDropEffects.Copy, drag.Effect)
+                     Invoke(igroups, "TreeViewAdv_iGroups_DragDrop", groupTree, drag)
+                     Assert.Equal({"db1 - hba0"}, Texts(groupNode.Nodes))
+
+                     ' The LUN in the qtree, mapped to the igroup.
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1", "vol1", "q1"), "MenuHandler_Add_LUN")
+                     Dim luns As UserControl_LUNs = Find(Of UserControl_LUNs)(window, "UserControl_LUNs1")
+                     Assert.Equal({"fas1", "vol1", "q1"}, {luns.Controller, luns.VolumeName, luns.QtreeName})
+                     luns.LUNName = "lun1"
+                     luns.LUNSize = 20
+                     luns.LUNUnit = "GiB"
+                     luns.LUNType = "solaris"
+                     Dim mappedTo As ListBox = Find(Of ListBox)(luns, "ListBox_MappedTo")
+                     mappedTo.SelectedIndex = mappedTo.FindStringExact("dbgroup")
+                     Find(Of Button)(luns, "Button_Save").PerformClick()
+
+                     Dim ds As FilerDataSet = Design(window).FilerDS
+                     Dim volume As FilerDataSet.FlexVolRow = ds.FlexVol.Single()
+                     Assert.Equal({"vol1", "100", "GB", "aggr1"}, {volume.Name, CStr(volume.Size), volume.Unit, volume.AggregateRow.Name})
+                     Assert.Equal("/vol/vol1/q1", ds.Qtree.Single().expPath)
+                     Dim lun As FilerDataSet.LUNRow = ds.LUN.Single()
+                     Assert.Equal("/vol/vol1/q1/lun1", lun.expFullPath)
+                     Assert.Equal("dbgroup", lun.GetIGroupMappedLUNRows().Single().iGroupRow.Name)
+                     Assert.Equal("hba0", ds.iGroupMember.Single().HBARow.HBADescription)
+                     Assert.Equal({"lun1"}, Texts(StorageNode(window, "fas1", "aggr1", "vol1", "q1").Nodes))
+
+                     ' A click on a node shows its summary.
+                     Dim summary As Control = Find(Of Control)(window, "UserControl_ContainerSummary1")
+                     Dim storage As TreeViewAdv = Find(Of TreeViewAdv)(window, "TreeViewAdv_Storage")
+                     storage.SelectedNode = StorageNode(window, "fas1", "aggr1")
+                     Invoke(storage, "OnClick", EventArgs.Empty)
+                     Assert.True(summary.Visible)
+                     Assert.True(Find(Of GroupBox)(summary, "GroupBox_AggrSummary").Visible)
+                     Assert.Equal("1", Find(Of Label)(summary, "aggr_VolumeCount").Text)
+                     storage.SelectedNode = StorageNode(window, "fas1", "aggr1", "vol1")
+                     Invoke(storage, "OnClick", EventArgs.Empty)
+                     Assert.True(Find(Of GroupBox)(summary, "GroupBox_FlexvolSummary").Visible)
+                     Assert.False(Find(Of GroupBox)(summary, "GroupBox_AggrSummary").Visible)
+                     Assert.Equal({"1", "1"}, {Find(Of Label)(summary, "vol_QtreeCount").Text, Find(Of Label)(summary, "vol_luncount").Text})
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CopiedVolumeIsPastedOntoAnotherAggregateAndDeletedWithItsContents()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "CopyPaste")
+                     AddAggregate(window, "fas2", "aggr2", 16)
+                     AddVolume(window, "fas1", "aggr1", "vol1", 100)
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1", "vol1"), "MenuHandler_Add_Qtree")
+                     Find(Of UserControl_Qtree)(window, "UserControl_QtreeEditor").QtreeName = "q1"
+                     Find(Of Button)(Find(Of Control)(window, "UserControl_QtreeEditor"), "Button_Save").PerformClick()
+
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1", "vol1"), "NodeCopyHandler")
+                     StorageMenu(window, StorageNode(window, "fas2", "aggr2"), "NodePasteHandler")
+                     Dim ds As FilerDataSet = Design(window).FilerDS
+                     Dim copy As FilerDataSet.FlexVolRow = ds.FlexVol.Single(Function(v) v.AggregateRow.Name = "aggr2")
+                     Assert.Equal(100, copy.Size)
+                     Assert.Equal(1, copy.GetQtreeRows().Length)
+                     Dim pasted As TreeNodeAdv = StorageNode(window, "fas2", "aggr2").Nodes(0)
+                     Assert.Equal(copy.Name, pasted.Text)
+                     Assert.Equal({"q1"}, Texts(pasted.Nodes))
+
+                     ' Delete asks first; No keeps the aggregate, Yes takes it with its volume and qtree.
+                     Answers("Delete Confirmation") = Sub(f) f.DialogResult = DialogResult.No
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1"), "DeleteNodeHandler")
+                     Assert.Equal(2, ds.Aggregate.Count)
+                     Answers("Delete Confirmation") = Sub(f) f.DialogResult = DialogResult.Yes
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1"), "DeleteNodeHandler")
+                     Assert.Equal({"aggr2"}, ds.Aggregate.Select(Function(a) a.Name))
+                     Assert.Equal({"aggr2"}, ds.FlexVol.Select(Function(v) v.AggregateRow.Name))
+                     Assert.Equal(1, ds.Qtree.Count)
+                     Assert.Empty(StorageNode(window, "fas1").Nodes)
+                 Finally
+                     Answers.Remove("Delete Confirmation")
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditorsMarkDuplicateAndInvalidNames()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "Names")
+                     AddVolume(window, "fas1", "aggr1", "vol1", 100)
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1"), "MenuHandler_Add_Flexvol")
+                     Dim volumes As UserControl_Flexvols = Find(Of UserControl_Flexvols)(window, "UserControl_Flexvols1")
+                     volumes.VolumeName = "vol1"
+                     Assert.Equal("Duplicate Volume Name", Field(Of ErrorProvider)(volumes, "ErrorProvider1").GetError(Find(Of TextBox)(volumes, "TextBox_VolName")))
+                     volumes.VolumeName = "1vol"
+                     Said.Clear()
+                     Find(Of Button)(volumes, "Button_Save").PerformClick()
+                     Assert.Equal({"Invalid volume name"}, Said)
+                     Assert.Equal(1, Design(window).FilerDS.FlexVol.Count)
+
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1", "vol1"), "MenuHandler_Add_LUN")
+                     Dim luns As UserControl_LUNs = Find(Of UserControl_LUNs)(window, "UserControl_LUNs1")
+                     luns.LUNName = "lun1"
+                     luns.LUNSize = 10
+                     luns.LUNUnit = "GiB"
+                     Find(Of Button)(luns, "Button_Save").PerformClick()
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1", "vol1"), "MenuHandler_Add_LUN")
+                     luns.LUNName = "lun1"
+                     Assert.Equal("Duplicate LUN name in this volume (vol1)", Field(Of ErrorProvider)(luns, "ErrorProvider1").GetError(Find(Of TextBox)(luns, "TextBox_LUNName")))
+                     luns.LUNName = "lun2"
+                     Assert.Equal("", Field(Of ErrorProvider)(luns, "ErrorProvider1").GetError(Find(Of TextBox)(luns, "TextBox_LUNName")))
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+End Class
