@@ -42,15 +42,8 @@ Public Class ContainerTests
                      igroups.iGroupName = "dbgroup"
                      igroups.OSType = "solaris"
                      Find(Of Button)(igroups, "Button1_Save").PerformClick()
-                     groupTree.Nodes(0).ExpandAll()
-                     Application.DoEvents()
                      Dim groupNode As TreeNodeAdv = groupTree.Nodes(0).Nodes(0).Nodes(0)
-                     Dim bounds As Rectangle = groupNode.Bounds
-                     Cursor.Position = groupTree.PointToScreen(New Point(bounds.X + bounds.Width \ 2, bounds.Y + bounds.Height \ 2))
-                     Dim drag As New DragEventArgs(New DataObject("Syncfusion.Windows.Forms.Tools.TreeNodeAdv", hostTree.Nodes(0).Nodes(0)), 0, Control.MousePosition.X, Control.MousePosition.Y, DragDropEffects.All, DragDropEffects.None)
-                     Invoke(igroups, "TreeViewAdv_iGroups_DragEnterAndOver", groupTree, drag)
-                     Assert.Equal(DragDropEffects.Copy, drag.Effect)
-                     Invoke(igroups, "TreeViewAdv_iGroups_DragDrop", groupTree, drag)
+                     Assert.Equal(DragDropEffects.Copy, MouseDrop(groupTree, groupNode, hostTree.Nodes(0).Nodes(0)))
                      Assert.Equal({"db1 - hba0"}, Texts(groupNode.Nodes))
 
                      ' The LUN in the qtree, mapped to the igroup.

@@ -260,4 +260,35 @@ Friend Module Host
         AddAggregate(window, "fas1", "aggr1", 16)
     End Sub
 
+    ''' <summary>
+    ''' A node dragged onto another of its tree (one whose drag handlers read the drag's position) with the keys held (KeyState: 4 Shift, 32 Alt): the tree's
+    ''' DragOver (the left button held too, 1) and DragDrop (released) get the node, as its ItemDrag puts it,
+    ''' over the target's middle. The effect DragOver chose.
+    ''' </summary>
+    Public Function DragNode(ByVal window As frmMain, ByVal source As TreeNodeAdv, ByVal target As TreeNodeAdv, ByVal keyState As Integer) As DragDropEffects
+        Dim tree As TreeViewAdv = source.TreeView
+        tree.SelectedNode = source
+        tree.EnsureVisible(target)
+        Application.DoEvents()
+        Dim over As Point = tree.PointToScreen(New Point(target.Bounds.X + target.Bounds.Width \ 2, target.Bounds.Y + target.Bounds.Height \ 2))
+        Dim drag As New DragEventArgs(New DataObject(source), keyState Or 1, over.X, over.Y, DragDropEffects.All, DragDropEffects.None)
+        Invoke(tree, "OnDragOver", drag)
+        If drag.Effect <> DragDropEffects.None Then Invoke(tree, "OnDragDrop", New DragEventArgs(drag.Data, keyState, over.X, over.Y, drag.AllowedEffect, drag.Effect))
+        Return drag.Effect
+    End Function
+
+    ''' <summary>
+    ''' A node dragged onto a node of a tree whose drag handlers read where the mouse is: the pointer is put
+    ''' on the target's middle, the tree's DragOver and DragDrop get the node. The effect DragOver chose.
+    ''' </summary>
+    Public Function MouseDrop(ByVal tree As TreeViewAdv, ByVal target As TreeNodeAdv, ByVal dragged As TreeNodeAdv) As DragDropEffects
+        tree.EnsureVisible(target)
+        Application.DoEvents()
+        Cursor.Position = tree.PointToScreen(New Point(target.Bounds.X + target.Bounds.Width \ 2, target.Bounds.Y + target.Bounds.Height \ 2))
+        Dim drag As New DragEventArgs(New DataObject("Syncfusion.Windows.Forms.Tools.TreeNodeAdv", dragged), 1, Control.MousePosition.X, Control.MousePosition.Y, DragDropEffects.All, DragDropEffects.None)
+        Invoke(tree, "OnDragOver", drag)
+        If drag.Effect <> DragDropEffects.None Then Invoke(tree, "OnDragDrop", New DragEventArgs(drag.Data, 0, drag.X, drag.Y, drag.AllowedEffect, drag.Effect))
+        Return drag.Effect
+    End Function
+
 End Module

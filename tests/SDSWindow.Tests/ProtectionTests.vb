@@ -1,0 +1,98 @@
+''' <summary>Job 6: SnapMirror and SnapVault by dragging volumes in the storage tree, OSSV from a host.</summary>
+Public Class ProtectionTests
+
+    <Fact>
+    Public Sub VolumeShiftDraggedOntoAnAggregateIsMirroredAndAltDraggedOntoAVolumeIsVaulted()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "Protection")
+                     AddAggregate(window, "fas2", "aggr2", 16)
+                     AddVolume(window, "fas1", "aggr1", "vol1", 100)
+                     AddVolume(window, "fas2", "aggr2", "vault", 50)
+                     Dim ds As FilerDataSet = Design(window).FilerDS
+
+                     ' Shift onto an aggregate: a copy of the volume there, the SnapMirror destination.
+                     Assert.Equal(DragDropEffects.Copy, DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1"), StorageNode(window, "fas2", "aggr2"), 4))
+                     Dim mirror As FilerDataSet.SnapMirrorRow = ds.SnapMirror.Single()
+                     Dim source As FilerDataSet.FlexVolRow = ds.FlexVol.FindByFlexVolID(mirror.SrcVolumeID)
+                     Dim destination As FilerDataSet.FlexVolRow = ds.FlexVol.FindByFlexVolID(mirror.DestVolumeID)
+                     Assert.Equal({"fas1", "aggr1", "vol1"}, {source.FilerRow.Hostname, source.AggregateRow.Name, source.Name})
+                     Assert.Equal({"fas2", "aggr2", "vol1", "100"}, {destination.FilerRow.Hostname, destination.AggregateRow.Name, destination.Name, CStr(destination.Size)})
+                     Assert.Same(StorageNode(window, "fas2", "aggr2", "vol1"), Find(Of TreeViewAdv)(window, "TreeViewAdv_Storage").SelectedNode)
+
+                     ' Alt onto a volume: a qtree named after the source there, the SnapVault destination.
+                     Assert.Equal(DragDropEffects.Copy, DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1"), StorageNode(window, "fas2", "aggr2", "vault"), 32))
+                     Dim vault As FilerDataSet.SnapVaultRow = ds.SnapVault.Single()
+                     Assert.Equal({source.FlexVolID, ds.FlexVol.Single(Function(v) v.Name = "vault").FlexVolID}, {CLng(vault.SrcVolumeID), CLng(vault.DestVolumeID)})
+                     Assert.Equal("vol1", vault.DestQtree)
+                     Assert.Equal({"vol1"}, StorageNode(window, "fas2", "aggr2", "vault").Nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text))
+
+                     ' The same drags onto the other kind of node are refused.
+                     Assert.Equal(DragDropEffects.None, DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1"), StorageNode(window, "fas2", "aggr2", "vault"), 4))
+                     Assert.Equal(DragDropEffects.None, DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1"), StorageNode(window, "fas2", "aggr2"), 32))
+                     Assert.Equal(1, ds.SnapMirror.Count)
+                     Assert.Equal(1, ds.SnapVault.Count)
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MirrorAndVaultNamesTakeThePostfixesOfTheOptions()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "Postfixes")
+                     AddAggregate(window, "fas2", "aggr2", 16)
+                     AddVolume(window, "fas1", "aggr1", "vol1", 100)
+                     AddVolume(window, "fas2", "aggr2", "vault", 50)
+                     SDS_Globals.ASPEN_Settings("OptionSnapMirrorPostfix") = "mirror"
+                     SDS_Globals.ASPEN_Settings("OptionSnapVaultPostfix") = "sv"
+                     DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1"), StorageNode(window, "fas2", "aggr2"), 4)
+                     DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1"), StorageNode(window, "fas2", "aggr2", "vault"), 32)
+                     Assert.Equal({"vault", "vol1_mirror"}, StorageNode(window, "fas2", "aggr2").Nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text).OrderBy(Function(t) t))
+                     Assert.Equal("vol1_sv", Design(window).FilerDS.SnapVault.Single().DestQtree)
+                 Finally
+                     SDS_Globals.ASPEN_Settings("OptionSnapMirrorPostfix") = ""
+                     SDS_Globals.ASPEN_Settings("OptionSnapVaultPostfix") = ""
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OssvRelationshipBacksAHostPathUpIntoAQtree()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "Ossv")
+                     AddVolume(window, "fas1", "aggr1", "backup", 100)
+                     Dim san As Control = Find(Of Control)(window, "UserControl_SANTree1")
+                     Invoke(san, "add_host_via_menu_handler", Nothing, EventArgs.Empty)
+                     Dim hosts As UserControl_Hosts = Find(Of UserControl_Hosts)(window, "UserControl_Hosts1")
+                     hosts.Hostname = "web1"
+                     hosts.OS = "Redhat Linux"
+                     Find(Of Button)(hosts, "Button_SaveHost").PerformClick()
+
+                     Dim ossv As UserControl_OSSV = ShowEditor(Of UserControl_OSSV)(window, "UserControl_OSSV1")
+                     ossv.SrcHost = "web1"
+                     ossv.SrcPath = "/var/www"
+                     ossv.DestController = "fas1"
+                     ossv.DestVolume = "backup"
+                     ossv.DestQtree = "web1_www"
+                     Find(Of Button)(ossv, "Button_Save").PerformClick()
+                     Dim row As FilerDataSet.OSSVRow = Design(window).FilerDS.OSSV.Single()
+                     Assert.Equal("web1", row.HostRow.Hostname)
+                     Assert.Equal({"/var/www", "web1_www"}, {row.SrcPath, row.DestQtree})
+                     Assert.Equal("backup", Design(window).FilerDS.FlexVol.FindByFlexVolID(row.DestVolumeID).Name)
+                     Assert.Equal({"web1:/var/www", "fas1:/vol/backup/web1_www"}, {CStr(row(6)), CStr(row(7))})
+                     Assert.Equal(1, Find(Of DataGridView)(ossv, "DataGridView1").Rows.Count)
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+End Class
