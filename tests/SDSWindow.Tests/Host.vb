@@ -100,7 +100,10 @@ Friend Module Host
 
     ''' <summary>The menu item of that name in the window's menus.</summary>
     Public Function Menu(ByVal window As Form, ByVal name As String) As ToolStripMenuItem
-        Return CType(window.MainMenuStrip.Items.Find(name, True).Single(), ToolStripMenuItem)
+        ' Mono's Items.Find does not look into the menus' drop-downs.
+        Dim all As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripMenuItem)) = Nothing
+        all = Function(items) items.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(all(i.DropDownItems)))
+        Return all(window.MainMenuStrip.Items).Single(Function(i) i.Name = name)
     End Function
 
     ''' <summary>The design the window's editors work on.</summary>
@@ -290,5 +293,31 @@ Friend Module Host
         If drag.Effect <> DragDropEffects.None Then Invoke(tree, "OnDragDrop", New DragEventArgs(drag.Data, 0, drag.X, drag.Y, drag.AllowedEffect, drag.Effect))
         Return drag.Effect
     End Function
+
+    ''' <summary>An igroup made in the igroup editor, as Add iGroup on the controller's node of its tree starts it.</summary>
+    Public Sub AddIgroup(ByVal window As frmMain, ByVal controller As String, ByVal name As String)
+        Dim igroups As UserControl_iGroups = ShowEditor(Of UserControl_iGroups)(window, "UserControl_iGroups1")
+        Dim groupTree As TreeViewAdv = Find(Of TreeViewAdv)(igroups, "TreeViewAdv_iGroups")
+        groupTree.SelectedNode = groupTree.Nodes(0).Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text = controller)
+        igroups.add_igroup_via_menu_handler(Nothing, EventArgs.Empty)
+        igroups.iGroupName = name
+        igroups.OSType = "solaris"
+        Find(Of Button)(igroups, "Button1_Save").PerformClick()
+    End Sub
+
+    ''' <summary>A LUN of the size in GiB in the volume, made in the LUN editor as Add LUN on the volume's node opens it, mapped to the igroup if one is named.</summary>
+    Public Sub AddLun(ByVal window As frmMain, ByVal controller As String, ByVal aggregate As String, ByVal volume As String, ByVal name As String, ByVal size As Integer, Optional ByVal igroup As String = Nothing)
+        StorageMenu(window, StorageNode(window, controller, aggregate, volume), "MenuHandler_Add_LUN")
+        Dim luns As UserControl_LUNs = Find(Of UserControl_LUNs)(window, "UserControl_LUNs1")
+        luns.LUNName = name
+        luns.LUNSize = size
+        luns.LUNUnit = "GiB"
+        luns.LUNType = "solaris"
+        If igroup IsNot Nothing Then
+            Dim mappedTo As ListBox = Find(Of ListBox)(luns, "ListBox_MappedTo")
+            mappedTo.SelectedIndex = mappedTo.FindStringExact(igroup)
+        End If
+        Find(Of Button)(luns, "Button_Save").PerformClick()
+    End Sub
 
 End Module
