@@ -500,8 +500,9 @@ Public Class frmMain
         Next
     End Sub
 
+    ''' <summary>The ASUP wizard, searching the ASUP repository too; an accepted ASUP's systems join the design.</summary>
     Private Sub ImportAsup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImportAsupToolStripMenuItem.Click
-        Using importer As New frmAsupImporter()
+        Using importer As New frmAsupImporter() With {.SearchEnabled = True}
             If importer.ShowDialog(Me) = Windows.Forms.DialogResult.OK AndAlso importer.getAsupImportResult() IsNot Nothing Then
                 sdsProject.loadASUPData(importer.getAsupImportResult())
                 SetStatus("ASUP imported")

@@ -451,8 +451,9 @@ Public Class PortableModelUtils
 
                 ' The version is resolved in this order: the DM release for a positive DM_OSId,
                 ' then ImportedOperatingSystemVersion, then DefaultONTAPVersion. The export side
-                ' writes -1 for unmatched versions, which falls through to the imported string.
-                If pmStorageSystem.DM_OSId > 0 Then
+                ' writes -1 for unmatched versions, which falls through to the imported string, as
+                ' does an unset ID (the ASUP parser sets none).
+                If Not pmStorageSystem.IsDM_OSIdNull AndAlso pmStorageSystem.DM_OSId > 0 Then
                     onTAPVersion = SynergyDataManager.getInstance.getDM().BoundPlatformOS.Select("OSID = " & pmStorageSystem.DM_OSId)(0).Item("Version").ToString
                 ElseIf Not pmStorageSystem.IsImportedOperatingSystemVersionNull Then
                     onTAPVersion = pmStorageSystem.ImportedOperatingSystemVersion
