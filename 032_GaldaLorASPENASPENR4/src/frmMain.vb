@@ -40,7 +40,8 @@ Public Class frmMain
             {"WarningAggregateCapacity", 0D}, {"EngineerPhone", ""}, {"EngineerEmail", ""}, {"EngineerName", ""},
             {"OptionCabinetStartOffset", 0D}, {"OptionAutoIncreaseShelfRU", False}, {"OptionAutoSaveProjectIntervals", 5D},
             {"OptionSnapMirrorPostfix", ""}, {"OptionSnapVaultPostfix", ""}, {"OptionSortCLIOutput", False},
-            {"OptionSortWordOutput", False}, {"DeleteCIFSDefaultHomeShare", False}, {"PartnerVersion", False}}
+            {"OptionSortWordOutput", False}, {"DeleteCIFSDefaultHomeShare", False}, {"PartnerVersion", False},
+            {"DefaultOutputLanguage", "English"}}
     End Function
 
     ''' <summary>The customer and project library, where the project tree writes it too.</summary>

@@ -24,9 +24,7 @@ Friend Module Host
         Dim err As Exception = Nothing
         Dim ar As IAsyncResult = uiControl.BeginInvoke(Sub()
                                                            Try
-                                                               ' CalreRix finds its plug-in folder beside itself; here the runner is the program.
-                                                               Dim app As Object = GetType(SDSProject).Assembly.GetType("CalreRix.My.MyProject").GetProperty("Application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-                                                               GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(app, New ApplicationServices.AssemblyInfo(GetType(SDSProject).Assembly))
+                                                               InProgramFolder()
                                                                body()
                                                            Catch ex As Exception
                                                                err = ex
@@ -34,6 +32,15 @@ Friend Module Host
                                                        End Sub)
         Assert.True(ar.AsyncWaitHandle.WaitOne(180000), "UI thread still busy after 3 minutes; dialogs: " & String.Join(", ", Seen))
         If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' CalreRix finds its plug-in folder beside itself; here the runner is the program, so CalreRix's
+    ''' My.Application.Info (one per call context) is made to read CalreRix's folder.
+    ''' </summary>
+    Public Sub InProgramFolder()
+        Dim app As Object = GetType(SDSProject).Assembly.GetType("CalreRix.My.MyProject").GetProperty("Application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(app, New ApplicationServices.AssemblyInfo(GetType(SDSProject).Assembly))
     End Sub
 
     Private Sub Start()
@@ -56,6 +63,7 @@ Friend Module Host
                                                              If f.Modal AndAlso f.Visible AndAlso handled.Add(f) Then
                                                                  Seen.Add(f.Text)
                                                                  Said.Add(Texts(f))
+                                                                 InProgramFolder()
                                                                  If Answers.ContainsKey(f.Text) Then Answers(f.Text)(f) Else f.DialogResult = DialogResult.Cancel
                                                              End If
                                                          Next

@@ -12,7 +12,7 @@ Public Class StartTests
                      Assert.Equal("SAN", Find(Of Control)(window, "UserControl_SANTree1").Parent.Text)
                      Assert.Equal(23, Find(Of TabControlAdv)(window, "TabControlAdv_Editors").TabPages.Count)
                      Dim outputs As IEnumerable(Of String) = From item As ToolStripItem In Menu(window, "OutputToolStripMenuItem").DropDownItems Select item.Text
-                     Assert.Equal({"CLI Output", "RDS+ Questionnaire", "Visio Output"}, outputs.OrderBy(Function(n) n))
+                     Assert.Equal({"CLI Output", "RDS+ Questionnaire", "Visio Output", "Word Output"}, outputs.OrderBy(Function(n) n))
                  Finally
                      window.Close()
                  End Try
