@@ -17,16 +17,30 @@ Public Module Example
         Application.Run(Start(New ExampleContext(If(args.Length > 0, args(0), Nothing))))
     End Sub
 
-    ''' <summary>The saved state becomes the plug-in's data node, and frmMain opens on it.</summary>
+    ''' <summary>
+    ''' The saved state becomes the plug-in's data node, and frmMain opens on it. A new scenario gets an
+    ''' empty data node of the plug-in's identity, which frmMain would make from the plug-in itself.
+    ''' </summary>
     Public Function Start(ByVal context As ExampleContext) As frmMain
-        Dim rootNodeData As MyPortfolioDataRootNode = Nothing
+        Dim rootNodeData As MyPortfolioDataRootNode
         If Not String.IsNullOrEmpty(context.SerializedPluginState) Then
             rootNodeData = DirectCast(MyPortfolioNodeFactory.Instance.createNode(context.SerializedPluginState), MyPortfolioDataRootNode)
+        Else
+            Dim identity As New PluginIdentity()
+            rootNodeData = MyPortfolioNodeFactory.Instance.createDataRootNode(identity)
+            rootNodeData.Specifications.DatabaseSource = identity.Name
         End If
         Return New frmMain(Nothing, context, Nothing, New Project(), New ScenarioMetadata(), rootNodeData)
     End Function
 
 End Module
+
+''' <summary>StorageDesignStudioPlugin's Id, Name and Version, which the data node records.</summary>
+Public Class PluginIdentity
+    Public ReadOnly Property Id As String = "com.galdalor.ngs.StorageDesignStudio"
+    Public ReadOnly Property Name As String = "Storage Design Studio 4"
+    Public ReadOnly Property Version As New Version(0, 0, 0, 0)
+End Class
 
 ''' <summary>The host's side for one scenario: its saved state (in a file when one is named) and the save request.</summary>
 Public Class ExampleContext

@@ -23,7 +23,7 @@ Public Class ProjectTests
 
                      Dim library As TreeViewAdv = Find(Of TreeViewAdv)(window, "TreeViewAdv_Projects")
                      Dim customer As TreeNodeAdv = library.Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text = "Acme")
-                     library.SelectedNode = customer.Nodes(0)
+                     library.SelectedNode = customer.Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text = "Tower")
                      Invoke(library, "OnDoubleClick", EventArgs.Empty)
                      Assert.Equal("two controllers", Design(window).FilerDS.Project(0).EngagementSummary)
 
