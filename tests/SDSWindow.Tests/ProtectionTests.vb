@@ -95,4 +95,42 @@ Public Class ProtectionTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub QtreeShiftDraggedOntoAVolumeIsMirroredAndPlainDragsMoveContainers()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "Moves")
+                     AddAggregate(window, "fas2", "aggr2", 16)
+                     AddVolume(window, "fas1", "aggr1", "vol1", 100)
+                     AddVolume(window, "fas2", "aggr2", "dr", 100)
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1", "vol1"), "MenuHandler_Add_Qtree")
+                     Find(Of UserControl_Qtree)(window, "UserControl_QtreeEditor").QtreeName = "q1"
+                     Find(Of Button)(Find(Of Control)(window, "UserControl_QtreeEditor"), "Button_Save").PerformClick()
+                     AddLun(window, "fas1", "aggr1", "vol1", "lun1", 10)
+                     Dim ds As FilerDataSet = Design(window).FilerDS
+
+                     ' Shift: a qtree SnapMirror into the volume, its destination qtree made there.
+                     Assert.Equal(DragDropEffects.Copy, DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1", "q1"), StorageNode(window, "fas2", "aggr2", "dr"), 4))
+                     Dim mirror As FilerDataSet.SnapMirrorRow = ds.SnapMirror.Single()
+                     Assert.Equal(ds.Qtree.Single(Function(q) q.FlexVolRow.Name = "vol1").QtreeID, mirror.SrcQtreeID)
+                     Assert.Equal({"q1"}, StorageNode(window, "fas2", "aggr2", "dr").Nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text))
+                     ' The same name again is refused with its message.
+                     Said.Clear()
+                     DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1", "q1"), StorageNode(window, "fas2", "aggr2", "dr"), 4)
+                     Assert.Equal({"Duplicate QTree name: 'q1'"}, Said)
+                     Assert.Equal(1, ds.SnapMirror.Count)
+
+                     ' Without keys a LUN moves to another volume, and a volume to another aggregate.
+                     Assert.Equal(DragDropEffects.Move, DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1", "lun1"), StorageNode(window, "fas2", "aggr2", "dr"), 0))
+                     Assert.Equal("dr", ds.FlexVol.FindByFlexVolID(ds.LUN.Single().VolumeID).Name)
+                     Assert.Equal(DragDropEffects.Move, DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1"), StorageNode(window, "fas2", "aggr2"), 0))
+                     Dim moved As FilerDataSet.FlexVolRow = ds.FlexVol.Single(Function(v) v.Name = "vol1")
+                     Assert.Equal({"fas2", "aggr2"}, {moved.FilerRow.Hostname, moved.AggregateRow.Name})
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
 End Class
