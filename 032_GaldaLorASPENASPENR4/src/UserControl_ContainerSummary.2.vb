@@ -32,6 +32,9 @@ Partial Public Class UserControl_ContainerSummary
         Me.GroupBox_LUNSummary.Visible = False
         Me.GroupBox_iGroupSummary.Visible = False
         Me.GroupBox_ClusterSummary.Visible = True
+        ' The box shown first sits in the slot showSummaryPanel looks in; font scaling (Mono's fonts
+        ' measure wider) moves the designer's (3, 20) off it, and the box would never be put away.
+        Me.GroupBox_ClusterSummary.Location = New System.Drawing.Point(3, y_point)
 
         ' If neither radio button is checked, unit keeps whatever value it already held.
         If Me.RadioButton_UnitGB.Checked Then

@@ -75,6 +75,7 @@ Public Class ContainerTests
                      Invoke(storage, "OnClick", EventArgs.Empty)
                      Assert.True(summary.Visible)
                      Assert.True(Find(Of GroupBox)(summary, "GroupBox_AggrSummary").Visible)
+                     Assert.False(Find(Of GroupBox)(summary, "GroupBox_ClusterSummary").Visible)
                      Assert.Equal("1", Find(Of Label)(summary, "aggr_VolumeCount").Text)
                      storage.SelectedNode = StorageNode(window, "fas1", "aggr1", "vol1")
                      Invoke(storage, "OnClick", EventArgs.Empty)
