@@ -1,13 +1,6 @@
 ''' <summary>Job 6: the network tree's IP spaces, VIFs, VLANs and interfaces; FC switches and zoning.</summary>
 Public Class NetworkTests
 
-    Private Shared Sub DumpTree(ByVal nodes As TreeNodeAdvCollection, ByVal indent As String)
-        For Each n As TreeNodeAdv In nodes
-            Console.WriteLine("TREE " & indent & n.Text & " " & TreeUtils.GetNodeType(n).ToString())
-            DumpTree(n.Nodes, indent & "  ")
-        Next
-    End Sub
-
     Private Shared Function Texts(ByVal nodes As TreeNodeAdvCollection) As String()
         Return nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text).ToArray()
     End Function
