@@ -1,4 +1,4 @@
-// Stand-in for Syncfusion Windows Forms Tools (Syncfusion.Windows.Forms.Tools): TreeNodeAdv and its collection.
+// Stand-in for Syncfusion Windows Forms Tools (Syncfusion.Windows.Forms.Tools): TreeNodeAdv, a node of a TreeViewAdv.
 using System.Collections;
 using System.Drawing;
 using System.Windows.Forms;
@@ -24,17 +24,74 @@ namespace Syncfusion.Windows.Forms.Tools
             Nodes = treeNodes;
         }
 
+        public new TreeNodeAdvCollection Nodes { get; }
+
+        public bool HasChildren => Nodes.Count > 0;
+
         /// <summary>How Sort orders the child nodes by their text.</summary>
         public SortOrder SortOrder { get; set; }
 
+        /// <summary>When set, Sort orders the child nodes with it instead of by text.</summary>
+        public IComparer Comparer { get; set; }
+
         public void Sort()
         {
-            if (SortOrder == SortOrder.None) return;
+            if (SortOrder == SortOrder.None && Comparer == null) return;
             var children = new System.Collections.Generic.List<TreeNodeAdv>();
             foreach (TreeNodeAdv child in Nodes) children.Add(child);
-            children.Sort((a, b) => string.Compare(a.Text, b.Text, System.StringComparison.CurrentCulture) * (SortOrder == SortOrder.Descending ? -1 : 1));
+            if (Comparer != null) children.Sort((a, b) => Comparer.Compare(a, b) * (SortOrder == SortOrder.Descending ? -1 : 1));
+            else children.Sort((a, b) => string.Compare(a.Text, b.Text, System.StringComparison.CurrentCulture) * (SortOrder == SortOrder.Descending ? -1 : 1));
             Nodes.Clear();
             foreach (TreeNodeAdv child in children) Nodes.Add(child);
+        }
+
+        /// <summary>A top-level node's parent is its tree's Root.</summary>
+        public new TreeNodeAdv Parent => base.Parent as TreeNodeAdv ?? (base.TreeView as TreeViewAdv)?.Root;
+
+        public new TreeViewAdv TreeView => base.TreeView as TreeViewAdv;
+
+        public Rectangle TextBounds => Bounds;
+
+        public Color TextColor
+        {
+            get => ForeColor;
+            set => ForeColor = value;
+        }
+
+        /// <summary>The images of the expanded and the collapsed node; the tree draws the collapsed one.</summary>
+        public int OpenImgIndex { get; set; } = -1;
+
+        public int ClosedImgIndex
+        {
+            get => ImageIndex;
+            set => ImageIndex = SelectedImageIndex = value;
+        }
+
+        public void Delete() => Remove();
+
+        public bool Expanded => IsExpanded;
+
+        public void CollapseAll()
+        {
+            foreach (TreeNodeAdv child in Nodes) child.CollapseAll();
+            Collapse();
+        }
+
+        public void ResetBackground() => BackColor = Color.Empty;
+
+        public void ResetTextColor() => ForeColor = Color.Empty;
+
+        /// <summary>Moves the node before or after another node, or to the end of its children.</summary>
+        public void Move(TreeNodeAdv destination, NodePositions position)
+        {
+            if (position == NodePositions.Child)
+            {
+                Move(destination.Nodes);
+                return;
+            }
+            TreeNodeAdvCollection siblings = destination.Parent.Nodes;
+            Remove();
+            siblings.Insert(siblings.IndexOf(destination) + (position == NodePositions.Next ? 1 : 0), this);
         }
 
         /// <summary>Moves the node (with its children) to the end of another collection.</summary>
@@ -67,19 +124,6 @@ namespace Syncfusion.Windows.Forms.Tools
 
         public new TreeNodeAdv NextNode => base.NextNode as TreeNodeAdv;
 
-        /// <summary>Moves the node (with its children) just before (Previous) or after (Next) another node, or to the end of its children (Child).</summary>
-        public void Move(TreeNodeAdv target, NodePositions position)
-        {
-            Remove();
-            if (position == NodePositions.Child)
-            {
-                target.Nodes.Add(this);
-                return;
-            }
-            var siblings = ((TreeNode)target).Parent?.Nodes ?? ((TreeNode)target).TreeView.Nodes;
-            siblings.Insert(target.Index + (position == NodePositions.Next ? 1 : 0), this);
-        }
-
         /// <summary>A node of a MultiColumnTreeView, one sub-item a column.</summary>
         public TreeNodeAdv(MultiColumnTreeView.TreeNodeAdvSubItem[] subItems) : this()
         {
@@ -88,11 +132,7 @@ namespace Syncfusion.Windows.Forms.Tools
 
         public MultiColumnTreeView.TreeNodeAdvSubItem[] SubItems { get; } = new MultiColumnTreeView.TreeNodeAdvSubItem[0];
 
-        public new TreeNodeAdvCollection Nodes { get; }
-
         public CheckState CheckState => Checked ? CheckState.Checked : CheckState.Unchecked;
-
-        public bool HasChildren => Nodes.Count > 0;
 
         /// <summary>Text shown when the mouse rests on the node.</summary>
         public string HelpText
@@ -118,41 +158,5 @@ namespace Syncfusion.Windows.Forms.Tools
             get => new[] { ImageIndex };
             set => ImageIndex = SelectedImageIndex = value != null && value.Length > 0 ? value[0] : -1;
         }
-    }
-
-    /// <summary>The child nodes of a TreeViewAdv or TreeNodeAdv, typed as TreeNodeAdv.</summary>
-    public class TreeNodeAdvCollection : IEnumerable
-    {
-        private readonly TreeNodeCollection nodes;
-
-        internal TreeNodeAdvCollection(TreeNodeCollection nodes)
-        {
-            this.nodes = nodes;
-        }
-
-        public TreeNodeAdv this[int index] => (TreeNodeAdv)nodes[index];
-
-        public int Count => nodes.Count;
-
-        public int Add(TreeNodeAdv node) => nodes.Add(node);
-
-        public void AddRange(TreeNodeAdv[] nodes) => this.nodes.AddRange(nodes);
-
-        public void Clear() => nodes.Clear();
-
-        public void Insert(int index, TreeNodeAdv node) => nodes.Insert(index, node);
-
-        /// <summary>Orders these nodes by their text.</summary>
-        public void Sort(SortOrder order)
-        {
-            if (order == SortOrder.None) return;
-            var children = new System.Collections.Generic.List<TreeNodeAdv>();
-            foreach (TreeNodeAdv child in nodes) children.Add(child);
-            children.Sort((a, b) => string.Compare(a.Text, b.Text, System.StringComparison.CurrentCulture) * (order == SortOrder.Descending ? -1 : 1));
-            nodes.Clear();
-            foreach (TreeNodeAdv child in children) nodes.Add(child);
-        }
-
-        public IEnumerator GetEnumerator() => nodes.GetEnumerator();
     }
 }
