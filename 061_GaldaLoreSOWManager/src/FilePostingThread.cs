@@ -340,7 +340,11 @@ namespace GaldaLor.eSOW.Manager
                 try
                 {
                     // Assign the response object of 'HttpWebRequest' to a 'HttpWebResponse' variable.
-                    connectionStatus = Convert.ToBoolean(myHttpWebRequest.GetResponse().ContentLength);
+                    // Closed at once: an open response holds one of the two connections a host is allowed.
+                    using (WebResponse response = myHttpWebRequest.GetResponse())
+                    {
+                        connectionStatus = Convert.ToBoolean(response.ContentLength);
+                    }
                     myHttpWebRequest.Abort();
                 }
                 catch (Exception ex)
@@ -348,7 +352,6 @@ namespace GaldaLor.eSOW.Manager
                     connectionStatus = false;
                 }
 
-                //Garbage Collector will close the connection
                 myHttpWebRequest = null;
             }
             catch (Exception ex)
