@@ -1,6 +1,5 @@
 // Stand-in for Syncfusion Windows Forms Tools (Syncfusion.Windows.Forms.Tools): the click of a ButtonEdit's button.
 using System;
-using System.Windows.Forms;
 
 namespace Syncfusion.Windows.Forms.Tools
 {
@@ -8,11 +7,5 @@ namespace Syncfusion.Windows.Forms.Tools
 
     public class ButtonClickedEventArgs : EventArgs
     {
-        public ButtonClickedEventArgs(Button button)
-        {
-            Button = button;
-        }
-
-        public Button Button { get; }
     }
 }

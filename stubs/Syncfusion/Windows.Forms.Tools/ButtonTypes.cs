@@ -1,5 +1,5 @@
 // Stand-in for Syncfusion Windows Forms Tools (Syncfusion.Windows.Forms.Tools): what a button of the tools library shows.
 namespace Syncfusion.Windows.Forms.Tools
 {
-    public enum ButtonTypes { Browse, Check, Down, Left, Right, Up, Custom, PushButton }
+    public enum ButtonTypes { Custom, PushButton }
 }

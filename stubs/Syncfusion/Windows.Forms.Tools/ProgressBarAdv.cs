@@ -6,7 +6,7 @@ using System.Windows.Forms;
 
 namespace Syncfusion.Windows.Forms.Tools
 {
-    public enum ProgressBarStyles { Constant, Gradient, Image, Tube, MultipleColors, WaitingGradient }
+    public enum ProgressBarStyles { WaitingGradient }
 
     /// <summary>
     /// With WaitingGradientEnabled the bar fills and restarts, one step every WaitingGradientInterval ms
@@ -46,7 +46,7 @@ namespace Syncfusion.Windows.Forms.Tools
         public bool ForeSegments { get; set; }
         public bool TextShadow { get; set; }
 
-        /// <summary>Raised after each change of Value; a handler may set the text shown.</summary>
+        /// <summary>Raised after each change of Value (the stand-in draws no text, so a handler's Text is not shown).</summary>
         public event ProgressBarValueChangedEventHandler ValueChanged;
 
         public new int Value

@@ -1,5 +1,5 @@
 // Stand-in for Syncfusion Essential Studio (Syncfusion.Windows.Forms.Tools): what text a ProgressBarAdv shows.
 namespace Syncfusion.Windows.Forms.Tools
 {
-    public enum ProgressBarTextStyles { None, Percentage, Value, Custom }
+    public enum ProgressBarTextStyles { None, Percentage, Custom }
 }

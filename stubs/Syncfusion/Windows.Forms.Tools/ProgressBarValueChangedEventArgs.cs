@@ -5,7 +5,7 @@ namespace Syncfusion.Windows.Forms.Tools
 {
     public delegate void ProgressBarValueChangedEventHandler(object sender, ProgressBarValueChangedEventArgs e);
 
-    /// <summary>Text is the custom text to show; Handled says a handler set it.</summary>
+    /// <summary>Text is the custom text a handler asks for; Handled says it set one.</summary>
     public class ProgressBarValueChangedEventArgs : EventArgs
     {
         public string Text { get; set; }

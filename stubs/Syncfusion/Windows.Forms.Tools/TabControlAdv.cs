@@ -20,7 +20,7 @@ namespace Syncfusion.Windows.Forms.Tools
         /// <summary>The renderer type of the tabs; the system's tabs are drawn whatever it is.</summary>
         public System.Type TabStyle { get; set; }
 
-        public new TabPageAdvCollection TabPages => new TabPageAdvCollection(this, pages);
+        public new TabPageAdvCollection TabPages => new TabPageAdvCollection(pages);
 
         protected override void OnControlAdded(ControlEventArgs e)
         {

@@ -46,15 +46,7 @@ namespace Syncfusion.Windows.Forms.Tools
             else nodes.Remove(node);
         }
 
-        public override void RemoveAt(int index)
-        {
-            if (nodes == null) base.RemoveAt(index);
-            else nodes.RemoveAt(index);
-        }
-
         public int IndexOf(TreeNodeAdv node) => nodes == null ? base.IndexOf(node) : nodes.IndexOf(node);
-
-        public bool Contains(TreeNodeAdv node) => nodes == null ? base.Contains(node) : nodes.Contains(node);
 
         public override void Clear()
         {

@@ -1,5 +1,5 @@
 // Stand-in for Syncfusion Essential Studio (Syncfusion.Windows.Forms): the pressed state of a toggling ButtonAdv.
 namespace Syncfusion.Windows.Forms
 {
-    public enum ButtonAdvState { Default = 0, Pressed = 1, Unpressed = 2 }
+    public enum ButtonAdvState { Pressed = 1, Unpressed = 2 }
 }

@@ -1,5 +1,5 @@
 // Stand-in for Syncfusion Essential Studio (Syncfusion.Windows.Forms): the look of a ButtonAdv.
 namespace Syncfusion.Windows.Forms
 {
-    public enum ButtonAppearance { Classic, Office2007, Metro }
+    public enum ButtonAppearance { Office2007, Metro }
 }
