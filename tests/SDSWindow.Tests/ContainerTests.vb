@@ -1,10 +1,6 @@
 ''' <summary>Job 5: FlexVols, qtrees and LUNs from the storage tree, igroups with hosts' HBAs, copy/paste and delete, summaries.</summary>
 Public Class ContainerTests
 
-    Private Shared Function Texts(ByVal nodes As TreeNodeAdvCollection) As String()
-        Return nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text).ToArray()
-    End Function
-
     <Fact>
     Public Sub VolumeQtreeAndLunAreMadeFromTheTreeAndTheLunMappedToAnIgroupOfAHostsHba()
         OnUi(Sub()

@@ -237,13 +237,28 @@ Friend Module Host
         Return Design(window).FilerDS.Aggregate.SingleOrDefault(Function(a) a.Name = name)
     End Function
 
-    ''' <summary>The storage tree's node at the path of node texts below the cluster node "fas1/fas2".</summary>
-    Public Function StorageNode(ByVal window As frmMain, ParamArray ByVal path As String()) As TreeNodeAdv
-        Dim node As TreeNodeAdv = Find(Of TreeViewAdv)(window, "TreeViewAdv_Storage").Nodes(0)
+    ''' <summary>The tree's node at the path of node texts below its first node.</summary>
+    Public Function NodeAt(ByVal tree As TreeViewAdv, ParamArray ByVal path As String()) As TreeNodeAdv
+        Dim node As TreeNodeAdv = tree.Nodes(0)
         For Each text As String In path
             node = node.Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text = text)
         Next
         Return node
+    End Function
+
+    ''' <summary>The storage tree's node at the path of node texts below the cluster node "fas1/fas2".</summary>
+    Public Function StorageNode(ByVal window As frmMain, ParamArray ByVal path As String()) As TreeNodeAdv
+        Return NodeAt(Find(Of TreeViewAdv)(window, "TreeViewAdv_Storage"), path)
+    End Function
+
+    ''' <summary>The texts of the nodes.</summary>
+    Public Function Texts(ByVal nodes As TreeNodeAdvCollection) As String()
+        Return nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text).ToArray()
+    End Function
+
+    ''' <summary>The control's controls, and theirs.</summary>
+    Public Function All(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(All(c)))
     End Function
 
     ''' <summary>Runs one of the storage tree's context menu items on a node, as the menu does on the selected node.</summary>

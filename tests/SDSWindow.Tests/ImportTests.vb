@@ -4,10 +4,6 @@ Imports NPOI.SS.UserModel
 
 Public Class ImportTests
 
-    Private Shared Function All(ByVal parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(All(c)))
-    End Function
-
     <Fact>
     Public Sub AsupFoundInTheRepositoryAndAcceptedBecomesTheDesign()
         OnUi(Sub()

@@ -1,18 +1,6 @@
 ''' <summary>Job 6: the network tree's IP spaces, VIFs, VLANs and interfaces; FC switches and zoning.</summary>
 Public Class NetworkTests
 
-    Private Shared Function Texts(ByVal nodes As TreeNodeAdvCollection) As String()
-        Return nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text).ToArray()
-    End Function
-
-    Private Shared Function NetNode(ByVal net As TreeViewAdv, ParamArray ByVal path As String()) As TreeNodeAdv
-        Dim node As TreeNodeAdv = net.Nodes(0)
-        For Each text As String In path
-            node = node.Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text = text)
-        Next
-        Return node
-    End Function
-
     <Fact>
     Public Sub IpSpaceVifAndVlanAreAddedAndAPortJoinsTheVif()
         OnUi(Sub()
@@ -22,7 +10,7 @@ Public Class NetworkTests
                      AddCluster(window, "fas1", "fas2")
                      Dim filers As Control = Find(Of Control)(window, "UserControl_FilersTree1")
                      Dim net As TreeViewAdv = Find(Of TreeViewAdv)(filers, "TreeViewAdv_Network")
-                     Assert.Equal({"e0a", "e0b", "e0c", "e0d"}, Texts(NetNode(net, "fas1", "default-ipspace").Nodes))
+                     Assert.Equal({"e0a", "e0b", "e0c", "e0d"}, Texts(NodeAt(net, "fas1", "default-ipspace").Nodes))
 
                      ' dialogIPSpace refuses an empty name and stays open.
                      Dim emptyNameError As String = Nothing
@@ -32,17 +20,17 @@ Public Class NetworkTests
                                                    Find(Of TextBox)(f, "TextBox_IPSpace").Text = "backup"
                                                    Find(Of Button)(f, "OK_Button").PerformClick()
                                                End Sub
-                     net.SelectedNode = NetNode(net, "fas1")
+                     net.SelectedNode = NodeAt(net, "fas1")
                      Invoke(filers, "MenuHandler_Add_IPSpace", Nothing, EventArgs.Empty)
                      Assert.Equal("Please input IP space name", emptyNameError)
-                     Assert.Equal({"backup", "default-ipspace"}, Texts(NetNode(net, "fas1").Nodes))
+                     Assert.Equal({"backup", "default-ipspace"}, Texts(NodeAt(net, "fas1").Nodes))
 
                      Answers("Add VIF") = Sub(f)
                                               Find(Of TextBox)(f, "TextBox_VIFName").Text = "vif1"
                                               Find(Of RadioButton)(f, "RadioButton_LACP").Checked = True
                                               Find(Of Button)(f, "OK_Button").PerformClick()
                                           End Sub
-                     net.SelectedNode = NetNode(net, "fas1")
+                     net.SelectedNode = NodeAt(net, "fas1")
                      Invoke(filers, "MenuHandler_Add_VIF", Nothing, EventArgs.Empty)
                      Dim ds As FilerDataSet = Design(window).FilerDS
                      Assert.Equal({"vif1", "lacp", "fas1"}, {ds.VIF.Single().Name, ds.VIF.Single().VIFType, ds.VIF.Single().FilerRow.Hostname})
@@ -53,16 +41,16 @@ Public Class NetworkTests
                                               f.Controls.OfType(Of TextBox).First().Text = ids.Dequeue()
                                               f.AcceptButton.PerformClick()
                                           End Sub
-                     net.SelectedNode = NetNode(net, "fas1", "default-ipspace", "e0a")
+                     net.SelectedNode = NodeAt(net, "fas1", "default-ipspace", "e0a")
                      Said.Clear()
                      Invoke(filers, "MenuHandler_Add_VLAN", Nothing, EventArgs.Empty)
                      Assert.Contains("Invalid VLAN ID! Value should be less than 4095", Said)
                      Dim vlan As FilerDataSet.NetworkInterfaceRow = ds.NetworkInterface.Single(Function(i) i.Name = "e0a-12")
                      Assert.Equal(12, vlan.VLANTag)
-                     Assert.Contains("e0a-12", Texts(NetNode(net, "fas1", "default-ipspace").Nodes))
+                     Assert.Contains("e0a-12", Texts(NodeAt(net, "fas1", "default-ipspace").Nodes))
 
                      ' A double-click opens the port; its address is saved.
-                     net.SelectedNode = NetNode(net, "fas1", "default-ipspace", "e0b")
+                     net.SelectedNode = NodeAt(net, "fas1", "default-ipspace", "e0b")
                      Invoke(net, "OnDoubleClick", EventArgs.Empty)
                      Dim editor As UserControl_Network = Find(Of UserControl_Network)(window, "UserControl_Network1")
                      Assert.Same(editor.Parent, Find(Of TabControlAdv)(window, "TabControlAdv_Editors").SelectedTab)
@@ -76,9 +64,9 @@ Public Class NetworkTests
                      ' Dragged onto the VIF, the port with an address is asked about, then joins it.
                      Answers("Network Ethernet Port Drag and Drop") = Sub(f) f.DialogResult = DialogResult.Yes
                      Said.Clear()
-                     Assert.Equal(DragDropEffects.Move, DragNode(window, NetNode(net, "fas1", "default-ipspace", "e0b"), NetNode(net, "fas1", "default-ipspace", "vif1"), 0))
+                     Assert.Equal(DragDropEffects.Move, DragNode(window, NodeAt(net, "fas1", "default-ipspace", "e0b"), NodeAt(net, "fas1", "default-ipspace", "vif1"), 0))
                      Assert.Single(Said)
-                     Assert.Equal({"e0b"}, Texts(NetNode(net, "fas1", "default-ipspace", "vif1").Nodes))
+                     Assert.Equal({"e0b"}, Texts(NodeAt(net, "fas1", "default-ipspace", "vif1").Nodes))
                      Assert.Equal(ds.VIF.Single().VIF_ID, e0b.vifID)
                  Finally
                      Answers.Remove("Network Ethernet Port Drag and Drop")

@@ -7,10 +7,6 @@ Public Class OutputTests
         Return Path.Combine({Path.Combine(TempDir, "ASPEN")}.Concat(parts).ToArray())
     End Function
 
-    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
-    End Function
-
     Private Shared Sub RunOutput(ByVal window As frmMain, ByVal name As String)
         Menu(window, "OutputToolStripMenuItem").DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = name).PerformClick()
     End Sub

@@ -2,7 +2,7 @@
 Public Class ProtectionTests
 
     <Fact>
-    Public Sub VolumeShiftDraggedOntoAnAggregateIsMirroredAndAltDraggedOntoAVolumeIsVaulted()
+    Public Sub VolumeShiftDraggedOntoAnAggregateIsMirroredAndAltDraggedOntoAVolumeIsVaultedWithThePostfixesOfTheOptions()
         OnUi(Sub()
                  Dim window As frmMain = StartWindow()
                  Try
@@ -33,27 +33,14 @@ Public Class ProtectionTests
                      Assert.Equal(DragDropEffects.None, DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1"), StorageNode(window, "fas2", "aggr2"), 32))
                      Assert.Equal(1, ds.SnapMirror.Count)
                      Assert.Equal(1, ds.SnapVault.Count)
-                 Finally
-                     window.Close()
-                 End Try
-             End Sub)
-    End Sub
 
-    <Fact>
-    Public Sub MirrorAndVaultNamesTakeThePostfixesOfTheOptions()
-        OnUi(Sub()
-                 Dim window As frmMain = StartWindow()
-                 Try
-                     BuildPair(window, "Postfixes")
-                     AddAggregate(window, "fas2", "aggr2", 16)
-                     AddVolume(window, "fas1", "aggr1", "vol1", 100)
-                     AddVolume(window, "fas2", "aggr2", "vault", 50)
+                     ' With the options' postfixes, the destinations are named after the source and the postfix.
                      SDS_Globals.ASPEN_Settings("OptionSnapMirrorPostfix") = "mirror"
                      SDS_Globals.ASPEN_Settings("OptionSnapVaultPostfix") = "sv"
                      DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1"), StorageNode(window, "fas2", "aggr2"), 4)
                      DragNode(window, StorageNode(window, "fas1", "aggr1", "vol1"), StorageNode(window, "fas2", "aggr2", "vault"), 32)
-                     Assert.Equal({"vault", "vol1_mirror"}, StorageNode(window, "fas2", "aggr2").Nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text).OrderBy(Function(t) t))
-                     Assert.Equal("vol1_sv", Design(window).FilerDS.SnapVault.Single().DestQtree)
+                     Assert.Equal({"vault", "vol1", "vol1_mirror"}, Texts(StorageNode(window, "fas2", "aggr2").Nodes).OrderBy(Function(t) t))
+                     Assert.Equal({"vol1", "vol1_sv"}, ds.SnapVault.Select(Function(v) v.DestQtree).OrderBy(Function(t) t))
                  Finally
                      SDS_Globals.ASPEN_Settings("OptionSnapMirrorPostfix") = ""
                      SDS_Globals.ASPEN_Settings("OptionSnapVaultPostfix") = ""

@@ -4,8 +4,11 @@ Public Class StartTests
     <Fact>
     Public Sub ExampleShowsTheWindowWithItsTreesEditorsAndOutputs()
         OnUi(Sub()
+                 Dim dialogs As Integer = Seen.Count
                  Dim window As frmMain = StartWindow()
                  Try
+                     ' The window starts without an error dialog.
+                     Assert.Equal(dialogs, Seen.Count)
                      Dim filersTree As Control = Find(Of Control)(window, "UserControl_FilersTree1")
                      Assert.True(filersTree.Visible)
                      Assert.Same(window, filersTree.Parent.Parent.Parent.Parent.Parent.Parent.Parent.Parent)
