@@ -67,8 +67,6 @@ namespace Syncfusion.Windows.Forms.Tools
             set => ImageIndex = SelectedImageIndex = value;
         }
 
-        public void Delete() => Remove();
-
         public bool Expanded => IsExpanded;
 
         public void CollapseAll()
