@@ -29,7 +29,7 @@ Public Class SDSBaseUserControl
     ''' <summary>True while the project loads, when the editors leave the dataset's row events to the load.</summary>
     Public ReadOnly Property IsProjInitializing() As Boolean
         Get
-            Return project IsNot Nothing AndAlso project.initializing
+            Return project.initializing
         End Get
     End Property
 
