@@ -48,7 +48,9 @@ Friend Module Host
         Environment.SetEnvironmentVariable("SystemDrive", "C:")
         Dim library As String = frmMain.CustomersFile.Replace("\", "/")
         Dim hadLibrary As Boolean = File.Exists(library)
+        ' The run starts from an empty library (one left by a run that did not end cleanly would repeat its projects).
         If hadLibrary Then File.Copy(library, Path.Combine(TempDir, "Customers.xml"))
+        File.Delete(library)
         Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\GaldaLor\ASPENStorageDesignStudio")
         key.SetValue("OutputPath", Path.Combine(TempDir, "ASPEN").Replace("/", "\"))
         key.SetValue("OptionAutoSaveProjectIntervals", 1)
