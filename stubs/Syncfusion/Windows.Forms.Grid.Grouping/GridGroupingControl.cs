@@ -46,7 +46,6 @@ namespace Syncfusion.Windows.Forms.Grid.Grouping
             TableControl = new GridTableControl(this);
             view.SelectionChanged += View_SelectionChanged;
             view.CellClick += View_CellClick;
-            view.CellFormatting += View_CellFormatting;
             view.DragEnter += (s, e) => OnDragEnter(e);
             view.DragOver += (s, e) => OnDragOver(e);
             view.DragDrop += (s, e) => OnDragDrop(e);
@@ -57,7 +56,6 @@ namespace Syncfusion.Windows.Forms.Grid.Grouping
 
         public event GridTableControlCellClickEventHandler TableControlCellClick;
         public event SelectedRecordsChangedEventHandler SelectedRecordsChanged;
-        public event GridTableCellStyleInfoEventHandler QueryCellStyleInfo;
 
         public object DataSource { get => dataSource; set { dataSource = value; Bind(); } }
 
@@ -308,15 +306,7 @@ namespace Syncfusion.Windows.Forms.Grid.Grouping
                 Rebuild();
                 return;
             }
-            TableControlCellClick?.Invoke(this, new GridTableControlCellClickEventArgs(TableControl, new GridCellClickEventArgs(e.RowIndex, e.ColumnIndex + 1, null)));
-        }
-
-        private void View_CellFormatting(object sender, DataGridViewCellFormattingEventArgs e)
-        {
-            if (QueryCellStyleInfo == null || e.RowIndex < 0) return;
-            GridTableCellStyleInfoEventArgs args = new GridTableCellStyleInfoEventArgs(e.RowIndex, e.ColumnIndex + 1);
-            QueryCellStyleInfo(this, args);
-            if (!args.Style.BackColor.IsEmpty) e.CellStyle.BackColor = args.Style.BackColor;
+            TableControlCellClick?.Invoke(this, new GridTableControlCellClickEventArgs());
         }
     }
 }

@@ -3,19 +3,8 @@ using System;
 
 namespace Syncfusion.Windows.Forms.Grid.Grouping
 {
-    public delegate void GridTableCellStyleInfoEventHandler(object sender, GridTableCellStyleInfoEventArgs e);
-
-    /// <summary>A handler may set Style.BackColor; RowIndex is the display element's index.</summary>
+    /// <summary>The stand-in grid raises no style query (no part wires a handler to one).</summary>
     public class GridTableCellStyleInfoEventArgs : EventArgs
     {
-        public GridTableCellStyleInfoEventArgs(int rowIndex, int colIndex)
-        {
-            RowIndex = rowIndex;
-            ColIndex = colIndex;
-        }
-
-        public int RowIndex { get; }
-        public int ColIndex { get; }
-        public GridStyleInfo Style { get; } = new GridStyleInfo();
     }
 }

@@ -5,16 +5,8 @@ namespace Syncfusion.Windows.Forms.Grid.Grouping
 {
     public delegate void GridTableControlCellClickEventHandler(object sender, GridTableControlCellClickEventArgs e);
 
-    /// <summary>Inner.RowIndex is the index of the clicked display element.</summary>
+    /// <summary>The parts' handlers read nothing of the click: they act on the grid's current record.</summary>
     public class GridTableControlCellClickEventArgs : EventArgs
     {
-        public GridTableControlCellClickEventArgs(GridTableControl tableControl, GridCellClickEventArgs inner)
-        {
-            TableControl = tableControl;
-            Inner = inner;
-        }
-
-        public GridTableControl TableControl { get; }
-        public GridCellClickEventArgs Inner { get; }
     }
 }

@@ -362,6 +362,6 @@ namespace Syncfusion.Windows.Forms.Grid
             CurrentCellShowingDropDown?.Invoke(this, new GridCurrentCellShowingDropDownEventArgs(((Control)sender).Size));
 
         private void Editor_DropDownClosed(object sender, EventArgs e) =>
-            CurrentCellCloseDropDown?.Invoke(this, new PopupClosedEventArgs(PopupCloseType.Done));
+            CurrentCellCloseDropDown?.Invoke(this, new PopupClosedEventArgs());
     }
 }

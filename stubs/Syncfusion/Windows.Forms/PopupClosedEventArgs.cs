@@ -7,11 +7,5 @@ namespace Syncfusion.Windows.Forms
 
     public class PopupClosedEventArgs : EventArgs
     {
-        public PopupClosedEventArgs(PopupCloseType popupCloseType)
-        {
-            PopupCloseType = popupCloseType;
-        }
-
-        public PopupCloseType PopupCloseType { get; }
     }
 }

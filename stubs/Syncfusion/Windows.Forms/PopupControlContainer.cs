@@ -9,13 +9,6 @@ namespace Syncfusion.Windows.Forms
     {
         private readonly ToolStripDropDown dropDown = new ToolStripDropDown { Padding = Padding.Empty };
 
-        public PopupControlContainer()
-        {
-            dropDown.Closed += (s, e) => PopupClosed?.Invoke(this, new PopupClosedEventArgs(PopupCloseType.Deactivated));
-        }
-
-        public event PopupClosedEventHandler PopupClosed;
-
         public bool IsShowing => dropDown.Visible;
 
         public void ShowPopup(Point screenLocation)
