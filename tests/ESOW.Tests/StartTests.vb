@@ -20,4 +20,26 @@ Public Class StartTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Job 1: a user of unknown type is told so, and MainForm builds no controls.
+    ''' </summary>
+    <Fact>
+    Public Sub UnknownUserTypeGetsNoControls()
+        OnUi(Sub()
+                 OpenEsow().Close()
+                 Dim signedIn As Object = Member(LoginUtil.Instance, "utUserType")
+                 Member(LoginUtil.Instance, "utUserType") = LoginUtil.UserType.UNKNOWN
+                 Try
+                     Dim seen As Integer = Dialogs.Seen.Count
+                     Dim frm As MainForm = OpenEsow()
+                     Assert.Contains(Library.Common.ProjectNameWithoutVersion, Dialogs.Seen.Skip(seen))
+                     Assert.Null(frm.tbMainForm)
+                     Assert.Empty(frm.Controls)
+                     frm.Close()
+                 Finally
+                     Member(LoginUtil.Instance, "utUserType") = signedIn
+                 End Try
+             End Sub)
+    End Sub
+
 End Class
