@@ -132,7 +132,6 @@ Public Class NewProjectTests
                  Dim chart As Syncfusion.Windows.Forms.Chart.ChartControl = Find(Of Syncfusion.Windows.Forms.Chart.ChartControl)(scope, "chartSubTasks")
                  Dim architect As Syncfusion.Windows.Forms.Chart.ChartSeries = chart.Series.Cast(Of Syncfusion.Windows.Forms.Chart.ChartSeries)().Single(Function(x) x.Name = "ARC")
                  Assert.Equal({"ADHOC 12", "Array Deployment: Install 12"}, architect.Points.Cast(Of Syncfusion.Windows.Forms.Chart.ChartPoint)().Select(Function(p) p.Category & " " & p.Y))
-                 ' An ad hoc subtask.
                  frm.Close()
              End Sub)
     End Sub
