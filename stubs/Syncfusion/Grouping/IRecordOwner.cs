@@ -5,7 +5,5 @@ namespace Syncfusion.Grouping
     internal interface IRecordOwner
     {
         void SetSelected(Record record, bool selected);
-
-        bool IsSelected(Record record);
     }
 }

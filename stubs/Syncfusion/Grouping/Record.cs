@@ -21,7 +21,5 @@ namespace Syncfusion.Grouping
         public object GetValue(string name) => Row[name];
 
         public void SetSelected(bool selected) => owner.SetSelected(this, selected);
-
-        public bool IsSelected() => owner.IsSelected(this);
     }
 }

@@ -258,8 +258,6 @@ namespace Syncfusion.Windows.Forms.Grid.Grouping
             }
         }
 
-        bool IRecordOwner.IsSelected(Record record) => selected.Contains(record.Row);
-
         internal Record GetCurrentRecord()
         {
             List<Element> shown = GetElements();
