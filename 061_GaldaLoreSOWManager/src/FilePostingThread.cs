@@ -401,6 +401,8 @@ namespace GaldaLor.eSOW.Manager
                 Stream dataStream = response.GetResponseStream();
                 StreamReader sr = new StreamReader(dataStream, Encoding.UTF8);
                 string str = sr.ReadToEnd();
+                // Closed at once: an open response holds one of the two connections a host is allowed.
+                response.Close();
                 // The server reports success with a body of exactly "1". Any other body is logged
                 // as an exception message, and the method returns false.
                 if (str == "1")
