@@ -28,6 +28,10 @@ namespace AsupFetch.Tests
             File.WriteAllText(Path.Combine(folder, "asup_info.txt"), "hostname:filer01\n");
             File.WriteAllText(Path.Combine(folder, "MESSAGES.gz"), "not a section: the extension is neither none nor .txt");
             var fromFolder = LoadAll(new ProvidesAsupSectionContentFromDirectory(folder));
+            // The older Pelberia reader of a folder finds the same sections.
+            var fromFiles = new Pelberia.AsupFetch.ProvidesAsupSectionContentFromFiles(folder);
+            Assert.Equal(fromFolder.Keys.OrderBy(k => k, StringComparer.Ordinal), fromFiles.Keys.OrderBy(k => k, StringComparer.Ordinal));
+            Assert.Equal(SysconfigA, fromFiles["SYSCONFIG-A"]);
 
             var textFile = Path.Combine(folder, "filer01.txt");
             File.WriteAllText(textFile, CommandLineTests.Run("filer01.example", Device.User, Device.Password).Item2);

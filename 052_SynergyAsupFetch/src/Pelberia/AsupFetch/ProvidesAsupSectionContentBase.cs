@@ -8,6 +8,7 @@ using System;
 using System.Collections.Generic;
 using System.Runtime.CompilerServices;
 using System.Security.Cryptography;
+using Synergy.AsupFetch;
 
 namespace Pelberia.AsupFetch
 {
