@@ -37,7 +37,7 @@ Public Class frmMain
             {"OptionAutoSizeVolumeContainer", True}, {"OptionApplyDefaultContainerNames", True}, {"OptionShowEOAPlatforms", False},
             {"PrefixLUN", ""}, {"PrefixQtree", ""}, {"PrefixAggregate", ""}, {"PrefixVolume", ""},
             {"DefaultSnapReserveVolume", 0D}, {"DefaultSnapReserveSyncMirrorAggregate", 0D}, {"DefaultSnapReserveAggr", 0D},
-            {"WarningAggregateCapacity", 0D}, {"EngineerPhone", ""}, {"EngineerEmail", ""}, {"EngineerName", ""},
+            {"WarningAggregateCapacity", 80D}, {"EngineerPhone", ""}, {"EngineerEmail", ""}, {"EngineerName", ""},
             {"OptionCabinetStartOffset", 0D}, {"OptionAutoIncreaseShelfRU", False}, {"OptionAutoSaveProjectIntervals", 5D},
             {"OptionSnapMirrorPostfix", ""}, {"OptionSnapVaultPostfix", ""}, {"OptionSortCLIOutput", False},
             {"OptionSortWordOutput", False}, {"DeleteCIFSDefaultHomeShare", False}, {"PartnerVersion", False},

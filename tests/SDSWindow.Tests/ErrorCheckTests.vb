@@ -12,15 +12,19 @@ Public Class ErrorCheckTests
                  Try
                      BuildPair(window, "Checks")
                      AddVolume(window, "fas1", "aggr1", "vol1", 2600)
-                     AddVolume(window, "fas1", "aggr1", "vol2", 2600)
                      AddIgroup(window, "fas1", "dbgroup")
                      AddIgroup(window, "fas1", "spare")
                      AddLun(window, "fas1", "aggr1", "vol1", "lun1", 100, "dbgroup")
 
+                     ' With no saved options the warning level is its default, 80%: aggr1, under it, is not listed.
                      Menu(window, "ErrorCheckToolStripMenuItem").PerformClick()
                      Dim check As frmErrorWarning = Application.OpenForms.OfType(Of frmErrorWarning).Single()
                      Dim grid As DataGridView = Find(Of DataGridView)(check, "DataGridView1")
-                     ' Errors first: an empty igroup is an error once a LUN is mapped to it, else a warning.
+                     Assert.Equal({"iGroups: iGroup dbgroup contains no initiators", "iGroups: iGroup spare contains no initiators"}, Rows(grid))
+
+                     ' Filled over it, it is. Errors first: an empty igroup is an error once a LUN is mapped to it, else a warning.
+                     AddVolume(window, "fas1", "aggr1", "vol2", 2600)
+                     Menu(window, "ErrorCheckToolStripMenuItem").PerformClick()
                      Assert.Equal({"iGroups: iGroup dbgroup contains no initiators",
                                    "Aggregate: Aggregate aggr1 80+% full.",
                                    "iGroups: iGroup spare contains no initiators"}, Rows(grid))

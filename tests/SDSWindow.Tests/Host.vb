@@ -54,7 +54,7 @@ Friend Module Host
         Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\GaldaLor\ASPENStorageDesignStudio")
         key.SetValue("OutputPath", Path.Combine(TempDir, "ASPEN").Replace("/", "\"))
         key.SetValue("OptionAutoSaveProjectIntervals", 1)
-        key.SetValue("WarningAggregateCapacity", 80)
+        key.DeleteValue("WarningAggregateCapacity", False) ' frmMain's default applies, as with no saved options
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
                                 uiControl = New Control()
