@@ -21,6 +21,14 @@ Public Class ValidationTests
                  Invoke(Member(frm, "ucErrorIndicator"), "dgErrorList_DoubleClick", errors, EventArgs.Empty)
                  Assert.Equal("tbPageGeninfo", frm.tbMainForm.SelectedTab.Name)
                  Assert.True(Find(Of TextBox)(frm, "txtCompanyName").Focused)
+                 ' An empty cell of the contact grid (the Project Lead's name) goes to its cell, from another tab.
+                 ShowTab(frm, "tbPagePrjNotes")
+                 errors.CurrentCell = errors.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells("control_id").Value) = "Cell12").Cells("message")
+                 Invoke(Member(frm, "ucErrorIndicator"), "dgErrorList_DoubleClick", errors, EventArgs.Empty)
+                 Assert.Equal("tbPageGeninfo", frm.tbMainForm.SelectedTab.Name)
+                 Dim contacts As DataGridView = Find(Of DataGridView)(frm, "dgUserInfo")
+                 Assert.Equal({"Project Lead", "Name"}, {CStr(contacts.SelectedCells.Cast(Of DataGridViewCell)().Single().OwningRow.Cells("Contact Type").Value), contacts.SelectedCells(0).OwningColumn.Name})
+                 Assert.True(contacts.Focused)
                  frm.Close()
              End Sub)
     End Sub

@@ -21,7 +21,7 @@ namespace Syncfusion.Windows.Forms.Grid.Grouping
     /// </summary>
     public class GridGroupingControl : Control, ISupportInitialize, IRecordOwner
     {
-        private readonly DataGridView view = new DataGridView();
+        private readonly DataGridView view = new GridView();
         private readonly List<Element> elements = new List<Element>();
         private readonly HashSet<DataRow> selected = new HashSet<DataRow>();
         private readonly Dictionary<string, bool> expanded = new Dictionary<string, bool>();
@@ -30,6 +30,11 @@ namespace Syncfusion.Windows.Forms.Grid.Grouping
         private DataView list;
         private bool dirty = true, updating;
         private DataRow currentRow;
+
+        /// <summary>The grid shown inside: a type of its own, since a Syncfusion grid is no DataGridView.</summary>
+        private class GridView : DataGridView
+        {
+        }
 
         public GridGroupingControl()
         {

@@ -17,11 +17,16 @@ namespace Syncfusion.Windows.Forms.Grid
     /// </summary>
     public class GridDataBoundGrid : Control, ISupportInitialize
     {
-        private readonly DataGridView view = new DataGridView();
+        private readonly DataGridView view = new GridView();
         private readonly System.Windows.Forms.RichTextBox rtf = new System.Windows.Forms.RichTextBox();
         private object dataSource;
         private DataView list;
         private Control editor;
+
+        /// <summary>The grid shown inside: a type of its own, since a Syncfusion grid is no DataGridView.</summary>
+        private class GridView : DataGridView
+        {
+        }
 
         public GridDataBoundGrid()
         {
