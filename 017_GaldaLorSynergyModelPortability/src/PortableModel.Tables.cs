@@ -90,7 +90,11 @@ namespace GaldaLor.Synergy.Model.Portability
 
         public partial class ShelfDataTable : PortableTable<ShelfRow>
         {
-            public ShelfDataTable() : base("Shelf", "ShelfId:Int32 StorageSystemId:Int32 StackId:Int32 DM_ShelfId:Int32 ImportedModelIdentifier ImportedLocation ImportedModuleIdentifier ImportedSerialNumber ImportedFirmwareVersion DriveSlotCount:Int32 ImportedChannel IsEmbedded:Boolean Number:Int32") { }
+            public ShelfDataTable() : base("Shelf", "ShelfId:Int32 StorageSystemId:Int32 StackId:Int32 DM_ShelfId:Int32 ImportedModelIdentifier ImportedLocation ImportedModuleIdentifier ImportedSerialNumber ImportedFirmwareVersion DriveSlotCount:Int32 ImportedChannel IsEmbedded:Boolean Number:Int32")
+            {
+                // No parser marks embedded shelves; a shelf is taken to be external (SDS's import reads it for each shelf).
+                Columns["IsEmbedded"].DefaultValue = false;
+            }
             public ShelfRow NewShelfRow() => (ShelfRow)NewRow();
             public void AddShelfRow(ShelfRow row) => Rows.Add(row);
         }
