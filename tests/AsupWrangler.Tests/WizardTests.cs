@@ -100,6 +100,11 @@ namespace AsupWrangler.Tests
             Assert.Equal(new[] { "ResultsAccepted" }, events);
             Assert.Equal(new[] { "filer01", "filer02" }, acceptedModel.Controller.Select(c => c.Name).OrderBy(n => n));
             Assert.Equal("FAS3140", acceptedModel.StorageSystem[0].ImportedModel);
+            // The pair's two shelves of fourteen drives, each controller owning one shelf's, every drive one the
+            // catalogue holds (the analyzer and the design studio read its type there).
+            Assert.Equal(new[] { "SHX0000001 14", "SHX0000002 14" }, acceptedModel.Shelf.Select(s => s.ImportedSerialNumber + " " + s.GetDiskDriveRows().Length));
+            Assert.Equal(new[] { "filer01 14 FC", "filer02 14 FC" }, acceptedModel.DiskDrive.GroupBy(d => d.ControllerRow.Name)
+                .Select(g => g.Key + " " + g.Count() + " " + string.Join(",", g.Select(d => d.DriveModel.DriveType).Distinct())).OrderBy(s => s));
             Assert.Equal(new[] { "AE2024030110001", "AE2024030110002" }, acceptedAsups.Select(a => a.ShortIdentifier));
             // The result is logged to the metrics file, under the fetch method and the system's serial number.
             var logged = File.ReadAllLines(SynergyMetricsLog.Instance.FileName).Last().Split('\t');

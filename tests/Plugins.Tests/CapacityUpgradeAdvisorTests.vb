@@ -84,7 +84,8 @@ Public Class CapacityUpgradeAdvisorTests
 
     ''' <summary>
     ''' Standalone (a plug-in without the host) the advisor offers the ASUP search: filer01 is found in
-    ''' the repository, its ASUP chosen, and its SYSCONFIG-A section read like a file.
+    ''' the repository, its ASUP chosen, and its SYSCONFIG-A section read like a file: two loops, each
+    ''' with a full DS14 shelf of 300 GB drives that the catalogue knows.
     ''' </summary>
     <Fact>
     Public Sub StandaloneAdvisorReadsAnAsupChosenThroughTheWizard()
@@ -97,6 +98,7 @@ Public Class CapacityUpgradeAdvisorTests
                  Dim asup As TreeNode = tree.Nodes(0).Nodes(0)
                  Invoke(tree, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(asup, MouseButtons.Left, 2, 0, 0))
                  Assert.Equal({"FAS3140HA", "7.3.1", "700000123401", "filer01"}, {"systemModel", "release", "serialNumber", "systemName"}.Select(Function(c) text(frm, c)))
+                 Assert.Equal({"2", "2", "28", "8.4"}, {"Numberofloops", "numberofshelves", "tb_currentDriveCount", "tb_currentRawTB"}.Select(Function(c) text(frm, c)))
                  frm.Close()
              End Sub)
     End Sub

@@ -54,6 +54,8 @@ Public Class ImportTests
                      Dim storage As TreeViewAdv = Find(Of TreeViewAdv)(window, "TreeViewAdv_Storage")
                      Assert.Equal({"filer01", "filer02"}, storage.Nodes(0).Nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text).OrderBy(Function(t) t))
                      Assert.Equal({2, 3}, {ds.Aggregate.Count, ds.FlexVol.Count})
+                     ' The pair's two shelves, each of fourteen drives the catalogue knows.
+                     Assert.Equal({"1 DS14-Mk2-FC 300FC15K 14", "2 DS14-Mk2-FC 300FC15K 14"}, ds.DiskShelf.Select(Function(s) s.ShelfID & " " & s.ShelfModel & " " & s.DiskType & " " & s.Disks).OrderBy(Function(s) s))
                  Finally
                      Answers.Remove("ASUP Search")
                      window.Close()
