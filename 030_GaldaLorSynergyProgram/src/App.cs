@@ -1,9 +1,9 @@
 /*
  * The program's entry: a WPF Application whose life-cycle and error handlers come from MEF over
- * the program's own assembly and the application folder, where My Portfolio and every tool are built. The framework
- * object is handed to the bootstrap for the libraries that call back into the program, and the
- * first command-line argument that is no switch (such as -dev) is the file to import once My
- * Portfolio is open.
+ * the program's own assembly and the application folder, where My Portfolio and every tool are
+ * built. The framework object is handed to the bootstrap for the libraries that call back into the
+ * program, and the first command-line argument that is no switch (such as -dev) is the file to
+ * import once My Portfolio is open.
  */
 using System;
 using System.ComponentModel.Composition.Hosting;

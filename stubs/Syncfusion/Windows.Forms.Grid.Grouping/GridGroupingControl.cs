@@ -31,11 +31,6 @@ namespace Syncfusion.Windows.Forms.Grid.Grouping
         private bool dirty = true, updating;
         private DataRow currentRow;
 
-        /// <summary>The grid shown inside: a type of its own, since a Syncfusion grid is no DataGridView.</summary>
-        private class GridView : DataGridView
-        {
-        }
-
         public GridGroupingControl()
         {
             view.Dock = DockStyle.Fill;

@@ -23,11 +23,6 @@ namespace Syncfusion.Windows.Forms.Grid
         private DataView list;
         private Control editor;
 
-        /// <summary>The grid shown inside: a type of its own, since a Syncfusion grid is no DataGridView.</summary>
-        private class GridView : DataGridView
-        {
-        }
-
         public GridDataBoundGrid()
         {
             view.Dock = DockStyle.Fill;
@@ -368,5 +363,13 @@ namespace Syncfusion.Windows.Forms.Grid
 
         private void Editor_DropDownClosed(object sender, EventArgs e) =>
             CurrentCellCloseDropDown?.Invoke(this, new PopupClosedEventArgs());
+    }
+
+    /// <summary>
+    /// The grid shown inside the stand-in grids (this one and GridGroupingControl): a type of its own,
+    /// since a Syncfusion grid is no DataGridView.
+    /// </summary>
+    internal class GridView : DataGridView
+    {
     }
 }
