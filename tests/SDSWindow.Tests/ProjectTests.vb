@@ -27,7 +27,9 @@ Public Class ProjectTests
                      Invoke(library, "OnDoubleClick", EventArgs.Empty)
                      Assert.Equal("two controllers", Design(window).FilerDS.Project(0).EngagementSummary)
 
-                     Dim recent As String = Directory.GetFiles(Path.Combine(folder, "RecentSaveFiles")).Single()
+                     ' Opening saves the project again, which adds a second backup once the clock has passed
+                     ' into the next second: the oldest backup is the one SaveProject made.
+                     Dim recent As String = Directory.GetFiles(Path.Combine(folder, "RecentSaveFiles")).OrderBy(Function(f) File.GetLastWriteTime(f)).First()
                      Invoke(Find(Of Control)(window, "UserControl_ProjectTree1"), "Project_Open", New MenuItem() With {.Tag = recent}, EventArgs.Empty)
                      Assert.Equal("", Design(window).FilerDS.Project(0).EngagementSummary)
                      Assert.Equal("Acme", Design(window).CustomerName)
