@@ -295,11 +295,10 @@ Public Module VisioEngine
         If System.IO.Directory.Exists(VisioDir) = False Then System.IO.Directory.CreateDirectory(VisioDir)
 
         Try
-            ' Every SaveAs exception is reported as a name clash, and the method carries on, so
-            ' Explorer still opens.
+            ' A SaveAs exception is passed on to the caller, so Explorer does not open.
             docObj.SaveAs(Filename)
         Catch ex As Exception
-            MsgBox("Another instance of visio is open with the same filename.")
+            Throw
         End Try
         ' Only the module's reference is dropped. Nothing here closes the document or the Visio
         ' window.
