@@ -218,7 +218,7 @@ Public Class Visio_RearView_FMC
                             ' so port "1a" becomes "Connections.Port_a".
                             Call DrawFCLineFMC(shpOutboardFCSwitch, "Connections.Port" & switchPort.Name, _
                                             shpStorageSystem, "Connections.Port_" & relatedFC.PortName.Substring(1, 1), "Blue")
-                        Else
+                        ElseIf Not (relatedFC Is Nothing) Then
                             ' Head ports use the whole port name as the connector suffix, so "0c"
                             ' gives "Connections.Port_0c".
                             Call ControllerShapes.TryGetValue(relatedFC.FilerRow.Hostname, shpStorageSystem)
@@ -499,11 +499,10 @@ Public Class Visio_RearView_FMC
 
         ' draw a big square box to cover the entire shelves for a specific location
         ' before I draw shelfs or connection, just need to draw box once, that could be when location=(0,0) or when sequence=1
-        If shfDraw.DiskShelfID = 1 Then
-            ' Loop boxes for both sides are drawn only while drawing the shelf whose DiskShelfID
-            ' is 1, with the stack ID passed as the box number.
-            make_loopbox_fmc(shfDraw.StackID, "A")
-            make_loopbox_fmc(shfDraw.StackID, "B")
+        If helper.isShelfFirstInStack(shfDraw.DiskShelfID) Then
+            ' The stack's loop box is drawn once, while drawing its first shelf, at the box
+            ' number and side assigned to the stack.
+            make_loopbox_fmc(FMCstructure.BoxNumber, FMCstructure.Location)
         End If
 
     End Sub
