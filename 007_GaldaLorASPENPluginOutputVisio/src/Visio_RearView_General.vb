@@ -165,7 +165,7 @@ Public Class Visio_RearView_General
         ' cluster name once, from the primary. Metro chassis already received the host name above.
         If Not Flag Then
             label_head_rear(thisController, thisFiler.HostName, "Right")
-        ElseIf Not partner Then
+        ElseIf Not partner AndAlso Not IsMetroCluster Then
             label_head_rear(OuterBox, dbh.GetClusterNameByFilerID(thisFiler.FilerID), "Right")
         End If
 
