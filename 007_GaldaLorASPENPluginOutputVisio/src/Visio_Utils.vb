@@ -437,7 +437,7 @@ Public Module Visio_Utils
     ''' <param name="Card">Card object to be drawn</param>
     ''' <param name="Slot">Slot number the card is to be connected to</param>
     Public Sub DrawCard(ByVal myShape As Shape, ByVal Controller As String, ByVal Card As String, ByVal Slot As Long)
-        Dim CardShape As Shape
+        Dim CardShape As Shape = Nothing
         Dim input_token1, input_token2 As String
         ' The connection cell names come from the slot number; slot 3 gives Connections.PCI3Begin
         ' and Connections.PCI3End. The target shape must have those rows, or CellsU throws.
@@ -468,8 +468,9 @@ Public Module Visio_Utils
             PCICardShapes.Add(Controller & ":" & Slot, CardShape)
         Catch ex As Exception
             ' Any failure inside the Try, such as a missing master, a missing connection row or a
-            ' duplicate key, is reported only by this message box. The sub then returns normally,
-            ' and callers cannot tell that it failed.
+            ' duplicate key, is reported only by this message box. A card shape already dropped
+            ' is removed, so no unglued card is left on the page, and the sub returns normally.
+            If CardShape IsNot Nothing Then CardShape.Delete()
             MsgBox("An internal error occur while generating the output, " & _
                     "Please try again later. If the problem persists, " & _
                     "please contact Synergy support team")

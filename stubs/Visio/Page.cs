@@ -37,6 +37,8 @@ namespace Microsoft.Office.Interop.Visio
             return shape;
         }
 
+        internal void Remove(Shape shape) { shapes.Remove(shape); }
+
         internal XElement ToXml()
         {
             var page = new XElement("Page", new XAttribute("name", Name ?? ""), PageSheet.CellsXml());

@@ -39,6 +39,9 @@ namespace Microsoft.Office.Interop.Visio
 
         public void BringToFront() { }
 
+        /// <summary>Takes the shape off its page.</summary>
+        public void Delete() { Page.Remove(this); }
+
         Cell Cell(string key)
         {
             Cell cell;
