@@ -117,8 +117,8 @@ Public Class SynergyFramework
                 modCommon.bForceExternalContext = True
             ElseIf strArgLower.StartsWith("-motd.xml=") Then
                 ' The value after the ten-character "-motd.xml=" prefix is taken from the
-                ' lowercased text, so "-motd.xml=C:\News\M.xml" yields "c:\news\m.xml".
-                frmMainSynergy.Instance().motdXml = strArgLower.Substring(10)
+                ' original text, so "-motd.xml=C:\News\M.xml" yields "C:\News\M.xml".
+                frmMainSynergy.Instance().motdXml = arg.Substring(10)
             ElseIf strArgLower <> "-dev" And strArgLower <> "-nodev" Then
                 ' Assume a filename
                 frmMainSynergy.Instance().addFilenameToImportQueue(arg)
