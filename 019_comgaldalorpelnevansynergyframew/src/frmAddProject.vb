@@ -44,12 +44,13 @@ Public Class frmAddProject
 
     Private Sub tbProjectName_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbProjectName.KeyPress
         Select Case e.KeyChar
-            ' These keys return early, skipping the length and position checks below.
+            ' These keys return early, skipping the position checks below; all but the underscore
+            ' also skip the length check.
             Case ChrW(3) : Exit Sub
             Case ControlChars.Back : Exit Sub
             Case ChrW(22) : Exit Sub
             Case ChrW(26) : Exit Sub
-            Case "_"c : Exit Sub
+            Case "_"c : If Len(tbProjectName.Text) < 256 Then Exit Sub
             Case ChrW(127) : Exit Sub
         End Select
 
