@@ -174,7 +174,7 @@ Public Class frmMainSynergy
                 strMessage = "Synergy shut down unexpectedly last time." & vbCrLf & " Would you like to recover the default Synergy My Portfolio " & vbCrLf & "'" & frm.Tag & "'" & " from its backup file ?"
                 strTitle = "Recover Default Synergy 'My Portfolio'?"
                 Dim msgBoxResult As MsgBoxResult
-                msgBoxResult = MsgBox(strMessage, MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, strTitle)
+                msgBoxResult = MsgBox(strMessage, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, strTitle)
                 If msgBoxResult = MsgBoxResult.Yes Then
                     ' A Yes answer copies the backup contents over the portfolio before the window
                     ' title is set and the form is shown.
@@ -241,7 +241,7 @@ Public Class frmMainSynergy
 
             Dim msgBoxResult As MsgBoxResult = MsgBoxResult.No
 
-            msgBoxResult = MsgBox(strMessage, MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, strTitle)
+            msgBoxResult = MsgBox(strMessage, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, strTitle)
             If msgBoxResult = MsgBoxResult.Yes Then
                 Call settings.setValue("MyPortfolio", "MyPortfolioDefault", strPathName)
                 ' The backup file name is derived from the chosen path and stored together with
@@ -303,7 +303,7 @@ Public Class frmMainSynergy
 
             Dim msgBoxResult As MsgBoxResult = MsgBoxResult.No
 
-            msgBoxResult = MsgBox(strMessage, MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, strTitle)
+            msgBoxResult = MsgBox(strMessage, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, strTitle)
             If msgBoxResult = MsgBoxResult.Yes Then
                 Call settings.setValue("MyPortfolio", "MyPortfolioDefault", strPathName)
                 Dim strBackupFile As String = frmProjects.Instance.getBackupFileName(strPathName)
@@ -535,7 +535,7 @@ Public Class frmMainSynergy
                 Dim strMessage As String = "Would you like to set '" + strPathName + "'" + vbCrLf + "as the default Synergy 'My Portfolio'?"
                 Dim msgBoxResult As MsgBoxResult
                 Dim strTitle As String = "Set Default Synergy 'My Portfolio'?"
-                msgBoxResult = MsgBox(strMessage, MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, strTitle)
+                msgBoxResult = MsgBox(strMessage, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, strTitle)
                 strFilename = strPathName
                 If msgBoxResult = MsgBoxResult.Yes Then
                     ' The folder check runs only when the user agrees to make the file the
