@@ -83,12 +83,12 @@ Public Class frmMyPortfolioPluginDetails
         gv.Rows.Clear()
         Dim lstLabels As New ArrayList
         ' Each child label is split at its first colon, for example "Size : Large" becomes "Size"
-        ' and "Large"; a label with no colon makes IndexOf return -1 and Substring(0, -1) fails.
+        ' and "Large"; a label with no colon gives the whole label as the key and an empty value.
         For Each mpItem As MyPortfolioNode In mpNode.Children
             Dim sLabel As String = mpItem.Label
             Dim iPos As Integer = sLabel.IndexOf( ":" )
-            Dim s1 As String = sLabel.Substring( 0, iPos ).Trim
-            Dim s2 As String = sLabel.Substring( iPos + 1 ).Trim
+            Dim s1 As String = If( iPos >= 0, sLabel.Substring( 0, iPos ), sLabel ).Trim
+            Dim s2 As String = If( iPos >= 0, sLabel.Substring( iPos + 1 ), String.Empty ).Trim
             Dim iIns As Integer = -1
             Dim i As Integer
             ' Insertion sort on the key: the new pair goes before the first key that compares
