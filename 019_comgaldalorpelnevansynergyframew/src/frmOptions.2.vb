@@ -393,6 +393,7 @@ NOERROR: Exit Sub
         End If
 
         frm.Close()
+        frm.Dispose()
     End Sub
 
     Private Sub tbAutoCompleteNumericalSuffix_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbAutoCompleteNumericalSuffix.TextChanged
@@ -630,6 +631,7 @@ NOERROR: Exit Sub
             Refresh()
         End If
         frm.Close()
+        frm.Dispose()
     End Sub
 
     ''' <summary>
