@@ -14,9 +14,9 @@ Public Class MailSender
         sb1.Append("mailto:")
         sb1.Append(emailTo)
         sb1.Append("?subject=")
-        sb1.Append(subject)
+        sb1.Append(Uri.EscapeDataString(If(subject, String.Empty)))
         sb1.Append("&body=")
-        sb1.Append(emailBody)
+        sb1.Append(Uri.EscapeDataString(If(emailBody, String.Empty)))
 
         Dim theProcess As New Process()
         theProcess.StartInfo.FileName = sb1.ToString()
