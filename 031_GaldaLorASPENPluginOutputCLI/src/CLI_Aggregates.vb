@@ -204,7 +204,7 @@ Module CLI_Aggregates
                                     ' The whole current group starts the new batch at the new
                                     ' raidsize.
                                     numberOfDisks = disksinCurrentRaidgroup
-                                ElseIf (previousRaidGroupDisksCount = bestRgSize And RG_Row.RGSize <> bestRgSize) Then
+                                ElseIf (previousRaidGroupDisksCount = bestRgSize) Then
                                     'example, raid group of size 3 and 8, adding disks in aggr would be 3,3,2, then 5 then 3s. 
                                     cmd = generateAggregateUpdateRGSizeCmd(CurrentAggregateRow.Name, RG_Row.RGSize)
                                     numberOfDisks = disksinCurrentRaidgroup
@@ -232,7 +232,13 @@ Module CLI_Aggregates
                 ' contributed disks.
                 If numberOfDisks > 0 And bestRgSize > 0 And ONTAPSize > 0 Then
                     If aggrCreated = False Then
-                        cmd = generateAggregateCreateCmd(CurrentAggregateRow.Name, mirror_cmd, disktype, bestRgSize, raid_cmd, rpm_cmd, numberOfDisks, ONTAPSize, CType(CurrentAggregateRow.AggrType, SDS_Globals.AggregateType))
+                        If CurrentAggregateRow.RootAggr Then
+                            cmd = generateAggregateUpdateRGSizeCmd(CurrentAggregateRow.Name, CurrentAggregateRow.RGSize)
+                            CLI_Output_Engine.print_to_file(cmdsFileName, cmd)
+                            cmd = generateAggregateAddCmd(CurrentAggregateRow.Name, mirror_cmd, disktype, bestRgSize, raid_cmd, rpm_cmd, numberOfDisks, ONTAPSize)
+                        Else
+                            cmd = generateAggregateCreateCmd(CurrentAggregateRow.Name, mirror_cmd, disktype, bestRgSize, raid_cmd, rpm_cmd, numberOfDisks, ONTAPSize, CType(CurrentAggregateRow.AggrType, SDS_Globals.AggregateType))
+                        End If
                     Else
                         cmd = generateAggregateAddCmd(CurrentAggregateRow.Name, numberOfDisks, ONTAPSize)
                     End If
