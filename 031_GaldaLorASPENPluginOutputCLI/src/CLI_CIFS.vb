@@ -295,9 +295,9 @@ Module CLI_CIFS
                 If serviceaccount IsNot Nothing Then
 
 
-                    ' The key pairs the share with the account, for example vol1$_svc, so an
-                    ' account is granted access once per share name even when many LUNs map to it.
-                    FullControl_Key = filer & "_" & serviceaccount
+                    ' The key pairs the share with the account, for example f1_vol1$_svc, so an
+                    ' account is granted access once per share on each filer even when many LUNs map to it.
+                    FullControl_Key = sharename & "_" & serviceaccount
 
                     'If ACE is already added, don't add another one
                     If Not ShareNameList.Contains(sharename) Then
