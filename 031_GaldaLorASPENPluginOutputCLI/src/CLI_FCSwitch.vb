@@ -95,10 +95,10 @@ Module CLI_FCSwitch
                     print_to_file(FileName, tempstr)
 
                 ElseIf helper.IsCiscoSwitch(portdr.SwitchID) Then
-                    ' Three-line block: the alias is declared in the port's VSAN, the address is
-                    ' added as its pwwn member, and "exit" leaves alias mode before the next alias
-                    ' starts.
-                    tempstr = "fcalias name " & helper.CreateSANAlias(portdr.ConnectedItemID, portdr.ConnectedItemType) & " vsan " & portdr.VSAN
+                    ' Three-line block: the alias is declared in the port's VSAN (VSAN 1 when none is
+                    ' set, as GetVSAN takes it), the address is added as its pwwn member, and "exit"
+                    ' leaves alias mode before the next alias starts.
+                    tempstr = "fcalias name " & helper.CreateSANAlias(portdr.ConnectedItemID, portdr.ConnectedItemType) & " vsan " & If(portdr.IsVSANNull, 1, portdr.VSAN)
                     print_to_file(FileName, tempstr)
 
                     tempstr = "member pwwn " & SANAddress
@@ -184,7 +184,7 @@ Module CLI_FCSwitch
                     ' "Z1", "".
                     tempstr = tempstr & IIf(tempcounter <> 1, "; ", "") & helper.CreateSANAlias(zonememberdr.MemberID, zonememberdr.MemberType)
                 ElseIf helper.IsCiscoSwitch(zonedr.SwitchID) Then
-                    tempstr = "zone name " & zonedr.Name & "vsan "
+                    tempstr = "member fcalias " & helper.CreateSANAlias(zonememberdr.MemberID, zonememberdr.MemberType)
                     print_to_file(FileName, tempstr)
                 End If
 
@@ -223,7 +223,7 @@ Module CLI_FCSwitch
     End Sub
 
     ''' <summary>
-    ''' For each IsCiscoSwitch switch, declares every distinct VSAN number found on FCSwitchPort
+    ''' For each IsCiscoSwitch switch, declares every distinct VSAN number found on its FCSwitchPort
     ''' rows as "vsan N" plus "vsan N name VSAN_N". These lines sit inside "conf t", "vsan
     ''' database", "exit" and "end". A switch with no qualifying VSAN gets no block.
     ''' </summary>
@@ -246,7 +246,7 @@ Module CLI_FCSwitch
                 For Each portdr In FilerDS.FCSwitchPort
 
                     'Adding VSANArray into List object that will be output to the file.
-                    If Not portdr.IsVSANNull AndAlso portdr.VSAN <> 1 AndAlso Not VSANList.Contains(portdr.VSAN) Then
+                    If portdr.SwitchID = switchdr.SwitchID AndAlso Not portdr.IsVSANNull AndAlso portdr.VSAN <> 1 AndAlso Not VSANList.Contains(portdr.VSAN) Then
                         ' Null VSANs and VSAN 1 are skipped, and Contains keeps only the first
                         ' occurrence, so the list keeps the order of first appearance. Port VSANs
                         ' 20, 1, 10, 20 give the list 20, 10.
@@ -303,8 +303,8 @@ Module CLI_FCSwitch
 
     ''' <summary>
     ''' For each IsCiscoSwitch switch, groups port interfaces by VSAN number in VSANDictionary.
-    ''' Inside "vsan database" it then writes "vsan N", "vsan N interface &lt;list&gt;" and "exit"
-    ''' for each VSAN, and ends with "end". Unlike Switch_VSAN_Create, this method does not exclude
+    ''' Inside "vsan database" it then writes "vsan N" and "vsan N interface &lt;list&gt;"
+    ''' for each VSAN, then "exit", and ends with "end". Unlike Switch_VSAN_Create, this method does not exclude
     ''' VSAN 1.
     ''' </summary>
     Private Sub Switch_VSAN_Membership(ByVal FilerDS As CalreRix.FilerDataSet, ByVal helper As CalreRix.DBHelper)
@@ -340,6 +340,8 @@ Module CLI_FCSwitch
                 VSANDictionary.Clear()
 
                 For Each portdr In FilerDS.FCSwitchPort
+
+                    If portdr.SwitchID <> switchdr.SwitchID Then Continue For
 
                     If Not portdr.IsVSANNull Then
                         If Not VSANDictionary.ContainsKey(portdr.VSAN) Then
@@ -388,11 +390,11 @@ Module CLI_FCSwitch
                     tempstr = "vsan " & vsanmember.Key & " interface " & vsanmember.Value
                     print_to_file(FileName, tempstr)
 
-                    'Exit to the beginning of switch prompt after create membership
-                    tempstr = "exit"
-                    print_to_file(FileName, tempstr)
-
                 Next
+
+                'Exit to the beginning of switch prompt after create membership
+                tempstr = "exit"
+                print_to_file(FileName, tempstr)
 
                 'end
                 tempstr = "end"
