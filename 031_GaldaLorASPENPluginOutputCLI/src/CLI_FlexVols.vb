@@ -484,6 +484,8 @@ Module CLI_FlexVols
         Dim CreateUcodeEnabled As Boolean  'Flag which indicates wether create_ucode parameter should be turned on.
         'If one LUN is resident on a volume then create_ucode is enabled.
         Dim StrOpt As String
+        Dim lunFlexvolRow As FilerDataSet.FlexVolRow   'Row in the dataset's own table, used for the LUN lookup
+        Dim rowIndex As Integer = 0
 
         Dim flexvolDV As DataView = New DataView(FilerDS.FlexVol)
         If CBool(SDS_Globals.ASPEN_Settings("OptionSortCLIOutput")) = True Then
@@ -503,6 +505,8 @@ Module CLI_FlexVols
             ' CreateUcodeEnabled is reset for every volume so that one volume's result cannot
             ' carry over to the next.
             CreateUcodeEnabled = False
+            lunFlexvolRow = CType(flexvolDV(rowIndex).Row, FilerDataSet.FlexVolRow)
+            rowIndex += 1
             FilerName = helper.GetHostnamebyFilerID(myFlexvolRow.FilerID)
             myDatabaseName = FilerName.ToString & "_cmds.txt"
             ' try_first is written only when both SnapshotAutoDelete and VolumeAutoGrow are on.
@@ -537,10 +541,10 @@ Module CLI_FlexVols
             If myFlexvolRow.Size <> 0 AndAlso Not myFlexVolRow.IsCreateUcodeNull Then
                 If myFlexVolRow.CreateUcode = True Then  'Check for create_ucode flag
                     CreateUcodeEnabled = True
-                ElseIf myFlexVolRow.GetLUNRows.Length > 0 Then  'Check for LUN resident on the volume
+                ElseIf lunFlexvolRow.GetLUNRows.Length > 0 Then  'Check for LUN resident on the volume
                     CreateUcodeEnabled = True
                 End If
-            ElseIf myFlexVolRow.GetLUNRows.Length > 0 Then  'Check for LUN resident on the volume
+            ElseIf lunFlexvolRow.GetLUNRows.Length > 0 Then  'Check for LUN resident on the volume
                 CreateUcodeEnabled = True
             End If
             If CreateUcodeEnabled = True Then
