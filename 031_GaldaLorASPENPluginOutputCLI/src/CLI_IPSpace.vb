@@ -28,8 +28,8 @@ Module CLI_IPSpace
             ' The IP space named default-ipspace is never created here.
             If Not IPSpaceRow.Name = "default-ipspace" Then
                 cmd = "ipspace create " & IPSpaceRow.Name
+                print_to_file(result, cmd)
             End If
-            print_to_file(result, cmd)
         Next
     End Sub
 
