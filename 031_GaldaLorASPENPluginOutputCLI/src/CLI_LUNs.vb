@@ -161,6 +161,7 @@ Module CLI_LUNs
             ' presets build host-side lines.
             If FlexVolRow.MappedTo = "" Then
             ElseIf FlexVolRow.PresetValue = "SDW" Or FlexVolRow.PresetValue = "SDW_Cluster" Then
+                cmd = ""
                 filername = helper.GetHostnamebyFilerID(FlexVolRow.FilerID)
                 volname = FilerDS.FlexVol.FindByFlexVolID(FlexVolRow.VolumeID).Name
                 ' A negative QtreeID means the LUN sits directly in the volume. qtreeName is then
@@ -225,7 +226,9 @@ Module CLI_LUNs
                 result = FlexVolRow.MappedTo.Replace("""", "") & "_snapdrive.txt"
                 ' Double quotes are removed from MappedTo before it becomes a file name, so a
                 ' MappedTo of "CL1" gives CL1_snapdrive.txt.
-                print_to_file(result, cmd)
+                If cmd <> "" Then
+                    print_to_file(result, cmd)
+                End If
             End If
         Next
     End Sub
