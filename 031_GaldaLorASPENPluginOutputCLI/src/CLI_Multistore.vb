@@ -71,8 +71,8 @@ Module CLI_Multistore
                             cmd = cmd & "/vol/" & FlexVolRow.Name & " "
                         End If
                     Next
+                    print_to_file(result, cmd)
                 End If
-                print_to_file(result, cmd)
             End If
         Next
     End Sub
@@ -112,8 +112,8 @@ Module CLI_Multistore
                     If vFiler.protoRSH = True Then
                         cmd = cmd & "proto=rsh "
                     End If
+                    print_to_file(result, cmd)
                 End If
-                print_to_file(result, cmd)
                 ' Disallow protocols
                 If Not vFiler.Name = "vfiler0" Then
                     cmd = "vfiler disallow " & vFiler.Name & " "
@@ -140,9 +140,9 @@ Module CLI_Multistore
                     If vFiler.protoCIFS AndAlso vFiler.protoFTP AndAlso vFiler.protoHTTP AndAlso vFiler.protoiSCSI AndAlso vFiler.protoNFS AndAlso vFiler.protoRSH Then
                         cmd = ""
                     End If
+                    print_to_file(result, cmd)
                 End If
             End If
-            print_to_file(result, cmd)
         Next
     End Sub
 
@@ -166,9 +166,9 @@ Module CLI_Multistore
                 If vFiler.Name <> "vfiler0" Then
                     sourceFiler = FilerDS.MultiStore.FindByvFilerID(vFiler.SourceVFilerID).Name
                     cmd = "vfiler dr configure " & sourceFiler & "@" & filerhostname
+                    print_to_file(result, cmd)
                 End If
             End If
-            print_to_file(result, cmd)
         Next
     End Sub
 
