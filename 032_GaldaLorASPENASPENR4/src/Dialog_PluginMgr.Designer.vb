@@ -128,7 +128,7 @@ Partial Class Dialog_PluginMgr
         'Button_Rescan
         '
         Me.Button_Rescan.Anchor = System.Windows.Forms.AnchorStyles.None
-        Me.Button_Rescan.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Button_Rescan.DialogResult = System.Windows.Forms.DialogResult.None
         Me.Button_Rescan.Location = New System.Drawing.Point(15, 194)
         Me.Button_Rescan.Name = "Button_Rescan"
         Me.Button_Rescan.Size = New System.Drawing.Size(67, 23)
