@@ -147,7 +147,7 @@ Public Class PluginServices
 
             objmyAssembly = Assembly.LoadFrom(Plugin.AssemblyPath)
 
-            objMyPlugin = objmyAssembly.CreateInstance(Plugin.Implementation1)
+            objMyPlugin = objmyAssembly.CreateInstance(Plugin.ClassName)
 
             ' if the last createInstance failed an exception will NOT be raised
             ' if the class ddi not exists an the result value is Nothing.
@@ -157,7 +157,7 @@ Public Class PluginServices
                 objMyPlugin = objmyAssembly.CreateInstance(Plugin.Implementation2)
 
                 If objMyPlugin Is Nothing Then
-                    objMyPlugin = objmyAssembly.CreateInstance(Plugin.ClassName)
+                    objMyPlugin = objmyAssembly.CreateInstance(Plugin.Implementation1)
                 End If
             End If
 
