@@ -67,7 +67,8 @@
         'Add initialization code after the call to InitializeComponent
         Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(SYNERGYREGISTRY_KEY, False)
         If Not key Is Nothing Then
-            synergyInstallLocation = key.GetValue("InstallLocation")
+            synergyInstallLocation = key.GetValue("InstallLocation", String.Empty)
+            key.Close()
         End If
         If synergyInstallLocation.Length > 0 Then
             ' For an InstallLocation value D the target becomes D\plugins\aspen.
