@@ -257,8 +257,8 @@ Public Module TreeUtils
         Dim DestParentNode As TreeNodeAdv = FindTreeNodeByID(TargetNodeID, TargetNodeType, TargetTreeView.Root)
 
         ' Moving a node onto its current parent is skipped, which keeps its position among its
-        ' siblings unchanged.
-        If SourceNode.Parent Is DestParentNode Then
+        ' siblings unchanged; so is a source or parent that the search did not find.
+        If SourceNode Is Nothing OrElse DestParentNode Is Nothing OrElse SourceNode.Parent Is DestParentNode Then
             Return
         Else
             SourceNode.Move(DestParentNode.Nodes)
@@ -267,8 +267,9 @@ Public Module TreeUtils
 
     Public Sub MoveNode(ByVal SourceNode As TreeNodeAdv, ByVal destParentNode As TreeNodeAdv)
 
-        ' Same rule as the ID overload: only a change of parent moves the node.
-        If Not SourceNode.Parent Is destParentNode Then
+        ' Same rule as the ID overload: only a change of parent moves the node, and a missing node
+        ' or parent (a search that found nothing) moves nothing.
+        If Not SourceNode Is Nothing AndAlso Not destParentNode Is Nothing AndAlso Not SourceNode.Parent Is destParentNode Then
             SourceNode.Move(destParentNode.Nodes)
         End If
     End Sub
