@@ -770,9 +770,9 @@ Public Class UserControl_Aggregates
                     rg_total_disks = rg_total_disks + RaidRow.Cells("Disks").Value
 
                 End If
-                ' The last displayed row closes the final open group, which no following "Y" row
+                ' The last row closes the final open group, which no following "Y" row
                 ' would flush.
-                If RaidRow.Index = DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Displayed) Then
+                If RaidRow.Index = DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Visible) Then
                     total_usable = total_usable + _
                            WAFL.CalculateDisksUsableSize( _
                                                       myPlex0DiskSize, rg_total_disks, _
@@ -889,7 +889,7 @@ Public Class UserControl_Aggregates
             ' Checked only in simple mode; in advanced mode each batch is checked when it is
             ' added.
             If WAFL.ValidDiskCountForRG(DiskCount, CLng(NumericUpDown_RGSize.Value), RAIDType) Then
-                ErrorProvider1.SetError(NumericUpDown_DiskCount, "")
+                If Not (SyncMirror AndAlso DiskCount Mod 2 = 1) Then ErrorProvider1.SetError(NumericUpDown_DiskCount, "")
             Else
                 ErrorProvider1.SetError(NumericUpDown_DiskCount, "Not enough disks for last RaidGroup")
 
@@ -1572,17 +1572,21 @@ Public Class UserControl_Aggregates
                     SaveButtonMode = SaveMode.Update
                     Dim rgnum As Int32 = -1
                     Dim lastRgnum As Int32 = -1
+                    Dim oldRgnum As Int32 = -1
                     ' Walks the rows in order and renumbers a group whose number skips one,
                     ' marking that row "Y" so MakeDataRows treats it as a group start. For
                     ' example, numbers 0 and 2 after deleting group 1 become 0 and 1.
                     For Each RaidRow As DataGridViewRow In DataGridView1.Rows
                         rgnum = RaidRow.Cells("RGNumber").Value
-                        If rgnum <> lastRgnum Then
+                        If rgnum <> oldRgnum Then
+                            oldRgnum = rgnum
                             If rgnum <> lastRgnum + 1 Then
                                 RaidRow.Cells("RGNumber").Value = lastRgnum + 1
                                 RaidRow.Cells("isNewRG").Value = "Y"
                             End If
                             lastRgnum += 1
+                        ElseIf rgnum <> lastRgnum Then
+                            RaidRow.Cells("RGNumber").Value = lastRgnum
                         End If
                     Next
                     If ComboBox_Filer.SelectedValue IsNot Nothing Then
@@ -1769,7 +1773,7 @@ Public Class UserControl_Aggregates
 
                 Dim DiskModelString As String
                 DiskModelString = DataGridView1.Rows(rowToCheck).Cells(3).Value
-                rowToCheck = DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Displayed)
+                rowToCheck = DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Visible)
                 ' With the same model, the last row's count grows; for example, 10 of 14 plus 8
                 ' becomes 14 with 4 left. A different model adds a second row in the same group,
                 ' sharing its RGID and capped by the free slots.
@@ -1868,11 +1872,11 @@ Public Class UserControl_Aggregates
     End Sub
 
     ''' <summary>
-    ''' Returns the disk model of the last displayed row, or "" for an empty grid.
+    ''' Returns the disk model of the last row, or "" for an empty grid.
     ''' </summary>
     Private Function getLastRGDiskType() As String
         Dim i As Integer
-        i = DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Displayed)
+        i = DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Visible)
         If i > -1 Then
             Return DataGridView1.Rows(i).Cells("DiskSize").Value
         End If
@@ -1885,7 +1889,7 @@ Public Class UserControl_Aggregates
     ''' </summary>
     Private Function isLastRGExistingobject() As Boolean
         Dim i As Integer
-        i = DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Displayed)
+        i = DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Visible)
         If i > -1 Then
             Return DataGridView1.Rows(i).Cells("ExistingObject").Value
         End If
@@ -1918,14 +1922,13 @@ Public Class UserControl_Aggregates
                 ' for new raidgroup, take count for system resved disk space
                 ' for existing raidgroup, take whatever the raidgroup size value
                 If RaidRow.Cells("IsNewRG").Value = "N" Then
-                    ' "N" rows add their full high-capacity size here as well as the
+                    ' "N" rows add their full high-capacity size here instead of the
                     ' version-dependent amount below.
                     allocated = allocated + (rg_total_disks * diskCapcity)
-                End If
-                ' Versions 7.0 to 7.2 count every disk at the high-capacity size. Versions 7.3 and
+                ' Versions 7.0 to 7.2 count every disk at the high-capacity size. For other rows, versions 7.3 and
                 ' 8.x count only the row's disks minus the parity count, at the right-sized MB.
                 ' Other versions add nothing.
-                If ontapVersion.StartsWith("7.2") Or ontapVersion.StartsWith("7.1") Or ontapVersion.StartsWith("7.0") Then
+                ElseIf ontapVersion.StartsWith("7.2") Or ontapVersion.StartsWith("7.1") Or ontapVersion.StartsWith("7.0") Then
                     allocated = allocated + (rg_total_disks * diskCapcity)
                 ElseIf ontapVersion.StartsWith("7.3") Or ontapVersion.StartsWith("8.") Then
                     allocated = allocated + ((rg_total_disks - parity) * diskRightSizeinMB)
@@ -1996,8 +1999,8 @@ Public Class UserControl_Aggregates
         If Not Initialized Or project.initializing Then Return ' initializing check to prevent constant beeping during imports
 
         ' The disk list is refreshed every time the control becomes visible with a controller
-        ' selected.
-        If Not ComboBox_Filer.SelectedItem Is Nothing Then
+        ' selected and no disk model chosen.
+        If Not ComboBox_Filer.SelectedItem Is Nothing AndAlso ComboBox_DiskSize.SelectedItem Is Nothing Then
             populateComboxDiskSize(CLng(ComboBox_Filer.SelectedValue))
         End If
 
@@ -2023,7 +2026,7 @@ Public Class UserControl_Aggregates
         Dim i As Integer
         Dim lastRgSize
         Dim diskStillAdd
-        i = DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Displayed)
+        i = DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Visible)
         If i > -1 Then
             lastRgSize = DataGridView1.Rows(i).Cells("RaidGroupSize").Value
             diskStillAdd = 0
