@@ -166,6 +166,7 @@ Public Class UserControl_Assessment
         numberOfSnapshot = appRow.NumOfSnapshot
         changeRate = appRow.EstChangeRate
         currentRecordID = appRow.AppID
+        UpdateMe()
     End Sub
 
     ''' <summary>
@@ -306,23 +307,22 @@ Public Class UserControl_Assessment
 
     ''' <summary>
     ''' Runs on ApplicationRowDeleting, before the row is removed, so e.Row fields are still
-    ''' readable. When the deleted application is the one in the form, the form is reset and its
-    ''' error rows removed; the tree node is removed in every case.
+    ''' readable. When the deleted application is the one in the form, the form is reset; its
+    ''' error rows and tree node are removed in every case.
     ''' </summary>
     Public Sub AppTable_DeleteHandler(ByVal sender As Object, ByVal e As FilerDataSet.ApplicationRowChangeEvent) Handles myAppTable.ApplicationRowDeleting
-        If Not e.Row.AppID = currentRecordID Then
-        Else
+        If e.Row.AppID = currentRecordID Then
             Me.resetForm()
-            Dim lrs() As ErrorList.ListRow = errDS.List.Select("id =" & e.Row.AppID & " and ObjectType='Application'")
+        End If
 
-            If lrs.Length > 0 Then
-                For Each lr As ErrorList.ListRow In lrs
-                    lr.Delete()
-                Next
+        Dim lrs() As ErrorList.ListRow = errDS.List.Select("id =" & e.Row.AppID & " and ObjectType='Application'")
 
-                errDS.List.AcceptChanges()
-            End If
+        If lrs.Length > 0 Then
+            For Each lr As ErrorList.ListRow In lrs
+                lr.Delete()
+            Next
 
+            errDS.List.AcceptChanges()
         End If
 
         TreeUtils.DeleteTreeNodeByID(e.Row.AppID, APP, Me.TreeViewAdv1)
