@@ -736,12 +736,12 @@ Public Class UserControl_CIFS
 
         Dim cifsShare As CIFSShareRow = MakeDataRows()
 
-        ' An unchecked box means the share keeps an Everyone/Full Control ACL, so one is added
-        ' through the same path as a manual ACL.
+        ' An unchecked box means the share keeps an Everyone/Full Control ACL, so one is added,
+        ' if the share lacks it, through the same path as a manual ACL.
         If CheckBox_deleteEveryFullControl.Checked = False Then
-            Me.UserGroup = "Everyone"
-            Me.ComboBox_ACL.SelectedItem = "Full Control"
-            If cifsShare IsNot Nothing Then
+            If cifsShare IsNot Nothing AndAlso Not helper.FindEveryoneFullControlACL(cifsShare.CIFSShareID) Then
+                Me.UserGroup = "Everyone"
+                Me.ComboBox_ACL.SelectedItem = "Full Control"
                 MakeDataRowsACL(cifsShare.CIFSShareID)
             End If
         Else 'delete Everyone and Full Control ACL for this CIFS Share
@@ -810,7 +810,11 @@ Public Class UserControl_CIFS
                 If Not tmpCIFS.QtreeID < 0 Then
                     Qtree = Me.FilerDS.Qtree.FindByQtreeID(tmpCIFS.QtreeID).Name
                 End If
-                OtherPath = tmpCIFS.Path
+                If tmpCIFS.IsPathNull Then
+                    OtherPath = ""
+                Else
+                    OtherPath = tmpCIFS.Path
+                End If
                 If tmpCIFS.IsAccessBasedEnumerationNull = False Then
                     Me.CheckBox_AccessBaseEnum.Checked = tmpCIFS.AccessBasedEnumeration
                 Else
