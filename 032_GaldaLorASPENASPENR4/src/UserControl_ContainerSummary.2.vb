@@ -165,6 +165,8 @@ Partial Public Class UserControl_ContainerSummary
             lcount = lcount + pLunCount
             lsize = lsize + pLsize
 
+        Else
+            Me.cluster_partnerName.Text = ""
         End If
 
         ' The Long values become label text through implicit conversion, and sizes are shown
