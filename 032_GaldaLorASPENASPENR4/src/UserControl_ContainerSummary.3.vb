@@ -248,7 +248,7 @@ Partial Public Class UserControl_ContainerSummary : Inherits SDSBaseUserControl
             Case 1 ' Cluster
                 populateClusterInfo(currentRecordID)
             Case 2 ' Controller
-                populateClusterInfo(currentRecordID)
+                populateControllerInfo(currentRecordID)
             Case 3 ' FlexVol
                 populateFlexvolInfo(currentRecordID)
             Case 4 ' LUN
@@ -273,7 +273,7 @@ Partial Public Class UserControl_ContainerSummary : Inherits SDSBaseUserControl
     ''' Runs before the row is removed, so the row and its parent rows can still be read.
     ''' </summary>
     Private Sub myLunTable_LUNRowDeleting(ByVal sender As System.Object, ByVal e As CalreRix.FilerDataSet.LUNRowChangeEvent) Handles myLunTable.LUNRowDeleting
-        If currentRecordID > 0 Then
+        If currentRecordID >= 0 Then
             UpdateLunPanel(e.Row, True)
         End If
     End Sub
@@ -349,7 +349,7 @@ Partial Public Class UserControl_ContainerSummary : Inherits SDSBaseUserControl
         ElseIf currentPanelid = 1 And currentRecordID = row.StorageSystemRow.ClusterID Then
             ' A controller change also refreshes the cluster panel when the controller's storage
             ' system belongs to the cluster on show.
-            populateControllerInfo(currentRecordID)
+            populateClusterInfo(currentRecordID)
         End If
     End Sub
 
@@ -360,7 +360,7 @@ Partial Public Class UserControl_ContainerSummary : Inherits SDSBaseUserControl
     End Sub
 
     Private Sub myFilerTable_FilerRowDeleting(ByVal sender As System.Object, ByVal e As CalreRix.FilerDataSet.FilerRowChangeEvent) Handles myFilerTable.FilerRowDeleting
-        If currentRecordID > 0 Then
+        If currentRecordID >= 0 Then
             UpdateControllerPanel(e.Row, True)
         End If
     End Sub
@@ -372,7 +372,7 @@ Partial Public Class UserControl_ContainerSummary : Inherits SDSBaseUserControl
     End Sub
 
     Private Sub myAggrTable_AggregateRowDeleting(ByVal sender As System.Object, ByVal e As CalreRix.FilerDataSet.AggregateRowChangeEvent) Handles myAggrTable.AggregateRowDeleting
-        If currentRecordID > 0 Then
+        If currentRecordID >= 0 Then
             UpdateAggrPanel(e.Row, True)
         End If
     End Sub
@@ -386,7 +386,6 @@ Partial Public Class UserControl_ContainerSummary : Inherits SDSBaseUserControl
     End Sub
 
     Private Sub myFlexVolTable_FlexVolRowDeleting(ByVal sender As System.Object, ByVal e As CalreRix.FilerDataSet.FlexVolRowChangeEvent) Handles myFlexVolTable.FlexVolRowDeleting
-        ' Unlike the other deleting handlers, this test also accepts a record id of 0.
         If currentRecordID >= 0 Then
             UpdateVolPanel(e.Row, True)
         End If
