@@ -245,6 +245,8 @@ Public Class UserControl_DiskAllocation
                 Else
                     Label_Partner.Text = "Controller: " & partner.Hostname
                 End If
+            Else
+                Label_Partner.Text = "Controller: "
             End If
 
 
@@ -258,6 +260,8 @@ Public Class UserControl_DiskAllocation
             GroupBox_PrimaryFiler.Text = "Primary Controller" & " - " & primary.Hostname
             If clustered Then
                 GroupBox_PartnerFiler.Text = "Partner Controller" & " - " & partner.Hostname
+            Else
+                GroupBox_PartnerFiler.Text = "Partner Controller"
             End If
 
             'Need to load primary disks first
@@ -478,10 +482,10 @@ Public Class UserControl_DiskAllocation
             Dim Nrg As Integer = 0
 
             Dim aggrRows = filer.GetAggregateRows
-            ' Nrg ends up as the RAID group count of the last aggregate in the list, or 0 when the
+            ' Nrg ends up as the total RAID group count of all aggregates in the list, or 0 when the
             ' controller has none.
             For Each aggr As FilerDataSet.AggregateRow In aggrRows
-                Nrg = aggr.GetRaidGroupRows.Length
+                Nrg += aggr.GetRaidGroupRows.Length
             Next
 
             For Each diskAllloc As FilerDataSet.DiskAllocationRow In filer.GetDiskAllocationRows
@@ -610,13 +614,23 @@ Public Class UserControl_DiskAllocation
         End If
     End Sub
 
+    Private pendingDeleteRefresh As Boolean
+
     ''' <summary>
-    ''' Refreshes when an allocation row of the shown system is about to be deleted.
+    ''' Marks a refresh when an allocation row of the shown system is about to be deleted; the
+    ''' refresh runs once the row is gone.
     ''' </summary>
     Private Sub myDiskAllocationTable_DiskAllocationRowDeleting(ByVal sender As Object, ByVal e As FilerDataSet.DiskAllocationRowChangeEvent) Handles myDiskAllocationTable.DiskAllocationRowDeleting
 
         'update the form only when the changed row is related to the current storage system
         If e.Row.FilerRow.ClusterID = CurrentRecordID Then
+            pendingDeleteRefresh = True
+        End If
+    End Sub
+
+    Private Sub myDiskAllocationTable_DiskAllocationRowDeleted(ByVal sender As Object, ByVal e As FilerDataSet.DiskAllocationRowChangeEvent) Handles myDiskAllocationTable.DiskAllocationRowDeleted
+        If pendingDeleteRefresh Then
+            pendingDeleteRefresh = False
             Populate()
         End If
     End Sub
@@ -795,6 +809,7 @@ Public Class UserControl_DiskAllocation
     ''' here.
     ''' </summary>
     Private Sub myDiskShelfTable_DiskShelfRowDeleting(ByVal sender As Object, ByVal e As FilerDataSet.DiskShelfRowChangeEvent) Handles myDiskShelfTable.DiskShelfRowDeleting
+        If e.Row.IsClusterIDNull Then Exit Sub
         Dim shelfCount = FilerDS.DiskShelf.Select("Clusterid=" & e.Row.ClusterID & " And DiskType ='" & e.Row.DiskType & "'").Length
         If shelfCount = 1 Then
             If Not e.Row.IsClusterIDNull AndAlso e.Row.ClusterID > -1 Then
