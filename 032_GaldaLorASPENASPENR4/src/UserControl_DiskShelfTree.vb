@@ -35,6 +35,11 @@ Public Class UserControl_DiskShelfTree
     ''' </summary>
     Private oldNodeIndex As Integer = -1
     ''' <summary>
+    ''' Node the tooltip was last set for, so nodes sharing an Index under different parents are
+    ''' told apart.
+    ''' </summary>
+    Private oldNode As TreeNodeAdv = Nothing
+    ''' <summary>
     ''' Raised by DeleteStackHandler once a stack and its shelves are removed and all three tables
     ''' have accepted their changes.
     ''' </summary>
@@ -299,8 +304,7 @@ Public Class UserControl_DiskShelfTree
     End Sub
     ''' <summary>
     ''' Shows "TypeString: node text" as the tooltip for the node under the cursor. The tooltip is
-    ''' reset only when the hovered node's Index, its position among its siblings, differs from the
-    ''' last one.
+    ''' reset only when the hovered node differs from the last one.
     ''' </summary>
     Private Sub TreeViewAdv_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv1.MouseMove
         Dim selNode As TreeNodeAdv = Me.TreeViewAdv1.GetNodeAtPoint(e.X, e.Y)
@@ -313,8 +317,9 @@ Public Class UserControl_DiskShelfTree
         If Not selNode Is Nothing Then
             'Display Tooltip only if new node is under cursor 
             curNodeIndex = selNode.Index
-            If curNodeIndex <> oldNodeIndex Then
+            If curNodeIndex <> oldNodeIndex OrElse selNode IsNot oldNode Then
                 oldNodeIndex = curNodeIndex
+                oldNode = selNode
                 ' Turning the tooltip off and on again makes the new text take effect for the next
                 ' display.
                 If ToolTip1 IsNot Nothing And ToolTip1.Active = True Then
@@ -779,9 +784,13 @@ Public Class UserControl_DiskShelfTree
                         shelfRow.EndEdit()
                     Case NodeType.ShelfStack
                         ' Stacks are only accepted onto Unassigned, so only that case changes
-                        ' data; ShelfStackRowDeleting then removes the stack node.
+                        ' data.
                         If TreeUtils.GetNodeType(targetNode) = NodeType.Unassigned Then
                             ' remove stack.
+                            ' The stack node, which MoveNode put under Unassigned Shelves, goes
+                            ' first, so each unstacked shelf below is listed anew there rather than
+                            ' kept under the stack node that the delete would remove.
+                            srcnode.Remove()
                             Dim Shelfs() As DataRow = FilerDS.DiskShelf.Select("stackid=" & TreeUtils.GetNodeID(srcnode))
                             Dim stck As DiskShelfRow
                             For Each stck In Shelfs
@@ -790,14 +799,20 @@ Public Class UserControl_DiskShelfTree
                                 stck.EndEdit()
                             Next
                             Dim stackRow As ShelfStackRow = FilerDS.ShelfStack.FindByStackID(TreeUtils.GetNodeID(srcnode))
+                            If stackRow.InAFilerPortID > -1 Then helper.setFilerPortStatus(stackRow.InAFilerPortID, False)
+                            If stackRow.InBFilerPortID > -1 Then helper.setFilerPortStatus(stackRow.InBFilerPortID, False)
+                            If stackRow.OutAFilerPortID > -1 Then helper.setFilerPortStatus(stackRow.OutAFilerPortID, False)
+                            If stackRow.OutBFilerPortID > -1 Then helper.setFilerPortStatus(stackRow.OutBFilerPortID, False)
                             stackRow.Delete()
+                            Me.FilerDS.ShelfStack.AcceptChanges()
+                            Me.FilerDS.FilerPort.AcceptChanges()
                         End If
                 End Select
 
                 'Saving The Disk Shelf Table
                 Me.FilerDS.DiskShelf.AcceptChanges()
                 ' Sorts the node's new siblings so the moved node takes its ordered place.
-                srcnode.Parent.Sort()
+                If srcnode.Parent IsNot Nothing Then srcnode.Parent.Sort()
 
                 If EmptyStack Then
                     If Not shelfStackRow Is Nothing Then
