@@ -52,38 +52,40 @@ Partial Public Class UserControl_DiskShelves_v3
 
         For index As Long = 1 To 10
 
-            ' Partner controller first: the slot moves down one unit at a time until a 4-unit
-            ' shelf at this cabinet and slot no longer collides with it.
-            If (drClusters.Clustered = True) Then
-                While True
-                    ' CabinetCollision gets the shelf's cabinet, slot and height of 4, then the
-                    ' controller's cabinet, slot and height, and returns True when they collide.
-                    If (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCPartnerCab, FMCPartnerSlot, ControllerHeight)) Then
-                        cabinetSlotNumber = cabinetSlotNumber - 1
-                    ElseIf (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCPartnerCab, FMCPartnerSlot, ControllerHeight)) Then
-                        cabinetSlotNumber = cabinetSlotNumber - 1
-                    Else
-                        Exit While
-                    End If
-                End While
-            End If
-
-            ' Then the primary controller is cleared in the same way; the partner is not tested
-            ' again after this step.
-            While True
-                If (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCOwnerCab, FMCOwnerSlot, ControllerHeight)) Then
-                    cabinetSlotNumber = cabinetSlotNumber - 1
-                ElseIf (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCOwnerCab, FMCOwnerSlot, ControllerHeight)) Then
-                    Exit While
-                Else
-                    Exit While
-                End If
-            End While
-
             ' check if the last item is placed at cabinet 1, then do not increment
             If (CabinetRollover) Then
                 CabinetNumbers_DS4243(index).Value = CabinetNumbers_DS4243(1).Value + 1
             End If
+
+            Do
+                ' Partner controller first: the slot moves down one unit at a time until a 4-unit
+                ' shelf at this cabinet and slot no longer collides with it.
+                If (drClusters.Clustered = True) Then
+                    While True
+                        ' CabinetCollision gets the shelf's cabinet, slot and height of 4, then the
+                        ' controller's cabinet, slot and height, and returns True when they collide.
+                        If (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCPartnerCab, FMCPartnerSlot, ControllerHeight)) Then
+                            cabinetSlotNumber = cabinetSlotNumber - 1
+                        ElseIf (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCPartnerCab, FMCPartnerSlot, ControllerHeight)) Then
+                            cabinetSlotNumber = cabinetSlotNumber - 1
+                        Else
+                            Exit While
+                        End If
+                    End While
+                End If
+
+                ' Then the primary controller is cleared in the same way; both are tested again until
+                ' the slot collides with neither.
+                While True
+                    If (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCOwnerCab, FMCOwnerSlot, ControllerHeight)) Then
+                        cabinetSlotNumber = cabinetSlotNumber - 1
+                    ElseIf (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCOwnerCab, FMCOwnerSlot, ControllerHeight)) Then
+                        Exit While
+                    Else
+                        Exit While
+                    End If
+                End While
+            Loop While drClusters.Clustered AndAlso ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCPartnerCab, FMCPartnerSlot, ControllerHeight)
 
             ' Writing the spinner raises its ValueChanged handler, which reruns the collision
             ' check and updateMe for each shelf placed.
@@ -136,35 +138,37 @@ Partial Public Class UserControl_DiskShelves_v3
         End If
 
         For index As Long = 1 To 10
-            ' Primary controller first, the reverse of the top-down order: on a collision the slot
-            ' moves up one unit until a 4-unit shelf no longer collides.
-            If (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCOwnerCab, FMCOwnerSlot, ControllerHeight)) Then
-                While True
-                    cabinetSlotNumber = cabinetSlotNumber + 1
-                    If False = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCOwnerCab, FMCOwnerSlot, ControllerHeight) Then
-                        Exit While
-                    End If
-                End While
-            End If
-
-            ' The partner check runs only for a clustered system and starts from the slot already
-            ' moved past the primary controller.
-            If (drClusters.Clustered = True) Then
-                If (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCPartnerCab, FMCPartnerSlot, ControllerHeight)) Then
-                    While True
-                        cabinetSlotNumber = cabinetSlotNumber + 1
-                        If False = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCPartnerCab, FMCPartnerSlot, ControllerHeight) Then
-                            Exit While
-                        End If
-                    End While
-                End If
-            End If
-
             ' check if the last item is placed at cabinet 1, then do not increment
             If (CabinetRollover) Then
                 CabinetNumbers_DS4243(index).Value = CabinetNumbers_DS4243(1).Value + 1
             End If
 
+            Do
+                ' Primary controller first, the reverse of the top-down order: on a collision the slot
+                ' moves up one unit until a 4-unit shelf no longer collides.
+                If (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCOwnerCab, FMCOwnerSlot, ControllerHeight)) Then
+                    While True
+                        cabinetSlotNumber = cabinetSlotNumber + 1
+                        If False = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCOwnerCab, FMCOwnerSlot, ControllerHeight) Then
+                            Exit While
+                        End If
+                    End While
+                End If
+
+                ' The partner check runs only for a clustered system and starts from the slot already
+                ' moved past the primary controller; both are tested again until the slot collides
+                ' with neither.
+                If (drClusters.Clustered = True) Then
+                    If (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCPartnerCab, FMCPartnerSlot, ControllerHeight)) Then
+                        While True
+                            cabinetSlotNumber = cabinetSlotNumber + 1
+                            If False = ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCPartnerCab, FMCPartnerSlot, ControllerHeight) Then
+                                Exit While
+                            End If
+                        End While
+                    End If
+                End If
+            Loop While drClusters.Clustered AndAlso ASPEN_Util.CabinetCollision(CabinetNumbers_DS4243(index).Value, cabinetSlotNumber, 4, FMCOwnerCab, FMCOwnerSlot, ControllerHeight)
 
             CabinetSlots_DS4243(index).Value = cabinetSlotNumber
             ' With no collisions and start 0, shelves land at 0, 4, 8, ... 36, and the next value
@@ -496,7 +500,7 @@ Partial Public Class UserControl_DiskShelves_v3
 
                         'Adds dsNewRow to FilerDS 
                         dsDSNew = FilerDS.DiskShelf.AddDiskShelfRow(disktype, _
-                                                   IIf(IsGaldaLorCabinet, Me.CabinetNumbers_DS4243(index).Value, CType(Me.ThirdPartyCabinetNumbers_DS4243(index).Text, Integer)), _
+                                                   If(IsGaldaLorCabinet, CInt(Me.CabinetNumbers_DS4243(index).Value), CType(Me.ThirdPartyCabinetNumbers_DS4243(index).Text, Integer)), _
                                                    Me.CabinetSlots_DS4243(index).Value, _
                                                    Me.ShelfId_DS4243(index).Value, _
                                                    Me.DiskCounts_DS4243(index).Value, _
@@ -526,6 +530,14 @@ Partial Public Class UserControl_DiskShelves_v3
                 If CheckMaxShelfCount(updateMode, "DS4243", drStorage) = False Then
                     Return
                 End If
+
+                ' Cabinet numbers are read before the old shelves are deleted.
+                Dim cabinetValues(maxStackCount) As Integer
+                For index = 1 To maxStackCount
+                    If Me.DiskTypes_DS4243(index).SelectedItem IsNot Nothing Then
+                        cabinetValues(index) = If(IsGaldaLorCabinet, CInt(Me.CabinetNumbers_DS4243(index).Value), CType(Me.ThirdPartyCabinetNumbers_DS4243(index).Text, Integer))
+                    End If
+                Next
 
                 'delete old disk shelf
                 Dim Shelf As FilerDataSet.DiskShelfRow
@@ -564,7 +576,7 @@ Partial Public Class UserControl_DiskShelves_v3
 
                     'Adds dsNewRow to FilerDS 
                     dsDSNew = FilerDS.DiskShelf.AddDiskShelfRow(disktype, _
-                                                   IIf(IsGaldaLorCabinet, Me.CabinetNumbers_DS4243(index).Value, CType(Me.ThirdPartyCabinetNumbers_DS4243(index).Text, Integer)), _
+                                                   cabinetValues(index), _
                                                    Me.CabinetSlots_DS4243(index).Value, _
                                                    Me.ShelfId_DS4243(index).Value, _
                                                    Me.DiskCounts_DS4243(index).Value, _
@@ -609,8 +621,9 @@ Partial Public Class UserControl_DiskShelves_v3
     Private Sub IsDS4243AndDS2246TabVisible(ByVal IsFMC As Boolean, ByVal IsSMC As Boolean, ByVal drStorage As FilerDataSet.StorageSystemRow)
         Me.TabControlAdv1.TabPages.Item(1).TabEnabled = True
         Me.TabControlAdv1.TabPages.Item(2).TabEnabled = True
-        ' The first branch runs when at least one of the three shelf types is not supported; only
-        ' the else branch turns page 3 back on.
+        Me.TabControlAdv1.TabPages.Item(3).TabEnabled = True
+        ' The first branch runs when at least one of the three shelf types is not supported and
+        ' disables each unsupported page.
         If Not ASPEN_Util.IsDS4243Controller(drStorage) Or Not ASPEN_Util.IsDS2246Controller(drStorage) Or Not ASPEN_Util.IsDS4486Controller(drStorage) Then
             If Not ASPEN_Util.IsDS4243Controller(drStorage) Then
                 Me.TabControlAdv1.TabPages.Item(1).TabEnabled = False
@@ -821,31 +834,34 @@ Partial Public Class UserControl_DiskShelves_v3
 
         For index As Long = 1 To 10
 
-            If (drClusters.Clustered = True) Then
-                While True
-                    ' Same collision call as the DS4243 routines, but with a shelf height of 2.
-                    If (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS2246(index).Value, cabinetSlotNumber, 2, FMCPartnerCab, FMCPartnerSlot, ControllerHeight)) Then
-                        cabinetSlotNumber = cabinetSlotNumber - 1
-                    Else
-                        Exit While
-                    End If
-                End While
-            End If
-
-            While True
-                If (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS2246(index).Value, cabinetSlotNumber, 2, FMCOwnerCab, FMCOwnerSlot, ControllerHeight)) Then
-                    cabinetSlotNumber = cabinetSlotNumber - 1
-                Else
-                    Exit While
-                End If
-            End While
-
             ' check if the last item is placed at cabinet 1, then do not increment
             If (CabinetRollover) Then
                 ' After a rollover, the shelf goes into shelf 1's cabinet plus one.
                 CabinetNumbers_DS2246(index).Value = CabinetNumbers_DS2246(1).Value + 1
             End If
 
+            ' Partner, then primary controller; both are tested again until the slot collides with
+            ' neither.
+            Do
+                If (drClusters.Clustered = True) Then
+                    While True
+                        ' Same collision call as the DS4243 routines, but with a shelf height of 2.
+                        If (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS2246(index).Value, cabinetSlotNumber, 2, FMCPartnerCab, FMCPartnerSlot, ControllerHeight)) Then
+                            cabinetSlotNumber = cabinetSlotNumber - 1
+                        Else
+                            Exit While
+                        End If
+                    End While
+                End If
+
+                While True
+                    If (True = ASPEN_Util.CabinetCollision(CabinetNumbers_DS2246(index).Value, cabinetSlotNumber, 2, FMCOwnerCab, FMCOwnerSlot, ControllerHeight)) Then
+                        cabinetSlotNumber = cabinetSlotNumber - 1
+                    Else
+                        Exit While
+                    End If
+                End While
+            Loop While drClusters.Clustered AndAlso ASPEN_Util.CabinetCollision(CabinetNumbers_DS2246(index).Value, cabinetSlotNumber, 2, FMCPartnerCab, FMCPartnerSlot, ControllerHeight)
 
             CabinetSlots_DS2246(index).Value = cabinetSlotNumber
             ' With no collisions and start 40, shelves land at 40, 38, 36, and so on down to 22,
