@@ -261,7 +261,7 @@ Public Class UserControl_DiskShelves_Lite
       For Each shelfRow In FilerDS.DiskShelf.Select("clusterid=" & clusterRow.ClusterID)
         ' Looks for an existing summary line for this controller, disk type and shelf model
         ' combination.
-        aDiskShelfON4ClusterLoc = shelfTable.Select("ClusterName = '" & clusterRow.ClusterName & "' AND DiskModel = '" & shelfRow.DiskType & "' And ShelfModel='" & shelfRow.ShelfModel & "'")
+        aDiskShelfON4ClusterLoc = shelfTable.Select("ClusterName = '" & clusterRow.ClusterName.Replace("'", "''") & "' AND DiskModel = '" & shelfRow.DiskType.Replace("'", "''") & "' And ShelfModel='" & shelfRow.ShelfModel.Replace("'", "''") & "'")
 
         If aDiskShelfON4ClusterLoc.Length = 0 Then
           drv = shelfTable.NewRow
@@ -338,9 +338,10 @@ Public Class UserControl_DiskShelves_Lite
       Exit Sub
     End If
 
-    ' Disks are estimated at 14 per shelf for this check, so 3 shelves are tested as 42 disks.
+    ' Disks are counted at the slot count of the chosen shelf type for this check, so 3 shelves of
+    ' 24 slots are tested as 72 disks.
     ' Controllers with a null FabricMetroCluster flag skip the check.
-    If Not sys.IsFabricMetroClusterNull AndAlso sys.FabricMetroCluster AndAlso Not ASPEN_Util.CanDisksAddedToFMC(sys, CInt(NumericUpDown_ShelfCount.Value * 14)) Then
+    If Not sys.IsFabricMetroClusterNull AndAlso sys.FabricMetroCluster AndAlso Not ASPEN_Util.CanDisksAddedToFMC(sys, CInt(NumericUpDown_ShelfCount.Value * SynergyDataManager.getInstance.getDMShelf(ASPEN_Util.GetComboBoxValue(ComboBox_ShelfType, Nothing)).DriveSlotCount)) Then
       MsgBox("Disk shelves can not be added because number of disks exceed maximum number of disks Fabric MetroCluster can support!")
       Exit Sub
     End If
@@ -468,6 +469,8 @@ Public Class UserControl_DiskShelves_Lite
       Dim sys As Long = DataGridView1.SelectedRows(0).Cells("ClusterID").Value
       Dim controllerName As String = FilerDS.StorageSystem.FindByClusterID(sys).ClusterName
       Dim shelfName As String = DataGridView1.SelectedRows(0).Cells("ShelfModel").Value
+      ' Stored DS4243 models carry a disk suffix; the shelf type list holds only "DS4243".
+      If shelfName.StartsWith("DS4243 ") Then shelfName = "DS4243"
 
       ASPEN_Util.SetComboBoxValue(ComboBox_Controllers, controllerName)
       ' Setting the shelf type reloads the disk list through FillDrive, which must happen before
@@ -545,9 +548,9 @@ Public Class UserControl_DiskShelves_Lite
   ''' </summary>
   Private Function CheckMaxShelfCount(ByVal ShelfName As String) As Boolean
 
-    ' The LIKE pattern counts every row in the DiskShelf table, on all controllers, whose shelf
-    ' model contains the name, so "DS4243" matches the SAS, SSD and SATA variants alike.
-    Dim currentCount As Integer = FilerDS.DiskShelf.Select("ShelfModel like '%" & ShelfName & "%'").Length
+    ' The LIKE pattern counts every row in the DiskShelf table, on the selected controller, whose
+    ' shelf model contains the name, so "DS4243" matches the SAS, SSD and SATA variants alike.
+    Dim currentCount As Integer = FilerDS.DiskShelf.Select("clusterid=" & CInt(ComboBox_Controllers.SelectedValue) & " AND ShelfModel like '%" & ShelfName & "%'").Length
     Dim maxCount As Integer = 0
     Dim msg As String
     Dim storageRow As FilerDataSet.StorageSystemRow = helper.GetStorageSystemRowByClusterID(ComboBox_Controllers.SelectedValue)
@@ -563,6 +566,13 @@ Public Class UserControl_DiskShelves_Lite
     End Try
 
     Dim diskType As String = CStr(ComboBox_DiskType.SelectedValue)
+
+    ' In SaveMode the shelves of this disk type are replaced, so they are not counted.
+    If SaveMode Then
+      For Each row As FilerDataSet.DiskShelfRow In FilerDS.DiskShelf.Select("clusterid=" & CInt(ComboBox_Controllers.SelectedValue) & " AND ShelfModel like '%" & ShelfName & "%'")
+        If row.DiskType = diskType Then currentCount -= 1
+      Next
+    End If
 
     currentCount += NumericUpDown_ShelfCount.Value ' Count the ones being added also
 
