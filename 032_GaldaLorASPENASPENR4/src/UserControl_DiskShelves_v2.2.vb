@@ -88,8 +88,8 @@ Partial Public Class UserControl_DiskShelves_v2
     End Function
 
     ''' <summary>
-    ''' Accepts only a Label payload and shows it as a copy. Any other payload gets a message box,
-    ''' and the cursor stays at None.
+    ''' Accepts only a Label payload and shows it as a copy. Any other payload gets a message box
+    ''' once per drag, and the cursor stays at None.
     ''' </summary>
     Public Sub DiskType_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) _
    Handles ComboBox_DiskType_6.DragOver, ComboBox_DiskType_5.DragOver, ComboBox_DiskType_4.DragOver, ComboBox_DiskType_3.DragOver, ComboBox_DiskType_2.DragOver, ComboBox_DiskType_1.DragOver
@@ -102,7 +102,10 @@ Partial Public Class UserControl_DiskShelves_v2
             If Not x Is Nothing Then
                 e.Effect = DragDropEffects.Copy
             Else
-                MsgBox("Drag and drop is not allowed")
+                If e.Data IsNot lastRefusedDragData Then
+                    lastRefusedDragData = e.Data
+                    MsgBox("Drag and drop is not allowed")
+                End If
             End If
         Catch exp As Exception
 
@@ -393,6 +396,8 @@ Partial Public Class UserControl_DiskShelves_v2
 
     Private isFMC As Boolean = False  'indicates whether the filer controller is FMC method or not 
     Private isPopulating As Boolean = False
+    Private lastRefusedDragData As IDataObject
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 
     ''' <summary>
     ''' The flag set here lets MouseMove tell a drag from a plain click.
@@ -429,7 +434,7 @@ Partial Public Class UserControl_DiskShelves_v2
                 For i As Integer = 1 To 6
                     If DiskTypes(i).SelectedItem Is Nothing Then
                         DiskTypes(i).SelectedItem = item
-                        Exit Sub
+                        Exit For
                     End If
                 Next
             End If
@@ -499,8 +504,11 @@ Partial Public Class UserControl_DiskShelves_v2
 
     Public Sub New()
         InitializeComponent()
-        ' The warning bitmap's handle is turned into the error provider's icon.
-        ErrorProvider2.Icon = System.Drawing.Icon.FromHandle(My.Resources.Resource1.Alert_or_Warning_1_16_n_p.GetHicon())
+        ' The warning bitmap's handle is turned into the error provider's icon; the provider keeps a
+        ' copy and the Windows handle is destroyed (user32 exists on Windows only).
+        Dim hIcon As IntPtr = My.Resources.Resource1.Alert_or_Warning_1_16_n_p.GetHicon()
+        ErrorProvider2.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
         ' The arrays can be filled only after InitializeComponent has created the controls; from
         ' then on the handlers can reach shelf n through index n.
         DiskTypes(1) = ComboBox_DiskType_1
