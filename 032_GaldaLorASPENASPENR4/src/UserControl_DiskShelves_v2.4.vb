@@ -524,11 +524,11 @@ Partial Public Class UserControl_DiskShelves_v2
                                     If CabinetSlots(cab_index2) IsNot Nothing Then
                                         If CabinetNumbers(cab_index2) IsNot Nothing Then
                                             ' Two shelves are compared only when they are
-                                            ' different shelves with the same selected drive type.
+                                            ' different shelves, whatever their drive types.
                                             ' Example: shelves 1 and 3 both with the same type in
                                             ' cabinet 2, slot 5, get the collision icon on both
                                             ' slot controls.
-                                            If (cab_index <> cab_index2) AndAlso DiskTypes(cab_index).SelectedItem = DiskTypes(cab_index2).SelectedItem Then
+                                            If (cab_index <> cab_index2) Then
                                                 Cabinet2Slot = Convert.ToInt64(CabinetSlots(cab_index2).Value)
                                                 CabinetNumber2 = Convert.ToInt64(CabinetNumbers(cab_index2).Value)
                                                 If Cabinet2Slot = Cabinet1Slot And CabinetNumber1 = CabinetNumber2 Then
@@ -540,7 +540,7 @@ Partial Public Class UserControl_DiskShelves_v2
                                                     ErrorProvider2.SetIconPadding(CabinetSlots(cab_index2), 32)
                                                     ' The check stops at the first colliding pair, so at
                                                     ' most two slot controls are flagged at once.
-                                                    Exit Function
+                                                    Return True
                                                 End If
                                             End If
                                         End If
