@@ -72,6 +72,7 @@ Partial Public Class UserControl_DiskShelves_v3
                 newStack.StackNumber = helper.getNextStackNumberInCluster(clusterid)
                 newStack.LocationAB = StackLoc
                 FilerDS.ShelfStack.AddShelfStackRow(newStack)
+                Try
                 For x As Integer = 1 To maxDiskShelf
                     If Not DiskTypes_DS4246(x).SelectedItem Is Nothing Then
                         ' The model comes from the disk type text. SAS is tested first, so text
@@ -93,7 +94,7 @@ Partial Public Class UserControl_DiskShelves_v3
                         ' exception is reported by the Catch.
                         NewShelf = FilerDS.DiskShelf.AddDiskShelfRow(
                             DiskShelfModel,
-                            CUShort(IIf(IsGaldaLorCabinet, CabinetNumbers_DS4246(x).Value, CInt(ThirdPartyCabinetNumbers_DS4246(x).Text))),
+                            CUShort(If(IsGaldaLorCabinet, CabinetNumbers_DS4246(x).Value, CInt(ThirdPartyCabinetNumbers_DS4246(x).Text))),
                             CUShort(CabinetSlots_DS4246(x).Value),
                             CUShort(ShelfId_DS4246(x).Value),
                             CUShort(DiskCounts_DS4246(x).Value),
@@ -107,6 +108,13 @@ Partial Public Class UserControl_DiskShelves_v3
                     End If
 
                 Next
+                Catch
+                    For Each shelf As FilerDataSet.DiskShelfRow In newStack.GetDiskShelfRows
+                        shelf.Delete()
+                    Next
+                    newStack.Delete()
+                    Throw
+                End Try
             ElseIf updateMode = ASPEN_Util.SaveMode.Add AndAlso currentStackID > 0 Then
                 'Disk shelf is changed to DS4246
                 Dim oldStack As FilerDataSet.ShelfStackRow = FilerDS.ShelfStack.FindByStackID(currentStackID)
@@ -128,7 +136,9 @@ Partial Public Class UserControl_DiskShelves_v3
 
                 ' All shelves of the stack are dropped and re-created from the ten rows, rather
                 ' than matched up one by one, so shelf rows get new identities on every edit.
+                Dim oldShelfValues As New List(Of Object())
                 For Each shelf As FilerDataSet.DiskShelfRow In oldStack.GetDiskShelfRows
+                    oldShelfValues.Add(shelf.ItemArray)
                     shelf.Delete()
                 Next
 
@@ -136,6 +146,7 @@ Partial Public Class UserControl_DiskShelves_v3
                 ' this step the rebuilt rows would sit alongside rows still pending deletion.
                 FilerDS.DiskShelf.AcceptChanges()
                 Dim i As Integer = 1
+                Try
                 Do
                     tmpLoc = ""
                     ' An empty disk type means the row is unused and nothing is added for it.
@@ -156,7 +167,7 @@ Partial Public Class UserControl_DiskShelves_v3
                         ' the existing stack, so its StackID and StackNumber stay unchanged.
                         NewShelf = FilerDS.DiskShelf.AddDiskShelfRow(
                             tmpLoc,
-                            CUShort(IIf(IsGaldaLorCabinet, CabinetNumbers_DS4246(i).Value, CInt(ThirdPartyCabinetNumbers_DS4246(i).Text))),
+                            CUShort(If(IsGaldaLorCabinet, CabinetNumbers_DS4246(i).Value, CInt(ThirdPartyCabinetNumbers_DS4246(i).Text))),
                             CUShort(CabinetSlots_DS4246(i).Value),
                             CUShort(ShelfId_DS4246(i).Value),
                             CUShort(DiskCounts_DS4246(i).Value),
@@ -171,6 +182,16 @@ Partial Public Class UserControl_DiskShelves_v3
 
                     i += 1
                 Loop Until i > 10
+                Catch
+                    For Each shelf As FilerDataSet.DiskShelfRow In oldStack.GetDiskShelfRows
+                        shelf.Delete()
+                    Next
+                    For Each values As Object() In oldShelfValues
+                        FilerDS.DiskShelf.Rows.Add(values)
+                    Next
+                    FilerDS.DiskShelf.AcceptChanges()
+                    Throw
+                End Try
             End If
             ' After a save the form is cleared and the control leaves edit mode. currentStackID is
             ' set to -1 so a following Add click cannot reach the rewrite branch until another
@@ -245,9 +266,9 @@ Partial Public Class UserControl_DiskShelves_v3
     End Sub
 
     ''' <summary>
-    ''' Two rows collide when both have a disk type selected, the same selected item, and equal
-    ''' cabinet and slot values. For example, rows 2 and 5 both in cabinet 1, slot 3, with the same
-    ''' disk type get both slot boxes marked. Only the first pair found is marked.
+    ''' Two rows collide when both have a disk type selected, whatever the types, and equal cabinet
+    ''' and slot values. For example, rows 2 and 5 both in cabinet 1, slot 3 get both slot boxes
+    ''' marked. Only the first pair found is marked, and True is returned.
     ''' </summary>
     Private Function SlotCollisionCheck_DS4246() As Boolean
         ' Old marks are wiped first, so only the collision found on this pass is displayed.
@@ -277,8 +298,7 @@ Partial Public Class UserControl_DiskShelves_v3
                         If DiskTypes_DS4246(j).SelectedIndex >= 0 AndAlso _
                             CabinetSlots_DS4246(j) IsNot Nothing AndAlso _
                             CabinetNumbers_DS4246(j) IsNot Nothing AndAlso _
-                            i <> j AndAlso _
-                            DiskTypes_DS4246(i).SelectedItem = DiskTypes_DS4246(j).SelectedItem Then
+                            i <> j Then
                             SlotPosition_ToCompare = CabinetSlots_DS4246(j).Value
                             SlotCabinetNumber_ToCompare = CabinetNumbers_DS4246(j).Value
                             ' Both cabinet and slot must match. The same slot number in different
@@ -290,7 +310,7 @@ Partial Public Class UserControl_DiskShelves_v3
                                 ErrorProvider2.SetIconPadding(CabinetSlots_DS4246(i), 32)
                                 ErrorProvider2.SetIconPadding(CabinetSlots_DS4246(j), 32)
 
-                                Exit Function
+                                Return True
                             End If
                         End If
                     Next
