@@ -134,8 +134,6 @@ Partial Public Class UserControl_DiskShelves_v3
             Dim dragLBL As Label = CType(e.Data.GetData(GetType(Label)), Label)
             If Not dragLBL Is Nothing Then
                 e.Effect = DragDropEffects.Copy
-            Else
-                MsgBox("Drag and drop is not allowed")
             End If
         Catch ex As Exception
         End Try
