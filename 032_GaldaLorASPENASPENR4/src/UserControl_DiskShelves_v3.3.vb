@@ -432,6 +432,7 @@ Partial Public Class UserControl_DiskShelves_v3
                                                                                                                         lblDS4486_QuickLink3000MSATA.MouseUp
 
         If mouseIsDown Then
+            mouseIsDown = False
             Dim quickLink As String = CStr(CType(sender, Windows.Forms.Label).Tag)
             ' A label with no Tag does nothing.
             If quickLink IsNot Nothing Then
@@ -536,8 +537,9 @@ Partial Public Class UserControl_DiskShelves_v3
     ''' Places six shelf groups top-down in the cabinet. The candidate slot starts at 39, or 40 when
     ''' OptionCabinetStartOffset is 1. For each group, the slot moves down one at a time while
     ''' CabinetCollision reports an overlap: first with the partner controller when clustered, then
-    ''' with the primary. The group gets that slot, and the next candidate is 3 lower. With no
-    ''' collisions and no offset, the groups get 39, 36, 33, 30, 27 and 24.
+    ''' with the primary, until it overlaps neither. The group gets that slot, and the next
+    ''' candidate is 3 lower. With no collisions and no offset, the groups get 39, 36, 33, 30, 27
+    ''' and 24.
     ''' </summary>
     Private Sub Button_CabinetTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_CabinetTop.Click
         ' Nothing happens until a controller is chosen. The row lookups below assume the chosen
@@ -565,19 +567,21 @@ Partial Public Class UserControl_DiskShelves_v3
         ' with the fixed 2 that accompanies each candidate slot.
         Dim height As Long = helper.GetControllerRackUnits(Model)
         For index As Long = 1 To 6
-            If stoRow.Clustered Then
-                While CalreRix.ASPEN_Util.CabinetCollision(CStr(CabinetNumbers(index).Value), CurrentSlot, 2, CStr(cabinetNumber2), cabinetSlot2, height)
-                    CurrentSlot -= 1
-                End While
-            End If
-            While CalreRix.ASPEN_Util.CabinetCollision(CStr(CabinetNumbers(index).Value), CurrentSlot, 2, CStr(cabinetNumber1), cabinetSlot1, height)
-                CurrentSlot -= 1
-            End While
             If toggle Then ' if root cabinet on next group, increment by one
                 ' After a wrap, each remaining group's cabinet number becomes group 1's cabinet
                 ' number plus one. Groups placed before the wrap keep their own cabinet numbers.
                 CabinetNumbers(index).Value = CabinetNumbers(1).Value + 1
             End If
+            Do
+                If stoRow.Clustered Then
+                    While CalreRix.ASPEN_Util.CabinetCollision(CStr(CabinetNumbers(index).Value), CurrentSlot, 2, CStr(cabinetNumber2), cabinetSlot2, height)
+                        CurrentSlot -= 1
+                    End While
+                End If
+                While CalreRix.ASPEN_Util.CabinetCollision(CStr(CabinetNumbers(index).Value), CurrentSlot, 2, CStr(cabinetNumber1), cabinetSlot1, height)
+                    CurrentSlot -= 1
+                End While
+            Loop While stoRow.Clustered AndAlso CalreRix.ASPEN_Util.CabinetCollision(CStr(CabinetNumbers(index).Value), CurrentSlot, 2, CStr(cabinetNumber2), cabinetSlot2, height)
             CabinetSlots(index).Value = CType(CurrentSlot, System.Decimal)
             CurrentSlot = CurrentSlot - 3
             ' Going below slot 0 wraps the candidate back to 39 and sets toggle. For example, a
@@ -592,8 +596,9 @@ Partial Public Class UserControl_DiskShelves_v3
     ''' <summary>
     ''' Mirror of the top-down placement, working bottom-up. The candidate starts at 0, or 1 with
     ''' the offset setting. It moves up one slot at a time while the primary and then, when
-    ''' clustered, the partner collides, and each placed group moves the candidate up by 3. With no
-    ''' collisions and no offset, the groups get 0, 3, 6, 9, 12 and 15.
+    ''' clustered, the partner collides, until it collides with neither, and each placed group
+    ''' moves the candidate up by 3. With no collisions and no offset, the groups get 0, 3, 6, 9,
+    ''' 12 and 15.
     ''' </summary>
     Private Sub Button_CabinetBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_CabinetBottom.Click
         If Me.ComboBox_Controllers.SelectedIndex = -1 Then Exit Sub
@@ -614,17 +619,19 @@ Partial Public Class UserControl_DiskShelves_v3
             CurrentSlot = 1
         End If
         For index As Long = 1 To 6
-            Do While CalreRix.ASPEN_Util.CabinetCollision(CStr(CabinetNumbers(index).Value), CurrentSlot, 2, CStr(cabinetNumber1), cabinetSlot1, height) = True
-                CurrentSlot = CurrentSlot + 1
-            Loop
-            If stoRow.Clustered Then
-                Do While CalreRix.ASPEN_Util.CabinetCollision(CStr(CabinetNumbers(index).Value), CurrentSlot, 2, CStr(cabinetNumber2), cabinetSlot2, height) = True
-                    CurrentSlot = CurrentSlot + 1
-                Loop
-            End If
             If toggle Then ' if root cabinet on next group, increment by one
                 CabinetNumbers(index).Value = CabinetNumbers(1).Value + 1
             End If
+            Do
+                Do While CalreRix.ASPEN_Util.CabinetCollision(CStr(CabinetNumbers(index).Value), CurrentSlot, 2, CStr(cabinetNumber1), cabinetSlot1, height) = True
+                    CurrentSlot = CurrentSlot + 1
+                Loop
+                If stoRow.Clustered Then
+                    Do While CalreRix.ASPEN_Util.CabinetCollision(CStr(CabinetNumbers(index).Value), CurrentSlot, 2, CStr(cabinetNumber2), cabinetSlot2, height) = True
+                        CurrentSlot = CurrentSlot + 1
+                    Loop
+                End If
+            Loop While stoRow.Clustered AndAlso CalreRix.ASPEN_Util.CabinetCollision(CStr(CabinetNumbers(index).Value), CurrentSlot, 2, CStr(cabinetNumber1), cabinetSlot1, height)
             CabinetSlots(index).Value = CType(CurrentSlot, System.Decimal)
             CurrentSlot = CurrentSlot + 3
             ' The upper limit is 40 with the offset setting and 39 without. Passing it wraps the
