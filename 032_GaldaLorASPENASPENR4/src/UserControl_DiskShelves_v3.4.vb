@@ -56,6 +56,7 @@ Partial Public Class UserControl_DiskShelves_v3
     Private currentClusterName As String = ""
     Private isFMC As Boolean = False
     Private isPopulating As Boolean = False
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 
 #Region "DS4243 Constants"
     ''' <summary>
@@ -142,7 +143,12 @@ Partial Public Class UserControl_DiskShelves_v3
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        ErrorProvider2.Icon = Icon.FromHandle(My.Resources.Resource1.Alert_or_Warning_1_16_n_p.GetHicon)
+        Dim hAlertIcon As IntPtr = My.Resources.Resource1.Alert_or_Warning_1_16_n_p.GetHicon
+        Using tmpAlertIcon As Icon = Icon.FromHandle(hAlertIcon)
+            ErrorProvider2.Icon = CType(tmpAlertIcon.Clone(), Icon)
+        End Using
+        ' The error provider keeps a copy; the Windows handle is destroyed (user32 exists on Windows only).
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hAlertIcon)
 
         ' The generic rows are wired first: six rows, each linked across DiskTypes,
         ' CabinetNumbers, CabinetSlots, DiskCounts and ThirdPartyCabinetNumbers. For example,
