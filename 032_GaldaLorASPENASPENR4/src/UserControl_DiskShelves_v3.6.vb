@@ -19,7 +19,7 @@ Partial Public Class UserControl_DiskShelves_v3
     ''' the stack type and the shelf limit, then acts on updateMode: Add_New_After_Save adds a new
     ''' ShelfStack row with its shelves, and No_Edit_Add rebuilds the shelves of the stack being
     ''' edited. Any other mode saves nothing but still resets the form. Updated is raised after a
-    ''' finished save or a caught exception, but not after the validation Exit Sub returns.
+    ''' finished save, but not after a caught exception or the validation Exit Sub returns.
     ''' </summary>
     Private Sub Button_AddStack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_AddStack.Click
         Try
@@ -100,6 +100,15 @@ Partial Public Class UserControl_DiskShelves_v3
                 locationAB = "B"
             End If
 
+            ' Cabinet numbers are read before any row is added or deleted, so a third-party cabinet
+            ' text that is not a number fails the save with the tables unchanged. If evaluates only
+            ' the chosen argument, so ThirdPartyCabinetNumbers(i).Text is converted only when the
+            ' third-party cabinet is used.
+            Dim cabinetValues(diskTypeInt) As UShort
+            For i As Integer = 1 To diskTypeInt
+                If DiskTypes(i).SelectedItem IsNot Nothing Then cabinetValues(i) = CUShort(If(IsGaldaLorCabinet, CabinetNumbers(i).Value, CInt(ThirdPartyCabinetNumbers(i).Text)))
+            Next
+
             '3. Determine Next Stack Number for the cluster
             If updateMode = ASPEN_Util.SaveMode.Add_New_After_Save Then
                 If isFMC = True Then
@@ -136,11 +145,8 @@ Partial Public Class UserControl_DiskShelves_v3
                 For i As Integer = 1 To diskTypeInt
                     If (DiskTypes(i).SelectedItem IsNot Nothing) Then
                         ' The shelf ID is the loop index i, so a shelf keeps its form position,
-                        ' which populateStackInfo later uses to place it. IIf evaluates both
-                        ' arguments, so ThirdPartyCabinetNumbers(i).Text must convert to Integer
-                        ' even when the numeric cabinet is used. Otherwise the Catch message is
-                        ' shown.
-                        shelfrow = FilerDS.DiskShelf.AddDiskShelfRow(shelfType, CUShort(IIf(IsGaldaLorCabinet, CabinetNumbers(i).Value, CInt(ThirdPartyCabinetNumbers(i).Text))), CUShort(CabinetSlots(i).Value), CUShort(i), CUShort(DiskCounts(i).Value), DiskTypes(i).SelectedItem.ToString, "", "", InterconnectType, False, stack, fas)
+                        ' which populateStackInfo later uses to place it.
+                        shelfrow = FilerDS.DiskShelf.AddDiskShelfRow(shelfType, cabinetValues(i), CUShort(CabinetSlots(i).Value), CUShort(i), CUShort(DiskCounts(i).Value), DiskTypes(i).SelectedItem.ToString, "", "", InterconnectType, False, stack, fas)
 
                     End If
                 Next
@@ -168,18 +174,18 @@ Partial Public Class UserControl_DiskShelves_v3
                     For Each ds As FilerDataSet.DiskShelfRow In drs
                         ds.Delete()
                     Next
-                    ' AcceptChanges on the DiskShelf table removes the deleted rows at once
-                    ' instead of keeping them in Deleted state. It also commits any other pending
-                    ' changes in that table.
-                    FilerDS.DiskShelf.AcceptChanges()
 
                     Dim shelfRow As FilerDataSet.DiskShelfRow
                     For i As Integer = 1 To diskTypeInt
                         If (DiskTypes(i).SelectedItem IsNot Nothing) Then
-                            shelfRow = FilerDS.DiskShelf.AddDiskShelfRow(shelfType, CUShort(IIf(IsGaldaLorCabinet, CabinetNumbers(i).Value, CInt(ThirdPartyCabinetNumbers(i).Text))), CUShort(CabinetSlots(i).Value), CUShort(i), CUShort(DiskCounts(i).Value), DiskTypes(i).SelectedItem.ToString, "", "", InterconnectType, False, stack, fas)
+                            shelfRow = FilerDS.DiskShelf.AddDiskShelfRow(shelfType, cabinetValues(i), CUShort(CabinetSlots(i).Value), CUShort(i), CUShort(DiskCounts(i).Value), DiskTypes(i).SelectedItem.ToString, "", "", InterconnectType, False, stack, fas)
 
                         End If
                     Next
+                    ' Once the new rows are built, AcceptChanges on the DiskShelf table removes the
+                    ' deleted rows instead of keeping them in Deleted state. It also commits any
+                    ' other pending changes in that table.
+                    FilerDS.DiskShelf.AcceptChanges()
                 End If
             End If
             ' The DS14 tab is cleared and both stack-type buttons are unchecked, so a second click
@@ -202,9 +208,10 @@ Partial Public Class UserControl_DiskShelves_v3
             ' The raw capacity figure is refreshed only after the new rows are in the tables.
             UpdateRAWSpace()
         Catch ex As Exception
-            ' Any failure ends here: a cast error, a range error or a Nothing row. Rows added
-            ' before the failure stay in the tables, uncommitted.
+            ' Any failure ends here: a cast error, a range error or a Nothing row. A bad cabinet
+            ' text fails before any row is added or deleted, so the tables stay as they were.
             MessageBox.Show("Unable to save the Stack, Save the project, Close and reopen. If the problem persists, please contact Synergy support team")
+            Exit Sub
         End Try
 
         RaiseEvent Updated(Me, Nothing)
@@ -445,7 +452,7 @@ Partial Public Class UserControl_DiskShelves_v3
         updateMe()
     End Sub
 
-    Private Sub NumericUpDown_Slot_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown_Slot_1.ValueChanged, NumericUpDown_Slot_2.ValueChanged, NumericUpDown_Slot_3.ValueChanged, NumericUpDown_Slot_4.ValueChanged, NumericUpDown_Slot_5.ValueChanged
+    Private Sub NumericUpDown_Slot_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown_Slot_1.ValueChanged, NumericUpDown_Slot_2.ValueChanged, NumericUpDown_Slot_3.ValueChanged, NumericUpDown_Slot_4.ValueChanged, NumericUpDown_Slot_5.ValueChanged, NumericUpDown_Slot_6.ValueChanged
         SlotCollisionCheck()
         updateMe()
     End Sub
@@ -606,7 +613,7 @@ Partial Public Class UserControl_DiskShelves_v3
     Private Sub myShelfStackTable_ShelfStackRowDeleted(ByVal sender As Object, ByVal e As FilerDataSet.ShelfStackRowChangeEvent) Handles myShelfStackTable.ShelfStackRowDeleted
 
         If TreeViewAdv_SwitchPorts_A.Visible = True Then
-            populateSwitchPorts(e.Row.ClusterID)
+            populateSwitchPorts(CInt(e.Row("ClusterID", DataRowVersion.Original)))
         Else
             populateInitPort(primaryID, TreeViewAdv_PrimaryInitPorts)
 
