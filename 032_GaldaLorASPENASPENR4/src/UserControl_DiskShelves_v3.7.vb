@@ -83,6 +83,7 @@ Partial Public Class UserControl_DiskShelves_v3
     Private Sub UnmapStackWithFSPort(sender As Syncfusion.Windows.Forms.Tools.TreeViewAdv)
 
         Dim treeNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = sender.SelectedNode
+        If (treeNode Is Nothing) Then Exit Sub
         Dim PortID As Long = TreeUtils.GetNodeID(treeNode)
         Dim StackID As Long = -1
         Dim isChanged As Boolean = False
@@ -292,6 +293,8 @@ Partial Public Class UserControl_DiskShelves_v3
         Dim switchrows As FilerDataSet.FMCLusterSwitchRow() = CType(FilerDS.FMCLusterSwitch.Select("clusterid=" & clusterid), FilerDataSet.FMCLusterSwitchRow())
         Dim switchportrows As FilerDataSet.FCSwitchPortRow()
         Dim tv As Syncfusion.Windows.Forms.Tools.TreeViewAdv
+        TreeViewAdv_SwitchPorts_A.Nodes.Clear()
+        TreeViewAdv_SwitchPorts_B.Nodes.Clear()
         For Each switchrow In switchrows
             ' Switch number 1 feeds tree A and switch 3 feeds tree B. Switches with any other
             ' number add no nodes.
@@ -301,8 +304,8 @@ Partial Public Class UserControl_DiskShelves_v3
                 Else
                     tv = TreeViewAdv_SwitchPorts_B
                 End If
-                ' A tree is cleared only when its switch row exists. If the cluster has no switch
-                ' 3, tree B keeps whatever nodes it held before.
+                ' Both trees are emptied before the loop, so a tree whose switch is missing stays
+                ' empty.
                 tv.Nodes.Clear()
                 ' Every port of this switch is loaded, then filtered by name below.
                 switchportrows = CType(FilerDS.FCSwitchPort.Select("switchID=" & switchrow.SwitchID), FilerDataSet.FCSwitchPortRow())
@@ -492,9 +495,9 @@ Partial Public Class UserControl_DiskShelves_v3
     End Sub
 
     ''' <summary>
-    ''' Marks base shelves that share a disk type, cabinet and slot. The arrays CabinetSlots,
-    ''' CabinetNumbers and DiskTypes are read by shelf index from 1 to 6, and each index refers to
-    ''' the same shelf in all three.
+    ''' Marks base shelves that share a cabinet and slot, whatever their disk types. The arrays
+    ''' CabinetSlots, CabinetNumbers and DiskTypes are read by shelf index from 1 to 6, and each
+    ''' index refers to the same shelf in all three.
     ''' </summary>
     Private Function SlotCollisionCheck() As Boolean
 
@@ -532,14 +535,14 @@ Partial Public Class UserControl_DiskShelves_v3
                         If CabinetNumbers(index2) Is Nothing Then Continue For
 
                         If index = index2 Then Continue For
-                        ' Two shelves are compared only when their selected disk-type items are
-                        ' equal. Equal positions with different disk types are not flagged.
-                        If DiskTypes(index).SelectedItem = DiskTypes(index2).SelectedItem Then
+                        ' Two shelves are compared whatever their disk types, so equal positions
+                        ' with different disk types are flagged too.
+                        If DiskTypes(index2).SelectedItem IsNot Nothing Then
                             Dim slot2 As Long = Convert.ToInt64(CabinetSlots(index2).Value)
                             Dim cab2 As Long = Convert.ToInt64(CabinetNumbers(index2).Value)
-                            ' Cabinet and slot must both match. Shelves 1 and 3 with the same disk
-                            ' type, both in cabinet 2 at slot 5, are flagged, while cabinet 2 slot
-                            ' 5 against cabinet 3 slot 5 is not.
+                            ' Cabinet and slot must both match. Shelves 1 and 3, both in cabinet 2
+                            ' at slot 5, are flagged, while cabinet 2 slot 5 against cabinet 3 slot
+                            ' 5 is not.
                             If slot2 = slot And cab2 = cab Then
                                 ErrorProvider2.SetError(CabinetSlots(index), "Cabinet Slot Position Collision")
                                 ErrorProvider2.SetError(CabinetSlots(index2), "Cabinet Slot Position Collision")
@@ -549,7 +552,7 @@ Partial Public Class UserControl_DiskShelves_v3
                                 ErrorProvider2.SetIconPadding(CabinetSlots(index2), 32)
                                 ' The search stops at the first colliding pair, so at most two
                                 ' slot controls are marked in one pass.
-                                Exit Function
+                                Return True
                             End If
                         End If
                     Next
@@ -600,9 +603,9 @@ Partial Public Class UserControl_DiskShelves_v3
                         If CabinetNumbers_DS4243(index2) Is Nothing Then Continue For
 
                         If index = index2 Then Continue For
-                        ' A collision again requires the same disk-type item and an identical
-                        ' cabinet and slot.
-                        If DiskTypes_DS4243(index).SelectedItem = DiskTypes_DS4243(index2).SelectedItem Then
+                        ' A collision again requires an identical cabinet and slot, whatever the
+                        ' disk types.
+                        If DiskTypes_DS4243(index2).SelectedItem IsNot Nothing Then
                             Dim slot2 As Long = Convert.ToInt64(CabinetSlots_DS4243(index2).Value)
                             Dim cab2 As Long = Convert.ToInt64(CabinetNumbers_DS4243(index2).Value)
                             ' When both cabinet and slot match, both DS4243 slot pickers are
@@ -614,7 +617,7 @@ Partial Public Class UserControl_DiskShelves_v3
                                 ErrorProvider2.SetIconPadding(CabinetSlots_DS4243(index2), 32)
                                 ' Only the first colliding DS4243 pair is marked before the check
                                 ' ends.
-                                Exit Function
+                                Return True
                             End If
                         End If
                     Next
