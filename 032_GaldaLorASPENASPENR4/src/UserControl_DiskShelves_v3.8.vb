@@ -47,23 +47,25 @@ Partial Public Class UserControl_DiskShelves_v3
         If SDS_Globals.ASPEN_Settings("OptionCabinetStartOffset") = 1 Then sCabinetNumber = 1
 
         For i As Long = 1 To 10
-            ' The counter climbs one unit at a time until a 2-unit shelf at sCabinetNumber in this
-            ' shelf's cabinet no longer collides with the primary controller.
-            Do While ASPEN_Util.CabinetCollision(Me.CabinetNumbers_DS2246(i).Value, sCabinetNumber, 2, iCabinet1, iSlot1, RackUnit)
-                sCabinetNumber = sCabinetNumber + 1
-            Loop
-            If oSys.Clustered Then
-                ' The same one-unit skip is applied for the partner controller, after the primary
-                ' check.
-                Do While ASPEN_Util.CabinetCollision(Me.CabinetNumbers_DS2246(i).Value, sCabinetNumber, 2, iCabinet2, iSlot2, RackUnit)
-                    sCabinetNumber = sCabinetNumber + 1
-                Loop
-            End If
             If NextStack Then
                 ' The cabinet is set from shelf 1's current value rather than this shelf's, so all
                 ' wrapped shelves share one cabinet number: shelf 1's plus one.
                 CabinetNumbers_DS2246(i).Value = CabinetNumbers_DS2246(1).Value + 1
             End If
+            Do
+                ' The counter climbs one unit at a time until a 2-unit shelf at sCabinetNumber in this
+                ' shelf's cabinet no longer collides with the primary controller.
+                Do While ASPEN_Util.CabinetCollision(Me.CabinetNumbers_DS2246(i).Value, sCabinetNumber, 2, iCabinet1, iSlot1, RackUnit)
+                    sCabinetNumber = sCabinetNumber + 1
+                Loop
+                If oSys.Clustered Then
+                    ' The same one-unit skip is applied for the partner controller, after the primary
+                    ' check; both are tested again until the shelf collides with neither.
+                    Do While ASPEN_Util.CabinetCollision(Me.CabinetNumbers_DS2246(i).Value, sCabinetNumber, 2, iCabinet2, iSlot2, RackUnit)
+                        sCabinetNumber = sCabinetNumber + 1
+                    Loop
+                End If
+            Loop While oSys.Clustered AndAlso ASPEN_Util.CabinetCollision(Me.CabinetNumbers_DS2246(i).Value, sCabinetNumber, 2, iCabinet1, iSlot1, RackUnit)
             ' Example with offset 0 and no collisions: shelf 1 gets slot 0, shelf 2 slot 2, and so
             ' on up to slot 18 for shelf 10, leaving the counter at 20.
             CabinetSlots_DS2246(i).Value = sCabinetNumber
@@ -130,8 +132,8 @@ Partial Public Class UserControl_DiskShelves_v3
 
     ''' <summary>
     ''' Clears all markers, then compares pairs of shelves that both have a disk type chosen. It
-    ''' marks the slot controls of the first pair that shares the same selected disk type, cabinet
-    ''' number and slot.
+    ''' marks the slot controls of the first pair that shares the same cabinet number and slot,
+    ''' whatever their disk types, and returns True.
     ''' </summary>
     Private Function SlotCollisionCheck_DS2246() As Boolean
 
@@ -157,10 +159,10 @@ Partial Public Class UserControl_DiskShelves_v3
                             If CabinetSlots_DS2246(checkShelf) Is Nothing Then Continue For
                             If CabinetNumbers_DS2246(checkShelf) Is Nothing Then Continue For
                             If hostShelf <> checkShelf Then
-                                ' Shelves are compared only when their selected items are equal,
-                                ' so two different disk types at the same cabinet and slot are not
+                                ' Shelves are compared whatever their selected items, so two
+                                ' different disk types at the same cabinet and slot are also
                                 ' flagged.
-                                If DiskTypes_DS2246(hostShelf).SelectedItem = DiskTypes_DS2246(checkShelf).SelectedItem Then
+                                If DiskTypes_DS2246(checkShelf).SelectedItem IsNot Nothing Then
                                     mySlot = Convert.ToInt64(CabinetSlots_DS2246(checkShelf).Value)
                                     myShelfID = Convert.ToInt64(CabinetNumbers_DS2246(checkShelf).Value)
                                     ' Both the slot and the cabinet must match. Example: shelves 1
@@ -175,7 +177,7 @@ Partial Public Class UserControl_DiskShelves_v3
                                         ErrorProvider2.SetIconPadding(CabinetSlots_DS2246(checkShelf), 32)
                                         ' The check stops at the first collision found, so at most
                                         ' one pair is marked per run.
-                                        Exit Function
+                                        Return True
                                     End If
                                 End If
                             End If
@@ -291,6 +293,12 @@ Partial Public Class UserControl_DiskShelves_v3
             Dim IsThirdParyAllreadyChecked As Boolean = False
             Dim IsIsiolationAllreadyChecked As Boolean = False
             Dim DS4243Stack As FilerDataSet.ShelfStackRow
+            ' Cabinet numbers are read before any row is added or deleted, so a cabinet text that
+            ' is not a number, or a value out of range, fails the save with the tables unchanged.
+            Dim cabinetValues(StackTypeNumber) As UShort
+            For i As Integer = 1 To StackTypeNumber
+                If Me.DiskTypes_DS2246(i).SelectedItem IsNot Nothing Then cabinetValues(i) = Convert.ToUInt16(If(IsGaldaLorCabinet, CabinetNumbers_DS2246(i).Value, CInt(ThirdPartyCabinetNumbers_DS2246(i).Text)))
+            Next
             If (updateMode = 1) Then
                 DS4243Stack = FilerDS.ShelfStack.NewShelfStackRow
                 DS4243Stack.StackType = sStackType
@@ -305,11 +313,10 @@ Partial Public Class UserControl_DiskShelves_v3
                     If Me.DiskTypes_DS2246(i).SelectedItem IsNot Nothing Then
 
                         Dim sShelfModel As String = "DS2246"
-                        ' IsGaldaLorCabinet picks the numeric cabinet control. Otherwise the
-                        ' third-party text goes through CInt, and non-numeric text throws into the
-                        ' Catch. Slot, shelf ID and disk count go through Convert.ToUInt16, so
-                        ' negative values throw as well. Rows with no disk type are skipped.
-                        NewDiskShelf = FilerDS.DiskShelf.AddDiskShelfRow(sShelfModel, IIf(IsGaldaLorCabinet, CabinetNumbers_DS2246(i).Value, CInt(ThirdPartyCabinetNumbers_DS2246(i).Text)), Convert.ToUInt16(CabinetSlots_DS2246(i).Value), Convert.ToUInt16(ShelfId_DS2246(i).Value), Convert.ToUInt16(DiskCounts_DS2246(i).Value), DiskTypes_DS2246(i).SelectedItem.ToString(), "", "", sIOM, False, DS4243Stack, system)
+                        ' The cabinet was read above. Slot, shelf ID and disk count go through
+                        ' Convert.ToUInt16, so negative values throw into the Catch. Rows with no
+                        ' disk type are skipped.
+                        NewDiskShelf = FilerDS.DiskShelf.AddDiskShelfRow(sShelfModel, cabinetValues(i), Convert.ToUInt16(CabinetSlots_DS2246(i).Value), Convert.ToUInt16(ShelfId_DS2246(i).Value), Convert.ToUInt16(DiskCounts_DS2246(i).Value), DiskTypes_DS2246(i).SelectedItem.ToString(), "", "", sIOM, False, DS4243Stack, system)
 
                     End If
                 Next
@@ -325,13 +332,12 @@ Partial Public Class UserControl_DiskShelves_v3
                 DS4243Stack.LocationAB = NewLocation
                 DS4243Stack.StackType = sStackType
 
-                ' Editing replaces all shelves. Calling AcceptChanges on DiskShelf removes the
-                ' deleted rows from the table outright, so a later save does not see them as
-                ' pending deletions.
+                ' Editing replaces all shelves. The AcceptChanges call on DiskShelf after the new
+                ' shelves are built removes the deleted rows from the table outright, so a later
+                ' save does not see them as pending deletions.
                 For Each ds As FilerDataSet.DiskShelfRow In DS4243Stack.GetDiskShelfRows
                     ds.Delete()
                 Next ds
-                FilerDS.DiskShelf.AcceptChanges()
                 For i As Integer = 1 To 10
                     Dim sShelfModel As String = ""
                     ' Empty rows are skipped, so gaps between chosen shelves leave no shelf rows.
@@ -341,7 +347,7 @@ Partial Public Class UserControl_DiskShelves_v3
                         If Me.DiskTypes_DS2246(i).SelectedItem IsNot Nothing Then
                             sShelfModel = "DS2246"
                         End If
-                        NewDiskShelf = FilerDS.DiskShelf.AddDiskShelfRow(sShelfModel, IIf(IsGaldaLorCabinet, CabinetNumbers_DS2246(i).Value, CInt(ThirdPartyCabinetNumbers_DS2246(i).Text)), Convert.ToUInt16(CabinetSlots_DS2246(i).Value), Convert.ToUInt16(ShelfId_DS2246(i).Value), Convert.ToUInt16(DiskCounts_DS2246(i).Value), DiskTypes_DS2246(i).SelectedItem.ToString(), "", "", sIOM, False, DS4243Stack, system)
+                        NewDiskShelf = FilerDS.DiskShelf.AddDiskShelfRow(sShelfModel, cabinetValues(i), Convert.ToUInt16(CabinetSlots_DS2246(i).Value), Convert.ToUInt16(ShelfId_DS2246(i).Value), Convert.ToUInt16(DiskCounts_DS2246(i).Value), DiskTypes_DS2246(i).SelectedItem.ToString(), "", "", sIOM, False, DS4243Stack, system)
                     End If
                 Next
             End If
@@ -550,8 +556,8 @@ Partial Public Class UserControl_DiskShelves_v3
 
     ''' <summary>
     ''' Lays out DS4486 shelves downward from the top of the cabinet, four units apart. The partner
-    ''' controller is checked before the primary, and the counter steps down one unit until no
-    ''' collision remains.
+    ''' controller is checked before the primary, and the counter steps down one unit until it
+    ''' collides with neither.
     ''' </summary>
     Private Sub btnDS4486_CabinetTop_Click(sender As System.Object, e As System.EventArgs) Handles btnDS4486_CabinetTop.Click
 
@@ -581,17 +587,19 @@ Partial Public Class UserControl_DiskShelves_v3
         Dim DS4486RackUnits As Integer = 4
 
         For i As Long = 1 To 10
-            If oSys.Clustered Then
-                Do While ASPEN_Util.CabinetCollision(Me.CabinetNumbers_DS4486(i).Value, sCabinetNumber, DS4486RackUnits, iCabinet2, iSlot2, RackUnit)
-                    sCabinetNumber = sCabinetNumber - 1
-                Loop
-            End If
-            Do While ASPEN_Util.CabinetCollision(Me.CabinetNumbers_DS4486(i).Value, sCabinetNumber, DS4486RackUnits, iCabinet1, iSlot1, RackUnit)
-                sCabinetNumber = sCabinetNumber - 1
-            Loop
             If NextStack Then
                 CabinetNumbers_DS4486(i).Value = CabinetNumbers_DS4486(1).Value + 1
             End If
+            Do
+                If oSys.Clustered Then
+                    Do While ASPEN_Util.CabinetCollision(Me.CabinetNumbers_DS4486(i).Value, sCabinetNumber, DS4486RackUnits, iCabinet2, iSlot2, RackUnit)
+                        sCabinetNumber = sCabinetNumber - 1
+                    Loop
+                End If
+                Do While ASPEN_Util.CabinetCollision(Me.CabinetNumbers_DS4486(i).Value, sCabinetNumber, DS4486RackUnits, iCabinet1, iSlot1, RackUnit)
+                    sCabinetNumber = sCabinetNumber - 1
+                Loop
+            Loop While oSys.Clustered AndAlso ASPEN_Util.CabinetCollision(Me.CabinetNumbers_DS4486(i).Value, sCabinetNumber, DS4486RackUnits, iCabinet2, iSlot2, RackUnit)
             ' Example with offset 0 and no collisions: shelf 1 gets slot 40, shelf 2 gets 36, and
             ' so on down to 4 for shelf 10, leaving the counter at 0.
             CabinetSlots_DS4486(i).Value = sCabinetNumber
