@@ -63,36 +63,39 @@ Partial Public Class UserControl_DiskShelves_v3
 
         For shelfIndex As Long = 1 To 10
 
-            ' Each loop keeps adding one slot to cabinetStartSlot until CabinetCollision returns
-            ' False for the shelf's current cabinet number.
-            If CalreRix.ASPEN_Util.CabinetCollision(CabinetNumbers_DS4486(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits) Then
-                Do
-                    cabinetStartSlot = cabinetStartSlot + 1
-                Loop While CabinetCollision(CabinetNumbers_DS4486(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits)
-            End If
-
-            ' The partner controller is only checked for clustered systems.
-            If stor.Clustered Then
-                If CabinetCollision(CabinetNumbers_DS4486(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits) Then
-                    Do
-                        cabinetStartSlot = cabinetStartSlot + 1
-                    Loop While CabinetCollision(CabinetNumbers_DS4486(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits)
-                End If
-            End If
             ' Once a wrap has happened, this shelf and every later one are moved to the cabinet
             ' after shelf 1's cabinet.
             If maxCabinetIncrement Then
                 CabinetNumbers_DS4486(shelfIndex).Value = CabinetNumbers_DS4486(1).Value + 1
             End If
 
+            Do
+                ' Each loop keeps adding one slot to cabinetStartSlot until CabinetCollision returns
+                ' False for the shelf's current cabinet number.
+                If CalreRix.ASPEN_Util.CabinetCollision(CabinetNumbers_DS4486(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits) Then
+                    Do
+                        cabinetStartSlot = cabinetStartSlot + 1
+                    Loop While CabinetCollision(CabinetNumbers_DS4486(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits)
+                End If
+
+                ' The partner controller is only checked for clustered systems.
+                If stor.Clustered Then
+                    If CabinetCollision(CabinetNumbers_DS4486(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits) Then
+                        Do
+                            cabinetStartSlot = cabinetStartSlot + 1
+                        Loop While CabinetCollision(CabinetNumbers_DS4486(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits)
+                    End If
+                End If
+            Loop While stor.Clustered AndAlso CabinetCollision(CabinetNumbers_DS4486(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits)
+
             CabinetSlots_DS4486(shelfIndex).Value = cabinetStartSlot
 
-            ' Advance one shelf height. With no offset, 36 + 4 = 40 is not above 40, so ten
-            ' shelves fit without wrapping unless collisions pushed them up.
+            ' Advance one shelf height. With no offset, 36 + 4 = 40 is above 38, so ten
+            ' shelves fit, wrapping only after the last, unless collisions pushed them up.
             cabinetStartSlot = cabinetStartSlot + spacing
             ' When the next start passes the top threshold, placement restarts at slot 0. Shelves
             ' that follow then go into the next cabinet.
-            If cabinetStartSlot > (IIf(CalreRix.SDS_Globals.ASPEN_Settings("OptionCabinetStartOffset") = 1, 41, 40)) Then
+            If cabinetStartSlot > (IIf(CalreRix.SDS_Globals.ASPEN_Settings("OptionCabinetStartOffset") = 1, 39, 38)) Then
                 cabinetStartSlot = 0
 
                 maxCabinetIncrement = True
@@ -280,7 +283,7 @@ Partial Public Class UserControl_DiskShelves_v3
                     End If
                     ' Rebuilt rows hang off the existing stack row ss, so the stack keeps its
                     ' StackID and StackNumber.
-                    drow = FilerDS.DiskShelf.AddDiskShelfRow(diskType, IIf(IsGaldaLorCabinet, CabinetNumbers_DS4486(j).Value, CInt(ThirdPartyCabinetNumbers_DS4486(j).Text)), Convert.ToUInt16(CabinetSlots_DS4486(j).Value), Convert.ToUInt16(ShelfId_DS4486(j).Value), Convert.ToUInt16(DiskCounts_DS4486(j).Value), DiskTypes_DS4486(j).SelectedItem.ToString, "", "", modulesPerShelf, False, ss, storRow)
+                    drow = FilerDS.DiskShelf.AddDiskShelfRow(diskType, If(IsGaldaLorCabinet, CabinetNumbers_DS4486(j).Value, CInt(ThirdPartyCabinetNumbers_DS4486(j).Text)), Convert.ToUInt16(CabinetSlots_DS4486(j).Value), Convert.ToUInt16(ShelfId_DS4486(j).Value), Convert.ToUInt16(DiskCounts_DS4486(j).Value), DiskTypes_DS4486(j).SelectedItem.ToString, "", "", modulesPerShelf, False, ss, storRow)
                 Next
 
             End If
@@ -383,14 +386,12 @@ Partial Public Class UserControl_DiskShelves_v3
                             If CabinetSlots_DS4486(j) Is Nothing Then Continue For
                             If CabinetNumbers_DS4486(j) Is Nothing Then Continue For
                             If i <> j Then     ' don't compare the shelf to itself!
-                                ' Two shelves are compared only when the same disk type is
-                                ' selected in both.
-                                If DiskTypes_DS4486(i).SelectedItem = DiskTypes_DS4486(j).SelectedItem Then ' we are good to check against each other
+                                ' Two shelves are compared whatever their disk types.
+                                If DiskTypes_DS4486(j).SelectedItem IsNot Nothing Then ' we are good to check against each other
                                     slot = CLng(CabinetSlots_DS4486(j).Value)
                                     cabNum = CLng(CabinetNumbers_DS4486(j).Value)
                                     ' A collision means the same cabinet number and the same slot.
-                                    ' For example, shelves 3 and 5 both at cabinet 1, slot 8 with
-                                    ' the same disk type.
+                                    ' For example, shelves 3 and 5 both at cabinet 1, slot 8.
                                     If slot = masterSlot And cabNum = masterCabNum Then ' collision
                                         ErrorProvider2.SetError(CabinetSlots_DS4486(i), "Cabinet Slot Position Collision")
                                         ErrorProvider2.SetError(CabinetSlots_DS4486(j), "Cabinet Slot Position Collision")
@@ -398,7 +399,7 @@ Partial Public Class UserControl_DiskShelves_v3
                                         ErrorProvider2.SetIconPadding(CabinetSlots_DS4486(j), 32)
                                         ' The check stops at the first colliding pair found, so at
                                         ' most one pair is marked per run.
-                                        Exit Function
+                                        Return True
                                     End If
                                 End If
                             End If
@@ -542,23 +543,25 @@ Partial Public Class UserControl_DiskShelves_v3
 
 
         For shelfIndex As Long = 1 To 10
-            If stor.Clustered Then
-                If CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits) Then
-                    Do
-                        cabinetStartSlot = cabinetStartSlot - 1
-                    Loop While CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits)
-                End If
-            End If
-            If CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits) Then
-                Do
-                    cabinetStartSlot = cabinetStartSlot - 1
-                Loop While CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits)
-            End If
-
             'check to make sure the cabinet has space available. If not, place the shelf in another cabinet
             If maxCabinetIncrement Then
                 CabinetNumbers_DS4246(shelfIndex).Value = CabinetNumbers_DS4246(1).Value + 1
             End If
+
+            Do
+                If stor.Clustered Then
+                    If CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits) Then
+                        Do
+                            cabinetStartSlot = cabinetStartSlot - 1
+                        Loop While CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits)
+                    End If
+                End If
+                If CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits) Then
+                    Do
+                        cabinetStartSlot = cabinetStartSlot - 1
+                    Loop While CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits)
+                End If
+            Loop While stor.Clustered AndAlso CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits)
 
             CabinetSlots_DS4246(shelfIndex).Value = cabinetStartSlot
             cabinetStartSlot = cabinetStartSlot - spacing
@@ -602,24 +605,26 @@ Partial Public Class UserControl_DiskShelves_v3
 
         For shelfIndex As Long = 1 To 10
 
-            If CalreRix.ASPEN_Util.CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits) Then
-                Do
-                    cabinetStartSlot = cabinetStartSlot + 1
-                Loop While CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits)
-            End If
-
-            If stor.Clustered Then
-                If CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits) Then
-                    Do
-                        cabinetStartSlot = cabinetStartSlot + 1
-                    Loop While CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits)
-                End If
-            End If
-
-
             If maxCabinetIncrement Then
                 CabinetNumbers_DS4246(shelfIndex).Value = CabinetNumbers_DS4246(1).Value + 1
             End If
+
+            Do
+                If CalreRix.ASPEN_Util.CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits) Then
+                    Do
+                        cabinetStartSlot = cabinetStartSlot + 1
+                    Loop While CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits)
+                End If
+
+                If stor.Clustered Then
+                    If CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits) Then
+                        Do
+                            cabinetStartSlot = cabinetStartSlot + 1
+                        Loop While CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, secondaryCabNum, secondaryCabSlot, controllerRackUnits)
+                    End If
+                End If
+            Loop While stor.Clustered AndAlso CabinetCollision(CabinetNumbers_DS4246(shelfIndex).Value, cabinetStartSlot, spacing, primaryCabNum, primaryCabSlot, controllerRackUnits)
+
             CabinetSlots_DS4246(shelfIndex).Value = cabinetStartSlot
             cabinetStartSlot = cabinetStartSlot + spacing
             ' Ten shelves from slot 0 end at 36. The next start, 40, is above 38, so the wrap
