@@ -218,6 +218,12 @@ Public Class UserControl_FCSwitch
             If RadioButton_TypeE.Checked = True Then
                 Return SDS_Globals.FCPortType.E_Port
             End If
+            If RadioButton_TypeEX.Checked = True Then
+                Return SDS_Globals.FCPortType.EX_Port
+            End If
+            If RadioButton_TypeTE.Checked = True Then
+                Return SDS_Globals.FCPortType.TE_Port
+            End If
             If RadioButton_TypeF.Checked = True Then
                 Return SDS_Globals.FCPortType.F_Port
             End If
@@ -450,7 +456,7 @@ Public Class UserControl_FCSwitch
 
         ' The bound is inclusive and currentPort serves as the counter. With a start of 1 and a
         ' portCount of 48, ports named 1 through 48 are created.
-        For currentPort = currentPort To portCount
+        For currentPort = currentPort To If(aswitch.Manufacturer = "Cisco", portCount, portCount - 1)
 
             ' By default, Select skips rows in the Deleted state. The ports deleted just above
             ' therefore do not stop their numbers from being created again.
@@ -634,7 +640,7 @@ Public Class UserControl_FCSwitch
     Public Sub UpdateMeModule()
         Dim moduleSameSlot As FilerDataSet.FCSwitchModuleRow()
 
-        If currentSwitchID < 0 Then
+        If currentModuleID < 0 Then
             CalreRix.ASPEN_Util.UpdateSaveButton(Button_AddModule, ASPEN_Util.SaveMode.Add)
         Else
             CalreRix.ASPEN_Util.UpdateSaveButton(Button_AddModule, ASPEN_Util.SaveMode.Update)
@@ -686,9 +692,9 @@ Public Class UserControl_FCSwitch
     End Sub
 
     Private Sub TextBox_SwitchName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_SwitchName.TextChanged
-        ' Clear removes the errors of every control on this provider, not just the name's, before
+        ' Only the name's error is cleared here, so a pending port-count error remains when
         ' UpdateMe checks again.
-        ErrorProvider1.Clear()
+        ErrorProvider1.SetError(TextBox_SwitchName, "")
         UpdateMe()
     End Sub
 
