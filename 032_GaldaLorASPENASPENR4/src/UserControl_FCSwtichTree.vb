@@ -727,7 +727,7 @@ Private Sub TreeViewAdv1_NodeEditorValidating(ByVal sender As System.Object, ByV
 			Else
 				e.ContinueEditing = False
 			End If
-			e.ContinueEditing = False
+			Exit Sub
 		End If
 
 		fcswitchRow = Me.FilerDS.FCSwitch.FindBySwitchID(TreeUtils.GetNodeID(e.Node))
