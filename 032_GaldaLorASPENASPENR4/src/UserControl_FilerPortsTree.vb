@@ -95,10 +95,10 @@ Public Class UserControl_FilerPortsTree
             Case DataRowAction.Add
                 Try
                     ' The filer is placed under its cluster's node, and any exception is
-                    ' swallowed, so a failed insert leaves the tree without that filer.
+                    ' traced, so a failed insert leaves the tree without that filer.
                     TreeUtils.AddNodeToTree(e.Row.Hostname, e.Row.FilerID, SDS_Globals.NodeType.Filer, e.Row.ClusterID, SDS_Globals.NodeType.Cluster, TreeViewAdv1, -1, True)
                 Catch ex As Exception
-
+                    Trace.TraceError("Could not add filer {0} to the tree: {1}", e.Row.FilerID, ex)
                 End Try
             ' Removal is done in FilerRowDeleting, while the row's FilerID can still be read.
             Case DataRowAction.Delete
