@@ -334,7 +334,11 @@ Partial Public Class UserControl_Filers
                 If Clustered Then
                     helper.AddDiskAllocationRow(int2000OnBoardDiskTypeSelected, PartnerFilerRow.FilerID)
                 End If
+            ElseIf cab <> String.Empty Then
+                helper.AdjustDiskAllocationForInternalDisk(cab, CInt(StorageSystemRow.ClusterID), slot)
             End If
+        ElseIf cab <> String.Empty Then
+            helper.AdjustDiskAllocationForInternalDisk(cab, CInt(StorageSystemRow.ClusterID), slot)
         End If
 
         ' Refreshes the control from the data that was just saved.
@@ -500,13 +504,12 @@ Partial Public Class UserControl_Filers
                     AddPCICard(fdr, ipSpaceRow, Bay, pcicard, cardtype)
 
                 Else
-                    ' The stored card is replaced only when both its description and its type
-                    ' differ from the selection; if just one of them differs, the existing card is
-                    ' kept.
+                    ' The stored card is replaced when its description or its type differs from
+                    ' the selection; otherwise the existing card is kept.
                     Dim pciAlreadyThere As FilerDataSet.PCICardsRow = FilerDS.PCICards.Select("FilerID = " & fdr.FilerID & " AND Slot = " & Bay)(0)
 
                     'Is this already the card there?
-                    If pciAlreadyThere.CardDescription <> pcicard AndAlso pciAlreadyThere.CardType <> cardtype Then
+                    If pciAlreadyThere.CardDescription <> pcicard OrElse pciAlreadyThere.CardType <> cardtype Then
 
                         'No, it is not
                         deletePCICard(fdr.FilerID, Bay)
