@@ -107,7 +107,7 @@ Partial Public Class UserControl_Filers
                 Else
                     TextBox_PrimaryCabinet.Text = primary_cab
                     TextBox_PartnerCabinet.Text = partner_cab
-                    TextBox_PrimaryCabinet.Enabled = partnerEnabledValue
+                    TextBox_PrimaryCabinet.Enabled = True
                 End If
             End If
 
@@ -593,6 +593,8 @@ Partial Public Class UserControl_Filers
 
     End Sub
 
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
     ''' <summary>
     ''' InitializeComponent must run first, because the lines after it use designer-created
     ''' components. It then keeps the catalogue in DM1 (Load binds BindingSource1 to it), a
@@ -606,7 +608,11 @@ Partial Public Class UserControl_Filers
         ' Add any initialization after the InitializeComponent() call.
         Me.DM1 = CalreRix.SynergyDataManager.getInstance.getDM()
         Me.myStorageSystemTable = FilerDS.StorageSystem
-        Me.ErrorProvider2.Icon = System.Drawing.Icon.FromHandle(My.Resources.Resource1.Alert_or_Warning_1_16_n_p.GetHicon())
+        ' The error provider keeps a copy of the icon; the Windows handle is destroyed (user32
+        ' exists on Windows only).
+        Dim hIcon As IntPtr = My.Resources.Resource1.Alert_or_Warning_1_16_n_p.GetHicon()
+        Me.ErrorProvider2.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
 
     End Sub
 
