@@ -52,7 +52,8 @@ Partial Public Class UserControl_Filers
 
     ''' <summary>
     ''' Recomputes the save button state from the error texts that ErrorProvider1 holds for the two
-    ''' hostname boxes and the two serial boxes. Almost every handler below ends by calling it, so
+    ''' hostname boxes and the two serial boxes, and that ErrorProvider2 holds for the two serial
+    ''' boxes. Almost every handler below ends by calling it, so
     ''' any edit refreshes the button. A record with CurrentRecordID &gt;= 0 gets one of the
     ''' Modified modes and a negative ID gets one of the NotModified modes. In each pair the
     ''' ErrorExist mode is chosen if any of the four boxes has a non-empty error.
@@ -62,8 +63,8 @@ Partial Public Class UserControl_Filers
 
         If ErrorProvider1.GetError(TextBox_Hostname) <> "" Then isError = True
         If ErrorProvider1.GetError(TextBox_PartnerHostname) <> "" Then isError = True
-        If ErrorProvider1.GetError(TextBox_PrimarySerial) <> "" Then isError = True
-        If ErrorProvider1.GetError(TextBox_PartnerSerial) <> "" Then isError = True
+        If ErrorProvider1.GetError(TextBox_PrimarySerial) <> "" Or ErrorProvider2.GetError(TextBox_PrimarySerial) <> "" Then isError = True
+        If ErrorProvider1.GetError(TextBox_PartnerSerial) <> "" Or ErrorProvider2.GetError(TextBox_PartnerSerial) <> "" Then isError = True
 
         If CurrentRecordID >= 0 Then
             CalreRix.ASPEN_Util.UpdateSaveButton(Button_Save, IIf(isError, CalreRix.ASPEN_Util.SaveMode.Modified_ErrorExist, CalreRix.ASPEN_Util.SaveMode.Modified_Save), "")
@@ -611,10 +612,10 @@ Partial Public Class UserControl_Filers
         End If
         Dim switchId As Long
         Dim switchName As String
-        Dim srcPortID As Long
-        Dim destPortID1 As Long
-        Dim srcPortID2 As Long
-        Dim destPortID2 As Long
+        Dim srcPortID As Long = -1
+        Dim destPortID1 As Long = -1
+        Dim srcPortID2 As Long = -1
+        Dim destPortID2 As Long = -1
         Dim linkPortID As Long
 
         'the PCIID for fabric mc swtich A FVCI card 
