@@ -95,9 +95,8 @@ Partial Public Class UserControl_FilersTree
             Case DataRowAction.Change
                 TreeUtils.ChangeTreeNode(e.Row.vFilerID, NodeType.MultiStoreType, Me.TreeViewAdv_MultiStore, e.Row.Name)
             Case DataRowAction.Delete
-                ' Removes the currently selected node rather than one found by vFilerID, so it
-                ' relies on the delete having been started from that selected node.
-                TreeUtils.DeleteTreeNode(Me.TreeViewAdv_MultiStore.SelectedNode)
+                ' Nothing is removed here: MultiStoreDeleteNodeHandler removes the node of the
+                ' vFiler it deleted, which need not be the selected node.
             Case DataRowAction.Commit
             Case Else
         End Select
@@ -122,12 +121,8 @@ Partial Public Class UserControl_FilersTree
             Case DataRowAction.Change
                 TreeUtils.ChangeTreeNode(e.Row.VIF_ID, NodeType.vifType, Me.TreeViewAdv_Network, e.Row.Name)
             Case DataRowAction.Delete
-                If Not Me.TreeViewAdv_Network.SelectedNode Is Nothing Then
-                    ' Requires the selected node to have a parent, and removes it from the
-                    ' parent's child collection cast to ArrayList; as with MultiStore, the
-                    ' selected node is assumed to be the deleted row's node.
-                    CType(Me.TreeViewAdv_Network.SelectedNode.Parent.Nodes, ArrayList).Remove(Me.TreeViewAdv_Network.SelectedNode)
-                End If
+                ' Tree removal for a deleted VIF happens in myVIFTable_VIFRowDeleting, by ID,
+                ' while the row can still be read.
             Case Else
         End Select
     End Sub
@@ -347,7 +342,7 @@ Partial Public Class UserControl_FilersTree
                             nodeImage = ImageID.QTree
                             'check here is qtree is mirror or vault , then change the Image
                             If qtr.IsSnapMirrorIdNull() = False Or qtr.IsSnapVaultIdNull = False Then
-                                If qtr.SnapMirrorId > -1 Or qtr.SnapVaultId > -1 Then
+                                If (Not qtr.IsSnapMirrorIdNull() AndAlso qtr.SnapMirrorId > -1) OrElse (Not qtr.IsSnapVaultIdNull AndAlso qtr.SnapVaultId > -1) Then
                                     nodeImage = ImageID.snapmirrored_QTree
                                 End If
                             End If
@@ -443,9 +438,9 @@ Partial Public Class UserControl_FilersTree
             loadVIFAndNICInVIF(rowVIF.VIF_ID, tnN)
         Next
         For Each rowNif As FilerDataSet.NetworkInterfaceRow In FilerDS.NetworkInterface.Select("vifID=" & vifID)
-            ' NICs with a VLAN tag of -1 or lower go inside the VIF; tagged ones are already
+            ' NICs with no VLAN tag or a tag of -1 or lower go inside the VIF; tagged ones are already
             ' listed at IP-space level by PopulateFilersTreeViews, so each NIC shows once.
-            If rowNif.VLANTag <= -1 Then
+            If rowNif.IsVLANTagNull OrElse rowNif.VLANTag <= -1 Then
 
 
                 TreeUtils.AddNodeToTree(rowNif.Name, rowNif.IfaceID, rowNif.InterfaceType, VIFtn, ImageID.NIC, Windows.Forms.SortOrder.None)
