@@ -9,6 +9,8 @@ Imports Syncfusion.Windows.Forms.Tools
 Partial Public Class UserControl_FilersTree
     Inherits SDSBaseUserControl
 
+    Private netTreeLastMenu As System.Windows.Forms.ContextMenu
+
 
 #Region "Network Tree Events"
 #Region "Right Click Handlers"
@@ -57,7 +59,9 @@ Partial Public Class UserControl_FilersTree
     Private Sub TreeViewAdv_Network_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv_Network.MouseUp
         Dim menu_NetTree As System.Windows.Forms.ContextMenu
         If e.Button = Windows.Forms.MouseButtons.Right And FilerDS.StorageSystem.Rows.Count > 0 Then
+            If Not netTreeLastMenu Is Nothing Then netTreeLastMenu.Dispose()
             menu_NetTree = New ContextMenu()
+            netTreeLastMenu = menu_NetTree
             Dim p As System.Drawing.Point = New System.Drawing.Point(e.X, e.Y)
             Dim tn As TreeNodeAdv = Me.TreeViewAdv_Network.GetNodeAtPoint(p)
             Dim ni As TreeUtils.NodeInfo
@@ -121,7 +125,8 @@ Partial Public Class UserControl_FilersTree
                     Case SDS_Globals.NodeType.Cluster, SDS_Globals.NodeType.Controller, SDS_Globals.NodeType.NetworkEthernetPort
                     Case Else
                         If tn.Text <> "default-ipspace" Then
-                            menu_NetTree.MenuItems.Add("Delete", AddressOf DeleteNetworkHandler)
+                            Dim deleteItem As System.Windows.Forms.MenuItem = menu_NetTree.MenuItems.Add("Delete", AddressOf DeleteNetworkHandler)
+                            deleteItem.Tag = tn
                         End If
                 End Select
             End If
@@ -195,10 +200,13 @@ Partial Public Class UserControl_FilersTree
     ''' </summary>
     Public Sub DeleteNetworkHandler(ByVal sender As Object, ByVal e As EventArgs)
         Dim currentNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = TreeViewAdv_Network.SelectedNode
+        If TypeOf sender Is System.Windows.Forms.MenuItem AndAlso TypeOf CType(sender, System.Windows.Forms.MenuItem).Tag Is TreeNodeAdv Then
+            currentNode = CType(CType(sender, System.Windows.Forms.MenuItem).Tag, TreeNodeAdv)
+        End If
         Dim typeString As String = GetNodeString(currentNode)
         Dim deleteString As String = typeString & " " & currentNode.Text
         Dim nodeID As Object = GetNodeID(currentNode)
-        If MsgBox("Are you sure you want to delete " + deleteString + "?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "Delete " & GetNodeString(currentNode)) = MsgBoxResult.Yes Then
+        If MsgBox("Are you sure you want to delete " + deleteString + "?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Delete " & GetNodeString(currentNode)) = MsgBoxResult.Yes Then
             Dim vifRow As FilerDataSet.VIFRow
             Dim niRow As FilerDataSet.NetworkInterfaceRow
             Select Case GetNodeType(currentNode)
@@ -256,7 +264,7 @@ Partial Public Class UserControl_FilersTree
         If Not IsDroppable(currentSourceNode, e.HighlightNode, 0) Then
             ' When the target cannot accept the source, the top half of the node is treated as
             ' edge area and the node itself is not highlighted.
-            treeViewStorageDragHighlightTracker.EdgeSensitivityOnTop = e.HighlightNode.Bounds.Height / 2
+            treeViewNetworkDragHighlightTracker.EdgeSensitivityOnTop = e.HighlightNode.Bounds.Height / 2
             e.ShowSelectionHighlight = False
         Else
             ' For an allowed target only the top quarter counts as the edge, so most of the node
@@ -487,10 +495,10 @@ Partial Public Class UserControl_FilersTree
                         vifRow.ParentVIFID = -1
                         vifRow.IPSpaceID = helper.GetDefaultIPSpaceID(vifRow.FilerID)
                         vifRow.Level = 1
-                        ' For a drop on a controller the node is moved again, relative to the tree
+                        ' For a drop on a controller the node is moved again, into the tree
                         ' node of the default IP space, and that node's children are re-sorted.
                         Dim nn As TreeNodeAdv = TreeUtils.FindTreeNodeByID(vifRow.IPSpaceID, SDS_Globals.NodeType.IPSpace, TreeViewAdv_Network.Root, True)
-                        sourceNode.Move(nn, NodePositions.Next)
+                        sourceNode.Move(nn.Nodes)
                         nn.SortOrder = SortOrder.Ascending
                         nn.Sort()
                     Case SDS_Globals.NodeType.IPSpace
@@ -515,7 +523,7 @@ Partial Public Class UserControl_FilersTree
             Case SDS_Globals.NodeType.NetworkVIFPort
                 ' The duplicate check covers VIFs on the same filer only; single quotes in the
                 ' label are doubled so the DataTable filter string stays valid.
-                If FilerDS.VIF.Select("Name = '" + Replace(CType(e, Syncfusion.Windows.Forms.Tools.TreeNodeAdvEditEventArgs).Label, "'", "''") & "' AND FilerID = " & FilerDS.VIF.FindByVIF_ID(GetNodeID(CType(e, Syncfusion.Windows.Forms.Tools.TreeNodeAdvEditEventArgs).Node)).FilerID).Length > 0 Then
+                If FilerDS.VIF.Select("Name = '" + Replace(CType(e, Syncfusion.Windows.Forms.Tools.TreeNodeAdvEditEventArgs).Label, "'", "''") & "' AND FilerID = " & FilerDS.VIF.FindByVIF_ID(GetNodeID(CType(e, Syncfusion.Windows.Forms.Tools.TreeNodeAdvEditEventArgs).Node)).FilerID & " AND VIF_ID <> " & GetNodeID(CType(e, Syncfusion.Windows.Forms.Tools.TreeNodeAdvEditEventArgs).Node)).Length > 0 Then
                     CType(e, Syncfusion.Windows.Forms.Tools.TreeNodeAdvCancelableEditEventArgs).Cancel = True
                     res = MsgBox("Duplicate VIF name", MsgBoxStyle.Critical Or MsgBoxStyle.RetryCancel Or MsgBoxStyle.Question, "Duplicate name")
                     If res = MsgBoxResult.Retry Then
@@ -523,7 +531,6 @@ Partial Public Class UserControl_FilersTree
                     Else
                         e.ContinueEditing = False
                     End If
-                    e.ContinueEditing = False
                     Exit Sub
                 End If
                 ' Reached only when no row matched; the row takes the new name, and AcceptChanges
