@@ -128,7 +128,7 @@ Partial Public Class UserControl_FilersTree
                 End If
 
                 ' Rename is offered only for objects whose data row has ExistingObject False;
-                ' clusters never get it, and types not listed always do. Each lookup reads its row
+                ' clusters never get it, and types not listed do if a node was clicked. Each lookup reads its row
                 ' by GetNodeID(node) and uses it directly, so a matching row is required.
                 Select Case nodeInfo.Type
                     Case NodeType.Cluster
@@ -155,13 +155,13 @@ Partial Public Class UserControl_FilersTree
                         l = FilerDS.LUN.FindByLUNID(GetNodeID(node))
                         If Not l.ExistingObject Then contextMenu_Tree_Network.MenuItems.Add("Rename", New System.EventHandler(AddressOf RenameNodeHandler))
                     Case Else
-                        contextMenu_Tree_Network.MenuItems.Add("Rename", New System.EventHandler(AddressOf RenameNodeHandler))
+                        If Not node Is Nothing Then contextMenu_Tree_Network.MenuItems.Add("Rename", New System.EventHandler(AddressOf RenameNodeHandler))
                 End Select
 
                 ' Controllers never get Delete, and controllers and clusters never get Copy.
-                If nodeInfo.Type <> NodeType.Controller Then _
+                If Not node Is Nothing AndAlso nodeInfo.Type <> NodeType.Controller Then _
                     contextMenu_Tree_Network.MenuItems.Add("Delete", New System.EventHandler(AddressOf DeleteNodeHandler))
-                If (nodeInfo.Type <> NodeType.Controller AndAlso nodeInfo.Type <> NodeType.Cluster) Then _
+                If (Not node Is Nothing AndAlso nodeInfo.Type <> NodeType.Controller AndAlso nodeInfo.Type <> NodeType.Cluster) Then _
                     contextMenu_Tree_Network.MenuItems.Add("Copy", New System.EventHandler(AddressOf NodeCopyHandler))
 
                 ' Paste is never offered on a cluster, even when bPaste_Enable is True.
