@@ -515,7 +515,7 @@ Partial Public Class UserControl_FilersTree
 
                 Dim tempRow As FilerDataSet.LUNRow
                 tempRow = FilerDS.LUN.FindByLUNID(id)
-                If FilerDS.FlexVol.Select("Name = '" + Replace(temp_tn_string, "'", "''") + "' AND FilerID = " + tempRow.FilerID.ToString).Length > 0 Then
+                If FilerDS.LUN.Select("Name = '" + Replace(temp_tn_string, "'", "''") + "' AND VolumeID = " + tempRow.VolumeID.ToString + " AND QtreeID = " + tempRow.QtreeID.ToString).Length > 0 Then
                     MsgBox("Replace is not allowed since a same LUN name is already exist.")
                     Return False
                 Else
@@ -528,7 +528,7 @@ Partial Public Class UserControl_FilersTree
 
                 Dim tempRow As FilerDataSet.QtreeRow
                 tempRow = FilerDS.Qtree.FindByQtreeID(id)
-                If FilerDS.FlexVol.Select("Name = '" + Replace(temp_tn_string, "'", "''") + "' AND FilerID = " + tempRow.FilerID.ToString).Length > 0 Then
+                If FilerDS.Qtree.Select("Name = '" + Replace(temp_tn_string, "'", "''") + "' AND VolumeID = " + tempRow.VolumeID.ToString).Length > 0 Then
                     MsgBox("Replace is not allowed since a same Qtree name is already exist.")
                     Return False
                 Else
@@ -552,7 +552,7 @@ Partial Public Class UserControl_FilersTree
             findResult = replaceNode(tn, findString, replaceWith, isIgnoreCase)
             If findResult = False Then
                 Dim messageBoxVB2 As Microsoft.VisualBasic.MsgBoxResult
-                messageBoxVB2 = MsgBox("Do you want to continue replace others?", Microsoft.VisualBasic.MsgBoxStyle.OkCancel + Microsoft.VisualBasic.MsgBoxStyle.Critical + Microsoft.VisualBasic.MsgBoxStyle.Question, "Replace All Continue")
+                messageBoxVB2 = MsgBox("Do you want to continue replace others?", Microsoft.VisualBasic.MsgBoxStyle.OkCancel + Microsoft.VisualBasic.MsgBoxStyle.Question, "Replace All Continue")
                 If messageBoxVB2 = MsgBoxResult.Cancel Then
                     Exit Sub
                 End If
