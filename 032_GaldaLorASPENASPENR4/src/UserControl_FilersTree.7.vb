@@ -134,6 +134,7 @@ Partial Public Class UserControl_FilersTree
             Case NodeType.FLEXVOL
                 If Not ASPEN_Util.IsValidAggrVolName(e.Label) Then
                     msgResponse = MsgBox("Invalid volume name", vbOKCancel Or vbYesNo Or vbCritical Or vbQuestion, "Invalid name")
+                    e.Cancel = True
                     If msgResponse = MsgBoxResult.Retry Then
                         e.ContinueEditing = True
                     Else
@@ -181,14 +182,15 @@ Partial Public Class UserControl_FilersTree
                     e.ContinueEditing = False
                     e.Cancel = True
                 Else
-                    ' The duplicate search here reads the FlexVol table for the same filer. On
-                    ' Retry only e.Cancel is set, and on Cancel only ContinueEditing is cleared.
-                    If FilerDS.FlexVol.Select("Name = '" & e.Label.Replace("'", "''") & "' AND FilerID = " & row.FilerID).Length > 0 Then
+                    ' The duplicate search here reads the LUN table for the same volume and qtree.
+                    ' Both answers restore the old label, and Retry reopens the editor.
+                    If FilerDS.LUN.Select("Name = '" & e.Label.Replace("'", "''") & "' AND VolumeID = " & row.VolumeID & " AND QtreeID = " & row.QtreeID).Length > 0 Then
                         'duplicate lun name
                         msgResponse = MsgBox("Duplicate LUN name", vbOKCancel Or vbYesNo Or vbCritical Or vbQuestion, "Duplicate name")
+                        'cancel edit
+                        e.Cancel = True
                         If msgResponse = MsgBoxResult.Retry Then
-                            'cancel edit
-                            e.Cancel = True
+                            e.ContinueEditing = True
                         Else
                             e.ContinueEditing = False
                         End If
@@ -200,9 +202,9 @@ Partial Public Class UserControl_FilersTree
                         RaiseEvent ShowLUN(Me, args)
                     End If
                 End If
-            ' The qtree branch repeats the LUN logic, including the FlexVol-table duplicate
-            ' search. A successful rename also updates any replication relationship that uses this
-            ' qtree as its destination.
+            ' The qtree branch repeats the LUN logic, with the duplicate search on the Qtree
+            ' table for the same volume. A successful rename also updates any replication
+            ' relationship that uses this qtree as its destination.
             Case NodeType.QTREE
                 'same routine as LUN :-(
                 Dim row As QtreeRow = FilerDS.Qtree.FindByQtreeID(GetNodeID(e.Node))
@@ -215,12 +217,13 @@ Partial Public Class UserControl_FilersTree
                     e.ContinueEditing = False
                     e.Cancel = True
                 Else
-                    If FilerDS.FlexVol.Select("Name = '" & e.Label.Replace("'", "''") & "' AND FilerID = " & row.FilerID).Length > 0 Then
+                    If FilerDS.Qtree.Select("Name = '" & e.Label.Replace("'", "''") & "' AND VolumeID = " & row.VolumeID).Length > 0 Then
                         'duplicate qtree name
                         msgResponse = MsgBox("Duplicate qtree name", vbOKCancel Or vbYesNo Or vbCritical Or vbQuestion, "Duplicate name")
+                        'cancel edit
+                        e.Cancel = True
                         If msgResponse = MsgBoxResult.Retry Then
-                            'cancel edit
-                            e.Cancel = True
+                            e.ContinueEditing = True
                         Else
                             e.ContinueEditing = False
                         End If
@@ -230,16 +233,16 @@ Partial Public Class UserControl_FilersTree
                         row.AcceptChanges()
 
                         '##############SM start
-                        If row.SnapMirrorId > -1 Then
+                        If Not row.IsSnapMirrorIdNull AndAlso row.SnapMirrorId > -1 Then
 
                         ' The destination qtree name stored for the SnapMirror or SnapVault
-                        ' relationship is updated through helper. An ID of -1 or lower skips the
-                        ' update.
+                        ' relationship is updated through helper. A null ID, or one of -1 or lower,
+                        ' skips the update.
                         helper.UpdateSnapMirrorDestQtreeName(row.SnapMirrorId, row.Name)
 
                         End If
 
-                        If row.SnapVaultId > -1 Then
+                        If Not row.IsSnapVaultIdNull AndAlso row.SnapVaultId > -1 Then
                         helper.UpdateSnapVaultDestQtreeName(row.SnapVaultId, row.Name)
 
                         End If
@@ -480,7 +483,7 @@ Partial Public Class UserControl_FilersTree
                     TreeUtils.AddNodeToTree(e.Row.Name, CType(e.Row.LUNID, Long), NodeType.LUN, CType(IIf(e.Row.QtreeID < 0, e.Row.VolumeID, e.Row.QtreeID), Long), CType(IIf(e.Row.QtreeID < 0, NodeType.FLEXVOL, NodeType.QTREE), SDS_Globals.NodeType), TreeViewAdv_Storage, 8, True)
                 Catch ex As Exception
                     ' Recovery is offered only when the LUN was meant to sit in a qtree and the
-                    ' add failed. Other failures are swallowed and leave no node.
+                    ' add failed. Other failures are reported and leave no node.
                     If (e.Row.QtreeID >= 0) Then
                         Dim response As System.Windows.Forms.DialogResult = MsgBox("Found orphaned LUN that was supposed to be in a Qtree.  Do you want to place this LUN (" & e.Row.Name & ") in the volume (" & e.Row.FlexVolRow.Name & ")?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "Orphaned LUN on " & e.Row.FilerRow.Hostname)
                         If response = System.Windows.Forms.DialogResult.Yes Then
@@ -496,6 +499,8 @@ Partial Public Class UserControl_FilersTree
                             FilerDS.LUN.AcceptChanges()
 
                         End If
+                    Else
+                        MsgBox("Unable to add LUN (" & e.Row.Name & ") to the tree: " & ex.Message, MsgBoxStyle.Critical, "LUN not shown")
                     End If
                 End Try
             Case DataRowAction.Change
@@ -504,6 +509,7 @@ Partial Public Class UserControl_FilersTree
                 helper.RecalcVolumeSizes(e.Row.VolumeID)
                 Dim vmNode, oldparent, newParent As Syncfusion.Windows.Forms.Tools.TreeNodeAdv
                 vmNode = TreeUtils.FindTreeNodeByID(e.Row.LUNID, NodeType.LUN, TreeViewAdv_Storage.Root, True)
+                If vmNode Is Nothing Then Return
                 oldparent = vmNode.Parent
                 If Not vmNode Is Nothing AndAlso vmNode.Text <> e.Row.Name Then vmNode.Text = e.Row.Name
                 ' The node is moved only when the parent's type or ID no longer matches the row.
