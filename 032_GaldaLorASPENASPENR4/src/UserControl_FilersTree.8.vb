@@ -74,7 +74,7 @@ Partial Public Class UserControl_FilersTree
                     ' An ID of -1 or less means no link. For example, SnapMirrorId 5 with
                     ' SnapVaultId -1 gives colour 35, while both at -1 keep the default 33.
                     If Not e.Row.IsSnapMirrorIdNull Or Not e.Row.IsSnapVaultIdNull Then
-                        If e.Row.SnapMirrorId > -1 Or e.Row.SnapVaultId > -1 Then
+                        If (Not e.Row.IsSnapMirrorIdNull AndAlso e.Row.SnapMirrorId > -1) OrElse (Not e.Row.IsSnapVaultIdNull AndAlso e.Row.SnapVaultId > -1) Then
                             ColorIndex = 35
                         End If
                     End If
@@ -196,9 +196,8 @@ Partial Public Class UserControl_FilersTree
 
     ''' <summary>
     ''' Mirrors IP space rows into both the multistore and network trees, always under the owning
-    ''' filer and with colour 12. Change renames the node in both trees. Delete does not look up a
-    ''' node by ID; it removes whatever node is selected in each tree, so the IP space node must be
-    ''' the selected one.
+    ''' filer and with colour 12. Change renames the node in both trees. Delete does nothing here
+    ''' because delete_ipspace_handler removes the nodes by ID while the row can still be read.
     ''' </summary>
     Public Sub add_ipspace_handler(ByVal sender As Object, ByVal e As IPSpaceRowChangeEvent) Handles myIPSpaceTable.IPSpaceRowChanged
 
@@ -219,15 +218,8 @@ Partial Public Class UserControl_FilersTree
                 TreeUtils.ChangeTreeNode(e.Row.IPSpaceID, NodeType.IPSpace, Me.TreeViewAdv_Network, e.Row.Name)
 
             Case DataRowAction.Delete
-                ' Removing through Parent.Nodes needs the selected node to have a parent.
-                If Not TreeViewAdv_Network.SelectedNode Is Nothing Then
-                    'delete node from network tree
-                    TreeViewAdv_Network.SelectedNode.Parent.Nodes.Remove(TreeViewAdv_Network.SelectedNode)
-                End If
-                If Not TreeViewAdv_MultiStore.SelectedNode Is Nothing Then
-                    'delete node from vfiler tree
-                    TreeViewAdv_MultiStore.SelectedNode.Parent.Nodes.Remove(TreeViewAdv_MultiStore.SelectedNode)
-                End If
+                ' Tree removal for a deleted IP space happens in delete_ipspace_handler, while the
+                ' row can still be read.
 
             Case DataRowAction.Commit
                 'nothing to do
@@ -237,11 +229,11 @@ Partial Public Class UserControl_FilersTree
     End Sub
 
     ''' <summary>
-    ''' Runs before the row is removed. It searches the storage and multistore trees from their
+    ''' Runs before the row is removed. It searches the network and multistore trees from their
     ''' roots for a node with this IP space ID and removes each node it finds.
     ''' </summary>
     Public Sub delete_ipspace_handler(ByVal sender As Object, ByVal e As IPSpaceRowChangeEvent) Handles myIPSpaceTable.IPSpaceRowDeleting
-        Dim myTreeNode As TreeNodeAdv = TreeUtils.FindTreeNodeByID(e.Row.IPSpaceID, NodeType.IPSpace, Me.TreeViewAdv_Storage.Root, True)
+        Dim myTreeNode As TreeNodeAdv = TreeUtils.FindTreeNodeByID(e.Row.IPSpaceID, NodeType.IPSpace, Me.TreeViewAdv_Network.Root, True)
         If Not myTreeNode Is Nothing Then
             myTreeNode.Remove()
         End If
@@ -254,8 +246,8 @@ Partial Public Class UserControl_FilersTree
     ''' <summary>
     ''' Mirrors network interface rows into the network tree. The colour comes from the interface
     ''' type, and the parent is either the IP space node or the virtual interface node. Change
-    ''' reparents the node when needed, re-sorts its siblings and renames it. Delete removes the
-    ''' selected network node.
+    ''' reparents the node when needed, re-sorts its siblings and renames it. Delete does nothing
+    ''' here because myNetworkTable_NetworkInterfaceRowDeleting removes the node by ID.
     ''' </summary>
     Public Sub add_network_handler(ByVal sender As Object, ByVal e As NetworkInterfaceRowChangeEvent) Handles myNetworkTable.NetworkInterfaceRowChanged
 
@@ -329,9 +321,8 @@ Partial Public Class UserControl_FilersTree
 
 
             Case DataRowAction.Delete
-                If Not TreeViewAdv_Network.SelectedNode Is Nothing Then
-                    TreeViewAdv_Network.SelectedNode.Parent.Nodes.Remove(TreeViewAdv_Network.SelectedNode)
-                End If
+                ' Tree removal for a deleted interface happens in
+                ' myNetworkTable_NetworkInterfaceRowDeleting, while the row can still be read.
 
 
             Case DataRowAction.Commit
