@@ -162,10 +162,9 @@ Partial Public Class UserControl_FilersTree
                         StatusBarpanel.Text = "Deleting " & aggr.Name & "........"
                         CType(StatusBarpanel, System.Windows.Forms.Control).Visible = True
                         CType(StatusBarpanel, System.Windows.Forms.Control).Refresh()
-
-                        aggr.Delete()
                     End If
                 End If
+                aggr.Delete()
             Next
             ' AcceptChanges commits the deleted aggregate rows, so they leave the table instead of
             ' staying in the Deleted state.
@@ -353,7 +352,7 @@ Partial Public Class UserControl_FilersTree
         End If
 
         Dim myVlanID As Object
-        ' Loops until the input is an integer no greater than 4095, or until the user enters
+        ' Loops until the input is a whole number from 0 to 4095, or until the user enters
         ' nothing. A cancelled InputBox returns an empty string, which leaves the method without
         ' adding a row.
         Do
@@ -367,6 +366,10 @@ Partial Public Class UserControl_FilersTree
                     ' A number too large for CInt raises an exception. It is caught and treated
                     ' the same as a value over 4095, so the prompt repeats.
                     Dim value As Integer = CInt(myVlanID)
+                    If value < 0 OrElse CDbl(myVlanID) <> value Then
+                        MsgBox("Invalid VLAN ID! Please input a whole number from 0 to 4095.")
+                        Continue Do
+                    End If
                     If value > 4095 Then
                         MsgBox("Invalid VLAN ID! Value should be less than 4095")
                         Continue Do
@@ -442,12 +445,12 @@ Partial Public Class UserControl_FilersTree
         Dim filerID As Int64 = 0
         Dim dr As System.Windows.Forms.DialogResult
 
-        ' Unlike the VIF handler, a non-controller node only triggers the message. The dialog
-        ' still opens, and filerID stays 0.
+        ' As in the VIF handler, a non-controller node shows the message and adds nothing.
         If NodeAttributes.GetNodeType(tN) = SDS_Globals.NodeType.FILER Then
             filerID = NodeAttributes.GetNodeID(tN)
         Else
             MsgBox("uh-oh... ipspace parent is not a controller.")
+            Exit Sub
         End If
 
         dr = ipspace_dialog.ShowDialog()
