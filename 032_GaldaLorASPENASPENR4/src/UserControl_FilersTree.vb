@@ -71,6 +71,11 @@ Partial Public Class UserControl_FilersTree
     Private currentSourceNode As TreeNodeAdv
 
     ''' <summary>
+    ''' Node that was right-clicked to open the MultiStore context menu; Nothing for empty space.
+    ''' </summary>
+    Private contextMenuNode As TreeNodeAdv
+
+    ''' <summary>
     ''' Gives the MultiStore tracker the shared highlighter color for its insertion marker.
     ''' </summary>
     Private Sub treeView_Multistore_DragHighlightTracker_QueryDragInsertInfo(ByVal sender As System.Object, ByVal args As Syncfusion.Windows.Forms.Tools.QueryDragInsertInfoEventArgs)
@@ -110,6 +115,7 @@ Partial Public Class UserControl_FilersTree
             Dim p As Point = New Point(e.X, e.Y)
 
             Dim selectedNode As TreeNodeAdv = Me.TreeViewAdv_MultiStore.GetNodeAtPoint(p)
+            contextMenuNode = selectedNode
             Dim selectedNodeinfo As TreeUtils.NodeInfo
             ' A click on empty space is treated as a Controller node with ID 0, so it yields the
             ' "Add Controller" entry.
@@ -201,12 +207,12 @@ Partial Public Class UserControl_FilersTree
                 Case SDS_Globals.NodeType.MultiStore
                     ' -1 is passed as the first argument and the vFiler ID as the second.
                     Dim args As New CalreRix.ShowMultiStoreEventArgs(-1, id)
-                    RaiseEvent ShowMultiStore(e, args)
+                    RaiseEvent ShowMultiStore(Me, args)
 
                 Case SDS_Globals.NodeType.FlexVol
 
                     Dim args As New CalreRix.ShowFlexvolEventArgs(id)
-                    RaiseEvent ShowFlexVol(e, args)
+                    RaiseEvent ShowFlexVol(Me, args)
 
             End Select
 
@@ -222,7 +228,7 @@ Partial Public Class UserControl_FilersTree
         Dim filerID As Long
         Dim idrow As FilerDataSet.IPSpaceRow
         Dim myDialogResult As DialogResult
-        Dim selectedNode As TreeNodeAdv = Me.TreeViewAdv_MultiStore.SelectedNode
+        Dim selectedNode As TreeNodeAdv = contextMenuNode
 
         Dim selectedNodeParent As TreeNodeAdv = selectedNode.Parent
         filerID = 0
@@ -330,22 +336,20 @@ Partial Public Class UserControl_FilersTree
         currentSourceNode = Nothing
 
         If Not IsNothing(targetNode) Then
-            ' At drop time the button is already released, so KeyState 4 means Shift alone; then
-            ' the tree node is not moved, but the data rows below are still reassigned.
-            If e.KeyState <> 4 Then
-                Select Case myDropPosition
-                    ' All three positions make the dragged node a child of the target; Above and
-                    ' Below do not insert it as a sibling.
-                    Case TreeViewDropPositions.AboveNode
-                        draggedNode.Move(targetNode.Nodes)
-                    Case TreeViewDropPositions.BelowNode
-                        draggedNode.Move(targetNode.Nodes)
-                    Case TreeViewDropPositions.OnNode
-                        draggedNode.Move(targetNode.Nodes)
-                        targetNode.Expand()
+            ' The tree node is moved whatever keys are held (KeyState 4, Shift alone, included),
+            ' as the data rows below are reassigned in every case.
+            Select Case myDropPosition
+                ' All three positions make the dragged node a child of the target; Above and
+                ' Below do not insert it as a sibling.
+                Case TreeViewDropPositions.AboveNode
+                    draggedNode.Move(targetNode.Nodes)
+                Case TreeViewDropPositions.BelowNode
+                    draggedNode.Move(targetNode.Nodes)
+                Case TreeViewDropPositions.OnNode
+                    draggedNode.Move(targetNode.Nodes)
+                    targetNode.Expand()
 
-                End Select
-            End If
+            End Select
         End If
 
         myTreeview.SelectedNode = draggedNode
@@ -471,7 +475,7 @@ Partial Public Class UserControl_FilersTree
     ''' deleted and committed before the tree node is removed.
     ''' </summary>
     Public Sub MultiStoreDeleteNodeHandler(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim node As TreeNodeAdv = TreeViewAdv_MultiStore.SelectedNode
+        Dim node As TreeNodeAdv = contextMenuNode
         Dim node_info As String = GetNodeString(node) & ": " & node.Text
         If node.HasChildren Then
             MsgBox("You must delete or move all sub-containers in " & node_info, MsgBoxStyle.Critical, Title:="Cannot delete " & node_info)
@@ -558,7 +562,7 @@ Partial Public Class UserControl_FilersTree
                 End If
                 ' Node types other than interfaces, IP configs and VIFs end up with an empty
                 ' tooltip text.
-                ToolTip1.SetToolTip(TreeViewAdv_Network, String.Format(StrBuf))
+                ToolTip1.SetToolTip(TreeViewAdv_Network, StrBuf)
                 ToolTip1.Active = True
             End If
         End If
