@@ -204,7 +204,7 @@ Partial Public Class UserControl_Flexvols
             Me.NumericUpDown_FractionalReserve.Value = 100
             Me.CheckBox_AutoDelete.Checked = False
             Me.CheckBox_AutoGrow.Checked = False
-            Me.ComboBox_TryFirst.SelectedText = ""
+            Me.ComboBox_TryFirst.SelectedIndex = -1
             If CBool(SDS_Globals.ASPEN_Settings("OptionAutoSizeVolumeContainer")) Then
                 Me.CheckBox_AutoSize.Checked = True
             End If
@@ -225,14 +225,16 @@ Partial Public Class UserControl_Flexvols
             Me.NumericUpDown_SnapReserve.Value = 20
             Me.CheckBox_AutoSize.Checked = False
             ' The filer's model and ONTAP version pick the platform binding row that supplies the
-            ' minimum root volume size, so a filer must be selected before choosing the root
-            ' preset.
-            Dim model As String = FilerDS.Filer.FindByFilerID(Me.ComboBox_Filer.SelectedValue).Model
-            Dim ontver As String = FilerDS.Filer.FindByFilerID(Me.ComboBox_Filer.SelectedValue).ONTAPVersion
-            ' The unit is set to GiB before the size so that MinRootVolume_GiB is read in the unit
-            ' it is given in.
-            Me.VolumeUnit = "GiB"
-            Me.VolumeSize = SynergyDataManager.getInstance.getPlatformOSBindingRow(model, ontver).MinRootVolume_GiB
+            ' minimum root volume size, so that size is applied only when a filer is selected.
+            Dim filerRow As FilerDataSet.FilerRow = FilerDS.Filer.FindByFilerID(Me.ComboBox_Filer.SelectedValue)
+            If filerRow IsNot Nothing Then
+                Dim model As String = filerRow.Model
+                Dim ontver As String = filerRow.ONTAPVersion
+                ' The unit is set to GiB before the size so that MinRootVolume_GiB is read in the unit
+                ' it is given in.
+                Me.VolumeUnit = "GiB"
+                Me.VolumeSize = SynergyDataManager.getInstance.getPlatformOSBindingRow(model, ontver).MinRootVolume_GiB
+            End If
 
         Else
             Me.NumericUpDown_SnapReserve.Value = x
