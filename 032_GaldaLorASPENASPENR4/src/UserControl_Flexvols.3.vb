@@ -209,7 +209,7 @@ Partial Public Class UserControl_Flexvols
     ''' <summary>
     ''' Copies every control into a FlexVol row. With id &gt;= 0 it edits the row with that key
     ''' between BeginEdit and EndEdit; with the default -1 it builds a new row and adds it to the
-    ''' table. Button_Save_Click ignores the return value.
+    ''' table. It returns 1 when the row is saved and 0 when saving fails.
     ''' </summary>
     Private Function MakeDataRows(Optional ByVal id As Integer = -1) As UInteger
         Dim row As FilerDataSet.FlexVolRow
@@ -316,11 +316,12 @@ Partial Public Class UserControl_Flexvols
                 row.VolumePreset = "SnapVaultDest"
             End If
 
-            ' Any preset other than root clears the row's root flag and also clears RootAggr on
-            ' its aggregate, in a separate edit of the aggregate row.
+            ' Any preset other than root clears the row's root flag; if the row was the root
+            ' volume, it also clears RootAggr on its aggregate, in a separate edit of the aggregate row.
             If row.VolumePreset <> "root" Then
+                Dim wasRoot As Boolean = Not row.IsRootVolumeNull() AndAlso row.RootVolume
                 row.RootVolume = False
-                If row.AggregateRow.RootAggr Then
+                If wasRoot AndAlso row.AggregateRow.RootAggr Then
                     Dim aggrRow As FilerDataSet.AggregateRow = row.AggregateRow
                     aggrRow.BeginEdit()
                     aggrRow.RootAggr = False
@@ -374,12 +375,15 @@ Partial Public Class UserControl_Flexvols
             If setRoot Then
                 NASAW_Utils.setRootVolume(row)
             End If
+            Return 1UI
 
         Catch ex As ConstraintException
             ' Constraint violations go to the shared handler; any other exception only shows a
-            ' message box. Neither is rethrown, so the caller continues as if the save happened.
+            ' message box. Neither is rethrown; a pending edit is cancelled and 0 is returned.
+            If id >= 0 Then row.CancelEdit()
             ASPEN_Util.HandleEx(ex)
         Catch ex As Exception
+            If id >= 0 Then row.CancelEdit()
             MessageBox.Show("Unable to save the Volume, Save the project, Close and reopen. If the problem persists, please contact Synergy support team")
         End Try
 
@@ -681,6 +685,7 @@ Partial Public Class UserControl_Flexvols
         ' SelectedValue is Nothing while nothing is selected, and the filter is left unchanged in
         ' that case.
         If ComboBox_Filer.SelectedValue Is Nothing Then Exit Sub
+        If DVaggrs Is Nothing Then Exit Sub
 
         ' The aggregate selection is cleared before the filter changes, so no aggregate from the
         ' previous controller stays selected.
@@ -747,9 +752,9 @@ Partial Public Class UserControl_Flexvols
             Exit Sub
         End If
 
-        MakeDataRows(CurrentRecordID)
+        ' Updated is raised only when MakeDataRows saved the row.
+        If MakeDataRows(CurrentRecordID) = 0 Then Exit Sub
 
-        ' Updated is raised even when MakeDataRows caught an exception and showed an error.
         RaiseEvent Updated(Me, Nothing)
 
         SetStatus()
