@@ -449,8 +449,8 @@ Public Class UserControl_Hosts
 
     ''' <summary>
     ''' Writes the HBA form into a new or existing row under currentHostRecordID. A
-    ''' ConstraintException from the add, such as a HostID with no matching host, is reported in a
-    ''' message box and the row is not added. An existing row is changed in place and then accepted.
+    ''' ConstraintException from the add, or the InvalidConstraintException of a HostID with no
+    ''' matching host, is reported in a message box and the row is not added. An existing row is changed in place and then accepted.
     ''' </summary>
     Private Sub MakeHBADataRows()
         Dim row As CalreRix.FilerDataSet.HBARow
@@ -480,6 +480,8 @@ Public Class UserControl_Hosts
                 row.AcceptChanges()
             End If
         Catch ex As System.Data.ConstraintException
+            MsgBox("Host this HBA is destined for does not exist.  Was it deleted?" & vbLf & "HBA information not saved.", MsgBoxStyle.Exclamation, "HBA Information Not Saved")
+        Catch ex As System.Data.InvalidConstraintException
             MsgBox("Host this HBA is destined for does not exist.  Was it deleted?" & vbLf & "HBA information not saved.", MsgBoxStyle.Exclamation, "HBA Information Not Saved")
         End Try
 
