@@ -650,10 +650,10 @@ Public Class UserControl_LUNs
         TextBox_FractionalReservePct.Text = FilerDS.FlexVol.FindByFlexVolID(row.VolumeID).FractionalReserve
 
         Dim iGroupRow As FilerDataSet.IGroupMappedLUNRow
-        ' Selects this on the raw PresetValue, not on the defaulted LUNPreset. For iGroup LUNs
+        ' Selects this on PresetValue, treating a null value as iGroup. For iGroup LUNs
         ' each mapping row's name is matched exactly against the list; names that are not in the
         ' filtered list are skipped silently.
-        Select Case row.PresetValue
+        Select Case If(row.IsPresetValueNull(), "iGroup", row.PresetValue)
             Case "iGroup"
                 RadioButton_iGroup.Checked = True
                 ListBox_MappedTo.SelectedItems.Clear()
@@ -770,7 +770,12 @@ Public Class UserControl_LUNs
             Else
                 ErrorProvider1.SetError(TextBox_LUNName, "")
             End If
-        ElseIf LUNPreset <> "iGroup" AndAlso MountPoint Like "[A-Za-z]:" Then
+        Else
+            ' The name or the volume is empty, so any earlier duplicate-name error is removed.
+            ErrorProvider1.SetError(TextBox_LUNName, "")
+        End If
+
+        If LUNPreset <> "iGroup" AndAlso MountPoint Like "[A-Za-z]:" Then
             ErrorProvider1.SetError(TextBox_MountPoint, "A LUN's drive letter cannot contain a trailing ':' when using SnapDrive for Windows")
             If SaveButtonMode = SaveMode.Edit Then
                 SaveButtonMode = SaveMode.Disable
@@ -780,9 +785,7 @@ Public Class UserControl_LUNs
             End If
 
         Else
-            ' This branch runs when the name or the volume is empty, so any earlier duplicate-name
-            ' or drive-letter error is removed.
-            ErrorProvider1.SetError(TextBox_LUNName, "")
+            ' No drive-letter problem, so any earlier drive-letter error is removed.
             ErrorProvider1.SetError(TextBox_MountPoint, "")
         End If
 
@@ -924,9 +927,9 @@ Public Class UserControl_LUNs
                     'lets first delete all existing rows in the IGroupMappedLUN table for this LUN
                     Dim iGroupRow As FilerDataSet.IGroupMappedLUNRow
                     For Each iGroupRow In newRow.GetIGroupMappedLUNRows
-                        ' A mapping row is kept only if its MappedTo value is found in the list's
-                        ' SelectedItems collection; every other row is deleted.
-                        If ListBox_MappedTo.SelectedItems.Contains(iGroupRow.MappedTo) Then
+                        ' A mapping row is kept only if its MappedTo name matches a selected
+                        ' item in the list; every other row is deleted.
+                        If ListBox_MappedTo.SelectedIndices.Contains(ListBox_MappedTo.FindStringExact(iGroupRow.MappedTo)) Then
                             'do nothing
                         Else
                             iGroupRow.Delete()
