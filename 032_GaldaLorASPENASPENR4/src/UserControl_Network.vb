@@ -245,9 +245,9 @@ Public Class UserControl_Network
                 ni = FilerDS.NetworkInterface.FindByIfaceID(CurrentRecordID)
                 ni.BeginEdit()
             End If
-            ' The name is copied only when the row's own InterfaceType is VIFType. Otherwise the
-            ' row keeps its existing name.
-            If ni.InterfaceType = CalreRix.SDS_Globals.NodeType.VIFType Then
+            ' The name is copied for a new row, or when the row's own InterfaceType is VIFType.
+            ' Otherwise an existing row keeps its existing name.
+            If CurrentRecordID < 0 OrElse ni.InterfaceType = CalreRix.SDS_Globals.NodeType.VIFType Then
                 ni.Name = InterfaceName
             End If
             ni.IPAddress = IPAddress
