@@ -407,6 +407,7 @@ Public Class UserControl_OSSV
         SrcPath = ""
         DestQtree = ""
         currentRecordID = -1
+        UpdateMe()
     End Sub
 
     ''' <summary>
@@ -430,6 +431,7 @@ Public Class UserControl_OSSV
         Me.Populate(srcRow)
 
         currentRecordID = byID
+        UpdateMe()
 
     End Sub
 
@@ -448,6 +450,11 @@ Public Class UserControl_OSSV
 
             'To get the deleted row to go away
             FilerDS.OSSV.AcceptChanges()
+
+            If byID = currentRecordID Then
+                currentRecordID = -1
+                UpdateMe()
+            End If
 
         End If
 
