@@ -30,9 +30,9 @@ Partial Public Class UserControl_Options
 
         Me.OptionsDV = New DataView(Me.FilerDS.Options)
 
-        Me.ComboBox_Controller.DataSource = Me.FilerDV
         Me.ComboBox_Controller.DisplayMember = "HostName"
         Me.ComboBox_Controller.ValueMember = "FilerID"
+        Me.ComboBox_Controller.DataSource = Me.FilerDV
 
         ' Sorting by name keeps the grid order stable when rows are added; BindGrid repeats the
         ' same sort on its new view.
