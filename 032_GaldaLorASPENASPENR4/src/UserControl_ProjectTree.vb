@@ -41,6 +41,8 @@ Public Class UserControl_ProjectTree
 	Public Event ShowCustomer(sender As Object, e As ShowCustomerEventArgs)
 
     Private Sub TreeViewAdv_Projects_Disposed(sender As Object, e As EventArgs) Handles TreeViewAdv_Projects.Disposed
+        Me.CustTable = Nothing
+        Me.ProjTable = Nothing
     End Sub
 
     ''' <summary>
@@ -79,8 +81,8 @@ Public Class UserControl_ProjectTree
             Dim myContextMenu As New ContextMenu
             'Get the node info for the mouse location
             Dim pt As New Point(e.X, e.Y)
-            ' On right-click the menu is built for the node under the cursor, but the handlers it
-            ' calls act on SelectedNode.
+            ' On right-click the node under the cursor is selected, so the handlers of the menu
+            ' built for it, which act on SelectedNode, act on that node.
             Dim selectedNodeAdv As TreeNodeAdv = Me.TreeViewAdv_Projects.GetNodeAtPoint(pt)
             'Get the NodeInfo from the user's selected node  
             Dim nodeInfo As TreeUtils.NodeInfo
@@ -91,6 +93,7 @@ Public Class UserControl_ProjectTree
             Else
                 ' Every node carries a NodeInfo in its Tag, set in PopulateProjectTree.
                 nodeInfo = DirectCast(selectedNodeAdv.Tag, TreeUtils.NodeInfo)
+                Me.TreeViewAdv_Projects.SelectedNode = selectedNodeAdv
             End If
 
             'Translate MouseEventArgs to a point for the context menu
