@@ -132,6 +132,7 @@ Category("GaldaLor")> _
 
     Private Sub Button_Clear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Clear.Click
 
+        Me.CurrentRecordID = -1
         Me.Controller = ""
         Me.Volume = ""
         Me.QtreeName = ""
@@ -256,6 +257,8 @@ Category("GaldaLor")> _
             Else
                 ErrorProvider1.SetError(TextBox_QtreeName, "")
             End If
+        Else
+            ErrorProvider1.SetError(TextBox_QtreeName, "")
         End If
         ' An empty name applies the same fallback as a duplicate, e.g. a new record with no name
         ' ends in Clear mode.
