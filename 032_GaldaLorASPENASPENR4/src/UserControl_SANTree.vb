@@ -31,7 +31,7 @@ Public Class UserControl_SANTree
     ''' </summary>
     Public Event ShowHost(ByVal sender As Object, ByVal e As CalreRix.ShowHostEventArgs)
     ''' <summary>
-    ''' Carries the parent host's ID and the HBA's ID; the Add HBA menu item sends the selected
+    ''' Carries the parent host's ID and the HBA's ID; the Add HBA menu item sends the clicked
     ''' host's ID and -1 for the HBA.
     ''' </summary>
     Public Event ShowHBA(ByVal sender As Object, ByVal e As CalreRix.ShowHBAEventArgs)
@@ -121,9 +121,10 @@ Public Class UserControl_SANTree
 
     ''' <summary>
     ''' Sibling index of the node whose tooltip was last set, starting at -1 so the first node
-    ''' hovered always sets a tooltip; the text is rebuilt only when the hovered index changes.
+    ''' hovered always sets a tooltip; the text is rebuilt only when the hovered node changes.
     ''' </summary>
     Private oldNodeIndex As Integer = -1
+    Private oldNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = Nothing
     Private Sub TreeViewAdv_Hosts_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv_Hosts.MouseMove
         Dim currentNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = TreeViewAdv_Hosts.GetNodeAtPoint(e.X, e.Y)
         If currentNode Is Nothing Then Exit Sub
@@ -134,14 +135,15 @@ Public Class UserControl_SANTree
             Dim matchObject As Integer = currentNode.Index
 
 
-            If matchObject <> oldNodeIndex Then
+            If currentNode IsNot oldNode Then
                 oldNodeIndex = matchObject
+                oldNode = currentNode
                 If ToolTip1 Is Nothing = False And ToolTip1.Active = True Then
                     ToolTip1.Active = False
                 End If
                 ' Tooltip text is the node's NodeInfo.TypeString, a colon and the node label, and
                 ' it is set on the whole tree control rather than per node.
-                ToolTip1.SetToolTip(TreeViewAdv_Hosts, String.Format(NI.TypeString & ": " & currentNode.Text))
+                ToolTip1.SetToolTip(TreeViewAdv_Hosts, NI.TypeString & ": " & currentNode.Text)
                 ToolTip1.Active = True
 
             End If
@@ -171,6 +173,7 @@ Public Class UserControl_SANTree
                 NI = New TreeUtils.NodeInfo(CalreRix.SDS_Globals.NodeType.unknown_type, 0)
             Else
                 NI = CType(CurrentNode.Tag, TreeUtils.NodeInfo)
+                TreeViewAdv_Hosts.SelectedNode = CurrentNode
             End If
 
             ' The point is converted to screen and then back to this control's client coordinates
@@ -190,7 +193,7 @@ Public Class UserControl_SANTree
             End Select
             ContextMenu1.MenuItems.Add("-")
             ' Rename, Delete and Expand All appear only when at least one host exists, and their
-            ' handlers act on the tree's SelectedNode, not on the node under the cursor.
+            ' handlers act on the tree's SelectedNode, which the right-click on a node set to it.
             If FilerDS.Host.Rows.Count > 0 Then
                 ContextMenu1.MenuItems.Add("Rename", AddressOf RenameNodeHandler)
                 ContextMenu1.MenuItems.Add("Delete", AddressOf DeleteNodeHandler)
@@ -271,6 +274,7 @@ Public Class UserControl_SANTree
     ''' </summary>
     Public Sub RenameNodeHandler(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim TN As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = TreeViewAdv_Hosts.SelectedNode
+        If TN Is Nothing Then Exit Sub
 
 
         Select Case TreeUtils.GetNodeType(TN)
@@ -292,6 +296,7 @@ Public Class UserControl_SANTree
     ''' </summary>
     Public Sub DeleteNodeHandler(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim TN As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = TreeViewAdv_Hosts.SelectedNode
+        If TN Is Nothing Then Exit Sub
 
         Dim DeleteNodeIDText As String = TreeUtils.GetNodeString(TN) & " " & TN.Text
         'Check for children before deletion
@@ -339,6 +344,8 @@ Public Class UserControl_SANTree
 
                                 ' delete 
                                 HostRowToDelete.Delete()
+                            Else
+                                Exit Sub
                             End If
                         Else
                             ' delete row
@@ -416,6 +423,7 @@ Public Class UserControl_SANTree
     ''' </summary>
     Public Sub ExpandAllBelow(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim TN As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = TreeViewAdv_Hosts.SelectedNode
+        If TN Is Nothing Then Exit Sub
         TN.ExpandAll()
 
     End Sub
@@ -430,7 +438,7 @@ Public Class UserControl_SANTree
     End Sub
 
     ''' <summary>
-    ''' The menu item is only offered on host nodes, so the selected node's ID is the host ID for
+    ''' The menu item is only offered on host nodes, so the clicked node's ID is the host ID for
     ''' the new HBA, whose own ID is sent as -1.
     ''' </summary>
     Public Sub add_hba_via_menu_handler(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -581,7 +589,6 @@ Public Class UserControl_SANTree
                     Else
                         e.ContinueEditing = False
                     End If
-                    e.ContinueEditing = False
                     Exit Sub
                 End If
 
