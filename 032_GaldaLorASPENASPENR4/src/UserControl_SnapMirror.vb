@@ -359,10 +359,10 @@ Public Class UserControl_SnapMirror
             End If
         End If
 
-        ' With either volume missing the mode is upgraded and the aggregate check below is
+        ' With either volume missing Save is disabled and the aggregate check below is
         ' skipped, since that check needs both volume rows.
         If (SrcVolume = "") Or (DestVolume = "") Then
-            ASPEN_Util.UpdateSaveButton(Me.Button_Save, IIf(Me.currentRecordID < 0, ASPEN_Util.SaveMode.SAVE_Enabled, ASPEN_Util.SaveMode.SAVE_Editing), "")
+            ASPEN_Util.UpdateSaveButton(Me.Button_Save, ASPEN_Util.SaveMode.SAVE_Disabled, "")
             Return
         End If
 
@@ -401,7 +401,7 @@ Public Class UserControl_SnapMirror
                     ' pick again.
                     Me.SrcVolume = ""
                     Me.DestVolume = ""
-                    ASPEN_Util.UpdateSaveButton(Me.Button_Save, IIf(Me.currentRecordID < 0, ASPEN_Util.SaveMode.SAVE_Enabled, ASPEN_Util.SaveMode.SAVE_Editing), "")
+                    ASPEN_Util.UpdateSaveButton(Me.Button_Save, ASPEN_Util.SaveMode.SAVE_Disabled, "")
                 End If
             Else
                 ' In this fallback branch a mismatch only shows a warning and leaves both volumes
@@ -624,15 +624,21 @@ Public Class UserControl_SnapMirror
         If (Outstanding <> "") Then
             Outstr &= IIf(Outstr <> "", ",", "") & "outstanding=" & Outstanding & " "
             cRow.outstanding = Outstanding
+        Else
+            cRow.outstanding = ""
         End If
         If (Throttle <> "") Then
             Outstr &= IIf(Outstr <> "", ",", "") & "kbs=" & Throttle & " "
             cRow.Throttle = Throttle
+        Else
+            cRow.Throttle = -1
         End If
         ' wsize
         If (WindowSize <> "") Then
             Outstr &= IIf(Outstr <> "", ",", "") & "wsize=" & WindowSize & " "
             cRow.wsize = WindowSize
+        Else
+            cRow.wsize = ""
         End If
         cRow.Options = Outstr
 
@@ -738,6 +744,12 @@ Public Class UserControl_SnapMirror
         DestQtree = ""
         Throttle = ""
         SrcVolume = ""
+        Outstanding = ""
+        WindowSize = ""
+        SchedMinute = ""
+        SchedHour = ""
+        SchedDOM = ""
+        SchedDOW = ""
         CheckBox_NonQtree.Checked = False
         CheckBoxAdv_SyncSnapMirror.Checked = False
         currentRecordID = -1
@@ -751,6 +763,7 @@ Public Class UserControl_SnapMirror
         ' disabled.
         UpdateMe()
         If (Not Me.Button_Save.Enabled) Then Return
+        If Throttle <> "" AndAlso Not IsNumeric(Throttle) Then Return
 
         MakeDataRows()
         RaiseEvent Updated(Me, Nothing)
@@ -849,8 +862,8 @@ Public Class UserControl_SnapMirror
     End Sub
 
     Private Sub TextBox_KBS_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_KBS.TextChanged
-        ' An empty box clears the error; any non-numeric text marks it, although Save is not
-        ' blocked by this mark.
+        ' An empty box clears the error; any non-numeric text marks it, and Save refuses such
+        ' text.
         If Throttle <> "" AndAlso Not IsNumeric(Throttle) Then
             ErrorProvider1.SetError(TextBox_KBS, "Not a valid number")
         Else
