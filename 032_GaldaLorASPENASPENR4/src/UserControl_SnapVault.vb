@@ -255,6 +255,7 @@ Public Class UserControl_SnapVault
             ASPEN_Util.UpdateSaveButton(Button_Save, ASPEN_Util.SaveMode.UpdateInvalid, "")
             isPopulating = False
         Catch ex As Exception
+            isPopulating = False
             MsgBox("The system cannot retrieve the data. Please try again. If the problem persists, please contact Synergy support team.", MsgBoxStyle.OkOnly, "Error")
         End Try
     End Sub
@@ -324,6 +325,7 @@ Public Class UserControl_SnapVault
                     If helper.CheckForNameCollision(SnapVaultRow.DestVolumeID, NodeType.Flexvol, _
                                                     DestQtree, NodeType.Qtree, rows(0).QtreeID) Then
                         ErrorProvider1.SetError(TextBox_DestQtree, "Duplicate QTree name")
+                        SnapVaultRow.CancelEdit()
                         Exit Sub
                     Else
                         rows(0).BeginEdit()
@@ -341,6 +343,7 @@ Public Class UserControl_SnapVault
                     If helper.CheckForNameCollision(SnapVaultRow.DestVolumeID, NodeType.Flexvol, _
                                                     DestQtree, NodeType.Qtree, -1) Then
                         ErrorProvider1.SetError(TextBox_DestQtree, "Duplicate QTree name")
+                        SnapVaultRow.CancelEdit()
                         Exit Sub
                     Else
                         Dim DestQtreerow As QtreeRow = FilerDS.Qtree.NewQtreeRow
