@@ -86,7 +86,7 @@ Public Class UserControl_SnapVaultSchedule
             .Visible = True
             .HeaderText = "Snapshot Name"
             .AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
-            .DisplayIndex = 1
+            .DisplayIndex = 2
         End With
 
         With DataGridView1.Columns("expSchedule")
@@ -136,8 +136,12 @@ Public Class UserControl_SnapVaultSchedule
 
         Catch ex As ConstraintException
             HandleEx(ex)
+            If CurrentRecordID >= 0 Then ss.CancelEdit()
+            Exit Sub
         Catch ex As Exception
             HandleEx(ex)
+            If CurrentRecordID >= 0 Then ss.CancelEdit()
+            Exit Sub
         End Try
 
         If CurrentRecordID < 0 Then
