@@ -183,9 +183,9 @@ Public Class UserControl_VSeriesDisks
     Private Sub UserControl_VSeriesDisks_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         With cboController
             .SelectedIndex = -1
-            .DataSource = FilerDS.StorageSystem
             .DisplayMember = "ClusterName"
             .ValueMember = "ClusterID"
+            .DataSource = FilerDS.StorageSystem
         End With
         FillVSeriesLUNDrive()
     End Sub
