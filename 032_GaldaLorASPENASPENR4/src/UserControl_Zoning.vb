@@ -179,8 +179,8 @@ Public Class UserControl_Zoning
     End Sub
 
     ''' <summary>
-    ''' Chooses between a new row and the existing row from currentZoneID, then writes the name,
-    ''' switch and parent zone set into it.
+    ''' Chooses between a new row and the existing row from currentZoneID, then writes the name and
+    ''' switch into it, and the parent zone set into a new row only.
     ''' </summary>
     Private Sub MakeDataRows()
         Dim r As FilerDataSet.ZoneRow
@@ -194,7 +194,7 @@ Public Class UserControl_Zoning
 
         r.Name = ZoneName
         r.SwitchID = SwitchID
-        r.ZoneSetID = currentZoneSetID
+        If currentZoneID < 0 Then r.ZoneSetID = currentZoneSetID
         ' An edited row is committed with AcceptChanges straight away, so it is not left marked as
         ' modified. A new row is only added here.
         If currentZoneID < 0 Then FilerDS.Zone.AddZoneRow(r) Else r.EndEdit() : r.AcceptChanges()
