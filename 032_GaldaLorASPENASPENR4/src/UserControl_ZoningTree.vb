@@ -218,9 +218,10 @@ Public Class UserControl_ZoningTree
 
     ''' <summary>
     ''' Sibling index of the node whose tooltip was last set. The tooltip text is rebuilt only when
-    ''' the index under the pointer changes, not on every mouse move.
+    ''' the node under the pointer changes, not on every mouse move.
     ''' </summary>
     Dim oldNodeIndex As Integer = -1
+    Private oldNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = Nothing
     Private Sub TreeViewAdv1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv1.MouseMove
 
         Dim node As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = TreeViewAdv1.GetNodeAtPoint(e.X, e.Y)
@@ -235,15 +236,16 @@ Public Class UserControl_ZoningTree
 
         If node IsNot Nothing Then
             Dim newIndex As Integer = node.Index
-            If newIndex <> oldNodeIndex Then
+            If newIndex <> oldNodeIndex OrElse node IsNot oldNode Then
                 oldNodeIndex = newIndex
+                oldNode = node
                 If ToolTip1 IsNot Nothing And ToolTip1.Active = True Then
                     ToolTip1.Active = False
                 End If
 
                 ' The tooltip reads as the type string, a colon and the node text, for example
                 ' "Zone: web_zone".
-                ToolTip1.SetToolTip(TreeViewAdv1, String.Format(nodeTag.TypeString & ": " & node.Text))
+                ToolTip1.SetToolTip(TreeViewAdv1, nodeTag.TypeString & ": " & node.Text)
 
                 ToolTip1.Active = True
             End If
@@ -269,6 +271,7 @@ Public Class UserControl_ZoningTree
                 ndi = New TreeUtils.NodeInfo(NodeType.Unknown, 0)
             Else
                 ndi = node.Tag
+                TreeViewAdv1.SelectedNode = node
             End If
             Dim p As Point = TreeViewAdv1.PointToScreen(ht)
             ' The point is converted from tree coordinates to this control's coordinates, because
@@ -280,8 +283,8 @@ Public Class UserControl_ZoningTree
 
             cm.MenuItems.Clear()
 
-            ' The menu handlers act on TreeViewAdv1.SelectedNode, not on the node found at the
-            ' click point. Zone members are offered only Delete; ports and other types get no
+            ' The menu handlers act on TreeViewAdv1.SelectedNode, which the right-click on a node
+            ' set to it. Zone members are offered only Delete; ports and other types get no
             ' items.
             Select Case ndi.Type
                 Case NodeType.ZoneSet
@@ -395,6 +398,9 @@ Public Class UserControl_ZoningTree
                     sw = FilerDS.FCSwitch.FindBySwitchID(GetNodeID(node))
                     sw.Delete()
                     FilerDS.FCSwitch.AcceptChanges()
+                Case NodeType.ZoneMember
+                    FilerDS.ZoneMember.FindByZoneMemberID(GetNodeID(node)).Delete()
+                    FilerDS.ZoneMember.AcceptChanges()
             End Select
 
             ' No handler in this class removes switch nodes on row deletion, so for a switch this
@@ -622,7 +628,6 @@ Public Class UserControl_ZoningTree
                     Else
                         e.ContinueEditing = False
                     End If
-                    e.ContinueEditing = False
                 Else
                     ' Writing the name raises a Change action, which ChangeTreeNode reflects; the
                     ' Commit from AcceptChanges is then ignored.
@@ -646,7 +651,6 @@ Public Class UserControl_ZoningTree
                     Else
                         e.ContinueEditing = False
                     End If
-                    e.ContinueEditing = False
                 Else
                     Dim zs As ZoneSetRow = FilerDS.ZoneSet.FindByZoneSetID(TreeUtils.GetNodeID(e.Node))
                     zs.BeginEdit()
@@ -694,11 +698,11 @@ Public Class UserControl_ZoningTree
             For Each zoneset As ZoneSetRow In fcs.GetZoneSetRows
                 s = CType(TreeUtils.AddNodeToTree(zoneset.Name, zoneset.ZoneSetID, NodeType.ZoneSet, sw, -1, SortOrder.None), Syncfusion.Windows.Forms.Tools.TreeNodeAdv)
                 For Each zr As ZoneRow In zoneset.GetZoneRows()
-                    buildZoneNodes(zr, sw)
+                    buildZoneNodes(zr, s)
                 Next
             Next
             For Each zr As ZoneRow In fcs.GetZoneRows
-                buildZoneNodes(zr, sw)
+                If zr.IsZoneSetIDNull OrElse zr.ZoneSetID < 0 Then buildZoneNodes(zr, sw)
             Next
         Next
 
