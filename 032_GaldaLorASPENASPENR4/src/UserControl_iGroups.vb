@@ -39,9 +39,10 @@ Public Class UserControl_iGroups
 
   ''' <summary>
   ''' Index of the node the mouse was last over; MouseMove rebuilds the tooltip only when the node
-  ''' index under the pointer differs from this.
+  ''' under the pointer differs from oldNode.
   ''' </summary>
   Private oldNodeIndex As Integer = -1
+  Private oldNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = Nothing
 
 
 #Region "properties"
@@ -286,12 +287,13 @@ Public Class UserControl_iGroups
     'further restriction:  Field entries must all be different from the original,
     'if they are all the SAME then it's clean
     If currentRecordID >= 0 Then
-      ' The controller is not part of this comparison, so changing only the controller leaves the
+      ' The controller is part of this comparison, so changing only the controller leaves the
       ' button dirty; changing only ALUA or the protocol type does not count as unchanged.
       Dim iGroupRow As FilerDataSet.iGroupRow = FilerDS.iGroup.FindByiGroupID(currentRecordID)
       If iGroupRow IsNot Nothing Then
         If _
             iGroupRow.Name = iGroupName AndAlso
+            iGroupRow.FilerID = ControllerID AndAlso
             iGroupRow.OSType = OSType AndAlso
             iGroupRow.Type = igroupType AndAlso
             iGroupRow.ALUA = ALUA Then
@@ -591,7 +593,7 @@ Public Class UserControl_iGroups
   ''' <summary>
   ''' A new menu is built on each right-click, with one item chosen by the clicked node's type from
   ''' its Tag plus Expand All. Empty space gets a generic NodeInfo, so only Expand All appears. The
-  ''' item handlers act on SelectedNode, not on the node under the click.
+  ''' item handlers act on SelectedNode, which a right-click on a node sets to that node.
   ''' </summary>
   Private Sub TreeViewAdv_iGroups_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv_iGroups.MouseUp
     If e.Button = Windows.Forms.MouseButtons.Right Then
@@ -607,6 +609,7 @@ Public Class UserControl_iGroups
         nodeInfo = New TreeUtils.NodeInfo(SDS_Globals.NodeType.SDS_GENERIC_OBJECT, 0)
       Else
         nodeInfo = treeViewNode.Tag
+        TreeViewAdv_iGroups.SelectedNode = treeViewNode
       End If
 
       ' Show positions the menu relative to this control, so the tree point goes to screen
@@ -760,8 +763,9 @@ Public Class UserControl_iGroups
 
     Dim currNodeIndex As Integer = currNode.Index
 
-    If currNodeIndex <> oldNodeIndex Then
+    If currNode IsNot oldNode Then
       oldNodeIndex = currNodeIndex
+      oldNode = currNode
 
       ' The tooltip is switched off while its text is replaced and switched back on at the end.
       If ToolTip1 IsNot Nothing And ToolTip1.Active Then
