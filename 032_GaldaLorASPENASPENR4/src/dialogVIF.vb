@@ -15,6 +15,7 @@ Public Class dialogVIF
         ' before the caller reads it.
         Me.DialogResult = DialogResult.OK
         VIFName = TextBox_VIFName.Text
+        UpdateMe()
         Me.Close()
     End Sub
 
