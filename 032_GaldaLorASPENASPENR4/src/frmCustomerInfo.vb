@@ -68,7 +68,7 @@ Public Class frmCustomerInfo
             customerRow.EndEdit()
         Else
             'New Record
-            If CalreRix.SDS_Globals.CustomerDS.Customer.Select("Name='" + TextBox_CompanyName.Text.Replace("'", "''") + "'").Length > 0 Then
+            If CalreRix.SDS_Globals.CustomerDS.Customer.Select("Name='" + TextBox_CompanyName.Text.Trim.Replace("'", "''") + "'").Length > 0 Then
                 Return "A same customer name already exist. Please input a new customer name."
             End If
             createNewCustomer(TextBox_CompanyName.Text, TextBox_CompanyAddress.Text, TextBox_CompanyCityStatePostal.Text)
