@@ -199,6 +199,8 @@ Public Class frmErrorWarning
         ErrorCheckEngine.ErrorCheckEngine.RunErrorCheck(filerDS, errDS, SDS_Globals.Feature_Advanced)
         ButtonAdv_Errors.State = Syncfusion.Windows.Forms.ButtonAdvState.Pressed
         ButtonAdv_Warnings.State = Syncfusion.Windows.Forms.ButtonAdvState.Pressed
+        stateErrorButton = True
+        stateWarningButton = True
         Populate()
         RaiseEvent Updated(Me, Arg)
     End Sub
