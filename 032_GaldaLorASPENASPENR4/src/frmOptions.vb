@@ -65,7 +65,11 @@ Public Class frmOptions
         If regKey Is Nothing Then
             regKey = Registry.CurrentUser.CreateSubKey("Software\\GaldaLor\\ASPENStorageDesignStudio")
         End If
-        regKey.SetValue(key, val)
+        Try
+            regKey.SetValue(key, val)
+        Finally
+            regKey.Close()
+        End Try
     End Sub
 
     ''' <summary>
