@@ -103,9 +103,9 @@ Public Class frmAddHardware
   End Sub
 
   Private Sub cbVendor_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbVendor.SelectedIndexChanged
-    ' Models are looked up by operating system only, so a vendor change reloads them only while
-    ' the operating system list is still empty.
-    If cbOperatingSystem.Items.Count <= 0 Then
+    ' Models are looked up by operating system only, so a vendor change reloads them, and with them
+    ' the hardware name, once the operating system list is populated.
+    If cbOperatingSystem.Items.Count > 0 Then
       'if we call this function early and operating systems combobox isn't 
       'populated yet (which it should be) it throws a nullpointerExceptoin 
       cbOperatingSystem_SelectedIndexChanged(cbOperatingSystem, Nothing)
