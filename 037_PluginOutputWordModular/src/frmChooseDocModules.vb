@@ -276,14 +276,20 @@ Public Class frmChooseDocModules
     End Sub
 
     ''' <summary>
-    ''' Finds the source document by text, re-enables it, then detaches the right-hand node. When
-    ''' several documents share a name, the first one in tree order is re-enabled. If no document
-    ''' node matches, the right-hand node is left in place.
+    ''' Finds the source document by text, re-enables it, then detaches the right-hand node. The
+    ''' source is matched by text and file path, so documents that share a name are told apart. If
+    ''' no document node matches, the right-hand node is left in place.
     ''' </summary>
     Private Sub Remove_Doc(ByVal tn2 As Syncfusion.Windows.Forms.Tools.TreeNodeAdv)
         If tn2 Is Nothing Then Exit Sub
 
-        Dim ComparisonNode = FindTreeNode(tn2.Text, DocType.Doc, TreeViewAdv1.Root)
+        Dim ComparisonNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = Nothing
+        Dim SourceDoc As String = CType(tn2.Tag, DocInfo).Doc
+        For Each GroupNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv In TreeViewAdv1.Nodes
+            For Each DNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv In GroupNode.Nodes
+                If ComparisonNode Is Nothing AndAlso DNode.Text = tn2.Text AndAlso CType(DNode.Tag, DocInfo).Doc = SourceDoc Then ComparisonNode = DNode
+            Next
+        Next
 
         If ComparisonNode Is Nothing Then
             Exit Sub
