@@ -258,7 +258,6 @@ Module ErrorCheck_Disks
         ' outer C finds nothing new, so each shelf in the duplicate set gets exactly one
         ' Warning.
         Dim SSshelfList = New ArrayList
-        Dim hostname As Long
         For Each ss As FilerDataSet.StorageSystemRow In FilerDS.StorageSystem.Rows
             For Each ShelfSS As FilerDataSet.DiskShelfRow In ss.GetDiskShelfRows()
                 If ShelfSS.ShelfStackRow Is Nothing Then Continue For
@@ -270,7 +269,7 @@ Module ErrorCheck_Disks
                             If ShelfSS.DiskShelfID <> diskshelf.DiskShelfID AndAlso ShelfDiskID = diskshelf.ShelfID AndAlso Not SSshelfList.Contains(diskshelf.DiskShelfID) Then
                                 Dim errmsg As String
                                 errmsg = "Duplicate Shelf Id in " + ss.ClusterName + " Stack " + CStr(diskshelf.ShelfStackRow.StackNumber) + "."
-                                myErrDS.List.AddListRow(hostname, errmsg, ss.ClusterName, "Duplicate Shelf Id", " Stack " + CStr(diskshelf.ShelfStackRow.StackNumber), "Warning")
+                                myErrDS.List.AddListRow(diskshelf.DiskShelfID, errmsg, ss.ClusterName, "Duplicate Shelf Id", " Stack " + CStr(diskshelf.ShelfStackRow.StackNumber), "Warning")
                                 If Not SSshelfList.Contains(diskshelf.DiskShelfID) Then
                                     SSshelfList.Add(diskshelf.DiskShelfID)
                                 End If
@@ -293,7 +292,10 @@ Module ErrorCheck_Disks
     Friend Sub CheckMaxDriveLimit(ByVal FilerDS As CalreRix.FilerDataSet, ByRef myErrDS As CalreRix.ErrorList)
         For Each SS As FilerDataSet.StorageSystemRow In FilerDS.StorageSystem.Rows
 
-            Dim ONTAPVersion As String = SynergyDataManager.getInstance.TryFindTheMostMatchedONTAPVersionInDM(SS.Model, SS.ONTAPVersion).Version
+            ' When the storage system has no ONTAP version of its own, its primary filer's
+            ' version is used instead.
+            Dim SSONTAPVersion As String = If(SS.IsONTAPVersionNull, FilerDS.Filer.FindByFilerID(SS.PrimaryFilerID).ONTAPVersion, SS.ONTAPVersion)
+            Dim ONTAPVersion As String = SynergyDataManager.getInstance.TryFindTheMostMatchedONTAPVersionInDM(SS.Model, SSONTAPVersion).Version
             Dim BoundPlatformOSRow As GaldaLor.Synergy.Data.DM.BoundPlatformOSRow = SynergyDataManager.getInstance.getPlatformOSBindingRow(SS.Model, ONTAPVersion)
 
             ' The query is deferred, so it is evaluated again by the loop below and by Count()
@@ -321,9 +323,9 @@ Module ErrorCheck_Disks
                 ' MaxDriveCount after the loop.
                 totaldrives += dt.numOfDisks
                 ' lastDiskType equals the current group's type here. The 8.0.1 test uses the
-                ' system's own ONTAPVersion, not the matched version above.
+                ' system's own (or primary filer's) ONTAPVersion, not the matched version above.
                 If lastDiskType.Contains("100SSD") Then
-                    If ASPEN_Util.isValidONTAPVersion(SS.ONTAPVersion, "8.0.1", True) = False Then
+                    If ASPEN_Util.isValidONTAPVersion(SSONTAPVersion, "8.0.1", True) = False Then
                         Dim msg As String = dt.DiskType + " require mimimul ONTAP version 8.0.1 " + SS.ClusterName
                         myErrDS.List.AddListRow(SS.ClusterID, msg, SS.ClusterName, "Drive", dt.DiskType, "Error")
                     End If
@@ -331,7 +333,7 @@ Module ErrorCheck_Disks
 
             Next
             If BoundPlatformOSRow IsNot Nothing AndAlso totaldrives > BoundPlatformOSRow.MaxDriveCount Then
-                Dim msg As String = "Exceed max such drive limit in " & SS.ClusterName & ", " & SS.Model & " + " & SS.ONTAPVersion & " supports " & BoundPlatformOSRow.MaxDriveCount & " Drives"
+                Dim msg As String = "Exceed max such drive limit in " & SS.ClusterName & ", " & SS.Model & " + " & SSONTAPVersion & " supports " & BoundPlatformOSRow.MaxDriveCount & " Drives"
                 myErrDS.List.AddListRow(SS.ClusterID, msg, SS.ClusterName, "Exceed Max drive limit", SS.ClusterName, "Error")
             End If
 
