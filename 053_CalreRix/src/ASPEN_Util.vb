@@ -339,6 +339,7 @@ Public Module ASPEN_Util
         ' the other span.
         If ItemTop >= CompareBottom And ItemTop <= CompareTop Then Return True
         If ItemBottom <= CompareTop And ItemBottom >= CompareBottom Then Return True
+        If CompareBottom >= ItemBottom And CompareBottom <= ItemTop Then Return True
         Return False
     End Function
     ''' <summary>
@@ -497,7 +498,7 @@ Public Module ASPEN_Util
     ''' <summary>
     ''' Suggests the next free numbered instance of a name. It counts existing rows of the same
     ''' filer (and of the same volume for LUNs and qtrees) whose Name starts with Name followed by
-    ''' "(", then adds 1.
+    ''' "(", then adds 1 and steps past any number already taken.
     ''' </summary>
     Public Function GetNextInstance(ByVal FilerDS As FilerDataSet, ByVal dr As DataRow, ByVal Name As String, ByVal myType As NodeType) As Long
         Dim FilerID As Long = dr.Item("FilerID")
@@ -507,20 +508,27 @@ Public Module ASPEN_Util
                 ' Example: if "data(1)" and "data(2)" already exist on this filer, the filter
                 ' matches 2 rows and 3 is returned. The name is placed straight into the filter
                 ' text inside single quotes.
-                Return FilerDS.FlexVol.Select("FilerID = " & FilerID & " AND Name like '" & Name & "(%'").Length + 1
+                Return NextFreeInstance(FilerDS.FlexVol, "FilerID = " & FilerID, Name, FilerDS.FlexVol.Select("FilerID = " & FilerID & " AND Name like '" & Name & "(%'").Length + 1)
             Case NodeType.LUN
                 ' LUN and Qtree rows are scoped by volume as well, so dr must carry both FilerID
                 ' and VolumeID for these types.
                 Dim vID As Long = dr.Item("VolumeID")
-                Return FilerDS.LUN.Select("FilerID = " & FilerID & " AND VolumeID = " & vID & " AND Name like '" & Name & "(%'").Length + 1
+                Return NextFreeInstance(FilerDS.LUN, "FilerID = " & FilerID & " AND VolumeID = " & vID, Name, FilerDS.LUN.Select("FilerID = " & FilerID & " AND VolumeID = " & vID & " AND Name like '" & Name & "(%'").Length + 1)
             Case NodeType.Qtree
                 Dim vID As Long = dr.Item("VolumeID")
-                Return FilerDS.Qtree.Select("FilerID = " & FilerID & " AND VolumeID = " & vID & " AND Name like '" & Name & "(%'").Length + 1
+                Return NextFreeInstance(FilerDS.Qtree, "FilerID = " & FilerID & " AND VolumeID = " & vID, Name, FilerDS.Qtree.Select("FilerID = " & FilerID & " AND VolumeID = " & vID & " AND Name like '" & Name & "(%'").Length + 1)
             Case Else
                 ' Node types other than FlexVolume, LUN and Qtree return the default Long, 0.
                 Dim tempVal As Long
                 Return tempVal
         End Select
+    End Function
+
+    Private Function NextFreeInstance(ByVal tbl As DataTable, ByVal scope As String, ByVal Name As String, ByVal n As Long) As Long
+        Do While tbl.Select(scope & " AND Name = '" & Name & "(" & n & ")'").Length > 0
+            n += 1
+        Loop
+        Return n
     End Function
 #End Region
 
@@ -591,8 +599,10 @@ Public Module ASPEN_Util
 
 
         ' The current project file is moved, not copied, so after this call it no longer exists at
-        ' OriginalFile until the caller writes the new save.
-        If IO.File.Exists(FixFileName(OriginalFile)) Then
+        ' OriginalFile until the caller writes the new save. When a backup of that name exists
+        ' already (a save earlier in the same second), it is kept and the file is left in place for
+        ' the caller's save to overwrite.
+        If IO.File.Exists(FixFileName(OriginalFile)) AndAlso Not IO.File.Exists(FixFileName(strNewFile)) Then
             System.IO.File.Move(FixFileName(OriginalFile), FixFileName(strNewFile))
         End If
 
@@ -743,7 +753,7 @@ Public Module ASPEN_Util
         ' Unlike the other name checks, dots are allowed in the first and later positions, while
         ' hyphens are not allowed anywhere.
         Dim strPattern As New System.Text.RegularExpressions.Regex("^[a-zA-Z(_)(.)][0-9a-zA-Z_.]*$")
-        Return (strPattern.IsMatch(strName))
+        Return (strPattern.IsMatch(strName) And Not strName.Contains("(") And Not strName.Contains(")"))
     End Function
 
     Public Function IsValidCustProjName(ByVal strName As String) As Boolean
