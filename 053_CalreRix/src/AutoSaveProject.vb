@@ -140,8 +140,8 @@ Public Class AutoSaveProject
     ''' <summary>
     ''' Returns True at the first difference between the saved dataset FilerDS2 and the live
     ''' filerDS: first any table whose row counts differ, then any row whose key match has a column
-    ''' with a different text value. Tables are looked up in the live dataset by name, and saved
-    ''' rows with no key match are skipped.
+    ''' with a different text value. Tables are looked up in the live dataset by name, and a saved
+    ''' row with no key match counts as a difference.
     ''' </summary>
     Private Function CheckIsProjectUpdated(ByVal FilerDS2 As System.Data.DataSet) As Boolean
         For Each tbl As System.Data.DataTable In FilerDS2.Tables()
@@ -188,6 +188,8 @@ Public Class AutoSaveProject
                         End If
 
                     Next
+                Else
+                    Return True
                 End If
 
             Next
