@@ -516,7 +516,8 @@ Public Class DBHelper
 
     ''' <summary>
     ''' Returns the space, in MB, needed by everything inside a volume. This is the sum of its qtree
-    ''' quotas plus each LUN's effective size from WAFL.CalculateLUNEffectiveSize. FractionalReserve
+    ''' quotas plus the effective size from WAFL.CalculateLUNEffectiveSize of each LUN that no qtree
+    ''' quota already holds. FractionalReserve
     ''' is a fraction, for example 1 for 100%. With reservedOnly set, only reserved LUNs are added.
     ''' The total is rounded to Long with CLng.
     ''' </summary>
@@ -539,8 +540,8 @@ Public Class DBHelper
 
         'vol subcontainer is all luns that belong directly to volume (luns that belong to qtrees are reflected in quota )
         lunfilters = "VolumeID = " & VolumeID
-        ' The filter matches every LUN row whose VolumeID is this volume. There is no condition on
-        ' QtreeID.
+        ' The filter matches every LUN row whose VolumeID is this volume. A LUN inside a qtree with
+        ' a quota is skipped below, as the quota holds it; one in a qtree without a quota (0) counts.
         lunRows = filerDS.LUN.Select(lunfilters)
 
         If lunRows.Length > 0 Then
@@ -549,6 +550,7 @@ Public Class DBHelper
             Dim AllocatedPct As Integer
 
             For i = 0 To lunRows.Length - 1
+                If lunRows(i).QtreeID >= 0 AndAlso filerDS.Qtree.Select("QtreeID = " & lunRows(i).QtreeID & " AND Quota > 0").Length > 0 Then Continue For
 
                 If Not lunRows(i).IsAllocatedPctNull Then
                     AllocatedPct = lunRows(i).AllocatedPct
@@ -1369,12 +1371,9 @@ Public Class DBHelper
 
         Dim thisShelfSU As Integer = DiskShelfHelper.GetShelfRU(dsThisShelf.ShelfModel)
         For Each diskshelf As FilerDataSet.DiskShelfRow In dsRows
-            ' A row is skipped only when it is this shelf already sitting at the requested cabinet
-            ' and slot. This shelf at any other stored position is still compared like any other
-            ' shelf.
-            If Not (diskshelf.DiskShelfID = diskShelfID AndAlso
-                    diskshelf.Cabinet = cabinet AndAlso
-                    diskshelf.CabinetSlot = slot) Then
+            ' This shelf's own row is skipped, since its stored position is the one being
+            ' replaced. Every other shelf is compared.
+            If diskshelf.DiskShelfID <> diskShelfID Then
                 Dim dsSU As Integer = DiskShelfHelper.GetShelfRU(diskshelf.ShelfModel)
                 If ASPEN_Util.CabinetCollision(cabinet, slot, thisShelfSU, diskshelf.Cabinet, diskshelf.CabinetSlot, dsSU) Then Return True
             End If
@@ -1833,7 +1832,7 @@ Public Class DBHelper
         HostID = GetHostIDbyName(Hostname)
         Rows = filerDS.HBA.Select("HBADescription = '" & HBA_Name & "' AND HostID=" & HostID)
         If Rows.Length = 1 Then
-            RetVal = Rows(0).HostID
+            RetVal = Rows(0).HBA_ID
         End If
         Return (RetVal)
     End Function
