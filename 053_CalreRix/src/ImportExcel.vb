@@ -90,14 +90,14 @@ Public Class ImportExcel
     Public Sub ImportDataFromExcel(ByVal FileName As String)
         If objWorkbook Is Nothing Then
             objWorkbook = New Workbook()
-            arrMessage = New ArrayList()
-            arrControllers = New ArrayList
-            arrAggregates = New ArrayList
-            arriGroups = New ArrayList
-            arrFlexVol = New ArrayList
-            arrQTree = New ArrayList
-            arrHost = New ArrayList
         End If
+        arrMessage = New ArrayList()
+        arrControllers = New ArrayList
+        arrAggregates = New ArrayList
+        arriGroups = New ArrayList
+        arrFlexVol = New ArrayList
+        arrQTree = New ArrayList
+        arrHost = New ArrayList
         ' Times the whole import. The duration is reported in seconds once all sheets are done.
         Dim ts As System.Diagnostics.Stopwatch = New System.Diagnostics.Stopwatch()
         ts.Start()
@@ -111,6 +111,7 @@ Public Class ImportExcel
             ' Resets the gating flags so that a sheet's prerequisites must be met again within
             ' this workbook.
             IsControllerImported = False
+            IsDisksImported = False
             IsAggregateImported = False
             IsiGroupImported = False
             IsFlexVolImported = False
@@ -372,7 +373,7 @@ Public Class ImportExcel
                             End If
                         End If
                         drPartner.SoftwareDiskOwnership = bHaClustered
-                        If IsNewController Then
+                        If drPartner.RowState = DataRowState.Detached Then
                             filerDS.Filer.AddFilerRow(drPartner)
                         Else
                             drPartner.EndEdit()
@@ -420,7 +421,7 @@ Public Class ImportExcel
                     Dim filerId As Integer = dbHelper.GetFilerIDbyHostname(controller)
                     If arrControllers.Contains(filerId) Then
                         ' Any exception in this block, such as a non-numeric shelf count, ends the
-                        ' row with no shelves added and no warning logged.
+                        ' row and logs a warning.
                         Try
                             Dim numDisk As Long = 0
                             Dim drNewDiskShelf As FilerDataSet.DiskShelfRow
@@ -441,19 +442,20 @@ Public Class ImportExcel
 
                             Dim IsdiskSizeValid As Boolean = False
 
-                            ' Scans the rows of the view's underlying table for an SDS_DriveName
+                            ' Scans the rows passing the view's filter for an SDS_DriveName
                             ' equal to the Disk Size text, compared exactly as strings.
-                            For Each drr As DataRow In dvDriveInfo.Table.Rows
+                            For Each drr As DataRowView In dvDriveInfo
                                 '-- for each diskover. find if the disksize is matchign with the row id.
                                 If drr("SDS_DriveName").ToString() = diskSize Then
                                     IsdiskSizeValid = True
 
                                 End If
                             Next
-                            ' Continue For moves straight to the next DataRow. It skips the rowNo
-                            ' increment at the bottom of the loop.
+                            ' Continue For moves straight to the next DataRow, so rowNo is
+                            ' advanced first.
                             If Not IsdiskSizeValid Then
                                 MessageLog("Tab 'Disks' Row(" & rowNo & ")-> Controller " & controller & " Disk Size does not match with " + shelf + " Shelf")
+                                rowNo += 1
                                 Continue For
                             End If
                             ' Only these two shelf types are checked against the controller's
@@ -462,6 +464,7 @@ Public Class ImportExcel
                                 Dim supports4243Shelves = ASPEN_Util.IsDS4243Controller(filerDS.StorageSystem.FindByClusterID(filerDS.Filer.FindByFilerID(filerId).ClusterID))
                                 If Not supports4243Shelves Then
                                     MessageLog("Tab 'Disks' Row(" & rowNo & ")-> Controller " & controller & " does not support DS4243 controller, " & diskSize & " could not import")
+                                    rowNo += 1
                                     Continue For
                                 End If
                                 'Make sure Controller supports 2246 shelf.
@@ -469,6 +472,7 @@ Public Class ImportExcel
                                 Dim supports2246Shelves = ASPEN_Util.IsDS2246Controller(filerDS.StorageSystem.FindByClusterID(filerDS.Filer.FindByFilerID(filerId).ClusterID))
                                 If Not supports2246Shelves Then
                                     MessageLog("Tab 'Disks' Row(" & rowNo & ")-> Controller " & controller & " does not support DS2246 controller, " & diskSize & " could not import")
+                                    rowNo += 1
                                     Continue For
                                 End If
                             End If
@@ -500,6 +504,7 @@ Public Class ImportExcel
                             IsDisksImported = True
                         Catch ex As Exception
                             '-- WARNING: Error handling is horrible. Stability is not addressed.
+                            MessageLog("Tab 'Disks' Row(" & rowNo & ")-> Controller " & controller & " disks could not import")
                         End Try
                     Else
                         MessageLog("Tab 'Disks' Row(" & rowNo & ")-> Controller " & controller & " does not exists in the spreadsheet")
@@ -598,9 +603,6 @@ Public Class ImportExcel
                         ' GiB".
                         drAggr.UsableSize = String.Format("{0:F0} GiB", CLng(calculator.AggrUsableSize(drAggr) / 1024))
                         Try
-                            ' Set before the row is added, so the flag is True even if adding or
-                            ' RAID-group creation then throws.
-                            IsAggregateImported = True
                             '-- Create all of the rows.
                             If IsNewAggregate Then
                                 filerDS.Aggregate.AddAggregateRow(drAggr)
@@ -646,11 +648,14 @@ Public Class ImportExcel
                                 drDisk.AcceptChanges()
                                 i = i + 1
                             Loop
-
+                            ' Set only after the row and all its RAID groups are created.
+                            IsAggregateImported = True
                         Catch ex As Exception
-
+                            MessageLog("Tab 'Aggregate' Row(" & rowNo & ")-> Aggregate " & aggrName & " could not import")
+                            rowNo += 1
+                            Continue For
                         End Try
-                        ' Recorded even when the Try block failed partway through.
+                        ' Recorded only when the Try block completed.
                         arrAggregates.Add(drAggr.AggregateID)
                     Else
                         MessageLog("Tab 'Aggregate' Row(" & rowNo & ")-> Controller " & controller & " does not exists in the spreadsheet")
@@ -699,6 +704,11 @@ Public Class ImportExcel
             ' Controller, Aggregate, Volume Name, Volume Size (GB) and Unit are required. All
             ' other columns are optional.
             If Controller <> "" AndAlso aggrName <> "" AndAlso flexVolName <> "" AndAlso volSize <> "" AndAlso volUnit <> "" Then
+                If Not IsNumeric(volSize) Then
+                    MessageLog("Tab 'FlexVol' Row(" & rowNo & ")-> Volume Size " & volSize & " is not a number")
+                    rowNo += 1
+                    Continue For
+                End If
                 If filerDS.Filer.Select("HostName = '" & Controller & "'").Length > 0 Then
                     ' This check looks for the aggregate name on any controller. The
                     ' per-controller match comes from GetAggregateIDByName below.
@@ -1128,7 +1138,7 @@ Public Class ImportExcel
                                     '-- update volume size.
                                     dbHelper.RecalcVolumeSizes(drLun.VolumeID)
                                 Catch ex As Exception
-
+                                    MessageLog("Tab 'LUN' Row(" & rowNo & ")-> LUN " & lunName & " could not import")
                                 End Try
 
                             Else
@@ -1550,11 +1560,13 @@ Public Class ImportExcel
                     '-- set the values so that screens can be aware of schedule.
                     drFlexVol.WeeklySnapshots = CShort(arr(0))
                     drFlexVol.NightlySnapshots = CShort(arr(1))
-                    ' Only the first character of the third part is read as the hourly count.
-                    ' "6@8,12,16,20" gives 6.
-                    drFlexVol.HourlySnapshots = CType(arr(2).Substring(0, 1), Short)
-                    Dim hscd As String = arr(2).Remove(0, 1)
-                    ' After that first character is dropped, every "@" is removed. "@8,12,16,20"
+                    ' The characters before the first "@" of the third part are read as the
+                    ' hourly count. "6@8,12,16,20" gives 6.
+                    Dim atPos As Integer = arr(2).IndexOf("@"c)
+                    If atPos < 0 Then atPos = arr(2).Length
+                    drFlexVol.HourlySnapshots = CType(arr(2).Substring(0, atPos), Short)
+                    Dim hscd As String = arr(2).Remove(0, atPos)
+                    ' After the count is dropped, every "@" is removed. "@8,12,16,20"
                     ' becomes "8,12,16,20".
                     drFlexVol.HourlySchedule = hscd.Replace("@", "")
 
