@@ -390,6 +390,7 @@ Public Class SDSProject
                 For Each filer In ss.GetFilerRows
 
                     filerName = filer.Hostname
+                    save_custName = ""
 
                     filerNameNode = mpNodeFactory.createDataNode(ClusterNameNode, "NodeFilerName", 1, "Filer", filerName, Nothing)
                     mpNodeFactory.createDataNode(filerNameNode, "NodeModelName", 0, "Model", filer.Model, Nothing)
