@@ -71,20 +71,22 @@ Public Class SpaceCalculator
         count = arows.Length
 
         Dim currentSize As Double = 0
+        Dim rawSize As Double = 0
         For Each ar In arows
 
             ' The row overload of getAggrRawGBSize is chosen because ar is an AggregateRow; it
             ' yields whole GB.
             currentSize = CDbl(getAggrRawGBSize(ar))
-            size = size + currentSize
+            rawSize = rawSize + currentSize
 
         Next
 
         ' The raw total is in GB, so the default MB unit is converted here: for example, 3 GB
         ' comes back as ConvertSize(3, "GB", "MB").
         If unit <> "GB" Then
-            size = ConvertSize(size, "GB", unit)
+            rawSize = ConvertSize(rawSize, "GB", unit)
         End If
+        size = size + rawSize
 
     End Sub
 
