@@ -475,10 +475,10 @@ Public Module WAFL
         ' 0, and the later cap logic then returns 0.
         If ontapVersion.StartsWith("7.2") Or ontapVersion.StartsWith("7.1") Or ontapVersion.StartsWith("7.0") Then
             ' maxnumDisk = maxsizeMB/Highcapacity from PerfSTAT 
-            maxNumDisk = CType(maxSizeMB \ highCapacitySizeMB, Integer)
+            If highCapacitySizeMB <> 0 Then maxNumDisk = CType(maxSizeMB \ highCapacitySizeMB, Integer)
         ElseIf ontapVersion.StartsWith("7.3") Or ontapVersion.StartsWith("8.") Then
             'maxnumDisk = maxsizeMB/rightsized size from PerfSTAT 
-            maxNumDisk = CType(maxSizeMB \ rightSizeMB, Integer)
+            If rightSizeMB <> 0 Then maxNumDisk = CType(maxSizeMB \ rightSizeMB, Integer)
 
             ' Number of spare disks in the aggregate
             numSpareDisk1 = maxNumDisk \ (RGSize - numParity)
