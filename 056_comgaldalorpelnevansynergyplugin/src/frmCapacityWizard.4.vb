@@ -289,10 +289,10 @@ Partial Public Class frmCapacityWizard
         End If
 
         ' Takes 0.0205 off the right-sized GB and converts to TB. For a 1000 GB drive this gives
-        ' 0.9999795. If no drive was found, the capacity is 0, the divisor is -0.0000205 and the
-        ' quotient turns negative.
+        ' 0.9999795. If no drive was found, the capacity is 0, the divisor is -0.0000205 and no
+        ' data disks are counted.
         Dim AdjustedDriveSizeTB As Double = (RightSizedDriveCapacityGB - 0.0205) / 1000
-        Dim dataDisks As Double = RoundUp(dDesiredCapacityTB / AdjustedDriveSizeTB)
+        Dim dataDisks As Double = If(AdjustedDriveSizeTB > 0, RoundUp(dDesiredCapacityTB / AdjustedDriveSizeTB), 0)
         ' This rounded 110 percent of the quotient is what is shown as Data Disks. For example, 20
         ' becomes 22.
         Dim parityDisksRaw As Double = RoundUp(1.1 * dataDisks)
@@ -406,8 +406,8 @@ Partial Public Class frmCapacityWizard
         Dim SystemGB As Double = ReservedGB + OSReserveGB
         Dim SystemTB As Double = ReservedTB + OSReserveTB
 
-        Dim sSystemGB As String = "System = (((Data Disks * " & ReserveMBPerDisk & ") / 1000) / 1000 + ((Usable - OS Reserve) * 0.1)" & vbCrLf & ReservedGB & " = (((" & parityDisksRaw & " * " & ReserveMBPerDisk & ") / 1000) / 1000 + ((" & UsableGB & " - " & ReservedGB & ") * 0.1)"
-        Dim sSystemTB As String = "System = (((Data Disks * ((" & ReserveMBPerDisk & " * 1000000) / 1,048,576)) / 1024) / 1024)+ ((Usable - OS Reserve) * 0.1)" & vbCrLf & SystemTB & " = (((" & parityDisksRaw & " * ((" & ReserveMBPerDisk & " * 1000000) / 1,048,576)) / 1024) / 1024) + ((" & UsableTB & " - " & ReservedTB & ") * 0.1)"
+        Dim sSystemGB As String = "System = (((Total Disks * " & ReserveMBPerDisk & ") / 1000) / 1000 + ((Usable - OS Reserve) * 0.1)" & vbCrLf & SystemGB & " = (((" & totalDisks & " * " & ReserveMBPerDisk & ") / 1000) / 1000 + ((" & UsableGB & " - " & ReservedGB & ") * 0.1)"
+        Dim sSystemTB As String = "System = (((Total Disks * ((" & ReserveMBPerDisk & " * 1000000) / 1,048,576)) / 1024) / 1024)+ ((Usable - OS Reserve) * 0.1)" & vbCrLf & SystemTB & " = (((" & totalDisks & " * ((" & ReserveMBPerDisk & " * 1000000) / 1,048,576)) / 1024) / 1024) + ((" & UsableTB & " - " & ReservedTB & ") * 0.1)"
         ' Net usable is usable minus system, which means usable minus the per-disk reserve minus
         ' 10 percent of the rest.
         Dim NetUsableGB As Double = UsableGB - SystemGB
@@ -469,6 +469,7 @@ Partial Public Class frmCapacityWizard
         ' Close is called once the value has been read, so getValue is used before the dialog is
         ' closed.
         fEnterNumber.Close()
+        fEnterNumber.Dispose()
 
         PopulatePlatformList()
     End Sub
