@@ -181,7 +181,8 @@ Partial Public Class frmCapacityWizard
     ''' <summary>
     ''' Same estimate as the row overload, but every input is read from an XML drive node:
     ''' vendor text from its vendor node, right-sized capacity and interface from the drive's
-    ''' spec values. The capacity comes straight from gcCapacity, and RAID grouping uses the
+    ''' spec values. The capacity comes from gcCapacity, scaled by TiB2TB in base-2 mode as in
+    ''' the row overload, and RAID grouping uses the
     ''' same vendor rules, so any change to group sizes must be made in both overloads.
     ''' </summary>
     Private Function getTotalDrivesNeeded(ByVal xmlDrive As XmlNode) As Integer
@@ -197,7 +198,7 @@ Partial Public Class frmCapacityWizard
             Dim rightSizeMultiplier As Object = GetDriveSpecDoubleValue(xmlDrive, "nodeRightSizedCapacity", 0)
             '2. Divide net required by net usable capacity (including right sizing) of HDD to determine which drive to use and the number of drives required
             '3. Multiple # of disks by a 10% filesystem overhead.
-            Dim n1 As Integer = RoundUp(1.1 * RoundUp(gcCapacity.NumericIndicators("Indicator1").Value / ((rightSizeMultiplier - 0.0205) / 1000)))
+            Dim n1 As Integer = RoundUp(1.1 * RoundUp(gcCapacity.NumericIndicators("Indicator1").Value * If(rbBase2.Checked, TiB2TB, 1) / ((rightSizeMultiplier - 0.0205) / 1000)))
             '4. Add disks to be consistent with RAID group size/RAID type:  Require 2 additional parity disk for every RAID6 SATA.
             Dim n2 As Integer = 0
             Dim n3 As Integer = 0
@@ -605,10 +606,10 @@ Partial Public Class frmCapacityWizard
                     Return Compare1
                 End If
 
-                Dim secondpart1 As String = str1.Substring(dotIndex1, (str1.IndexOfAny(strArray1) - dotIndex1))
+                Dim secondpart1 As String = str1.Substring(dotIndex1, (If(str1.IndexOfAny(strArray1, dotIndex1) < 0, str1.Length, str1.IndexOfAny(strArray1, dotIndex1)) - dotIndex1))
                 secondpart1 = secondpart1.Substring(0, secondpart1.LastIndexOfAny(strArray1) + 1)
 
-                Dim secondpart2 As String = str2.Substring(dotIndex2, (str2.IndexOfAny(strArray1) - dotIndex2))
+                Dim secondpart2 As String = str2.Substring(dotIndex2, (If(str2.IndexOfAny(strArray1, dotIndex2) < 0, str2.Length, str2.IndexOfAny(strArray1, dotIndex2)) - dotIndex2))
                 secondpart2 = secondpart2.Substring(0, secondpart2.LastIndexOfAny(strArray1) + 1)
 
                 Dim Compare2 As Object = String.Compare(secondpart1, secondpart2)
