@@ -162,9 +162,13 @@ Partial Public Class frmAdHocCapacityVisualizer
         ' The HDC must be released before the Graphics or the image is used again, because GDI+
         ' blocks other drawing on it while the handle is held.
         g.ReleaseHdc(dc)
+        g.Dispose()
+        DeleteGdiObject(hDestDC)
         ReleaseDC(IntPtr.Zero, hDC)
         Return img
     End Function
+
+    Private Declare Function DeleteGdiObject Lib "gdi32" Alias "DeleteObject" (ByVal hObject As IntPtr) As Boolean
 
     ''' <summary>
     ''' Returns a picture of every currently visible node, not just the part on screen. The tree is
@@ -343,7 +347,8 @@ Partial Public Class frmAdHocCapacityVisualizer
                 ' RAID list through PopulateRaidTypes, so the RAID choice is set against the
                 ' rebuilt list.
                 mpnChild = CType(mpSource.UserSelections, MyPortfolioNode).FindChildNodeByType("nodeRAIDType", False)
-                strTextData = mpnChild.TextData
+                strTextData = Nothing
+                If mpnChild IsNot Nothing Then strTextData = mpnChild.TextData
                 If strTextData IsNot Nothing Then
                     ' When TextData repeats the vendor name, the RAID type is read from the node's
                     ' label instead, as the text after its colon.
@@ -543,6 +548,7 @@ Partial Public Class frmAdHocCapacityVisualizer
         End If
 
         frmEnterNumber.Close()
+        frmEnterNumber.Dispose()
     End Sub
 
     Private Sub clHotSpares_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clHotSpares.Click
@@ -562,6 +568,7 @@ Partial Public Class frmAdHocCapacityVisualizer
         End If
 
         frmEnterNumber.Close()
+        frmEnterNumber.Dispose()
     End Sub
 
     Private Sub clDrivesPerRAIDGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clDrivesPerRAIDGroup.Click
@@ -576,6 +583,7 @@ Partial Public Class frmAdHocCapacityVisualizer
             Me.Refresh()
         End If
         frmEnterNumber.Close()
+        frmEnterNumber.Dispose()
     End Sub
 
     Private Sub cbNumberOfDisksPerShelf_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbNumberOfDisksPerShelf.SelectedIndexChanged
