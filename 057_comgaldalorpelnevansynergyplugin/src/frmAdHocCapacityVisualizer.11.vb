@@ -339,7 +339,7 @@ Partial Public Class frmAdHocCapacityVisualizer
     End Function
 
     ''' <summary>
-    ''' Splits at the first digit, so for "Apple AD p10" against "Apple AD p20" both prefixes are
+    ''' Splits at the last run of digits, so for "Apple AD p10" against "Apple AD p20" both prefixes are
     ''' "Apple AD p". Equal prefixes then compare by number.
     ''' </summary>
     Public Overloads Function CompareTo(ByVal other As Object) As Integer Implements System.IComparable.CompareTo
@@ -350,10 +350,10 @@ Partial Public Class frmAdHocCapacityVisualizer
       'GaldaLor AD p10, GaldaLor AD p20, Apple AD p10, Apple AD p20, Microsoft Win7 p10, Microsoft Win7 p20, so on.
 
       Dim delim() As Char = {"0", "1", "2", "3", "4", "5", "6", "7", "8", "9"}
-      Dim myIndex As Integer = myString.IndexOfAny(delim)
-      Dim otherIndex As Integer = otherString.IndexOfAny(delim)
+      Dim myIndex As Integer = Regex.Match(myString, "\d+(?=\D*$)").Index
+      Dim otherIndex As Integer = Regex.Match(otherString, "\d+(?=\D*$)").Index
 
-      ' A text that begins with a digit or has no digit goes to the whole-string comparison.
+      ' A text whose last run of digits begins it, or that has no digit, goes to the whole-string comparison.
       If myIndex > 0 And otherIndex > 0 Then
         Dim pre As String = myString.Substring(0, myIndex)
         Dim otherPrefix As String = otherString.Substring(0, otherIndex)
@@ -385,7 +385,7 @@ Partial Public Class frmAdHocCapacityVisualizer
 
           Catch eCastFail As System.FormatException
 
-            ' Treats the items as equal when a suffix still holds non-digits, as "8.0.1" would.
+            ' Treats the items as equal when a suffix cannot be parsed.
             intRV = 0
 
           End Try
