@@ -56,6 +56,8 @@ Partial Public Class frmAdHocCapacityVisualizer
     ''' </summary>
     Dim intExternalDriveTabNdx As Integer = 0
 
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
 
     ''' <summary>
     ''' Initializes the form. All form instantiation logic should go here.
@@ -89,7 +91,15 @@ Partial Public Class frmAdHocCapacityVisualizer
         tcSnapshotMirroring.TabPages.Remove(Mirroring)
 
         'Change the form icon
-        Me.Icon = Icon.FromHandle(My.Resources.resAdHocCapacityVisualizer.AdHoc16x16.GetHicon())
+        Dim hIcon As IntPtr = My.Resources.resAdHocCapacityVisualizer.AdHoc16x16.GetHicon()
+        Using tmpIcon As Icon = Icon.FromHandle(hIcon)
+            Me.Icon = CType(tmpIcon.Clone(), Icon)
+        End Using
+        Try
+            DestroyIcon(hIcon)
+        Catch ex As EntryPointNotFoundException
+            ' Mono's user32 stand-in has no DestroyIcon; there the handle is left to the runtime.
+        End Try
 
 
     End Sub
