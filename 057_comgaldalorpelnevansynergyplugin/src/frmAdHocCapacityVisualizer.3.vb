@@ -1106,7 +1106,7 @@ Partial Public Class frmAdHocCapacityVisualizer
     End Function
 
     ''' <summary>
-    ''' Data model shelf count. Drive limit = Min(MaxDriveCount, Floor(MaxRawCapacity_GB / drive
+    ''' Data model shelf count. Drive limit = Min(MaxDriveCount, MaxDrives, Floor(MaxRawCapacity_GB / drive
     ''' capacity)), minus the internal slots. Shelves = Floor(that / disks per shelf), capped by
     ''' MaxExtDiskShelves. A null column counts as unlimited (Integer.MaxValue), and a result still
     ''' at MaxValue becomes 0. Example: count 1008, raw 504000 GB, 1000 GB drive: Min(1008, 504) =
@@ -1166,9 +1166,9 @@ Partial Public Class frmAdHocCapacityVisualizer
 
         End If
 
-        ' Set maximumDrives equal to the minimum (lower number) of the platform and
+        ' Set maximumDrives equal to the minimum (lower number) of the platform, drive type and
         ' raw capacity limits.
-        Dim maximumDrives As Integer = Math.Min(maximumPlatformDiskDrives, maximumRawCapacityDiskDrives)
+        Dim maximumDrives As Integer = Math.Min(Math.Min(maximumPlatformDiskDrives, maximumExternalDriveDiskDrives), maximumRawCapacityDiskDrives)
 
         ' If we have not defined any drives that this platform can support then set 
         ' return value zero.
