@@ -304,11 +304,13 @@ Partial Public Class frmAdHocCapacityVisualizer
                     lblInternalDriveType.Enabled = False
                     ' Uses the selected external drive's marketing capacity, truncated, so 600.9
                     ' is shown as 600GB.
+                    If getSelectedDrive() IsNot Nothing Then
                     strDisabledInternalDrivesMoreInfoMessage = "Internal disks are currently limited to the same capacity " & _
                                 "that is selected for the external disks. No " & _
                                 Math.Truncate(getSelectedDrive().DriveRow.MarketingCapacity_GB) & "GB disks were found that are " & _
                                 "compatible with the internal shelf of the selected platform. Please select a different " & _
                                 "external drive if you want to have internal disks."
+                    End If
                 End If
             End If
         End If
@@ -453,9 +455,11 @@ Partial Public Class frmAdHocCapacityVisualizer
             Dim ndxSpace As Integer = ontapOs.LastIndexOf(" ")
             If ndxSpace > 0 Then
                 ontapOs = ontapOs.Substring(ndxSpace)
-                Dim rgxVersion As New Regex("[\d\.]+")
-                Dim ontapVersionStr = rgxVersion.Match(ontapOs).ToString
-                ontapVersion = New Version(ontapVersionStr)
+                Dim rgxVersion As New Regex("\d+(\.\d+){1,3}")
+                Dim ontapVersionMatch As Match = rgxVersion.Match(ontapOs)
+                If ontapVersionMatch.Success Then
+                    ontapVersion = New Version(ontapVersionMatch.Value)
+                End If
             End If
             ' The 8.x test comes first; the following 7.3 test also spans up to 10, so in practice
             ' it only catches versions from 7.3 to below 8.
@@ -476,7 +480,7 @@ Partial Public Class frmAdHocCapacityVisualizer
                         MAX_RG = MAX_RG + 2
                 End Select
 
-            ElseIf ontapVersion.CompareTo(New Version(7, 3, 0, 0)) >= 0 And ontapVersion.CompareTo(New Version(10, 0, 0, 0)) < 0 Then
+            ElseIf ontapVersion.CompareTo(New Version(7, 3)) >= 0 And ontapVersion.CompareTo(New Version(10, 0, 0, 0)) < 0 Then
                 'ONTAP 7.3.x all have a 16TB Max
                 MAX_RG = Math.Floor(maxFor8Tb / getSelectedDrive().DriveRow.RightSizedCapacity_KiB)
                 Select Case cbRAIDType.Text
