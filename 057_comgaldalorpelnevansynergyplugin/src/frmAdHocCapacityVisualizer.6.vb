@@ -13,8 +13,8 @@ Partial Public Class frmAdHocCapacityVisualizer
         Dim biz As RecalculateClass = recalculateCoreInternalExternal()
         ' The gauges, tooltips and charts are only updated when the right-sized drive capacity
         ' is positive. When it is zero or negative, the refresh, report and portfolio steps
-        ' after this block still run. The report then reads whatever tooltip text and gauge
-        ' values were set on an earlier pass.
+        ' after this block still run. The capacity gauges are then set to zero and their
+        ' tooltips cleared, so the report and portfolio carry no values from an earlier pass.
         If biz.rightSizedDriveCapacity > 0 Then
             ' Two CR/LF pairs put a blank line between the formula and its worked numbers in
             ' every tooltip, and so also in the printed report, which is assembled from the
@@ -266,9 +266,22 @@ Partial Public Class frmAdHocCapacityVisualizer
                 chartCapacityAllocations.Series.Item("Default").Points.Item(2).YValues(0) = chartCapacityAllocations.Series.Item("Default").Points.Item(2).XValue
             End If
 
+        Else
+            gcMarketing.NumericIndicators("Indicator1").Value = 0
+            ToolTip1.SetToolTip(gcMarketing, String.Empty)
+            gcRightSized.NumericIndicators("Indicator1").Value = 0
+            ToolTip1.SetToolTip(gcRightSized, String.Empty)
+            gcUsable.NumericIndicators("Indicator1").Value = 0
+            ToolTip1.SetToolTip(gcUsable, String.Empty)
+            gcOSFSReserve.NumericIndicators("Indicator1").Value = 0
+            ToolTip1.SetToolTip(gcOSFSReserve, String.Empty)
+            gcSnapshot.NumericIndicators("Indicator1").Value = 0
+            ToolTip1.SetToolTip(gcSnapshot, String.Empty)
+            gcNetUsable.NumericIndicators("Indicator1").Value = 0
+            ToolTip1.SetToolTip(gcNetUsable, String.Empty)
         End If
         ' Refreshing runs whether or not the calculation guard passed, so the controls repaint
-        ' with either the new values or the ones left from the previous pass.
+        ' with either the new values or the zeroed capacities.
         gcMarketing.Refresh()
         gcRightSized.Refresh()
         gcUsable.Refresh()
