@@ -17,8 +17,8 @@ Partial Public Class frmAdHocCapacityVisualizer
 
     ''' <summary>
     ''' Reads the drive and hot-spare counts from the gauge indicators rather than recomputing them.
-    ''' It never sets Thousand or ReserveMBPerDisk and applies no base-10 conversion, so every
-    ''' capacity is divided by whatever the new RecalculateClass holds.
+    ''' It sets Thousand from the chosen base and, for base-10, converts the capacity and per-disk
+    ''' reserve the same way as the internal/external variant.
     ''' </summary>
     Private Function recalculateCore() As RecalculateClass
         Dim rcResult As New RecalculateClass
@@ -95,8 +95,8 @@ Partial Public Class frmAdHocCapacityVisualizer
         'notice that these are all doubles, this avoids casting when we calculate rsa
         rcResult.TotalParityDrives = rcResult.Y
 
-        ' Unlike the internal/external variant, no floor at zero is applied to this difference.
-        rcResult.TotalDataDrives = rcResult.TotalDrives - (rcResult.TotalParityDrives + rcResult.TotalHotSpares)
+        ' As in the internal/external variant, this difference is floored at zero.
+        rcResult.TotalDataDrives = Math.Max(rcResult.TotalDrives - (rcResult.TotalParityDrives + rcResult.TotalHotSpares), 0)
 
         'added error handiling for these possibly being null
         If Not getSelectedDrive() Is Nothing Then
@@ -109,6 +109,12 @@ Partial Public Class frmAdHocCapacityVisualizer
             If Not getSelectedDrive() Is Nothing Then
                 rcResult.MarketingDriveCapacity = getSelectedDrive.DriveRow.MarketingCapacity_GB
             End If
+        End If
+        rcResult.Thousand = 1024
+        If rbBase10.Checked Then
+            rcResult.RightSizedDriveCapacity = rcResult.RightSizedDriveCapacity * GiB2GB
+            rcResult.ReserveMBPerDisk = rcResult.ReserveMBPerDisk * MiB2MB
+            rcResult.Thousand = 1000
         End If
         ' Marketing capacity is always divided by 1000, whichever base is chosen. For example, 10
         ' drives at 600 GB give 6.
@@ -128,7 +134,7 @@ Partial Public Class frmAdHocCapacityVisualizer
     ''' <summary>
     ''' Works from the shelf selection instead of the gauges. It splits drives between an optional
     ''' internal shelf and external shelves, halves the counts for mirroring, and applies the
-    ''' base-10 conversion that recalculateCore lacks.
+    ''' base-10 conversion.
     ''' </summary>
     Private Function recalculateCoreInternalExternal() As RecalculateClass
         Dim oInternalDriveLine As BoundShelfDriveRow
