@@ -306,7 +306,7 @@ Partial Public Class frmAdHocCapacityVisualizer
 
 
             ' iii.  Usable TB (TiB) = DATA disks * Right Sized Disk Drive Capacity GB (GiB) / 1000 (1024).
-            dblUsableTB = (dblTotalDataDrives * dblSelectedDriveRightSize_GB + dblInternalDriveRightSizeGB * intInternalDriveSlotCount) / intComputationalBase
+            dblUsableTB = ((dblTotalDataDrives - intInternalDriveSlotCount) * dblSelectedDriveRightSize_GB + dblInternalDriveRightSizeGB * intInternalDriveSlotCount) / intComputationalBase
             ' iv. System TB (TiB) = OS Required + (Usable - OS Required) * 0.1
 
             dblOSRequiredTB = dblTotalDataDrives * dblOSRequiredDiskSpaceTentaviveGB / intComputationalBase / intComputationalBase
@@ -417,6 +417,8 @@ Partial Public Class frmAdHocCapacityVisualizer
                 gcNetUsableEfficiencyRightSized.NumericIndicators("Indicator1").Value = Math.Round(dblNetUsableTB / dblRightSizedTB * 100, 2)
                 '
             Else
+                ' show the smart copy region of the bar again (set the 2nd point on that chart series to not "empty")
+                chartCapacityAllocations.Series("Default").Points(1).Empty = False
                 ' Snapshot before applying drives to knob
                 If gcKnobPctSnapShotReserve.CircularGauges("Default").Knobs("Default").Value > 0 Then
                     ' The knob is rounded to a whole percent first. A knob of 20 gives (10.391 -
