@@ -118,9 +118,8 @@ Partial Public Class frmAdHocCapacityVisualizer
         'But, if you reduce the RAID Groups below minimum, there could be an issue.
         Dim dRightSized As Double = 0
         ' RightSizedCapacity_KiB divided by 1024 * 1024 gives GiB per drive. With no drive
-        ' selected it stays 0 and the whole capacity block is skipped. The capacity gauges,
-        ' tooltips and charts then keep their previous values, yet they are still refreshed and
-        ' copied into the report below.
+        ' selected it stays 0 and the whole capacity block is skipped. The capacity gauges are
+        ' then set to 0 and their tooltips cleared, while the charts keep their previous values.
         If (getSelectedDrive() IsNot Nothing) Then
             dRightSized = CDbl(getSelectedDrive().DriveRow.RightSizedCapacity_KiB / (1024 * 1024))
         End If
@@ -439,9 +438,24 @@ Partial Public Class frmAdHocCapacityVisualizer
 
             End If
 
+        Else
+            gcMarketing.NumericIndicators("Indicator1").Value = 0
+            ToolTip1.SetToolTip(gcMarketing, String.Empty)
+            gcRightSized.NumericIndicators("Indicator1").Value = 0
+            ToolTip1.SetToolTip(gcRightSized, String.Empty)
+            gcUsable.NumericIndicators("Indicator1").Value = 0
+            ToolTip1.SetToolTip(gcUsable, String.Empty)
+            gcOSFSReserve.NumericIndicators("Indicator1").Value = 0
+            ToolTip1.SetToolTip(gcOSFSReserve, String.Empty)
+            gcSnapshot.NumericIndicators("Indicator1").Value = 0
+            ToolTip1.SetToolTip(gcSnapshot, String.Empty)
+            gcNetUsable.NumericIndicators("Indicator1").Value = 0
+            ToolTip1.SetToolTip(gcNetUsable, String.Empty)
+            gcNetUsableEfficiencyMarketing.NumericIndicators("Indicator1").Value = 0
+            gcNetUsableEfficiencyRightSized.NumericIndicators("Indicator1").Value = 0
         End If
 
-        ' These refreshes run even when no drive is selected, which just redraws the previous
+        ' These refreshes run even when no drive is selected, which redraws the zeroed
         ' values.
         gcMarketing.Refresh()
         gcRightSized.Refresh()
@@ -460,8 +474,7 @@ Partial Public Class frmAdHocCapacityVisualizer
 
         ' The report lists dRightSized after any base-10 scaling, always labelled GB, and reads
         ' the mirror count straight from its gauge. Its formula sections are the tooltip texts set
-        ' above. With no drive selected they repeat whatever the tooltips held from the last
-        ' calculation.
+        ' above. With no drive selected they are empty.
         StringToPrint = "GaldaLor Synergy     Copyright © 2008-2010  Contoso Storage, Inc.  All rights reserved." & vbNewLine & vbNewLine & _
                         vbNewLine & _
                         "Ad Hoc Capacity Visualizer: Report" & vbNewLine & _
