@@ -121,6 +121,7 @@ Partial Public Class frmCUA
     End Sub
 
     Private importedok As String = "no"
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
     Protected Overrides Sub initializeForm()
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -134,8 +135,11 @@ Partial Public Class frmCUA
         toolTip1.SetToolTip(Me.DisttoNextShelfComboBox1, "Selecting 3M will add a 3M cable to the first shelf in the group only.")
         toolTip1.SetToolTip(Me.itemQuantity, "Try to group all the disk types together when adding them. This ensures the tool accounts for shelf distances correctly")
 
-        ' Builds the window icon from the bitmap resource through a handle from GetHicon.
-        Me.Icon = System.Drawing.Icon.FromHandle(My.Resources.Capacity_Upgrade_Advisor_16x16.GetHicon())
+        ' Builds the window icon from the bitmap resource through a handle from GetHicon; the form
+        ' keeps a copy and the Windows handle is destroyed (user32 exists on Windows only).
+        Dim hIcon As IntPtr = My.Resources.Capacity_Upgrade_Advisor_16x16.GetHicon()
+        Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
     End Sub
 
     Dim disableautosupport As Boolean = False
@@ -333,6 +337,7 @@ Partial Public Class frmCUA
         unidentifiedDrives.Visible = False
         CUAStatus.Items.Clear()
         systemTree.Nodes.Clear()
+        partnerTree.Nodes.Clear()
 
     End Sub
 
