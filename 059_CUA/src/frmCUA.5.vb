@@ -310,6 +310,7 @@ Partial Public Class frmCUA
         ' Opened before the lookup so both branches can close it. Opening it empties sysconfig.txt
         ' even when the section is missing.
         Dim fileWriter As New StreamWriter(sourceFile)
+        Try
         ' Becomes True at the first blank line and stays True for the rest of the file. Lines
         ' before it are copied unchanged. After it, blank lines are dropped, and any line with a
         ' marker string or a trailing comma is joined to the next line. For example, "a," followed
@@ -340,7 +341,7 @@ Partial Public Class frmCUA
                     If ln = True Then
                         If InStr(instring, "GALDALOR") > 0 Or InStr(instring, "System ID") > 0 Or Strings.Right(instring, 1) = "," Then
                             ' Only one following line is joined. Reading carries on after it.
-                            instring = instring + " " + infile.ReadLine().ToString.Trim
+                            instring = instring + " " + Trim(infile.ReadLine())
                         End If
                         If Len(instring) > 0 Then
                             fileWriter.WriteLine(instring)
@@ -374,6 +375,9 @@ Partial Public Class frmCUA
             fileWriter.Close()
             MsgBox("SYSCONFIG-A section not found in asup")
         End If
+        Finally
+            fileWriter.Close()
+        End Try
 
     End Sub
 
@@ -465,7 +469,7 @@ Partial Public Class frmCUA
         Dim sataDriveCount As Integer = 0
         Dim sasDriveCount As Integer = 0
         Dim totaladdedDriveCount As Integer = 0
-        Dim addedRawCapacity As Integer = 0
+        Dim addedRawCapacity As Double = 0
         Dim row As Integer
         Dim openLoop As Boolean = True
         Dim powerOrder As MsgBoxResult
@@ -507,8 +511,8 @@ Partial Public Class frmCUA
         Next row
 
 
-        ' addedRawCapacity is an Integer, so the quotient is rounded to even. 8400 becomes 8, and
-        ' 2500 becomes 2.
+        ' addedRawCapacity is a Double, so the quotient keeps its fraction. 8400 becomes 8.4, and
+        ' 2500 becomes 2.5.
         addedRawCapacity = addedRawCapacity / 1000
         ' The capacity check runs first. A plan that breaks both limits reports only the capacity
         ' message.
