@@ -78,6 +78,7 @@ Partial Public Class frmCUA
                 Dim portC As New port
                 Dim portD As New port
                 Dim loopAB1 As New diskLoop
+                Dim loopAB2 As New diskLoop
                 ' Each free slot used is counted as one quad-port adapter in the quote.
                 quadPortHBA += 1
                 'assign ports
@@ -97,11 +98,23 @@ Partial Public Class frmCUA
                 loopAB1.loopShelfCount = 0
                 loopAB1.driveType = newShelfType
                 loopAB1.AportNumber = portA.portNumber
-                ' Only the first of the four ports becomes the new loop's A port; the loop is
-                ' keyed like the ports, by its zero-based number.
+                loopAB1.BportNumber = portB.portNumber
+                ' The first two of the four ports become the A ports of the new loop pair; each
+                ' loop is keyed like the ports, by its zero-based number.
                 testLoops.Add(loopAB1, testLoops.Count.ToString)
                 'Set loop letter variables to indicate a valid loop can be used
                 existingALoopNum = testLoops.Count - 1
+                loopAB2.loopNumber = testLoops.Count
+                loopAB2.loopShelfCount = 0
+                loopAB2.driveType = newShelfType
+                loopAB2.AportNumber = portB.portNumber
+                loopAB2.BportNumber = portA.portNumber
+                testLoops.Add(loopAB2, testLoops.Count.ToString)
+                existingBLoopNum = testLoops.Count - 1
+                existingALoopPort = portA.portNumber
+                existingBLoopPort = portB.portNumber
+                newCabling = True
+                shelfAdded = True
             End If
             ' shelfAdded stays True after a placement, so the next shelf skips every search and
             ' goes to the same loop pair.
