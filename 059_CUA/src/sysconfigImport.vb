@@ -294,6 +294,10 @@ Module sysconfigImport
             Loop Until configReader.EndOfStream
 
 
+            For Each countedDrive As drive In drives
+                usedStorage += countedDrive.driveCapacity
+            Next
+
             systemConfiguration.currentRawCapacity = usedStorage / 1000
 
             configReader.Close()
@@ -966,9 +970,8 @@ Module sysconfigImport
                     driveCount_offset = 96
             End Select
 
-            ' The position counter shelf_counter is passed as the drive's shelf address, not the
-            ' physical address read above.
-            getDrives(drives, driveCount_offset, portText, inSynergy, SynergyDB, boundPlatform, driveCount, loopCount, shelfCount, shelf_counter, currentRawCapacity)
+            ' The physical address read above is passed as the drive's shelf address.
+            getDrives(drives, driveCount_offset, portText, inSynergy, SynergyDB, boundPlatform, driveCount, loopCount, shelfCount, shelfAddress, currentRawCapacity)
             shelfCount += 1
 
         Next
