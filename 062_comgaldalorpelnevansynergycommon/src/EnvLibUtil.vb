@@ -126,6 +126,8 @@ Public Class EnvLibUtil
                         recResponse.bProxyStatus = False
                         recResponse.bEnvLibReturnStatus = False
                         recResponse.strPublishFailDetails = "Unable to connect to the Environments Library Proxy. Your SSO session has expired. Please save the My Portfolio file, restart Synergy and try again."
+                    Else
+                        success = False
                     End If
                 End If
 
