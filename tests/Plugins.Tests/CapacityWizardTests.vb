@@ -65,6 +65,8 @@ Public Class CapacityWizardTests
                                                               End Sub
                  click(frm, "clPrintResults")
                  Assert.Contains("Total Disks: 47", strReport)
+                 ' The system reserve counts all 47 disks, not the 39 data disks.
+                 Assert.Contains(" = (((47 * ", strReport)
 
                  Dialogs.Answer("Save to My Portfolio", DialogResult.OK)
                  click(frm, "clCopyToMyPortfolio")
