@@ -164,6 +164,22 @@ Public Class AdHocCapacityVisualizerTests
     End Sub
 
     ''' <summary>
+    ''' A drive type's own limit bounds the shelves: the FAS3140 takes 420 drives but only 96 100 GB
+    ''' SSDs, so at most 4 DS4243 shelves of 24 are offered.
+    ''' </summary>
+    <Fact>
+    Public Sub DriveTypeLimitBoundsTheShelfCount()
+        OnUi(Sub()
+                 Dim frm As frmAdHocCapacityVisualizer = Open()
+                 pick(frm, "cbOperatingSystem", "ONTAP 7.3.1")
+                 pick(frm, "cbPlatform", "FAS3140")
+                 pick(frm, "cbDriveType", "X441A (100GB SSD, 0k)")
+                 Dim cbQty As ComboBox = Member(frm, "cbQtyShelves")
+                 Assert.Equal("4", cbQty.Items(cbQty.Items.Count - 1).ToString())
+             End Sub)
+    End Sub
+
+    ''' <summary>
     ''' The FAS2040's built-in shelf holds 12 more drives of the external drive's size: one DS4243 of
     ''' 24 gives 36 drives, in RAID-DP groups of 16 with 2 spares 6 parity and 28 data.
     ''' </summary>
