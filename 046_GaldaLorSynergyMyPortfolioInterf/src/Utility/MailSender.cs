@@ -19,9 +19,9 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
             mailString.Append("mailto:");
             mailString.Append(emailTo);
             mailString.Append("?subject=");
-            mailString.Append(subject);
+            mailString.Append(Uri.EscapeDataString(subject ?? string.Empty));
             mailString.Append("&body=");
-            mailString.Append(emailBody);
+            mailString.Append(Uri.EscapeDataString(emailBody ?? string.Empty));
 
             //step2: execute it!
             var p = new Process();
