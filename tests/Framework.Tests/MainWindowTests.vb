@@ -60,6 +60,14 @@ Public Class MainWindowTests
                  Assert.NotEqual("No messages are available.", strInstructions)
                  Assert.Equal({"301", "0", "1"}, MetricRecords().Last().Skip(2))
 
+                 ' A feed named on the command line (-motd.xml=) is read from the path as given, capitals and all.
+                 Dim strFeed As String = Path.Combine(TempDir, "Motd.xml")
+                 File.WriteAllText(strFeed, "<MessageOfTheDay><Message><ID>2</ID><URL>http://motd.synergy.example/motd/1.html</URL><MustAcknowledge>No</MustAcknowledge></Message></MessageOfTheDay>")
+                 Invoke(LoaderObject("SynergyController"), "OnStartupNextInstance", New ApplicationServices.StartupNextInstanceEventArgs(New ObjectModel.ReadOnlyCollection(Of String)({"-motd.xml=" & strFeed}), False))
+                 ClickMenu(frm, "MessageOfTheDayToolStripMenuItem")
+                 frm.motdXml = Nothing
+                 Assert.Equal({"301", "0", "2"}, MetricRecords().Last().Skip(2))
+
                  Dim strVersion As String = Nothing
                  Dialogs.Answers("About GaldaLor Synergy") = Sub(f)
                                                                  strVersion = f.Controls.Find("lblFrameworkVersion", True)(0).Text
