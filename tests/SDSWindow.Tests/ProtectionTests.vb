@@ -75,8 +75,19 @@ Public Class ProtectionTests
                      Assert.Equal({"/var/www", "web1_www"}, {row.SrcPath, row.DestQtree})
                      Assert.Equal("backup", Design(window).FilerDS.FlexVol.FindByFlexVolID(row.DestVolumeID).Name)
                      Assert.Equal({"web1:/var/www", "fas1:/vol/backup/web1_www"}, {CStr(row(6)), CStr(row(7))})
-                     Assert.Equal(1, Find(Of DataGridView)(ossv, "DataGridView1").Rows.Count)
+                     Dim grid As DataGridView = Find(Of DataGridView)(ossv, "DataGridView1")
+                     Assert.Equal(1, grid.Rows.Count)
+
+                     ' The relationship opened and then deleted: Save adds it anew.
+                     grid.Rows(0).Selected = True
+                     Invoke(grid, "OnDoubleClick", EventArgs.Empty)
+                     Answers("Delete OSSV Relationship?") = Sub(f) f.DialogResult = DialogResult.Yes
+                     Find(Of Button)(ossv, "Button_Delete").PerformClick()
+                     Assert.Equal(0, Design(window).FilerDS.OSSV.Count)
+                     Find(Of Button)(ossv, "Button_Save").PerformClick()
+                     Assert.Equal("/var/www", Design(window).FilerDS.OSSV.Single().SrcPath)
                  Finally
+                     Answers.Remove("Delete OSSV Relationship?")
                      window.Close()
                  End Try
              End Sub)
