@@ -100,6 +100,15 @@ Public Class NetworkTests
                      Assert.Equal("sw1 (Brocade BR300)", switchNode.Text)
                      Assert.Equal(24, switchNode.Nodes.Count)
 
+                     ' A second switch renamed in the tree to the first one's name keeps its own (Cancel).
+                     Invoke(switchTree, "AddSwitchMenuHandler", Nothing, EventArgs.Empty)
+                     fc.SwitchName = "sw2"
+                     models.SelectedIndex = models.FindStringExact("Brocade BR300")
+                     Find(Of Button)(fc, "Button_AddSwitch").PerformClick()
+                     Dim second As TreeNodeAdv = Find(Of TreeViewAdv)(switchTree, "TreeViewAdv1").Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text.StartsWith("sw2"))
+                     Invoke(switchTree, "TreeViewAdv1_NodeEditorValidating", second.TreeView, New TreeNodeAdvCancelableEditEventArgs(second, "sw1"))
+                     Assert.Equal({"sw1", "sw2"}, ds.FCSwitch.Select(Function(s) s.Name).OrderBy(Function(n) n))
+
                      ' A zone set on the switch, a zone in it and one beside it.
                      Dim zoning As UserControl_Zoning = ShowEditor(Of UserControl_Zoning)(window, "UserControl_Zoning1")
                      Dim zoneTreeControl As Control = Find(Of Control)(zoning, "UserControl_ZoningTree1")
