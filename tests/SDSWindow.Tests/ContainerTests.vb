@@ -151,6 +151,14 @@ Public Class ContainerTests
                      Assert.Equal("Duplicate LUN name in this volume (vol1)", Field(Of ErrorProvider)(luns, "ErrorProvider1").GetError(Find(Of TextBox)(luns, "TextBox_LUNName")))
                      luns.LUNName = "lun2"
                      Assert.Equal("", Field(Of ErrorProvider)(luns, "ErrorProvider1").GetError(Find(Of TextBox)(luns, "TextBox_LUNName")))
+
+                     ' Renamed in the tree to its neighbour's name, lun2 keeps its own (Cancel); a volume's name is taken.
+                     Find(Of Button)(luns, "Button_Save").PerformClick()
+                     Dim lun2 As TreeNodeAdv = StorageNode(window, "fas1", "aggr1", "vol1", "lun2")
+                     Invoke(Find(Of Control)(window, "UserControl_FilersTree1"), "TreeViewAdv1_NodeEditorValidating", lun2.TreeView, New TreeNodeAdvCancelableEditEventArgs(lun2, "lun1"))
+                     Assert.Equal({"lun1", "lun2"}, Design(window).FilerDS.LUN.Select(Function(l) l.Name).OrderBy(Function(n) n))
+                     Invoke(Find(Of Control)(window, "UserControl_FilersTree1"), "TreeViewAdv1_NodeEditorValidating", lun2.TreeView, New TreeNodeAdvCancelableEditEventArgs(lun2, "vol1"))
+                     Assert.Equal({"lun1", "vol1"}, Design(window).FilerDS.LUN.Select(Function(l) l.Name).OrderBy(Function(n) n))
                  Finally
                      window.Close()
                  End Try
