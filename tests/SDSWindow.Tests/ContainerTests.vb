@@ -124,6 +124,23 @@ Public Class ContainerTests
     End Sub
 
     <Fact>
+    Public Sub VolumeBesideTheRootVolumeLeavesItsAggregateTheRootAggregate()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "Root")
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1"), "MenuHandler_Add_RootVolume")
+                     AddVolume(window, "fas1", "aggr1", "vol1", 100)
+                     Dim aggr As FilerDataSet.AggregateRow = Design(window).FilerDS.Aggregate.Single()
+                     Assert.True(aggr.RootAggr)
+                     Assert.Equal({"vol0"}, aggr.GetFlexVolRows().Where(Function(v) v.RootVolume).Select(Function(v) v.Name))
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EditorsMarkDuplicateAndInvalidNames()
         OnUi(Sub()
                  Dim window As frmMain = StartWindow()
