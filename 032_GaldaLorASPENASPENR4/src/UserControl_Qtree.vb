@@ -380,6 +380,8 @@ Partial Public Class UserControl_Qtree
             Else
                 ErrorProvider1.SetError(TextBox_QtreeName, "")
             End If
+        ElseIf QtreeName.Trim <> "" Then
+            ErrorProvider1.SetError(TextBox_QtreeName, "")
         End If
 
         If Volume = "" Or QtreeName = "" Then
