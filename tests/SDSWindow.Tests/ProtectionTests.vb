@@ -50,6 +50,36 @@ Public Class ProtectionTests
     End Sub
 
     <Fact>
+    Public Sub SnapMirrorEditorSavesNoRelationshipWithoutBothVolumesOrWithAWordAsThrottle()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "Mirror")
+                     AddAggregate(window, "fas2", "aggr2", 16)
+                     AddVolume(window, "fas1", "aggr1", "vol1", 100)
+                     AddVolume(window, "fas2", "aggr2", "dr", 100)
+                     Dim mirror As UserControl_SnapMirror = ShowEditor(Of UserControl_SnapMirror)(window, "UserControl_SnapMirror1")
+                     Dim save As Button = Find(Of Button)(mirror, "Button_Save")
+                     Dim ds As FilerDataSet = Design(window).FilerDS
+                     mirror.SrcController = "fas1"
+                     mirror.SrcVolume = "vol1"
+                     mirror.DestController = "fas2"
+                     save.PerformClick()
+                     Assert.Empty(ds.SnapMirror)
+                     mirror.DestVolume = "dr"
+                     mirror.Throttle = "fast"
+                     save.PerformClick()
+                     Assert.Empty(ds.SnapMirror)
+                     mirror.Throttle = "100"
+                     save.PerformClick()
+                     Assert.Equal(100, ds.SnapMirror.Single().Throttle)
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OssvRelationshipBacksAHostPathUpIntoAQtree()
         OnUi(Sub()
                  Dim window As frmMain = StartWindow()
