@@ -129,6 +129,10 @@ Public Class NetworkTests
                      Assert.Equal({"z1"}, Texts(zoneSetNode.Nodes))
                      Assert.Equal(ds.ZoneSet.Single().ZoneSetID, ds.Zone.Single(Function(z) z.Name = "z1").ZoneSetID)
                      Assert.Equal(-1, ds.Zone.Single(Function(z) z.Name = "z2").ZoneSetID)
+                     ' Saved again from the zone editor, z1 stays in its zone set.
+                     zoning.Populate_Zone(ds.Zone.Single(Function(z) z.Name = "z1").ZoneID)
+                     Find(Of Button)(zoning, "Button_Save").PerformClick()
+                     Assert.Equal(ds.ZoneSet.Single().ZoneSetID, ds.Zone.Single(Function(z) z.Name = "z1").ZoneSetID)
 
                      ' z1 dragged onto its switch leaves the zone set; z2 dragged onto the zone set joins it.
                      Assert.Equal(DragDropEffects.Copy, MouseDrop(zoneTree, zoneTree.Nodes(0), zoneSetNode.Nodes(0)))
@@ -139,6 +143,12 @@ Public Class NetworkTests
                      ' A zone outside a zone set is not dragged onto its switch again.
                      Dim z1 As TreeNodeAdv = zoneTree.Nodes(0).Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text = "z1")
                      Assert.Equal(DragDropEffects.None, MouseDrop(zoneTree, zoneTree.Nodes(0), z1))
+
+                     ' Reopened, the zone set holds its zone and the switch only the zone outside it.
+                     window.SaveProject()
+                     window.OpenProject(Path.Combine(TempDir, "ASPEN", "Acme", "Switches", "Acme_Switches.ads"))
+                     Assert.Equal({"z1", "zs1"}, Texts(zoneTree.Nodes(0).Nodes).OrderBy(Function(t) t))
+                     Assert.Equal({"z2"}, Texts(NodeAt(zoneTree, "zs1").Nodes))
                  Finally
                      window.Close()
                  End Try
