@@ -85,6 +85,27 @@ Public Class ContainerTests
     End Sub
 
     <Fact>
+    Public Sub IgroupWhoseControllerAloneIsChangedIsSavedOnTheOtherController()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     NewDesign(window, "Igroups")
+                     AddCluster(window, "fas1", "fas2")
+                     AddIgroup(window, "fas1", "g1")
+                     Dim igroups As UserControl_iGroups = Find(Of UserControl_iGroups)(window, "UserControl_iGroups1")
+                     Dim groupTree As TreeViewAdv = Find(Of TreeViewAdv)(igroups, "TreeViewAdv_iGroups")
+                     groupTree.SelectedNode = NodeAt(groupTree, "fas1", "g1")
+                     Invoke(groupTree, "OnDoubleClick", EventArgs.Empty)
+                     igroups.Controller = "fas2"
+                     Find(Of Button)(igroups, "Button1_Save").PerformClick()
+                     Assert.Equal("fas2", Design(window).FilerDS.iGroup.Single().FilerRow.Hostname)
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CopiedVolumeIsPastedOntoAnotherAggregateAndDeletedWithItsContents()
         OnUi(Sub()
                  Dim window As frmMain = StartWindow()
