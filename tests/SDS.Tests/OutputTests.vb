@@ -32,6 +32,35 @@ Public Class OutputTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub CliOutputGrowsARootAggregateLaidOutByRaidGroup()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "CLIRoot")
+                 ' aggr1 is filer1's root aggregate, laid out by raid group: it exists, so its new disks
+                 ' (less the three it has) are added, not created.
+                 proj.FilerDS.Aggregate(0).RootAggr = True
+                 proj.FilerDS.Aggregate(0).AdvRGLayout = True
+                 OutputPlugin("CLI Output").Run(proj)
+                 Dim lines As String() = File.ReadAllLines(OutputDir("Acme", "CLIRoot", "CLI", "filer1_cmds.txt"))
+                 Assert.DoesNotContain(lines, Function(l) l.StartsWith("aggr create"))
+                 Assert.Contains("aggr add aggr1  -T FCAL -r 14 -t raid_dp  -R 15000 11@418", lines)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CliOutputAddsARaidGroupOfOtherDisksAtTheSameRaidSize()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "CLIMixed")
+                 Dim ds As FilerDataSet = proj.FilerDS
+                 ' aggr1, laid out by raid group, gets a second group of raid size 14 with 10 larger disks.
+                 ds.Aggregate(0).AdvRGLayout = True
+                 ds.RaidGroupDisks.AddRaidGroupDisksRow(ds.RaidGroup.AddRaidGroupRow(ds.Aggregate(0), 14, 560, False), "600SAS15K", 10)
+                 OutputPlugin("CLI Output").Run(proj)
+                 Dim lines As String() = File.ReadAllLines(OutputDir("Acme", "CLIMixed", "CLI", "filer1_cmds.txt"))
+                 Assert.Equal({"aggr create aggr1  -T FCAL -r 14 -t raid_dp  -R 15000 14@418", "aggr options aggr1 raidsize 14", "aggr add aggr1 10@560"}, lines.Where(Function(l) l.StartsWith("aggr ")))
+             End Sub)
+    End Sub
+
     Private Shared Function Shapes(ByVal drawing As XDocument, ByVal strPage As String) As String()
         Return drawing.Root.Elements("Page").Single(Function(p) p.@name = strPage).Elements("Shape").Select(Function(s) s.@master & ": " & s.<Text>.Value).ToArray()
     End Function
