@@ -61,6 +61,16 @@ Public Class OutputTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub CliOutputTurnsCreateUcodeOnForAVolumeWithALun()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "CLIUcode")
+                 OutputPlugin("CLI Output").Run(proj)
+                 ' vol1 holds lun1.
+                 Assert.Contains("vol options vol1 create_ucode on", File.ReadAllLines(OutputDir("Acme", "CLIUcode", "CLI", "filer1_cmds.txt")))
+             End Sub)
+    End Sub
+
     Private Shared Function Shapes(ByVal drawing As XDocument, ByVal strPage As String) As String()
         Return drawing.Root.Elements("Page").Single(Function(p) p.@name = strPage).Elements("Shape").Select(Function(s) s.@master & ": " & s.<Text>.Value).ToArray()
     End Function
