@@ -71,6 +71,24 @@ Public Class OutputTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub CliOutputConfiguresADrVfilerOnlyOnItsController()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "CLIDR")
+                 Dim ds As FilerDataSet = proj.FilerDS
+                 Dim vf1 As FilerDataSet.MultiStoreRow = ds.MultiStore.NewMultiStoreRow()
+                 vf1.FilerID = ds.Filer(0).FilerID : vf1.Name = "vf1" : vf1.IPSpaceID = proj.helper.GetDefaultIPSpaceID(vf1.FilerID)
+                 vf1.IPAddress = "10.0.0.5" : vf1.RootStorageUnitID = ds.FlexVol(0).FlexVolID : vf1.protoRSH = False
+                 ds.MultiStore.AddMultiStoreRow(vf1)
+                 ' Its DR copy on filer2.
+                 proj.helper.CreateDRVfiler(vf1, ds.Filer(1).FilerID, Nothing, "vf1")
+                 OutputPlugin("CLI Output").Run(proj)
+                 Dim vfilerLines = Function(strHost As String) File.ReadAllLines(OutputDir("Acme", "CLIDR", "CLI", strHost & "_cmds.txt")).Where(Function(l) l.StartsWith("vfiler")).ToArray()
+                 Assert.Equal({"vfiler create vf1 -n -s default-ipspace -i 10.0.0.5 /vol/vol1", "vfiler add vf1 ", "vfiler allow vf1 proto=cifs proto=ftp proto=http proto=iscsi proto=nfs ", "vfiler disallow vf1 proto=rsh "}, vfilerLines("filer1"))
+                 Assert.Equal({"vfiler dr configure vf1@filer2"}, vfilerLines("filer2"))
+             End Sub)
+    End Sub
+
     Private Shared Function Shapes(ByVal drawing As XDocument, ByVal strPage As String) As String()
         Return drawing.Root.Elements("Page").Single(Function(p) p.@name = strPage).Elements("Shape").Select(Function(s) s.@master & ": " & s.<Text>.Value).ToArray()
     End Function
