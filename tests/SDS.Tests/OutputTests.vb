@@ -89,6 +89,27 @@ Public Class OutputTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub CliOutputConfiguresACiscoSwitch()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "CLISan")
+                 Dim ds As FilerDataSet = proj.FilerDS
+                 Dim sw As FilerDataSet.FCSwitchRow = ds.FCSwitch.AddFCSwitchRow("mds1", "", "MDS 9124", "Cisco", "1", 20)
+                 proj.helper.CreateSwitchPort("1", sw.SwitchID)
+                 proj.helper.CreateSwitchPort("2", sw.SwitchID)
+                 ' Port 1 in VSAN 10 holds host1's HBA, zoned in z1; port 2 is in VSAN 20.
+                 Dim ports As FilerDataSet.FCSwitchPortRow() = ds.FCSwitchPort.Select("SwitchID = " & sw.SwitchID)
+                 ports(0).VSAN = 10 : ports(0).ConnectedItemType = SDS_Globals.NodeType.HBA : ports(0).ConnectedItemID = ds.HBA(0).HBA_ID
+                 ports(1).VSAN = 20
+                 ds.ZoneMember.AddZoneMemberRow(ds.Zone.AddZoneRow("z1", sw, Nothing), SDS_Globals.NodeType.HBA, ds.HBA(0).HBA_ID, False)
+                 OutputPlugin("CLI Output").Run(proj)
+                 ' Both VSANs get their interfaces inside one vsan database block.
+                 Dim config As String() = File.ReadAllLines(OutputDir("Acme", "CLISan", "CLI", "mds1_switchconfig.txt"))
+                 Assert.Equal({"vsan 10 interface fc1/1", "vsan 20", "vsan 20 interface fc1/2", "exit"}, config.SkipWhile(Function(l) l <> "vsan 10 interface fc1/1").Take(4))
+                 Assert.Contains("member fcalias SRV_host1_hba0", File.ReadAllLines(OutputDir("Acme", "CLISan", "CLI", "mds1_zoning.txt")))
+             End Sub)
+    End Sub
+
     Private Shared Function Shapes(ByVal drawing As XDocument, ByVal strPage As String) As String()
         Return drawing.Root.Elements("Page").Single(Function(p) p.@name = strPage).Elements("Shape").Select(Function(s) s.@master & ": " & s.<Text>.Value).ToArray()
     End Function
