@@ -129,6 +129,19 @@ Public Class OutputTests
     End Sub
 
     <Fact>
+    Public Sub VisioOutputThatCannotSaveLogsNoRun()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "VisioUnsaved")
+                 ' A folder holds the drawing's name, so the drawing cannot be saved.
+                 Directory.CreateDirectory(OutputDir("Acme", "VisioUnsaved", "Visio", "Acme_VisioUnsaved.vsd"))
+                 Dim nSaid As Integer = Said.Count
+                 OutputPlugin("Visio Output").Run(proj)
+                 Assert.DoesNotContain(Said.Skip(nSaid), Function(m) m.StartsWith("Visio Completed"))
+                 Assert.DoesNotContain("6 VisioUnsaved/Acme", Owner.Metrics)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AdvancedVisioOutputAddsRearAndLogicalViews()
         OnUi(Sub()
                  SDS_Globals.Feature_Advanced = True
