@@ -132,4 +132,64 @@ Public Class ShelfTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub StackEditedWithACabinetThatIsNoNumberKeepsItsShelves()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     NewDesign(window, "ShelfCabinet")
+                     Dim editor As UserControl_Filers = ControllerEditor(window)
+                     FillController(editor, "fas1", "fas2")
+                     Find(Of RadioButton)(editor, "RadioButton_OtherCabinet").Checked = True
+                     Find(Of Button)(editor, "Button_Save").PerformClick()
+                     AddShelves(window, 2)
+                     Dim stack As FilerDataSet.ShelfStackRow = Design(window).FilerDS.ShelfStack.Single()
+
+                     ' The stack opened from the shelf tree and saved with a third-party cabinet "R2": refused, its shelves stay.
+                     Dim shelfTree As Control = Find(Of Control)(window, "UserControl_DiskShelfTree1")
+                     Dim tree As TreeViewAdv = Find(Of TreeViewAdv)(shelfTree, "TreeViewAdv1")
+                     tree.SelectedNode = tree.Nodes(0).Nodes(0)
+                     Invoke(shelfTree, "TreeViewAdv1_DoubleClick", tree, EventArgs.Empty)
+                     Dim shelves As Control = Find(Of Control)(window, "UserControl_DiskShelves_v31")
+                     Find(Of TextBox)(shelves, "TextBox_DS4243_cabinet2").Text = "R2"
+                     Said.Clear()
+                     Find(Of Button)(shelves, "Button_DS4243_AddStack").PerformClick()
+                     Assert.Equal({"Unable to save the Stack, Save the project, Close and reopen. If the problem persists, please contact Synergy support team"}, Said)
+                     Assert.Equal({"10 in 1/38", "11 in 1/34"}, stack.GetDiskShelfRows().Select(Function(d) d.ShelfID & " in " & d.Cabinet & "/" & d.CabinetSlot))
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StackDraggedOntoUnassignedShelvesLeavesItsShelvesThere()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     NewDesign(window, "ShelfDrag")
+                     AddCluster(window, "fas1", "fas2")
+                     AddShelves(window, 1)
+                     Dim shelfTree As Control = Find(Of Control)(window, "UserControl_DiskShelfTree1")
+                     Dim tree As TreeViewAdv = Find(Of TreeViewAdv)(shelfTree, "TreeViewAdv1")
+                     Answers("Delete Shelf Stack") = Sub(f) f.DialogResult = DialogResult.Yes
+                     tree.SelectedNode = tree.Nodes(0).Nodes(0)
+                     Invoke(shelfTree, "DeleteStackHandler", Nothing, EventArgs.Empty)
+                     AddShelves(window, 2)
+
+                     Dim stackNode As TreeNodeAdv = tree.Nodes(0).Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text.StartsWith("Stack"))
+                     Dim unassigned As TreeNodeAdv = tree.Nodes(0).Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text = "Unassigned Shelves")
+                     Assert.Equal(DragDropEffects.Move, DragNode(window, stackNode, unassigned, 0))
+                     Dim ds As FilerDataSet = Design(window).FilerDS
+                     Assert.Equal(0, ds.ShelfStack.Count)
+                     Assert.All(ds.DiskShelf, Sub(d) Assert.Equal(-1, d.StackID))
+                     Assert.Equal({"Unassigned Shelves"}, Texts(tree.Nodes(0).Nodes))
+                     Assert.Equal(3, unassigned.Nodes.Count)
+                 Finally
+                     Answers.Remove("Delete Shelf Stack")
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
 End Class
