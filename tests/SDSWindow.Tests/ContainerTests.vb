@@ -203,4 +203,60 @@ Public Class ContainerTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AggregateKeepsItsDiskModelWhileAnotherEditorIsShown()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     NewDesign(window, "AggrTabs")
+                     AddCluster(window, "fas1", "fas2")
+                     AddShelves(window, 2)
+                     AssignDisks(window, 20, 20)
+                     StorageMenu(window, StorageNode(window, "fas1"), "MenuHandler_Add_Aggregate")
+                     Dim aggregates As UserControl_Aggregates = Find(Of UserControl_Aggregates)(window, "UserControl_Aggregates1")
+                     aggregates.AggregateName = "aggr1"
+                     Dim sizes As ComboBox = Find(Of ComboBox)(aggregates, "ComboBox_DiskSize")
+                     sizes.SelectedIndex = sizes.FindStringExact("450SAS15K")
+                     aggregates.DiskCount = 16
+                     ShowEditor(Of Control)(window, "UserControl_DiskAllocation1")
+                     ShowEditor(Of Control)(window, "UserControl_Aggregates1")
+                     Assert.Equal("450SAS15K", sizes.SelectedItem)
+                     Find(Of Button)(aggregates, "Button_Save").PerformClick()
+                     Assert.Equal("450SAS15K", Design(window).FilerDS.Aggregate.Single().DiskType)
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ControllerSummaryFollowsTheUnitAndADeletedAggregateLeavesTheSummary()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "SummaryUnit")
+                     Dim summary As Control = Find(Of Control)(window, "UserControl_ContainerSummary1")
+                     Dim storage As TreeViewAdv = Find(Of TreeViewAdv)(window, "TreeViewAdv_Storage")
+                     storage.SelectedNode = StorageNode(window, "fas1")
+                     Invoke(storage, "OnClick", EventArgs.Empty)
+                     Assert.True(Find(Of GroupBox)(summary, "GroupBox_ControllerSummary").Visible)
+                     Find(Of RadioButton)(summary, "RadioButton_UnitTB").Checked = True
+                     Dim count As Integer, size As Double
+                     Call New SpaceCalculator(Design(window).FilerDS).getAggrSpaceByController(Design(window).helper.GetFilerRowbyHostname("fas1").FilerID, count, size, "TB")
+                     Assert.Equal(CStr(CLng(size)), Find(Of Label)(summary, "controller_asize").Text)
+
+                     ' The first aggregate (its ID is 0) shown, then deleted: its summary is cleared.
+                     storage.SelectedNode = StorageNode(window, "fas1", "aggr1")
+                     Invoke(storage, "OnClick", EventArgs.Empty)
+                     Assert.Equal("fas1:aggr1", Find(Of Label)(summary, "aggr_name").Text)
+                     Answers("Delete Confirmation") = Sub(f) f.DialogResult = DialogResult.Yes
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1"), "DeleteNodeHandler")
+                     Assert.Equal("", Find(Of Label)(summary, "aggr_name").Text)
+                 Finally
+                     Answers.Remove("Delete Confirmation")
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
 End Class
