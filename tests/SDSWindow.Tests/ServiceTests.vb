@@ -23,6 +23,15 @@ Public Class ServiceTests
                      Dim share As FilerDataSet.CIFSShareRow = ds.CIFSShare.Single()
                      Assert.Equal({"homes", "/vol/home", "\\fas1\homes"}, {share.Name, CStr(share(12)), CStr(share(13))})
                      Assert.Equal("homes - (/vol/home)", cifsTree.Nodes(0).Nodes(0).Nodes(0).Text)
+                     ' Saved keeping Everyone/Full Control, then opened and saved again: that ACL is there once.
+                     cifsTree.SelectedNode = cifsTree.Nodes(0).Nodes(0).Nodes(0)
+                     Invoke(cifs, "TreeViewAdv_CIFS_DoubleClick", cifsTree, EventArgs.Empty)
+                     Find(Of CheckBox)(cifs, "CheckBox_deleteEveryFullControl").Checked = False
+                     Find(Of Button)(cifs, "Button_Save").PerformClick()
+                     cifsTree.SelectedNode = cifsTree.Nodes(0).Nodes(0).Nodes(0)
+                     Invoke(cifs, "TreeViewAdv_CIFS_DoubleClick", cifsTree, EventArgs.Empty)
+                     Find(Of Button)(cifs, "Button_Save").PerformClick()
+                     Assert.Equal({"Everyone Full Control"}, ds.ACL.Select(Function(a) a.ACLUserGroup & " " & a.ACLRight))
 
                      Dim nfs As UserControl_NFS = ShowEditor(Of UserControl_NFS)(window, "UserControl_NFS1")
                      nfs.Controller = "fas1"
