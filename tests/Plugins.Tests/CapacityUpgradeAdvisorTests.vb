@@ -57,7 +57,8 @@ Public Class CapacityUpgradeAdvisorTests
     ''' DS14 shelf of fourteen 300 GB drives on two ports (multipath) fills the system, slot, loop,
     ''' shelf and drive views. Quoted: a 300 GB shelf on the existing loop (shelf-to-shelf cables), a
     ''' 450 GB shelf on a new loop over the two free ports (optical SFPs and LC cables for both paths),
-    ''' power cords for both, and a quad-port HBA for a third, new loop that no free port is left for.
+    ''' power cords for both, and a 500 GB SATA shelf on a new loop pair of a quad-port HBA, as no free
+    ''' port is left for it (optical SFPs and LC cables again, power cords).
     ''' </summary>
     <Fact>
     Public Sub AdvisorReadsASysconfigAndQuotesAShelf()
@@ -78,7 +79,7 @@ Public Class CapacityUpgradeAdvisorTests
                  Next
                  click(frm, "Advise")
                  Dim grid As DataGridView = Member(frm, "quoteGrid")
-                 Assert.Equal({"1 974015A-ESH4-QS-R5", "1 X54015A-ESH4-QS-R5", "2 X6530-R6", "4 X6539-R6", "2 X6524-R6", "4 X800-42U-R6", "1 X2054B-R6"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(0).Value & " " & r.Cells(1).Value))
+                 Assert.Equal({"1 974015A-ESH4-QS-R5", "1 X54015A-ESH4-QS-R5", "1 DSX-7.0TB-QS-R5", "2 X6530-R6", "8 X6539-R6", "4 X6524-R6", "6 X800-42U-R6", "1 X2054B-R6"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(0).Value & " " & r.Cells(1).Value))
              End Sub)
     End Sub
 
