@@ -37,6 +37,25 @@ Public Class ProjectTests
     End Sub
 
     <Fact>
+    Public Sub ASaveInTheSameSecondAsTheLastIsWritten()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "Twice")
+                 Dim strFile As String = SaveFile(proj)
+                 proj.Save_Project_File(strFile)
+                 ' Early in a second, so the next two saves move the file aside under one backup name.
+                 While Now.Millisecond > 300
+                     Threading.Thread.Sleep(10)
+                 End While
+                 proj.Save_Project_File(strFile)
+                 proj.FilerDS.Aggregate(0).Name = "aggr_saved"
+                 proj.Save_Project_File(strFile)
+                 Dim reread As New FilerDataSet()
+                 reread.ReadXml(ASPEN_Util.FixFileName(strFile))
+                 Assert.Equal("aggr_saved", reread.Aggregate(0).Name)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OldProjectIsUpgradedOnLoad()
         OnUi(Sub()
                  Dim old As SDSProject = NewProject("Acme", "Old", bOldFormat:=True)
