@@ -69,6 +69,18 @@ Public Class ModelTests
                  Dim lunP, lunA, lunR As Double, nLuns, snap As Long
                  sc.getLUNSpaceByVol(ds.FlexVol(0).FlexVolID, 100, lunP, lunA, lunR, nLuns, snap, "GB")
                  Assert.Equal({100.0, 100.0, 100.0, 1.0, 20.0}, {lunP, lunA, lunR, CDbl(nLuns), CDbl(snap)})
+
+                 ' An autosized volume holds the LUN moved into its qtree; once the qtree has a 200 GB
+                 ' quota, the quota holds the LUN and the volume holds just the quota.
+                 Dim vol As FilerDataSet.FlexVolRow = ds.FlexVol(0)
+                 vol.AutoSize = True
+                 ds.LUN(0).QtreeID = ds.Qtree(0).QtreeID
+                 proj.helper.RecalcVolumeSizes(vol)
+                 Assert.True(vol.UsableSpace >= 100)
+                 ds.Qtree(0).Quota = 200
+                 ds.Qtree(0).QuotaUnit = "GB"
+                 proj.helper.RecalcVolumeSizes(vol)
+                 Assert.Equal(200UL, vol.UsableSpace)
              End Sub)
     End Sub
 
