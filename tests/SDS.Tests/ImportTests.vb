@@ -60,4 +60,20 @@ Public Class ImportTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AVolumeSizeThatIsNoNumberIsAWarning()
+        OnUi(Sub()
+                 Dim strFile As String = Workbook(New Dictionary(Of String, String()()) From {
+                     {"Controller", {New String() {"fas1", "fas2", "FAS3140HA", "8.1"}}},
+                     {"Aggregate", {New String() {"fas1", "aggr1", "20", "RAID-DP", "450SAS15K", "16", "5", "", ""}}},
+                     {"Flexvol", {New String() {"fas1", "aggr1", "vol1", "500 GB", "GB"}, New String() {"fas1", "aggr1", "vol2", "200", "GB"}}}})
+                 Dim nSeen As Integer = Seen.Count
+                 Dim proj As New SDSProject()
+                 Call New ImportExcel(proj.FilerDS).ImportDataFromExcel(strFile)
+                 Assert.Equal({"Excel Import Completed", "Warning(s)"}, Seen.Skip(nSeen))
+                 Assert.Contains("Row(1)-> Volume Size 500 GB is not a number", Said.Last())
+                 Assert.Equal("vol2", proj.FilerDS.FlexVol.Single().Name)
+             End Sub)
+    End Sub
+
 End Class
