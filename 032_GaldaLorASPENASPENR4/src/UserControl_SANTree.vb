@@ -120,10 +120,9 @@ Public Class UserControl_SANTree
 
 
     ''' <summary>
-    ''' Sibling index of the node whose tooltip was last set, starting at -1 so the first node
-    ''' hovered always sets a tooltip; the text is rebuilt only when the hovered node changes.
+    ''' The node whose tooltip was last set, starting as Nothing so the first node hovered always
+    ''' sets a tooltip; the text is rebuilt only when the hovered node changes.
     ''' </summary>
-    Private oldNodeIndex As Integer = -1
     Private oldNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = Nothing
     Private Sub TreeViewAdv_Hosts_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv_Hosts.MouseMove
         Dim currentNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = TreeViewAdv_Hosts.GetNodeAtPoint(e.X, e.Y)
@@ -132,11 +131,7 @@ Public Class UserControl_SANTree
 
 
         If currentNode IsNot Nothing Then
-            Dim matchObject As Integer = currentNode.Index
-
-
             If currentNode IsNot oldNode Then
-                oldNodeIndex = matchObject
                 oldNode = currentNode
                 If ToolTip1 Is Nothing = False And ToolTip1.Active = True Then
                     ToolTip1.Active = False

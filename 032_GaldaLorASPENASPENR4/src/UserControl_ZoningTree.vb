@@ -217,10 +217,9 @@ Public Class UserControl_ZoningTree
     End Sub
 
     ''' <summary>
-    ''' Sibling index of the node whose tooltip was last set. The tooltip text is rebuilt only when
-    ''' the node under the pointer changes, not on every mouse move.
+    ''' The node whose tooltip was last set. The tooltip text is rebuilt only when the node under
+    ''' the pointer changes, not on every mouse move.
     ''' </summary>
-    Dim oldNodeIndex As Integer = -1
     Private oldNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = Nothing
     Private Sub TreeViewAdv1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv1.MouseMove
 
@@ -235,9 +234,7 @@ Public Class UserControl_ZoningTree
 
 
         If node IsNot Nothing Then
-            Dim newIndex As Integer = node.Index
-            If newIndex <> oldNodeIndex OrElse node IsNot oldNode Then
-                oldNodeIndex = newIndex
+            If node IsNot oldNode Then
                 oldNode = node
                 If ToolTip1 IsNot Nothing And ToolTip1.Active = True Then
                     ToolTip1.Active = False

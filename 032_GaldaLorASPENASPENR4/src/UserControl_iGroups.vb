@@ -38,10 +38,9 @@ Public Class UserControl_iGroups
   Private WithEvents myStorageSystemTable As FilerDataSet.StorageSystemDataTable
 
   ''' <summary>
-  ''' Index of the node the mouse was last over; MouseMove rebuilds the tooltip only when the node
-  ''' under the pointer differs from oldNode.
+  ''' The node the mouse was last over; MouseMove rebuilds the tooltip only when the node under
+  ''' the pointer differs from it.
   ''' </summary>
-  Private oldNodeIndex As Integer = -1
   Private oldNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = Nothing
 
 
@@ -761,10 +760,7 @@ Public Class UserControl_iGroups
 
     If currNode Is Nothing Then Exit Sub
 
-    Dim currNodeIndex As Integer = currNode.Index
-
     If currNode IsNot oldNode Then
-      oldNodeIndex = currNodeIndex
       oldNode = currNode
 
       ' The tooltip is switched off while its text is replaced and switched back on at the end.
