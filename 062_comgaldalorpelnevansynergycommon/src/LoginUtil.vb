@@ -466,7 +466,7 @@ Public Class LoginUtil
                 ' The dialog is pre-filled with the last credentials and with the error text for
                 ' the previous result. On the first pass lrReturn is UNKNOWN, so no error is
                 ' shown.
-                Dim frmLogin As New frmNowLogin(strUsername, strPassword, bSaveCredentials, strLoginError)
+                Using frmLogin As New frmNowLogin(strUsername, strPassword, bSaveCredentials, strLoginError)
                 Dim drLogin As DialogResult = frmLogin.ShowDialog()
 
                 ' A result other than OK or Cancel falls through and retries with the current
@@ -492,6 +492,7 @@ Public Class LoginUtil
                 ElseIf (drLogin = Windows.Forms.DialogResult.Cancel) Then
                     Return LoginResult.CANCELED
                 End If
+                End Using
             End If
 
             ' Counting up before the attempt is what lets the loop condition end after a
@@ -517,6 +518,7 @@ Public Class LoginUtil
     Public Function login(ByVal strUsername As String, ByVal strPassword As String) As LoginResult
         Dim lrReturn As LoginResult = LoginResult.UNKNOWN
         Dim bReturn As Boolean = False
+        Dim bHttpsCallbackSet As Boolean = False
 
         Try
             Dim iuInternet As InternetUtil = InternetUtil.Instance
@@ -530,6 +532,7 @@ Public Class LoginUtil
             ' The HTTPS callback is replaced only for this request. restoreHttpsCallback puts it
             ' back after the response has been handled.
             iuInternet.setHttpsCallback(Nothing)
+            bHttpsCallbackSet = True
 
             ' For user "a b" and password "x&y", the body becomes
             ' "user=a+b&password=x%26y&action=login&postpreservationdata=".
@@ -631,12 +634,15 @@ Public Class LoginUtil
                 End If
             End If
 
-            iuInternet.restoreHttpsCallback()
 
         Catch ex As Exception
             ' Any exception, including one from the HTTP helpers, is reported as CANT_CONNECT with
             ' all session fields cleared.
             bReturn = False
+        Finally
+            If (bHttpsCallbackSet) Then
+                InternetUtil.Instance.restoreHttpsCallback()
+            End If
         End Try
 
         If (bReturn = False) Then
@@ -659,7 +665,7 @@ Public Class LoginUtil
 
         If (bSkipNetworkCheck = False) Then
             Dim iuInternet As InternetUtil = InternetUtil.Instance
-            Dim ckSession As Cookie = Me.SessionCookie
+            Dim ckSession As Cookie = Nothing
             Dim strResponse As String = Nothing
 
             ' When bForceExternalContext is set, the internal probe is skipped and only the
