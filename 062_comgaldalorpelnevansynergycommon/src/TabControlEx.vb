@@ -98,6 +98,7 @@ Public Class TabControlEx
         If Visible = False Then Exit Sub
 
         'if visual styles are enabled, draw the TabControl theme first
+        If System.Windows.Forms.VisualStyles.VisualStyleRenderer.IsSupported Then
         Dim visualTheme As New System.Windows.Forms.VisualStyles.VisualStyleRenderer(System.Windows.Forms.VisualStyles.VisualStyleElement.Tab.Pane.Normal)
 
         ' The pane is drawn over DisplayRectangle moved down 1, widened by 1 and grown by the
@@ -113,6 +114,7 @@ Public Class TabControlEx
         rest.Inflate(sysborder, sysborder)
 
         visualTheme.DrawBackground(g, rest)
+        End If
 
 
         'loop through tabpages and draw them and their titles
@@ -134,6 +136,7 @@ Public Class TabControlEx
 
         isSelected = (Me.SelectedIndex = nIndex)
 
+        If System.Windows.Forms.VisualStyles.VisualStyleRenderer.IsSupported Then
         If isSelected Then
             Dim selectedTheme As New System.Windows.Forms.VisualStyles.VisualStyleRenderer(System.Windows.Forms.VisualStyles.VisualStyleElement.Tab.TabItem.Pressed)
             ' The selected tab is drawn 10 pixels taller so it reaches into the pane, while
@@ -146,6 +149,7 @@ Public Class TabControlEx
             tabBounds.Y += 1
             normalTheme.DrawBackground(g, tabBounds)
             normalTheme.DrawEdge(g, tabBounds, System.Windows.Forms.VisualStyles.Edges.Diagonal, System.Windows.Forms.VisualStyles.EdgeStyle.Sunken, System.Windows.Forms.VisualStyles.EdgeEffects.Flat)
+        End If
         End If
 
         ' An icon is drawn only for an ImageIndex that is valid in ImageList; otherwise the
@@ -191,6 +195,7 @@ Public Class TabControlEx
         g.DrawString(tabTitle, Me.Font, tabforeColor, paddedBounds, stringFlags)
 
         tabforeColor.Dispose()
+        stringFlags.Dispose()
 
     End Sub
 
