@@ -10,7 +10,7 @@ Public Class TimeUtil
         Return lSeconds
     End Function
     Shared Function getElapsedMilliseconds(ByVal dateStart As Date) As Object
-        Dim lMilliseconds As Int32 = System.Math.Floor((Date.Now - dateStart).TotalMilliseconds)
+        Dim lMilliseconds As Long = System.Math.Floor((Date.Now - dateStart).TotalMilliseconds)
         Return lMilliseconds
     End Function
     Shared Function getUnixTime() As Int32
