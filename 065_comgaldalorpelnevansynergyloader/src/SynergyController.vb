@@ -72,6 +72,7 @@ Friend Class SynergyController
             Dim blnDevMode As Boolean = bootstrap.BootCommon.Instance.getDevelopmentMode()
             Dim frmCfu As New bootstrap.frmCheckForUpdates(True, blnDevMode)
             Dim drUpdateResult As DialogResult = frmCfu.ShowDialog()
+            frmCfu.Dispose()
 
             If (drUpdateResult = DialogResult.No) Then
                 'We are not starting Synergy (exit it)
