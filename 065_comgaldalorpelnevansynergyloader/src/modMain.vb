@@ -52,10 +52,10 @@ Friend Module modMain
             Dim sSysFiles() As String = New String() {"mscorrc.dll", "System.Design.dll", "System.Web.dll"}
             Dim file As String
             Dim cPass As Integer = 0
-            Dim rkCes As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(String.Format("Software\Microsoft\.NETFramework\{0}", sRuntimeVersion))
+            Using rkCes As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(String.Format("Software\Microsoft\.NETFramework\{0}", sRuntimeVersion))
             ' If this key is missing, rkFw is Nothing and the next line throws, so the catch
             ' leaves fSuccess False.
-            Dim rkFw As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\.NETFramework")
+            Using rkFw As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\.NETFramework")
             Dim sFwPath As String = CStr(rkFw.GetValue("InstallRoot"))
             For Each file In sSysFiles
                 Dim sSystemFile As String = IO.Path.Combine(sFwPath, sRuntimeVersion, file)
@@ -67,6 +67,8 @@ Friend Module modMain
                     cPass += 1
                 End If
             Next file
+            End Using
+            End Using
             fSuccess = (cPass = sSysFiles.Length)
         Catch ex As Exception
         End Try
