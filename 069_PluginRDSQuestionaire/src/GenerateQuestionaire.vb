@@ -33,6 +33,7 @@ Module GenerateQuestionaire
         ' Cancelling the options dialog ends generation before the template is opened or anything
         ' is saved.
         If rst <> DialogResult.OK Then
+            form.Dispose()
             Exit Sub
         End If
         Dim Modules() As String = {"Base", "SAN", "OSSV", "SnapMirror", "SnapVault", "MetroCluster", _
@@ -46,6 +47,7 @@ Module GenerateQuestionaire
         Catch e As FileNotFoundException
             MsgBox("Questionaire template is missing. Please contact Synergy group for help.")
             questionaire = Nothing
+            form.Dispose()
             Exit Sub
         End Try
         'Process selection on title page
@@ -122,6 +124,8 @@ Module GenerateQuestionaire
 
         Next
 
+        form.Dispose()
+
         'Process other pages
         For Each worksheet In questionaire.Worksheets
             If (worksheet.Name = "Site Info") Then
@@ -170,13 +174,14 @@ Module GenerateQuestionaire
                     Try
 
                         questionaire.Save(Savedlg.FileName)
-                        System.Diagnostics.Process.Start("explorer.exe", savedir)
+                        System.Diagnostics.Process.Start("explorer.exe", Savedlg.FileName.Substring(0, Savedlg.FileName.LastIndexOf("\")))
                     Catch ex As IOException
                         MsgBox("Another instance of Excel is open with the same filename. Close it and try again")
 
                     End Try
                     savedir = Savedlg.FileName.Substring(0, Savedlg.FileName.LastIndexOf("\"))
                 End If
+                Savedlg.Dispose()
             End If
 
         Else
