@@ -34,6 +34,7 @@ Public Module ReadQuestionaire
         Dim result As DialogResult = openfile.ShowDialog
 
         If result <> DialogResult.OK Then
+            openfile.Dispose()
             Exit Sub
         End If
         ' Any failure to open the file is reported, and the import stops before the dataset is
@@ -43,6 +44,8 @@ Public Module ReadQuestionaire
         Catch e As Exception
             MsgBox("Can't open questionaire: " & openfile.FileName & vbLf & e.Message)
             Exit Sub
+        Finally
+            openfile.Dispose()
         End Try
 
 
@@ -81,11 +84,11 @@ Public Module ReadQuestionaire
                 fds.RDS_Questionaire.AddRDS_QuestionaireRow(row)
             Else
                 ' A name such as "_SAN_R1" splits into "", "SAN" and "R1", so temp(1) is the
-                ' module and temp(2) the rule id; a name with fewer than two underscores would
-                ' index past the array.
+                ' module and temp(2) the rule id; a name with only one underscore gets an empty
+                ' rule id.
                 Dim temp() As String = rangename.Split("_")
                 Dim modulename As String = temp(1)
-                Dim ruleid As String = temp(2)
+                Dim ruleid As String = If(temp.Length > 2, temp(2), "")
                 Dim range As Range = questionaire.Worksheets.GetRangeByName(rangename)
                 If rangedict.ContainsKey(modulename) Then
                 Else
