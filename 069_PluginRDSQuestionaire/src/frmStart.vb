@@ -31,8 +31,9 @@ Public Class frmStart
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' The editor gets the same dataset that the import fills, so it shows the values from the
         ' last import.
-        Dim Editbox As New frmEditValues(fds)
-        Editbox.ShowDialog()
+        Using Editbox As New frmEditValues(fds)
+            Editbox.ShowDialog()
+        End Using
     End Sub
 
     Public Sub New(ByVal project As SDSProject)
