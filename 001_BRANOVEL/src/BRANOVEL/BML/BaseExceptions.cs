@@ -68,6 +68,8 @@ namespace BRANOVEL.BML
             FileStream fs;
             try
             {
+                lock (objLock)
+                {
                 XmlDoc = new XmlDocument();
                 // On first use it creates the folder (everything before the last '/'), creates an
                 // empty file and saves a bare root element into it, so the data set read below has
@@ -99,8 +101,8 @@ namespace BRANOVEL.BML
                     XmlDoc.Save(exceptionFilePath);
                 }
 
-                // Only the read-append-write step is serialized; the file creation above runs
-                // outside the lock.
+                // The file creation above and the read-append-write step below are serialized
+                // by the same lock.
                 lock (objLock)
                 {
                     DataSet ds = new DataSet();
@@ -144,6 +146,7 @@ namespace BRANOVEL.BML
                     // The whole data set, with its inline schema, replaces the file contents each
                     // time.
                     ds.WriteXml(BaseExceptions.exceptionFilePath, XmlWriteMode.WriteSchema);
+                }
                 }
             }
             catch (Exception ex)
