@@ -45,7 +45,7 @@ namespace BRANOVEL.BML
         {
             // Process.Start on a mailto link opens the default mail client with the text as the
             // body, and the dialog then closes.
-            string url = "mailto:" + mailAddress + "?Subject=BRANOVEL Exception Log&body=" + txtException.Text.Trim();
+            string url = "mailto:" + mailAddress + "?Subject=BRANOVEL Exception Log&body=" + Uri.EscapeDataString(txtException.Text.Trim());
             System.Diagnostics.Process.Start(url);
             this.Close();
 
