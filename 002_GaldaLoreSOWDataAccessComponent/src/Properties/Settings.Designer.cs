@@ -16,7 +16,7 @@ namespace GaldaLor.eSOW.DataAccessComponent.Properties {
         [global::System.Configuration.ApplicationScopedSettingAttribute()]
         [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
         [global::System.Configuration.SpecialSettingAttribute(global::System.Configuration.SpecialSetting.ConnectionString)]
-        [global::System.Configuration.DefaultSettingValueAttribute("Data Source=192.168.0.21;User Id=sa;password=<password>;Initial Catalog=DataManagerTemp;Integrated Security=false")]
+        [global::System.Configuration.DefaultSettingValueAttribute("Data Source=192.168.0.21;Initial Catalog=DataManagerTemp;Integrated Security=false")]
         public string SESLocalConnectionString {
             get {
                 return ((string)(this["SESLocalConnectionString"]));
