@@ -24,64 +24,76 @@ namespace GaldaLor.eSOW.DataAccessComponent
         {
             // Passing false makes the stream read-only over the resource array.
             MemoryStream ms = new MemoryStream(SESDatabaseResources.wbs, false);
-            GZipStream decompressStream = new GZipStream(ms, CompressionMode.Decompress);
-            wbs result = new wbs();
-            // IgnoreSchema keeps the compiled typed schema: any inline schema in the XML is
-            // skipped, and data that matches no known table or column is dropped. A resource that
-            // is not valid gzip fails here while decompressing.
-            result.ReadXml(decompressStream, System.Data.XmlReadMode.IgnoreSchema);
+            using (GZipStream decompressStream = new GZipStream(ms, CompressionMode.Decompress))
+            {
+                wbs result = new wbs();
+                // IgnoreSchema keeps the compiled typed schema: any inline schema in the XML is
+                // skipped, and data that matches no known table or column is dropped. A resource that
+                // is not valid gzip fails here while decompressing.
+                result.ReadXml(decompressStream, System.Data.XmlReadMode.IgnoreSchema);
 
-            return result;
+                return result;
+            }
         }
 
         public static solutions LoadSolutionsDataManagerBasics()
         {
             MemoryStream ms = new MemoryStream(SESDatabaseResources.Solutions, false);
-            GZipStream decompressStream = new GZipStream(ms, CompressionMode.Decompress);
-            solutions result = new solutions();
-            result.ReadXml(decompressStream, System.Data.XmlReadMode.IgnoreSchema);
+            using (GZipStream decompressStream = new GZipStream(ms, CompressionMode.Decompress))
+            {
+                solutions result = new solutions();
+                result.ReadXml(decompressStream, System.Data.XmlReadMode.IgnoreSchema);
 
-            return result;
+                return result;
+            }
         }
 
         public static zone LoadZoneDataManagerBasics()
         {
             MemoryStream ms = new MemoryStream(SESDatabaseResources.zone, false);
-            GZipStream decompressStream = new GZipStream(ms, CompressionMode.Decompress);
-            zone result = new zone();
-            result.ReadXml(decompressStream, System.Data.XmlReadMode.IgnoreSchema);
+            using (GZipStream decompressStream = new GZipStream(ms, CompressionMode.Decompress))
+            {
+                zone result = new zone();
+                result.ReadXml(decompressStream, System.Data.XmlReadMode.IgnoreSchema);
 
-            return result;
+                return result;
+            }
         }
 
         public static SeedDataSet LoadSeedDataManagerBasics()
         {
             MemoryStream ms = new MemoryStream(SESDatabaseResources.seeddata, false);
-            GZipStream decompressStream = new GZipStream(ms, CompressionMode.Decompress);
-            SeedDataSet result = new SeedDataSet();
-            result.ReadXml(decompressStream, System.Data.XmlReadMode.IgnoreSchema);
+            using (GZipStream decompressStream = new GZipStream(ms, CompressionMode.Decompress))
+            {
+                SeedDataSet result = new SeedDataSet();
+                result.ReadXml(decompressStream, System.Data.XmlReadMode.IgnoreSchema);
 
-            return result;
+                return result;
+            }
         }
 
         public static exclusions LoadExclusionDataManagerBasics()
         {
             MemoryStream ms = new MemoryStream(SESDatabaseResources.exclusion, false);
-            GZipStream decompressStream = new GZipStream(ms, CompressionMode.Decompress);
-            exclusions result = new exclusions();
-            result.ReadXml(decompressStream, System.Data.XmlReadMode.IgnoreSchema);
+            using (GZipStream decompressStream = new GZipStream(ms, CompressionMode.Decompress))
+            {
+                exclusions result = new exclusions();
+                result.ReadXml(decompressStream, System.Data.XmlReadMode.IgnoreSchema);
 
-            return result;
+                return result;
+            }
         }
 
         public static assumptions LoadAssumptionDataManagerBasics()
         {
             MemoryStream ms = new MemoryStream(SESDatabaseResources.assumption, false);
-            GZipStream decompressStream = new GZipStream(ms, CompressionMode.Decompress);
-            assumptions result = new assumptions();
-            result.ReadXml(decompressStream, System.Data.XmlReadMode.IgnoreSchema);
+            using (GZipStream decompressStream = new GZipStream(ms, CompressionMode.Decompress))
+            {
+                assumptions result = new assumptions();
+                result.ReadXml(decompressStream, System.Data.XmlReadMode.IgnoreSchema);
 
-            return result;
+                return result;
+            }
         }
 
     }
