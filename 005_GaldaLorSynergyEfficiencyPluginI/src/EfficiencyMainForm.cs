@@ -69,19 +69,24 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
 
                         MemoryStream memoryStream = new MemoryStream(serializedDataNode.ByteData);
 
-                        System.Runtime.Serialization.IFormatter formatter = new System.Runtime.Serialization.Formatters.Binary.BinaryFormatter();
-                        EfficiencyEngine = (EfficiencyEngine)formatter.Deserialize(memoryStream);
-                        memoryStream.Close();
+                        try
+                        {
+                            System.Runtime.Serialization.IFormatter formatter = new System.Runtime.Serialization.Formatters.Binary.BinaryFormatter();
+                            EfficiencyEngine = (EfficiencyEngine)formatter.Deserialize(memoryStream);
+                        }
+                        finally
+                        {
+                            memoryStream.Close();
+                            AppDomain.CurrentDomain.AssemblyResolve -= new ResolveEventHandler(CurrentDomain_AssemblyResolve);
+                        }
 
                         EfficiencyEngine.ModifiedByUser = false;
-
-                        AppDomain.CurrentDomain.AssemblyResolve -= new ResolveEventHandler(CurrentDomain_AssemblyResolve);
 
                         ShowWorkbenchPanel();
                     }
                 }
             }
-            else
+            if (EfficiencyEngine == null)
             {
                 EfficiencyEngine = EfficiencyEngineFactory.BuildEngine();
                 ShowWelcomePanel();
@@ -216,8 +221,8 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
             IUseCase useCase = currentPanel.Tag as IUseCase;
             if (useCase != null)
             {
-                engine = clonedEfficiencyEngine;
-                HideControl(workbench);
+                EfficiencyEngine = clonedEfficiencyEngine;
+                RemoveControl(workbench);
                 workbench = null;
             }
             ShowWorkbenchPanel();
