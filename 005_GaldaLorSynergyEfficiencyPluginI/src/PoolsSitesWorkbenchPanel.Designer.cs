@@ -449,7 +449,12 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
             if (control != null)
             {
                 this.panel3.SuspendLayout();
+                Control[] previous = this.panel3.Controls.Cast<Control>().ToArray();
                 this.panel3.Controls.Clear();
+                foreach (Control old in previous)
+                {
+                    old.Dispose();
+                }
                 this.panel3.Controls.Add(control);
                 control.Dock = DockStyle.Fill;
                 this.panel3.ResumeLayout();
