@@ -30,10 +30,12 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface.Workbench.Graphs
             {
                 if (value == null)
                 {   // yes you can set it to null
+                    if (engine != null) { engine.PropertyChanged -= new PropertyChangedEventHandler(Engine_PropertyChanged); }
                     engine = null;
                 }
                 else if (engine != value)
                 {
+                    if (engine != null) { engine.PropertyChanged -= new PropertyChangedEventHandler(Engine_PropertyChanged); }
                     engine = value;
                     engine.PropertyChanged += new PropertyChangedEventHandler(Engine_PropertyChanged);
                 }
@@ -46,6 +48,12 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface.Workbench.Graphs
 
         public virtual void ConsumeNewSiteHardware()
         { /* default does nothing */ }
+
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing && engine != null) { engine.PropertyChanged -= new PropertyChangedEventHandler(Engine_PropertyChanged); }
+            base.Dispose(disposing);
+        }
         #endregion
 
         #region EventHandlers
