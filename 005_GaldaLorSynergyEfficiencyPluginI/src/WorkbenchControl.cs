@@ -189,14 +189,20 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
 
 		private void ButtonExportToFile_Click(object sender, EventArgs e)
 		{
-			// The bar stays disabled while the handlers run, and if one of them throws, the bar
-			// remains disabled.
+			// The bar stays disabled while the handlers run, and is enabled again afterwards even
+			// if one of them throws.
 			EnableForm(false);
-			if (this.ExportToFile != null)
+			try
 			{
-				this.ExportToFile(this, new EventArgs());
+				if (this.ExportToFile != null)
+				{
+					this.ExportToFile(this, new EventArgs());
+				}
 			}
-			EnableForm(true);
+			finally
+			{
+				EnableForm(true);
+			}
 		}
 
 		private void ButtonWizard_Click(object sender, EventArgs e)
