@@ -92,8 +92,8 @@ namespace com.galdalor.pelnevan.synergy.plugin.util.aspose {
         public void SetPortionVariables(Portion portion, Dictionary<string, string> dictVariables) {
             if (portion != null && dictVariables != null &&
                 portion.Text != null && portion.Text.Length > 0 && portion.Text.IndexOf(VarPrefix) >= 0) {
-                // After each replacement the text is searched again from the start until the key
-                // is gone: with "<_A>" mapped to "x", "<_A>-<_A>" becomes "x-<_A>" and then "x-x".
+                // After each replacement the text is searched again from just past the inserted
+                // value: with "<_A>" mapped to "x", "<_A>-<_A>" becomes "x-<_A>" and then "x-x".
                 // Keys are applied in dictionary order, so a value that contains a later key is
                 // replaced again. A key split across two portions is not found, since each portion
                 // is matched on its own.
@@ -104,7 +104,7 @@ namespace com.galdalor.pelnevan.synergy.plugin.util.aspose {
                         string d1 = strText.Substring(0, iPos);
                         string d2 = strText.Substring(iPos + kvp.Key.Length);
                         strText = String.Format("{0}{1}{2}", d1, kvp.Value, d2);
-                        iPos = strText.IndexOf(kvp.Key);
+                        iPos = strText.IndexOf(kvp.Key, strText.Length - d2.Length);
                     }
                 }
                 portion.Text = strText;
@@ -156,6 +156,7 @@ namespace com.galdalor.pelnevan.synergy.plugin.util.aspose {
                 // of 1144 at a resolution of 96 gives 1144 / 572 * 96 = 192 pixels.
                 size.Width  = (int) Math.Round(((float) shape.Width  / 572.0) * bm.HorizontalResolution);
                 size.Height = (int) Math.Round(((float) shape.Height / 572.0) * bm.VerticalResolution );
+                bm.Dispose();
             }
             return size;
         }
