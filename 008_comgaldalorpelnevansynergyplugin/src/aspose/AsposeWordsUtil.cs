@@ -80,15 +80,16 @@ namespace com.galdalor.pelnevan.synergy.plugin.util.aspose {
             DialogResult dlgResult = DialogResult.Abort;
             if (doc != null) {
                 try {
-                    PrintPreviewDialogEx ppDialog    = new PrintPreviewDialogEx();
-                    ppDialog.Document                = new AsposeWordsPrintDocument(doc);
-                    if (documentName != null) {
-                        ppDialog.Document.DocumentName = documentName;
+                    using (PrintPreviewDialogEx ppDialog = new PrintPreviewDialogEx()) {
+                        ppDialog.Document                = new AsposeWordsPrintDocument(doc);
+                        if (documentName != null) {
+                            ppDialog.Document.DocumentName = documentName;
+                        }
+                        // Must come after Document is set, since SetDefaultPrinterSettings does
+                        // nothing while the dialog has no document.
+                        ppDialog.SetDefaultPrinterSettings(doc.PageCount);
+                        dlgResult = ppDialog.ShowDialog(owner);
                     }
-                    // Must come after Document is set, since SetDefaultPrinterSettings does
-                    // nothing while the dialog has no document.
-                    ppDialog.SetDefaultPrinterSettings(doc.PageCount);
-                    dlgResult = ppDialog.ShowDialog(owner);
                 } catch (Exception exception) {
                     PrintPreviewDialogEx.HandlePrintingError(exception);
                 }
