@@ -71,8 +71,8 @@ namespace GaldaLor.eSOW
         /// <summary>
         /// Table most recently built by GetContactTableClone, which reassigns this field on every
         /// call. The Fetch*Record methods write the chosen contact into it and rebind the grid to
-        /// it. A table assigned from outside through CustomerContact is therefore replaced by this
-        /// one on the next lookup.
+        /// it. A table assigned from outside through CustomerContact is also stored here, so
+        /// lookups write into that table.
         /// </summary>
         private DataTable dtGridTable;
         /// <summary>
@@ -168,10 +168,13 @@ namespace GaldaLor.eSOW
         {
             try
             {
-                // Because the probe runs on every rebuild, this method makes a synchronous web
-                // request before it builds the table. The placeholders below depend on the updated
-                // internalUser.
-                isInternalUser();
+                // Until SetDataTable has started the loader, this method makes a synchronous web
+                // request before it builds the table. After that the mode the loader was started
+                // with is kept, so the placeholders below match the cache that was filled.
+                if (thrd == null)
+                {
+                    isInternalUser();
+                }
                 // The new table is also kept in dtGridTable, which the Fetch*Record methods later
                 // update and rebind.
                 dtGridTable = new DataTable();
@@ -720,6 +723,7 @@ namespace GaldaLor.eSOW
 
                 // The key filter is attached for every column. dgUserInfo_KeyPress checks for
                 // itself whether the current column is Phone No.
+                e.Control.KeyPress -= new KeyPressEventHandler(dgUserInfo_KeyPress);
                 e.Control.KeyPress += new KeyPressEventHandler(dgUserInfo_KeyPress);
             }
             catch (Exception ex)
@@ -863,6 +867,7 @@ namespace GaldaLor.eSOW
                     try
                     {
                         dgUserInfo.DataSource = value;
+                        dtGridTable = value;
                         ConfigureContactGrid();
                         if (dgUserInfo != null)
                         {
@@ -1086,9 +1091,8 @@ namespace GaldaLor.eSOW
                     string str = "";
                     // In First Name mode each stored name is split at the comma and its two parts
                     // are swapped, so "Smith, John" is offered as "John, Smith". A name with no
-                    // comma has no second part, so names[1] throws, the whole collection is
-                    // abandoned, and dgUserInfo_EditingControlShowing logs the error.
-                    if (rdoFirstName.Checked)
+                    // comma is offered as stored.
+                    if (rdoFirstName.Checked && dr.name.Contains(","))
                     {
                         string[] names = dr.name.Split(',');
                         names[0] = names[0].Trim();
@@ -1130,7 +1134,7 @@ namespace GaldaLor.eSOW
             {
                 // The First Name swap is undone so that fullName matches the stored name. Example:
                 // "John, Smith" becomes "Smith, John" again.
-                if (rdoFirstName.Checked)
+                if (rdoFirstName.Checked && fullName.Contains(","))
                 {
                     string[] fullNames = fullName.Split(',');
                     fullNames[0] = fullNames[0].Trim();
@@ -1201,8 +1205,8 @@ namespace GaldaLor.eSOW
                 {
                     string str = "";
                     // Applies the same comma swap as GetOutlookCollection to dtChacheCed. A name
-                    // without a comma throws and abandons the whole collection.
-                    if (rdoFirstName.Checked)
+                    // without a comma is offered as stored.
+                    if (rdoFirstName.Checked && dr.name.Contains(","))
                     {
                         string[] names = dr.name.Split(',');
                         names[0] = names[0].Trim();
@@ -1242,7 +1246,7 @@ namespace GaldaLor.eSOW
                 // Works like FetchOutlookRecord against dtChacheCed: undo the swap in First Name
                 // mode, match the name and display name exactly, write into the grid and
                 // dtGridTable, then rebind.
-                if (rdoFirstName.Checked)
+                if (rdoFirstName.Checked && fullName.Contains(","))
                 {
                     string[] fullNames = fullName.Split(',');
                     fullNames[0] = fullNames[0].Trim();
@@ -1631,7 +1635,7 @@ namespace GaldaLor.eSOW
                 if (isRefresh && thrd != null && thrd.IsAlive == false)
                 {
                     // ClearContactGridValues rebuilds the table through GetContactTableClone,
-                    // which runs the network probe again before it applies placeholders.
+                    // which keeps the mode SetDataTable probed before it applies placeholders.
                     ClearContactGridValues();
                     isRefresh = false;
                     // Turning the timer off makes this a one-time check for each refresh.
