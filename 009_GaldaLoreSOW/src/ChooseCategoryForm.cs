@@ -647,6 +647,10 @@ namespace GaldaLor.eSOW
         {
             try
             {
+                if (e.RowIndex < 0)
+                {
+                    return;
+                }
                 if (_actingFor == 1)
                 {
                     string actionode = "Adhoc Exclusion";
