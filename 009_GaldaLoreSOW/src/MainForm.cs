@@ -348,7 +348,10 @@ namespace GaldaLor.eSOW
             SetDebugVisibility();
             try
             {
-                ShowHideTabs();
+                if (!isResolutionChanged)
+                {
+                    ShowHideTabs();
+                }
                 ProjectManager.turnOffReadOnly();
                 // Start-up sync runs once per form load, not on resolution changes.
                 if (!isResolutionChanged)
@@ -394,6 +397,12 @@ namespace GaldaLor.eSOW
         /// </summary>
         private void ResetApplication()
         {
+            // A true result means the user chose to keep unsaved autosaved changes, so the reset
+            // is abandoned.
+            if (AutoSaveOnNew())
+            {
+                return;
+            }
             #region Remove opened in hashtable
             // Releases this form's claim on its file path, but only when the entry belongs to this
             // form, so another window's claim on the same path is left alone.
@@ -402,12 +411,6 @@ namespace GaldaLor.eSOW
                 Common.OpendFileList.Remove(projectFileName);
             }
             #endregion
-            // A true result means the user chose to keep unsaved autosaved changes, so the reset
-            // is abandoned.
-            if (AutoSaveOnNew())
-            {
-                return;
-            }
             projectFileName = "";
             NewProject();
         }
@@ -937,6 +940,13 @@ namespace GaldaLor.eSOW
                 // sits below the top edge of the tab.
                 r = new Rectangle(r.X, r.Y + 4, r.Width, r.Height - 4);
                 e.Graphics.DrawString(TabName, myFont, fore, r, sf);
+                sf.Dispose();
+                myFont.Dispose();
+                back.Dispose();
+                if (fore != System.Drawing.Brushes.White)
+                {
+                    fore.Dispose();
+                }
             }
             catch
             {
@@ -1099,15 +1109,6 @@ namespace GaldaLor.eSOW
         /// </summary>
         private void MainForm_FormClosing(object sender, FormClosingEventArgs e)
         {
-            #region Remove opened in hashtable
-            // Removes the path claim before the user is asked. If the user then cancels the close,
-            // the entry is not restored.
-            if (projectFileName != "" && Common.OpendFileList.ContainsKey(projectFileName))
-            {
-                Common.OpendFileList.Remove(projectFileName);
-            }
-            #endregion
-
             // Replaces the mode table shared by every form, not only this one. Other open forms
             // lose their stored mode, so MainForm_Activated leaves Common.projectMode unchanged
             // for them until AddUpdateProjectMode runs again.
@@ -1126,6 +1127,14 @@ namespace GaldaLor.eSOW
                 ProjectManager.DeleteTempFile(GetSearchString());
             }
 
+            #region Remove opened in hashtable
+            // Removes the path claim once the close has been confirmed.
+            if (projectFileName != "" && Common.OpendFileList.ContainsKey(projectFileName))
+            {
+                Common.OpendFileList.Remove(projectFileName);
+            }
+            #endregion
+
             #region Kill the async thread while opened reference is opened and main screen is closed
             // The contact grid may be filling itself on a background thread. That thread is
             // aborted here if it is still running when the form closes.
@@ -1138,9 +1147,12 @@ namespace GaldaLor.eSOW
             {
                 InfoDictionary.Remove(this);
             }
-            // Frees this instance's number, so a form opened later can receive the same number and
-            // the same temp file names.
-            counterOfInstance--;
+            // Frees this instance's number when it is the highest one handed out, so a form opened
+            // later never receives a number that an open form still holds.
+            if (info != null && info.InstanceNumber == counterOfInstance)
+            {
+                counterOfInstance--;
+            }
             this.CausesValidation = false;
             e.Cancel = false;
 
@@ -1177,18 +1189,24 @@ namespace GaldaLor.eSOW
                 if (result == DialogResult.OK)
                 {
                     ShowProgress("Please wait while Project Data is loading...");
-                    // Clears this form before loading, so fields missing from the node do not keep
-                    // values from the previous project.
-                    NewProject();
-                    MyPortfolioDataRootNode mpDataToOpen = untilityDialog.DataNode;
-                    // Activating the form makes MainForm_Activated restore this form's mode and
-                    // error indicator target before the load starts.
-                    this.Activate();
-                    if (mpDataToOpen != null)
+                    try
                     {
-                        LoadDataFromMyPortfolio(mpDataToOpen);
+                        // Clears this form before loading, so fields missing from the node do not keep
+                        // values from the previous project.
+                        NewProject();
+                        MyPortfolioDataRootNode mpDataToOpen = untilityDialog.DataNode;
+                        // Activating the form makes MainForm_Activated restore this form's mode and
+                        // error indicator target before the load starts.
+                        this.Activate();
+                        if (mpDataToOpen != null)
+                        {
+                            LoadDataFromMyPortfolio(mpDataToOpen);
+                        }
                     }
-                    HideProgress();
+                    finally
+                    {
+                        HideProgress();
+                    }
                 }
             }
             catch (Exception ex)
@@ -2611,6 +2629,7 @@ namespace GaldaLor.eSOW
         /// </summary>
         private void toolStripSpltGenDebug_Click(object sender, EventArgs e)
         {
+            FileStream fileStrem = null;
             try
             {
                 string sourcePath = Common.GetBasePath;
@@ -2621,7 +2640,7 @@ namespace GaldaLor.eSOW
                 }
                 // OpenOrCreate plus the seek to the end below means a second report within the
                 // same second is appended to the existing file instead of replacing it.
-                FileStream fileStrem = new FileStream(localPath + "Debug Info" + "\\SESDebugInfo" + DateTime.Now.ToString("[MM-dd-yyyy#hh.mm.ss]") + ".txt", FileMode.OpenOrCreate);
+                fileStrem = new FileStream(localPath + "Debug Info" + "\\SESDebugInfo" + DateTime.Now.ToString("[MM-dd-yyyy#hh.mm.ss]") + ".txt", FileMode.OpenOrCreate);
                 StreamWriter strWriter = new StreamWriter(fileStrem);
                 strWriter.BaseStream.Seek(0, SeekOrigin.End);
                 strWriter.WriteLine("Debug information generated on " + DateTime.Now.ToLongDateString() + " at " + DateTime.Now.ToLongTimeString());
@@ -2638,11 +2657,16 @@ namespace GaldaLor.eSOW
                 foreach (string str in assemblyList)
                 {
                     fileDetail = new FileInfo(str);
-                    // Assembly.LoadFile loads each DLL into the running process just to read its
-                    // full name, and a file that is not an assembly throws, which aborts the whole
-                    // report.
-                    assembly = Assembly.LoadFile(str);
-                    strWriter.WriteLine("Assembly Full Name: " + assembly.FullName);
+                    // The full name is read from the DLL's metadata without loading it into the
+                    // running process. A file that is not a managed assembly is listed by its name.
+                    try
+                    {
+                        strWriter.WriteLine("Assembly Full Name: " + AssemblyName.GetAssemblyName(str).FullName);
+                    }
+                    catch (BadImageFormatException)
+                    {
+                        strWriter.WriteLine("File Name: " + fileDetail.Name);
+                    }
                     strWriter.WriteLine("File Size: " + GetFileSizeString(fileDetail.Length));
                     strWriter.WriteLine("Creation Date: " + fileDetail.CreationTime);
                     strWriter.WriteLine("Last Modified Date: " + fileDetail.LastWriteTime);
@@ -2725,6 +2749,13 @@ namespace GaldaLor.eSOW
             {
                 oCommon.WriteExceptionLog(new Exception("Unable to generate Debug information.", ex));
             }
+            finally
+            {
+                if (fileStrem != null)
+                {
+                    fileStrem.Close();
+                }
+            }
         }
 
         /// <summary>
@@ -2781,7 +2812,7 @@ namespace GaldaLor.eSOW
                 // twice.
                 isResolutionChanged = true;
                 TabPage t1 = tbMainForm.SelectedTab;
-                // Load also reruns the tab removal and the Office check.
+                // Load also reruns the Office check.
                 MainForm_Load(sender, e);
                 isResolutionChanged = false;
                 // Load always selects General Information, so the saved tab is reselected
@@ -2840,6 +2871,14 @@ namespace GaldaLor.eSOW
                 {
                     eSOWMessageBox.Show("Microsoft Excel is not installed on your system.\n You will not be able to leverage some of the features ", MessageBoxButtons.OK, MessageBoxIcon.Warning);
 
+                }
+                if (outlookKey != null)
+                {
+                    outlookKey.Close();
+                }
+                if (excelKey != null)
+                {
+                    excelKey.Close();
                 }
             }
             catch (Exception ex)
@@ -2964,6 +3003,11 @@ namespace GaldaLor.eSOW
         /// </summary>
         protected override void Dispose(bool disposing)
         {
+            if (disposing)
+            {
+                System.Windows.Forms.Application.ThreadException -= new ThreadExceptionEventHandler(HandleGlobalException);
+                SystemEvents.DisplaySettingsChanged -= new EventHandler(SystemEvents_DisplaySettingsChanged);
+            }
             if (disposing && (components != null))
             {
                 components.Dispose();
