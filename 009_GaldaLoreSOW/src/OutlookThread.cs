@@ -181,6 +181,7 @@ namespace GaldaLor.eSOW {
                 System.Reflection.MethodInfo enumMethod = eType.GetMethod("GetEnumerator");
 
                 System.Collections.IEnumerator enumerator = (System.Collections.IEnumerator)enumMethod.Invoke(oAddressEntries, null);
+                enumerator.MoveNext();
                 Type addressEntry = clrAssembly.GetType("Microsoft.Office.Interop.Outlook.AddressEntry");
                 Type exchangeUser = clrAssembly.GetType("Microsoft.Office.Interop.Outlook.ExchangeUserClass");
                 // The loop runs exactly iCount times and advances the enumerator once at the end
@@ -332,6 +333,8 @@ namespace GaldaLor.eSOW {
                             if (displayName != string.Empty) alRow.displayName = displayName;
                             dtContactList.Rows.Add(alRow);
                         }
+                    } catch (Exception) { }
+                    try {
                         // GetNext is called after the null check, so a null item still advances
                         // the walk.
                         System.Reflection.MethodInfo pGetNext = oType.GetMethod("GetNext");
