@@ -289,8 +289,8 @@ namespace GaldaLor.eSOW
                                         TreeNodeAdv adhocSubTaskNode = new TreeNodeAdv(adHocSubTaskRow.name);
                                         adhocSubTaskNode.Tag = TaskNode.Tag;
                                         AddWBSComponent(adhocSubTaskNode, adHocSubTaskRow.id, Enumerations.ScopeItemSource.AdminTaskAdHocSubTask);
-                                        // In this branch ui_ref holds only "task,sub-task"
-                                        // indexes, not the four-part path written above.
+                                        // In this branch ui_ref holds the same four-part
+                                        // path as the one written above.
                                         TaskNode.Nodes.Add(adhocSubTaskNode);
 
                                         //this condition will check if the task node already contains the subtask
@@ -313,7 +313,7 @@ namespace GaldaLor.eSOW
                                         }
 
                                         //Update sub-task attributes
-                                        adHocSubTaskRow.ui_ref = TaskNode.Index + "," + adhocSubTaskNode.Index;
+                                        adHocSubTaskRow.ui_ref = CategoryNode.Index + "," + ServiceNode.Index + "," + TaskNode.Index + "," + adhocSubTaskNode.Index;
                                     }
                                 }
                             }
@@ -720,10 +720,9 @@ namespace GaldaLor.eSOW
                 }
                 else
                 {
-                    // The text is split on single spaces. A row matches if its name contains any
-                    // of the words. For example, "Test Plan" matches "Test Report". Two spaces in
-                    // a row produce an empty word, which every name contains.
-                    var deliverableSearchTextList = deliverableSearchText.Trim().Split(' ');
+                    // The text is split on spaces, empty words dropped. A row matches if its name
+                    // contains any of the words. For example, "Test Plan" matches "Test Report".
+                    var deliverableSearchTextList = deliverableSearchText.Trim().Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries);
                     GenerateSearchBasedDeliverableTree(attributes, deliverableSearchTextList);
                     txtDeliverableSearch.Text = txtDeliverableSearch.Text.Trim();
                     wbs.deliverableRow[] deliverableRows =
@@ -778,7 +777,7 @@ namespace GaldaLor.eSOW
 
                 //this condition will ensure that the search results are not affected if node are
                 //get agitate and collaps by the user
-                if (strCriteria.Trim() != "")
+                if (txtDeliverableSearch.Text != string.Empty && txtDeliverableSearch.Text.Trim().ToLower() != "search deliverable")
                 {
                     treeViewDeliverables.ExpandAll();
                 }
@@ -1235,7 +1234,7 @@ namespace GaldaLor.eSOW
                 }
 
                 //Set the ActiceNode of the treeviewadv
-                treeViewWbs.ActiveNode = node;
+                targetTreeview.ActiveNode = node;
 
                 LastActiveNode = node;
 
