@@ -601,7 +601,7 @@ namespace GaldaLor.eSOW
                         }
 
                         this.rtfShortDesc.BodyText = string.Empty;
-                        WriteDataToHtmlDoc(this.rtfShortDesc, Library.Common.ReplaceCData(pr.desc_long));
+                        WriteDataToHtmlDoc(this.rtfShortDesc, Library.Common.ReplaceCData(pr.desc_short));
                         this.rtfLongDesc.BodyText = string.Empty;
                         WriteDataToHtmlDoc(this.rtfLongDesc, Library.Common.ReplaceCData(pr.desc_long));
                         if (pr.group != string.Empty)
