@@ -721,8 +721,8 @@ namespace GaldaLor.eSOW
          
         /// <summary>
         /// Turns on add mode, switches to the subtask tab and resets the editor. It then rebuilds
-        /// the ad hoc deliverable list; the combo ends disabled either way, and index 0 is selected
-        /// when the list was built.
+        /// the ad hoc deliverable list; the combo is enabled with index 0 selected when the list
+        /// was built, and disabled otherwise.
         /// </summary>
         private void addAdhocSubTask_Click(object sender, System.EventArgs e)
         {
@@ -739,7 +739,7 @@ namespace GaldaLor.eSOW
                 ClearInputFields();
                 if (StandAloneAdHocDeliverables())
                 {
-                    cmbAdhocDel.Enabled = false;
+                    cmbAdhocDel.Enabled = true;
                     cmbAdhocDel.SelectedIndex = 0;
                 }
                 else
@@ -756,8 +756,8 @@ namespace GaldaLor.eSOW
         /// Lists the ad hoc library deliverables that belong to no subtask. It inserts a
         /// "--Select--" row (id "-1", subtask_id "-1") at the top of the table returned by
         /// GetDeliverableTable, copies that table, and removes from the copy every row whose
-        /// subtask_id is not "-1". With D1 ("-1"), D2 ("S1") and D3 (""), only the placeholder and
-        /// D1 remain. The result is bound to cmbAdhocDel, and the method returns true when any row
+        /// subtask_id is neither "-1" nor empty. With D1 ("-1"), D2 ("S1") and D3 (""), the
+        /// placeholder, D1 and D3 remain. The result is bound to cmbAdhocDel, and the method returns true when any row
         /// is left, the placeholder included.
         /// </summary>
         private bool StandAloneAdHocDeliverables()
@@ -776,7 +776,7 @@ namespace GaldaLor.eSOW
                 GaldaLor.eSOW.Schema.wbs.deliverableDataTable _newAdHocTable = (GaldaLor.eSOW.Schema.wbs.deliverableDataTable)_oldAdHocTable.Copy();
                 foreach (GaldaLor.eSOW.Schema.wbs.deliverableRow _dritem in _oldAdHocTable.Rows)
                 {
-                    if (_dritem.subtask_id != "-1")
+                    if (_dritem.subtask_id != "-1" && _dritem.subtask_id != string.Empty)
                     {
                         // Rows.Find searches by primary key, which DataTable.Copy carries over
                         // from the source table's schema.
