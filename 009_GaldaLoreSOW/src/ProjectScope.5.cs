@@ -856,6 +856,7 @@ namespace GaldaLor.eSOW
                                     {
                                         row.group = botCategory.Trim();
                                         row.task_Id = botTaskId.Trim();
+                                        row.task_id_copy = botTaskId.Trim();
                                         row.task_index = Convert.ToInt32(botIndex.Trim());
                                         // Saved through the manager, then the grid is rebound and
                                         // the method returns. Other selected subtasks are not
