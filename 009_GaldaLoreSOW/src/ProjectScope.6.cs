@@ -347,9 +347,9 @@ namespace GaldaLor.eSOW
                         tblSubTaskInfo.Visible = true;
                         tsTaskCaption.Text = "Sub Task Details [Adhoc]";
                         //based on above data source value, we want to hide the controls
-                        if ((subTaskSource == ScopeItemSource.NO_SUBTASK_ADHOC_USER_CREATED) || (subTaskSource == ScopeItemSource.NO_SUBTASK_WBS_EXISTING) || (subTaskSource == ScopeItemSource.SCOPE_HEADER_SELECT))
+                        if ((subTaskSource == ScopeItemSource.NO_SUBTASK_ADHOC_USER_CREATED) || (subTaskSource == ScopeItemSource.NO_SUBTASK_ADHOC_EXISTING) || (subTaskSource == ScopeItemSource.NO_SUBTASK_WBS_EXISTING) || (subTaskSource == ScopeItemSource.SCOPE_HEADER_SELECT))
                         {
-                            // When the previous component was one of these three zero-level or
+                            // When the previous component was one of these four zero-level or
                             // header views, the controls they hid are shown again for normal
                             // subtask editing.
                             ShowHideControlsForZeroLevel(STR_FALSE,Convert.ToInt32(targetComponenet));
@@ -605,6 +605,10 @@ namespace GaldaLor.eSOW
                 if (drDeliverable.subtask_id != "")
                 {
                     drOldSubtask = _managerClass.Wbs_Manager.WBSDS.subtask.FindByid(drDeliverable.subtask_id);
+                    if (drOldSubtask == null)
+                    {
+                        drOldSubtask = _managerClass.User_Data_Manager.AdHocLibrarySubTaskDS.FindByid(drDeliverable.subtask_id);
+                    }
                 }
 
                 if (drDeliverable.source == Convert.ToInt32(ScopeItemSource.WBS_DELIVERABLE))
@@ -667,7 +671,7 @@ namespace GaldaLor.eSOW
                 }
 
                 //Update old sub task
-                if (drOldSubtask != null)
+                if (drOldSubtask != null && drOldSubtask.id != subTaskCombinedId)
                 {
                     // Every deliverable still linked to the old subtask is unlinked, and library
                     // deliverables are persisted so the library copy matches. The old subtask is
@@ -709,11 +713,13 @@ namespace GaldaLor.eSOW
 
                 //Issue fix, for other deliverables attached with sub task, update it's subtask
                 wbs.deliverableRow[] drDelOldRow = (wbs.deliverableRow[])_managerClass.Wbs_Manager.WBSDS.deliverable.Select("subtask_id='"+ subTaskCombinedId +"'");                        
-                // Any WBS deliverable row now pointing at the chosen subtask is unlinked, and
+                // Any other WBS deliverable row now pointing at the chosen subtask is unlinked, and
                 // library ones are persisted. The assignment that follows then sets the link on
                 // the row being saved.
                 foreach (wbs.deliverableRow drDelRow in drDelOldRow)
                 {
+                    if (drDelRow.id == drDeliverable.id)
+                        continue;
                     drDelRow.subtask_id = "";
 
                     //Update sub task in Library
