@@ -64,8 +64,8 @@ namespace GaldaLor.eSOW
 
                 string catname = "";
                 TreeNodeAdv node = treeViewWbs.SelectedNode;
-                node.Checked = true;
-                treeViewWbs.AfterInteractiveChecks += treeViewWbs_AfterInteractiveChecks;
+                try { node.Checked = true; }
+                finally { treeViewWbs.AfterInteractiveChecks += treeViewWbs_AfterInteractiveChecks; }
                 // The node was just set to checked, so this value is true unless the tree refused
                 // the change, and it is what decides whether the item is added below.
                 bool @checked = node.Checked;
@@ -95,6 +95,7 @@ namespace GaldaLor.eSOW
                 {
                     catname = dragColName;
                 }
+                dragColName = "";
                 Manager.TreviewAttributes treeViewAttr = (Manager.TreviewAttributes)node.Tag;
 
                 // The id and source come from the tree node's tag, not from the grid record. The
@@ -118,7 +119,8 @@ namespace GaldaLor.eSOW
                         //Save group related properties to the scope on instant, dont wait for Save button to be clicked later
                         _managerClass.Project_Scope_Manager.scopeSubTasks.FindByid(treeViewAttr.id).group = catname.Trim();
                         _managerClass.Project_Scope_Manager.scopeSubTasks.FindByid(treeViewAttr.id).task_Id = taskId;
-                        _managerClass.Project_Scope_Manager.scopeSubTasks.FindByid(treeViewAttr.id).task_index = Convert.ToInt32(taskIndex);
+                        if (taskIndex != string.Empty)
+                            _managerClass.Project_Scope_Manager.scopeSubTasks.FindByid(treeViewAttr.id).task_index = Convert.ToInt32(taskIndex);
                         _managerClass.Project_Scope_Manager.SaveSubTask(_managerClass.Project_Scope_Manager.scopeSubTasks.FindByid(treeViewAttr.id));
                         // BindWbsGrid rebuilds the grid records and drops the selection, so the
                         // loop below looks for the record whose id column matches the dropped id
@@ -165,10 +167,10 @@ namespace GaldaLor.eSOW
                 // The category stays empty here, so deliverables are added without a group.
                 string catname = string.Empty;
                 List<string> lDelId = new List<string>();
-                node.Checked = true;
+                try { node.Checked = true; }
+                finally { treeViewDeliverables.AfterInteractiveChecks += treeViewDeliverables_AfterInteractiveChecks; }
                 bool @checked = node.Checked;
 
-                treeViewDeliverables.AfterInteractiveChecks += treeViewDeliverables_AfterInteractiveChecks;
                 Manager.TreviewAttributes treeViewAttr = (Manager.TreviewAttributes)node.Tag;
 
                 // The manager returns the list of deliverable ids it touched, and
@@ -246,7 +248,7 @@ namespace GaldaLor.eSOW
 
                 // Each DragOver event finds the record under the cursor, reading the cursor from
                 // the grid's point of view.
-                Point pt = grdWbsTask.PointToClient(Cursor.Position);
+                Point pt = grdWbsTask.TableControl.PointToClient(Cursor.Position);
                 Element ele = this.grdWbsTask.TableControl.PointToNestedDisplayElement(pt);
                 if (ele != null)
                 {
