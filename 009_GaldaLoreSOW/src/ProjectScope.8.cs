@@ -410,7 +410,7 @@ namespace GaldaLor.eSOW
                 {
                     isValidates = false;
                 }
-                else if (cmbCategory.SelectedValue.ToString() == "-1" || cmbCategory.SelectedValue.ToString().ToLower() == "adhoc")
+                else if (cmbCategory.SelectedValue == null || cmbCategory.SelectedValue.ToString() == "-1" || cmbCategory.SelectedValue.ToString().ToLower() == "adhoc")
                 {
                     isValidates = false;
                 }
