@@ -302,7 +302,7 @@ namespace GaldaLor.eSOW
                 string[] searchSplit = searchText.Split(' ');
                 foreach (string txt in searchSplit)
                 {
-                    if (textData.Contains(txt))
+                    if (txt != string.Empty && textData.Contains(txt))
                     {
                         flag = true;
                         break;
@@ -662,7 +662,7 @@ namespace GaldaLor.eSOW
                         node.Tag = attr;
                         if (delRow.source == (int)ScopeItemSource.AdHocDeliverable)
                         {
-                            var serRowId = CountOfNodeInTree(treeViewDeliverables, row.id).ToString();
+                            var serRowId = treeViewDeliverables.Nodes.Count.ToString();
                             delRow.ui_ref = serRowId + "," + servNode.Nodes.Count;
                             servNode.Nodes.Add(node);
                         }
@@ -700,7 +700,7 @@ namespace GaldaLor.eSOW
 
                             if (delRow.source == (int)ScopeItemSource.AdHocDeliverable)
                             {
-                                var serRowId = CountOfNodeInTree(treeViewDeliverables, row.id).ToString();
+                                var serRowId = treeViewDeliverables.Nodes.Count.ToString();
                                 delRow.ui_ref = serRowId + "," + servNode.Nodes.Count;
                                 servNode.Nodes.Add(node);
                             }
