@@ -516,6 +516,11 @@ namespace GaldaLor.eSOW
             // lists, and finally the detail panels are docked into place.
             try
             {
+                if (AdHocDeliverableParentNode == null && _managerClass != null)
+                {
+                    AdHocDeliverableParentNode = new TreeNodeAdv(_managerClass.User_Data_Manager.ADHOC_DELIVERABLE_PARENT_NODE_NAME);
+                    ucSubTaskGraph.Project_Scope_Manager = _managerClass.Project_Scope_Manager;
+                }
                 SetSearchTextCaption(txtSearch);
                 this.BackColor = SystemColors.Control;
                 // Clears the WBS tree and the ad hoc parent's children so that a repeat call
