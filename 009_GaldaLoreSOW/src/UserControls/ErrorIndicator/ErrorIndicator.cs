@@ -269,14 +269,14 @@ namespace GaldaLor.eSOW.UserControls.ErrorIndicator
         }
 
         /// <summary>
-        /// Searches the tree depth-first from parentCtrl. Ids containing "cell" select a grid cell,
-        /// and other ids focus a named leaf control.
+        /// Searches the tree depth-first from parentCtrl. Ids containing "cell" select a cell in a grid
+        /// other than the error list, and other ids focus a named leaf control.
         /// </summary>
         private void SetFocusOnErrorControl(string control_id, Control parentCtrl)
         {
             try
             {
-                if (control_id.ToLower().Contains("cell") && parentCtrl.GetType() == typeof(DataGridView))
+                if (control_id.ToLower().Contains("cell") && parentCtrl.GetType() == typeof(DataGridView) && parentCtrl != dgErrorList)
                 {
                     this.SetTabSelected(parentCtrl);
                     if (parentCtrl.GetType() == typeof(DataGridView))
