@@ -171,7 +171,8 @@ namespace GaldaLor.eSOW.UserControls
                     // BeginUpdate suspends grid painting while each row's record is looked up and
                     // possibly rewritten.
                     grdLabourCost.BeginUpdate();
-
+                    try
+                    {
                     int intRiskmitigation = 0;
                     for (int intIndex = 1; intIndex <= grdLabourCost.Model.RowCount; intIndex++)
                     {
@@ -214,7 +215,6 @@ namespace GaldaLor.eSOW.UserControls
                                 dr[0]["profit_margin_percentage"] = _manager.Financial_Manager.CalculateMarginPercentage(Convert.ToDouble(dr[0]["total_list_price"]), Convert.ToDouble(dr[0]["profit_margin"]));
                             }
                         }
-                        grdLabourCost.EndUpdate();
 
                         // AcceptChanges marks the table's rows as unchanged, so the recalculated
                         // values no longer count as pending modifications in the DataTable.
@@ -229,6 +229,11 @@ namespace GaldaLor.eSOW.UserControls
 
                         //margin amt
                         lblTotalMarginAmt.Text = _manager.Financial_Manager.GetFormattedValue((Convert.ToDouble(lblTotalMarginAmt.Text) + Convert.ToDouble(grdLaborProfitMargin[intIndex, 2].CellValue)),false);
+                    }
+                    }
+                    finally
+                    {
+                        grdLabourCost.EndUpdate();
                     }
 
                 }
@@ -718,6 +723,7 @@ namespace GaldaLor.eSOW.UserControls
             grdExpense.Model.HideCols["expensetype_id"] = true;
             grdExpense.Model.HideCols["projecttypeexpense_id"] = true;
             grdExpense.Binder.InitializeColumns();
+            grdExpense.Model.QueryColWidth -= new GridRowColSizeEventHandler(GetExpColWidth);
             grdExpense.Model.QueryColWidth += new GridRowColSizeEventHandler(GetExpColWidth);
         }
 
