@@ -466,7 +466,8 @@ namespace GaldaLor.eSOW.UserControls
         {
             // Clears the inputs and unchecks risk mitigation first. It then replaces both the
             // Financial record and the FinancialInfo dataset. The expense grid is bound to the
-            // new, empty expense table, and the manager repopulates the labour cost data last.
+            // new, empty expense table, and the manager repopulates the labour cost data, to
+            // which the labour grids are then rebound.
             ResetStatisFields();
             _manager.Financial_Manager.financial = new Financial();
 
@@ -480,6 +481,7 @@ namespace GaldaLor.eSOW.UserControls
             //This doesnt repainting the colors on grid change
             SetExpenseGridStyle();
             _manager.Financial_Manager.PopulateProjectLabourCost();
+            PopulateLaborData();
         }
 
         //function to clear fields prsent in this tabpage, when New button is pressed
@@ -676,14 +678,17 @@ namespace GaldaLor.eSOW.UserControls
             // margin grid's handler is attached here but defined elsewhere.
             if (grd.Name.ToLower().Contains("grdlabourcost"))
             {
+                grd.Model.QueryColWidth -= new GridRowColSizeEventHandler(GetLaborCostColWidth);
                 grd.Model.QueryColWidth += new GridRowColSizeEventHandler(GetLaborCostColWidth);
             }
             else if (grd.Name.ToLower().Contains("grdlaborlistprice"))
             {
+                grd.Model.QueryColWidth -= new GridRowColSizeEventHandler(GetLaborListPriceColWidth);
                 grd.Model.QueryColWidth += new GridRowColSizeEventHandler(GetLaborListPriceColWidth);
             }
             else if (grd.Name.ToLower().Contains("grdlaborprofitmargin"))
             {
+                grd.Model.QueryColWidth -= new GridRowColSizeEventHandler(GetLaborProftMarginColWidth);
                 grd.Model.QueryColWidth += new GridRowColSizeEventHandler(GetLaborProftMarginColWidth);
             }
 
