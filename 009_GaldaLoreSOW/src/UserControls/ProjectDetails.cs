@@ -108,6 +108,11 @@ namespace GaldaLor.eSOW.UserControls
         /// their past-date warning while it is set.
         /// </summary>
         bool isOpening = false;
+        /// <summary>
+        /// Image list holding the remove icon of the site grid, kept so that the previous one is
+        /// released when LoadDataTable builds a new one.
+        /// </summary>
+        private ImageList siteImageList = null;
         #endregion
 
         #region Constructor ...
@@ -352,6 +357,7 @@ namespace GaldaLor.eSOW.UserControls
                         txtPurchaseOrder.Text = string.Empty;
                         txtApplicable.Text = string.Empty;
                         linkLabel1.Text = string.Empty;
+                        selectedCountryId = "-1";
                     }
                 }
             }
@@ -398,6 +404,7 @@ namespace GaldaLor.eSOW.UserControls
                 Icon img = Properties.Resources.Removeitem;
 
                 img3.Images.Add(img);
+                img.Dispose();
 
                 // Internal column 0 holds no data. It is drawn as an image cell showing the remove
                 // icon, which grdSiteOfProffServicePerformance_CellClick (grid column 1) treats as
@@ -406,6 +413,11 @@ namespace GaldaLor.eSOW.UserControls
                 gstyle3.CellType = GridCellTypeName.Image;
                 gstyle3.ImageList = img3;
                 gstyle3.ImageIndex = 0;
+                if (siteImageList != null)
+                {
+                    siteImageList.Dispose();
+                }
+                siteImageList = img3;
 
                 GridStyleInfo styleInfoHeader0 = grdSiteOfProffServicePerformance.Binder.InternalColumns[0].StyleInfo;
                 // Limits typed input to 500 characters in the remove column's style and to 100 in
@@ -422,6 +434,7 @@ namespace GaldaLor.eSOW.UserControls
 
                 // Column widths are computed by GetColWidth every time the grid asks, so they
                 // follow the grid's width instead of staying at fixed pixel sizes.
+                grdSiteOfProffServicePerformance.Model.QueryColWidth -= new GridRowColSizeEventHandler(this.GetColWidth);
                 grdSiteOfProffServicePerformance.Model.QueryColWidth += new GridRowColSizeEventHandler(this.GetColWidth);
                 grdSiteOfProffServicePerformance.Refresh();
             }
@@ -478,8 +491,8 @@ namespace GaldaLor.eSOW.UserControls
             {
                 // A whole-page check that returns false at the first failure and shows no message.
                 // For role 1 it also fails when the string of the combo's selected value equals
-                // the placeholder text.
-                if (Common.role == 1 && ddServiceRecipientCountry.SelectedValue!=null && ddServiceRecipientCountry.SelectedValue.ToString().Equals(COUNTRY))
+                // the placeholder id "0".
+                if (Common.role == 1 && ddServiceRecipientCountry.SelectedValue!=null && ddServiceRecipientCountry.SelectedValue.ToString().Equals("0"))
                 {
                     return false;
                 }
@@ -1423,6 +1436,7 @@ namespace GaldaLor.eSOW.UserControls
                 grdSolutionType.BorderStyle = BorderStyle.None;
                 grdSolutionType.TableStyle.Borders.All = GridBorder.Empty;
                 grdSolutionType.BackColor = this.ParentForm.BackColor;
+                grdSolutionType.Model.QueryColWidth -= new GridRowColSizeEventHandler(this.SetColWidth);
                 grdSolutionType.Model.QueryColWidth += new GridRowColSizeEventHandler(this.SetColWidth);
 
             }
@@ -1445,9 +1459,9 @@ namespace GaldaLor.eSOW.UserControls
 
         private void AssignValue()
         {
-            // Writes an empty string into column 4 for row indexes 0 through RowCount, then sets
+            // Writes an empty string into column 4 for row indexes 1 through RowCount, then sets
             // oneTimeJob so this happens only once.
-            for (int i = 0; i <= grdSolutionType.Model.RowCount; i++)
+            for (int i = 1; i <= grdSolutionType.Model.RowCount; i++)
             {
                 grdSolutionType[i, 4].CellValue = string.Empty;
             }
@@ -1783,8 +1797,8 @@ namespace GaldaLor.eSOW.UserControls
 
             }
 
-            // Marked handled for every key, including keys this method does not act on.
-            e.Handled = true;
+            // Marked handled only for Tab and Shift+Tab; other keys keep the grid's behaviour.
+            e.Handled = e.KeyCode == Keys.Tab;
 
         }
         #endregion
@@ -1854,6 +1868,11 @@ namespace GaldaLor.eSOW.UserControls
             if (disposing && (components != null))
             {
                  components.Dispose();
+            }
+            if (disposing && siteImageList != null)
+            {
+                siteImageList.Dispose();
+                siteImageList = null;
             }
             base.Dispose(disposing);
         }
