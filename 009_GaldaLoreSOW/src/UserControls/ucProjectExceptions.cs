@@ -149,6 +149,7 @@ namespace GaldaLor.eSOW.UserControls
 
                 // Widths are not fixed here; GetColWidth_grdListOfExclusion answers each width
                 // query.
+                this.grdListOfExclusion.Model.QueryColWidth -= new GridRowColSizeEventHandler(this.GetColWidth_grdListOfExclusion);
                 this.grdListOfExclusion.Model.QueryColWidth += new GridRowColSizeEventHandler(this.GetColWidth_grdListOfExclusion);
                 grdListOfExclusion.TableStyle.WrapText = true;
                 // The id column is hidden by name but stays in the table, so save and the
@@ -184,6 +185,7 @@ namespace GaldaLor.eSOW.UserControls
 
                 grdListOfAssumptions.DataSource = dtListOfAssumptions;
 
+                this.grdListOfAssumptions.Model.QueryColWidth -= new GridRowColSizeEventHandler(this.GetColWidth_grdListOfAssumptions);
                 this.grdListOfAssumptions.Model.QueryColWidth += new GridRowColSizeEventHandler(this.GetColWidth_grdListOfAssumptions);
                 grdListOfAssumptions.TableStyle.WrapText = true;
                 // The id column is hidden by name but stays in the table for save and the
