@@ -222,6 +222,7 @@ namespace GaldaLor.eSOW.UserControls
                     // Applies the bound columns to the binder before DataSource is set again, so
                     // the rebound grid uses the new layout.
                     grdProjectDesc.Binder.InitializeColumns();                   
+                    grdProjectDesc.Model.QueryColWidth -= new GridRowColSizeEventHandler(this.GetColWidth);
                     grdProjectDesc.Model.QueryColWidth += new GridRowColSizeEventHandler(this.GetColWidth);
                     grdProjectDesc.DataSource = this.manager.Project_Notes_Manager.ProjectNoteDT;
                     grdProjectDesc.Refresh();
@@ -598,9 +599,11 @@ namespace GaldaLor.eSOW.UserControls
             {
                 if (input.Contains("{"))
                 {
-                    RichTextBox rtBox = new RichTextBox();
-                    rtBox.Rtf = input;
-                    output = rtBox.Text;
+                    using (RichTextBox rtBox = new RichTextBox())
+                    {
+                        rtBox.Rtf = input;
+                        output = rtBox.Text;
+                    }
                 }
                 else
                 {
