@@ -638,14 +638,13 @@ namespace GaldaLor.Synergy.Common
         }
 
         /// <summary>
-        /// Sends the current session cookie with the probe and turns a null response into an empty
+        /// Sends no session cookie with the probe and turns a null response into an empty
         /// string, so callers test one case.
         /// </summary>
         private string GetHTTPResponse(string url)
         {
             InternetUtil util = InternetUtil.Instance;
-            Cookie sessionCookie = this.User.SessionCookie;
-            object response = util.GetHttpResponse(url, sessionCookie);
+            object response = util.GetHttpResponse(url, null);
             if (response != null)
             {
                 return response.ToString();
@@ -1040,7 +1039,7 @@ namespace GaldaLor.Synergy.Common
 
             object response = InternetUtil.Instance.GetHttpResponse(staging ? strStagingEnvDumpUrl : strEnvDumpUrl,
                                                                     loginCookie);
-            string totalResponse = response.ToString();
+            string totalResponse = (response != null) ? response.ToString() : string.Empty;
             StringBuilder postData = new StringBuilder();
 
             if (!string.IsNullOrEmpty(totalResponse))
