@@ -212,12 +212,13 @@ namespace GaldaLor.Synergy.Common
                 // The class and property names go into the query text unchanged, so callers must
                 // pass plain WMI identifiers.
                 string queryStr = string.Format("select {0} from {1}", item, key);
-                ManagementObjectSearcher systemInfoSearcher = new ManagementObjectSearcher(queryStr);
-                ManagementObjectCollection managementCollection = systemInfoSearcher.Get();
+                using (ManagementObjectSearcher systemInfoSearcher = new ManagementObjectSearcher(queryStr))
+                using (ManagementObjectCollection managementCollection = systemInfoSearcher.Get())
 
                 if (managementCollection != null)
                 {
                     foreach (ManagementObject managementObj in managementCollection)
+                    using (managementObj)
                     {
                         foreach (PropertyData propertyData in managementObj.Properties)
                         {
@@ -299,12 +300,13 @@ namespace GaldaLor.Synergy.Common
                     {
                         // Get the DiskDrive Instance that has the same Device ID
                         string patentPath = @"select * from Win32_DiskDrive";
-                        ManagementObjectSearcher parentSearcher = new ManagementObjectSearcher(patentPath);
-                        ManagementObjectCollection parentCollection = parentSearcher.Get();
+                        using (ManagementObjectSearcher parentSearcher = new ManagementObjectSearcher(patentPath))
+                        using (ManagementObjectCollection parentCollection = parentSearcher.Get())
 
                         if (parentCollection != null)
                         {
                             foreach (ManagementObject device in parentCollection)
+                            using (device)
                             {
                                 string deviceId = GetPropertyValue(device.Properties, "DeviceID");
 
@@ -364,12 +366,13 @@ namespace GaldaLor.Synergy.Common
             try
             {
                 string queryStr = string.Format("select * from {0}", key);
-                ManagementObjectSearcher deviceSearcher = new ManagementObjectSearcher(queryStr);
-                ManagementObjectCollection deviceCollection = deviceSearcher.Get();
+                using (ManagementObjectSearcher deviceSearcher = new ManagementObjectSearcher(queryStr))
+                using (ManagementObjectCollection deviceCollection = deviceSearcher.Get())
 
                 if (deviceCollection != null)
                 {
                     foreach (ManagementObject deviceMo in deviceCollection)
+                    using (deviceMo)
                     {
                         string dependent = GetPropertyValue(deviceMo.Properties, "Dependent");
 

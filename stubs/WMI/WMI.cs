@@ -9,9 +9,12 @@ using System.Text.RegularExpressions;
 
 namespace System.Management
 {
-    public class ManagementObjectSearcher
+    // The real classes hold COM handles and are IDisposable; this stand-in holds none, so Dispose does nothing.
+    public class ManagementObjectSearcher : IDisposable
     {
         private readonly string query;
+
+        public void Dispose() { }
 
         public ManagementObjectSearcher(string queryString) { query = queryString; }
 
@@ -163,15 +166,17 @@ namespace System.Management
         }
     }
 
-    public class ManagementObjectCollection : IEnumerable
+    public class ManagementObjectCollection : IEnumerable, IDisposable
     {
+        public void Dispose() { }
         private readonly List<ManagementObject> items;
         internal ManagementObjectCollection(List<ManagementObject> items) { this.items = items; }
         public IEnumerator GetEnumerator() { return items.GetEnumerator(); }
     }
 
-    public class ManagementObject
+    public class ManagementObject : IDisposable
     {
+        public void Dispose() { }
         internal ManagementObject(PropertyDataCollection properties) { Properties = properties; }
         public PropertyDataCollection Properties { get; private set; }
     }
