@@ -37,14 +37,15 @@ namespace GaldaLor.Synergy.Common
         /// </summary>
         private void CheckForIdleTime()
         {
-            // Ticks alternate between marking and adding: a tick at 10 s sets the mark, the tick
-            // at 11 s adds 1 s and clears the mark, and the tick at 12 s sets a new mark.
+            // The first tick sets the mark; every later tick adds the time since the previous
+            // tick, at most one timer interval (1 s), and moves the mark to now.
             if (lastIdleStart.Ticks > 0)
             {
-                TimeSpan span = DateTime.Now.Subtract(lastIdleStart);
+                DateTime now = DateTime.Now;
+                TimeSpan span = now.Subtract(lastIdleStart);
 
-                double elapsedSeconds = span.TotalSeconds;
-                lastIdleStart = new DateTime(0);
+                double elapsedSeconds = Math.Min(span.TotalSeconds, 1.0);
+                lastIdleStart = now;
 
                 if (elapsedSeconds > 0)
                 {
