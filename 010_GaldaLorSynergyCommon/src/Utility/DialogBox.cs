@@ -237,7 +237,10 @@ namespace GaldaLor.Synergy.Common.Utility
             {
                 Closed = true;
                 dialogWindow.Close();
-                dialogWindow = null;
+                if (canClose)
+                {
+                    dialogWindow = null;
+                }
             }
         }
 
