@@ -49,12 +49,15 @@ namespace GaldaLor.Synergy.Common.Utility
         {
             Selector control = d as Selector;
 
-            // Non-Selector targets and false values are ignored. Removing the handler before
+            // Non-Selector targets are ignored, and false removes the handler. Removing the handler before
             // adding it keeps a single subscription when true is set more than once.
-            if (control != null && (bool)e.NewValue)
+            if (control != null)
             {
                 control.MouseDoubleClick -= OnMouseDoubleClick;
-                control.MouseDoubleClick += OnMouseDoubleClick;
+                if ((bool)e.NewValue)
+                {
+                    control.MouseDoubleClick += OnMouseDoubleClick;
+                }
             }
         }
 
