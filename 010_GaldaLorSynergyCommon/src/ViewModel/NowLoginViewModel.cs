@@ -127,10 +127,9 @@ namespace GaldaLor.Synergy.Common.ViewModel
 
         private void CancelButtonPressed()
         {
-            // Writing the fields instead of the properties skips ValidateButtons, so IsValid keeps
-            // its last value after Cancel.
-            userName = string.Empty;
-            password = string.Empty;
+            // Writing the properties runs ValidateButtons, so IsValid is recomputed after Cancel.
+            UserName = string.Empty;
+            Password = string.Empty;
             CloseLoginDialogBox();
         }
 
