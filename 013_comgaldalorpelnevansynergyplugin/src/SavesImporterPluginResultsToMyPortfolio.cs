@@ -170,11 +170,11 @@ namespace com.galdalor.pelnevan.synergy.plugins.importer
                 // The capacity comes from the first drive with this name, so all drives of one
                 // name are taken to share it.
                 decimal RightSizedCapacity_KiB = storageSystem.AllDrives.Where(dd => dd.PhysicalModelIfKnown != null && !dd.PhysicalModelIfKnown.IsSDS_DriveNameNull() && dd.PhysicalModelIfKnown.SDS_DriveName == diskModels[i].ToString()).FirstOrDefault().PhysicalModelIfKnown.RightSizedCapacity_KiB;
-                // Both values are floored after dividing by 2048; with 3000 per drive and 2
-                // drives, the per-drive value is floor(1.46)=1 and Size is floor(6000/2048)=2, not
+                // Both values are floored after dividing by 1048576; with 1500000 per drive and 2
+                // drives, the per-drive value is floor(1.43)=1 and Size is floor(3000000/1048576)=2, not
                 // 2×1.
-                nodeFactory.createDataNode(diseModelNode, "asupDataSet", rootNode.ImageIndex, "Right Sized Capacity", Decimal.Floor(RightSizedCapacity_KiB / 2048) + " GiB");
-                nodeFactory.createDataNode(diseModelNode, "asupDataSet", rootNode.ImageIndex, "Size", Decimal.Floor(count * RightSizedCapacity_KiB / 2048) + " GiB");
+                nodeFactory.createDataNode(diseModelNode, "asupDataSet", rootNode.ImageIndex, "Right Sized Capacity", Decimal.Floor(RightSizedCapacity_KiB / 1048576) + " GiB");
+                nodeFactory.createDataNode(diseModelNode, "asupDataSet", rootNode.ImageIndex, "Size", Decimal.Floor(count * RightSizedCapacity_KiB / 1048576) + " GiB");
             }            
         }
 
