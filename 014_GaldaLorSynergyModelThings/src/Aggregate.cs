@@ -228,7 +228,7 @@ namespace GaldaLor.Synergy.Model.Things
                 drives
                 .Where(HasMatchingPool)
                 .Where(HasMatchingSpeed)
-                .OrderBy(HasMatchingSize);
+                .OrderByDescending(HasMatchingSize);
         }
 
         bool HasMatchingPool(Drive drive)
@@ -264,9 +264,9 @@ namespace GaldaLor.Synergy.Model.Things
                 {
                     var drives = Controller.GetMoreDrives(driveFilter, 3);
                     var pairs = drives.Zip(new[] { "parity", "dparity", "data" }, (drive, role) => new { Drive = drive, Role = role });
-                    // With no RAID groups the number is 0; otherwise the highest existing number
-                    // is used.
-                    int previousRaidGroupNumber = RaidGroups.Count == 0 ? 0 : RaidGroups.Max(a => a.RaidGroupNumber);
+                    // With no RAID groups the number is 0; otherwise the number after the highest
+                    // existing number is used.
+                    int previousRaidGroupNumber = RaidGroups.Count == 0 ? 0 : RaidGroups.Max(a => a.RaidGroupNumber) + 1;
                     var raidGroup = new RaidGroup()
                     {
                         Aggregate = this,
