@@ -130,14 +130,14 @@ namespace GaldaLor.Synergy.Model.Things
             // First grab from our ownedDrives that are currently spares.
             // Then request whatever we can't obtain from the pool.
             // Grab them all at once for better predictable ordering.
-            var spares = GetOwnedSpares(filter, total);
+            var spares = GetOwnedSpares(filter, total).ToList();
             // Clamped at zero so a controller with enough spares asks the pool for nothing.
             var deficit = Math.Max(0, total - spares.Count());
             // Drives from the pool become owned spares at once, before any role is assigned here.
             var moreDrives = GetMoreDrivesFromStorageSystemAndTakeOwnership(filter, deficit);
             // Owned spares come ahead of pool drives, so reserves are drawn from the front of this
             // list, and Take(total) caps it.
-            var allDrives = spares.Concat(moreDrives).Take(total);
+            var allDrives = spares.Concat(moreDrives).Take(total).ToList();
             
             // Reserve our spares per policy.
             var reserves = allDrives.Take(reserveCount);
