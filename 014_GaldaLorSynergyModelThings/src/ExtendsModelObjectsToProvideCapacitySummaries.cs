@@ -88,7 +88,7 @@ namespace GaldaLor.Synergy.Model.Things
          {
             return 0m;
          }
-         return controller.Aggregates.Select(a => a.DetermineSnapReserveCapacityFromDataDrives()).Sum();
+         return controller.Aggregates.Where(a => !a.IsDedicatedRoot).Select(a => a.DetermineSnapReserveCapacityFromDataDrives()).Sum();
       }
 
       /// <summary>
