@@ -65,9 +65,13 @@ namespace GaldaLor.Synergy.Model.Things
 
         public static bool HasDedicatedRootAggr(this StorageSystem system)
         {
-            // Unlike HasAggregatesDefined, this expects Controllers and every controller's
-            // Aggregates to be non-null.
-            var aggrList = system.Controllers.SelectMany(c => c.Aggregates.Where(a => a.IsDedicatedRoot));
+            // Like HasAggregatesDefined, a null Controllers or a controller whose
+            // Aggregates is null counts as having no aggregates.
+            if (null == system.Controllers)
+            {
+                return false;
+            }
+            var aggrList = system.Controllers.Where(c => null != c.Aggregates).SelectMany(c => c.Aggregates.Where(a => a.IsDedicatedRoot));
             if (aggrList.Count() > 0)
             {
                 return true;
