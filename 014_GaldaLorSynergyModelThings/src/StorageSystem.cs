@@ -356,7 +356,8 @@ namespace GaldaLor.Synergy.Model.Things
 			AllDrives.DeleteAll();
 			Stacks.DeleteAll();
 			Controllers.DeleteAll();
-			Policies.DeleteAll();
+			foreach (var policy in Policies.Where(policy => policy.StorageSystem == this).ToList())
+				policy.Delete();
 		}
 
 		public override void Delete()
