@@ -125,12 +125,12 @@ namespace GaldaLor.Synergy.CommonMath
 		{
 			// If all drives fit in one preferred-size group, one group of all of them is best
 			// practice. For example, 14 drives with HighestPreferred 16 gives 14.
-			if (driveCount <= RAIDBounds.HighestPreferred)
+			if (driveCount <= RAIDBounds.HighestPreferred && driveCount <= RaidSizePolicyMaximum)
 			{
 				return driveCount;
 			}
 
-			if (RaidSizeMaximumByAggregateSizeLimit < RAIDBounds.HighestPreferred)
+			if (RaidSizeMaximumByAggregateSizeLimit < RAIDBounds.HighestPreferred && RaidSizeMaximumByAggregateSizeLimit <= RaidSizePolicyMaximum)
 			{
 				return RaidSizeMaximumByAggregateSizeLimit;
 			}
@@ -230,7 +230,7 @@ namespace GaldaLor.Synergy.CommonMath
 			switch (driveCountLimit.LimitType)
 			{
 				case AggregateLimitType.ByDataAndParityDrives:
-					return (int)Math.Ceiling(driveCountLimit.DriveCount / (decimal)raidSize) - parityCount;
+					return (int)Math.Ceiling(driveCountLimit.DriveCount / (decimal)raidSize);
 
 				case AggregateLimitType.ByDataDrives:
 					// For example, 20 data drives at size 12 with parity 2 gives ceil(20/10) = 2.
