@@ -41,7 +41,7 @@ namespace GaldaLor.Synergy.CommonMath
       int slots = Math.Min(InternalSlots, driveCountSummary.TotalCount);
       // Whole-shelf builds pad a partly filled internal shelf with spares; for example, 12
       // internal slots and 8 drives give 4 rounding spares, and all 12 slots count as used.
-      if (slots > 0 && slots < InternalSlots && BuildOptions.WholeDiskShelf)
+      if (slots > 0 && slots < InternalSlots && BuildOptions.WholeDiskShelf && DriveSummary.DriveType != DriveType.SSD)
       {
         driveCountSummary.ShelfRoundingSpareCount = InternalSlots - slots;
         slots = InternalSlots;
