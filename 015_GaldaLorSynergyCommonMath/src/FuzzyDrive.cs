@@ -26,7 +26,7 @@ namespace GaldaLor.Synergy.CommonMath
 
 		public bool Equals(FuzzyDrive other)
 		{
-			return this.RawMarketingCapacity_GB == other.RawMarketingCapacity_GB && this.DriveType.Equals(other.DriveType);
+			return other != null && this.RawMarketingCapacity_GB == other.RawMarketingCapacity_GB && this.DriveType.Equals(other.DriveType);
 		}
 
 		public override int GetHashCode()
