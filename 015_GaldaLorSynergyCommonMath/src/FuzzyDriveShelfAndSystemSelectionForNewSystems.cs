@@ -611,10 +611,9 @@ namespace GaldaLor.Synergy.CommonMath
             // add the marketing capacity and DriveClass
             HashSet<DriveRow> drives = driveMap[fuzzyDrive];
 
-            // Single() requires every row in the group to report one right-sized capacity; two
-            // different values throw InvalidOperationException, as do differing marketing
-            // capacities or drive classes below.
-            KiB minRightSizedCapacity = drives.Select(d => (KiB)d.RightSizedCapacity_KiB).Distinct().Single();
+            // The smallest right-sized capacity in the group is used; differing marketing
+            // capacities or drive classes below still throw InvalidOperationException from Single().
+            KiB minRightSizedCapacity = drives.Select(d => (KiB)d.RightSizedCapacity_KiB).OrderBy(size => (decimal)size).First();
             // The largest high physical capacity in the group is used, with values cast to decimal
             // for ordering. Example: rows at 100 and 120 give 120.
             KiB highPhysicalCapacity = drives.Select(d => (KiB)d.HighPhysCapacity_KiB).OrderByDescending(size => (decimal)size).First();
