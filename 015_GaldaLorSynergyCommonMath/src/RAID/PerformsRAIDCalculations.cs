@@ -153,6 +153,7 @@ namespace GaldaLor.Synergy.CommonMath.RAID
 			// RaidGroupsAtSelectedRaidSize and SelectedRaidSize are read after each selection, so
 			// each value must be read before the selection changes again.
 			AggregateLimitFinder findsAggregateLimits = new AggregateLimitFinder(boundModel, driveSummary);
+			findsAggregateLimits.SelectedRaidType = raidType;
 			// Two selections are probed up front, the largest possible drive count and the largest
 			// deficiency-free count, and the data drives each gives are kept for the loop's
 			// comparisons.
