@@ -136,6 +136,7 @@ namespace GaldaLor.Synergy.Model.Building
 			// Copied into a new list, so aggregates created in the loop do not change this count.
 			var preExistingAggregates = new List<Aggregate>(StorageSystem.Controllers.SelectMany(c => c.Aggregates));
 			var firstFourAggregates = new List<Aggregate>();
+			var halfSizeRetryDone = false;
 
 			while (true)
 			{
@@ -145,15 +146,19 @@ namespace GaldaLor.Synergy.Model.Building
 				if (newAssignments == null)
 				{
 					// Retry rule: if the only aggregate in an otherwise empty system is the first
-					// one built here, it is deleted and rebuilt from half the drives. The list is
-					// cleared, so the next null result breaks the loop and the retry happens at
-					// most once.
-					if (firstFourAggregates.Count == 1 && preExistingAggregates.Count == 0)
+					// one built here, it is deleted and rebuilt from half the drives, or at full size
+					// when half the drives are too few. A flag records the retry, so the next null
+					// result breaks the loop and the retry happens at most once.
+					if (!halfSizeRetryDone && firstFourAggregates.Count == 1 && preExistingAggregates.Count == 0)
 					{
+						halfSizeRetryDone = true;
 						firstFourAggregates.DeleteAll();
 						firstFourAggregates.Clear();
 
-						newAssignments = MakeNewPlanWithHalfTheOriginalDrives(firstFourAggregates);
+						newAssignments = MakeNewPlanWithHalfTheOriginalDrives(firstFourAggregates)
+							?? BuildNewBiggestAggregatePlanOnControllerWithLeastDrives();
+						if (newAssignments == null)
+							break;
 					}
 					else
 						break;
@@ -392,6 +397,8 @@ namespace GaldaLor.Synergy.Model.Building
 
 			// Choose the drive group with enough drives that is preferred for root aggregates
 			var chosenGroup = ChooseDriveGroupForRootAggregate(controller);
+			if (chosenGroup == null)
+				return;
 
 			// Raid size of 3 with 3 drives on every plex
 			var newAssignments = BuildNewAggregatePlan(chosenGroup,
