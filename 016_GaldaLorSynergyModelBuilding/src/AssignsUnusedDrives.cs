@@ -68,9 +68,9 @@ namespace GaldaLor.Synergy.Model.Building {
 
         private void AssignUnusedDrivesForNonRedundantSystem() {
             var controller = storageSystem.Controllers.Single();
-            // The pools cover every drive in the system, including drives already in aggregates,
-            // and all of them go to the single controller.
-            var drives = drivePools.SelectMany(pool => pool);
+            // The pools cover every drive in the system; only drives not already in an aggregate
+            // go to the single controller.
+            var drives = drivePools.SelectMany(pool => pool).Where(drive => drive.Aggregate == null);
             AssignDrivesAsSpare(controller, drives);
         }
 
