@@ -61,9 +61,9 @@ namespace GaldaLor.Synergy.Model.Building {
                         // connection type.
                         var cardWithHighestInitiatorCount = matchingCardRows.OrderByDescending(c => c.GetInitiatorDetails().PortCount).First();
                         // Integer division, plus one more card when the remainder is not zero:
-                        // with 4 ports needed, a 4-port card and MaxPortsInCards of 4 give 1 card.
+                        // with 4 ports needed, a 4-port card gives 1 card.
                         var cardCountsRequired = remainingLoopPortCount / cardWithHighestInitiatorCount.GetInitiatorDetails().PortCount;
-                        if (remainingLoopPortCount % ShelfPortCounter[shelfTypeGroup.Key].MaxPortsInCards > 0)
+                        if (remainingLoopPortCount % cardWithHighestInitiatorCount.GetInitiatorDetails().PortCount > 0)
                             cardCountsRequired++;
                         initiatorNumberByType.Add(cardWithHighestInitiatorCount, cardCountsRequired);
                     }
