@@ -109,12 +109,12 @@ namespace GaldaLor.Synergy.Model.Building {
             return Intern(new DriveSpec(drive));
         }
         static private DriveSpec Intern(DriveSpec spec) {
-            // Keyed only by hash code: a spec whose hash is already stored is replaced by the spec
-            // first stored under that hash.
+            // Keyed by hash code: a spec equal to the spec first stored under its hash is replaced
+            // by that stored spec; an unequal spec whose hash collides is returned as is.
             var key = spec.GetHashCode();
             DriveSpec matchingSpec = null;
             if (specsByHashCode.TryGetValue(key, out matchingSpec)) {
-                return matchingSpec;
+                return matchingSpec.Equals(spec) ? matchingSpec : spec;
             }
             specsByHashCode[key] = spec;
             return spec;
