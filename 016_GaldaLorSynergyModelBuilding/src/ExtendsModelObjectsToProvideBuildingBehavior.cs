@@ -89,7 +89,7 @@ namespace GaldaLor.Synergy.Model.Building
                 .Where(extraCriterion ?? (d => true));
 
             smallerEffectiveCandidates.GroupBy(drive => drive.CapacitySummary.RawMarketingCapacity)
-                .OrderByDescending(group => group.Count()).First().First();
+                .OrderByDescending(group => group.Count()).Select(group => group.First()).FirstOrDefault();
 
             // A null name was defaulted above from the aggregate count, so a controller already
             // holding two aggregates gets "aggr2"; the aggregate is tied to the controller here
