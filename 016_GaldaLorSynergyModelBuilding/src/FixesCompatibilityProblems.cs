@@ -39,6 +39,7 @@ namespace GaldaLor.Synergy.Model.Building
             if (storageSystem.BoundPlatformIfKnown == null)
             {
                 var boundPlatform = GetDMBoundPlatformOS();
+                if (boundPlatform == null) { return; }
                 storageSystem.BoundPlatformIfKnown = boundPlatform;
                 // The system's recorded OS version is overwritten with the version actually
                 // chosen, which may be lower than the imported one.
@@ -118,8 +119,11 @@ namespace GaldaLor.Synergy.Model.Building
                     // The warning quotes the system's imported version, which still holds the
                     // original value here because AssignBoundPlatformIfNull overwrites it only
                     // after the search returns.
-                    messages.Add("Model " + storageSystem.ImportedModel + " version is automatically adjusted from "
-                        + storageSystem.ImportedOperatingSystemVersion + " to " + foundModel.Version);
+                    if (GetModelByVersion(versionSelves, new OntapVersion(major, minor < 0 ? 0 : minor, build < 0 ? 0 : build, revision < 0 ? 0 : revision, string.Empty).ToString()) != null)
+                    {
+                        messages.Add("Model " + storageSystem.ImportedModel + " version is automatically adjusted from "
+                            + storageSystem.ImportedOperatingSystemVersion + " to " + foundModel.Version);
+                    }
                     return foundModel; //> if version is updated then show a warning
                 }
             }
