@@ -120,8 +120,8 @@ namespace GaldaLor.Synergy.Model.Building
             int driveCountLimit = BoundPlatform.MaxDriveCount - driveCounts.TotalCount;
 
             // maxCapacityInGB holds a drive count: the raw capacity limit divided by one drive's
-            // marketing capacity, rounded up, so 1000 GB over 300 GB drives gives 4.
-            int maxCapacityInGB = (int)Math.Ceiling(BoundPlatform.MaxRawCapacity_GB / (decimal)driveSizingDetails.MarketingCapacity);
+            // marketing capacity, rounded down, so 1000 GB over 300 GB drives gives 3.
+            int maxCapacityInGB = (int)Math.Floor(BoundPlatform.MaxRawCapacity_GB / (decimal)driveSizingDetails.MarketingCapacity);
             int capacityLimit = maxCapacityInGB - driveCounts.TotalCount;
 
             // The tighter of the two limits wins; both subtract the drives already present, so the
