@@ -214,11 +214,11 @@ namespace GaldaLor.Synergy.Model.Building
 
 			foreach(int plexNumber in plexNumbers)
 			{
-				// Every plex gets as many groups as the last data assignment's group number plus
-				// one. Because template group numbers ascend, this is the highest group number.
+				// Every plex gets as many groups as the highest data assignment group number across
+				// all plexes plus one.
 				RaidGroup[] raidGroups =
 					Enumerable
-						.Range(0, assignments.Last().RaidGroupNumber + 1)
+						.Range(0, assignments.Max(a => a.RaidGroupNumber) + 1)
 						.Select(raidGroupNumber => new RaidGroup
 							{
 								Aggregate = aggr,
