@@ -2,7 +2,7 @@
  * Holds a shrinking set of drives that share one DriveSpec on a controller, handing them out
  * through Pop or dropping them through RemoveIfPresent. Enumeration walks only the drives still
  * left. The combined summary is built from those drives on first request and cached until Pop
- * clears it.
+ * or RemoveIfPresent clears it.
  */
 using System.Collections.Generic;
 using System.Diagnostics.Contracts;
@@ -49,6 +49,7 @@ namespace GaldaLor.Synergy.Model.Building {
         public void RemoveIfPresent(Drive drive) {
             if(remainingDrives.Contains(drive)) {
                 remainingDrives.Remove(drive);
+                driveSummary = null;
             }
         }
 
@@ -57,8 +58,8 @@ namespace GaldaLor.Synergy.Model.Building {
         /// Get the overall DriveSummary of this pool
         /// </summary>
         public DriveSummary GetOverallDriveSummary() {
-            // A null field means no summary has been computed since the pool was built or last
-            // popped.
+            // A null field means no summary has been computed since the pool was built or a
+            // drive last left it.
             if(driveSummary == null) {
                 driveSummary = DetermineOverallDriveSummary();
             }
