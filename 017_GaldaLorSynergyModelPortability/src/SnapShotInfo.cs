@@ -1,8 +1,8 @@
 /*
  * Holds one storage snapshot's month, day, time, name, and mirror and vault flags, with methods
  * that read them from and write them to XML. ReadXml takes each value from a same-named attribute
- * on the reader's current node, converting Day and the flags. WriteXml emits each value as a child
- * element holding its string form.
+ * on the reader's current node, converting Day and the flags. WriteXml emits each value as a
+ * same-named attribute holding its string form.
  */
 using System;
 using System.Xml.Serialization;
@@ -46,12 +46,12 @@ namespace GaldaLor.Synergy.Model.Portability
         {
             // Month, Time and Name must be non-null or these ToString calls throw. The flags are
             // written as "True" or "False", which Convert.ToBoolean reads back.
-            writer.WriteElementString("Month", this.Month.ToString());
-            writer.WriteElementString("Day", this.Day.ToString());
-            writer.WriteElementString("Time", this.Time.ToString());
-            writer.WriteElementString("Name", this.Name.ToString());
-            writer.WriteElementString("SnapMirror", this.SnapMirror.ToString());
-            writer.WriteElementString("SnapVault", this.SnapVault.ToString());
+            writer.WriteAttributeString("Month", this.Month.ToString());
+            writer.WriteAttributeString("Day", this.Day.ToString());
+            writer.WriteAttributeString("Time", this.Time.ToString());
+            writer.WriteAttributeString("Name", this.Name.ToString());
+            writer.WriteAttributeString("SnapMirror", this.SnapMirror.ToString());
+            writer.WriteAttributeString("SnapVault", this.SnapVault.ToString());
         }
     }
 }
