@@ -38,6 +38,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             useCase.PropertyChanged += new PropertyChangedEventHandler(this.PropagatePropertyChangesFromUseCase);
         }
 
+        [field: NonSerialized]
         public event PropertyChangedEventHandler PropertyChanged;
 
         /// <summary>
