@@ -38,7 +38,6 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
         /// </summary>
         public AbstractUseCase() {
             this.WorkloadProvisioningOptions = new UseCaseProvisioningOptions();
-            this.WorkloadProvisioningOptions.PropertyChanged += WorkloadProvisioningOptions_PropertyChanged;
             this.Name = this.DefaultName;
             this.Type = Type;
             this.DataOntapVersion = this.DataOntapVersion;
@@ -70,14 +69,16 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
         }
 
         /// <summary>
-        /// Replacing the options object raises UseCaseProvisioningOptions, a different name from
-        /// the WorkloadProvisioningOptions raised for changes inside the options.
+        /// Replacing the options object raises WorkloadProvisioningOptions, the same name that is
+        /// raised for changes inside the options.
         /// </summary>
         [Bindable(true), Browsable(false)]  // For a UseCase, Browsable == false means "Don't show this in the properties across all selected use cases.
         public UseCaseProvisioningOptions WorkloadProvisioningOptions {
             get { return workloadProvisioningOptions; }
-            set { workloadProvisioningOptions = value;
-                  OnPropertyChanged("UseCaseProvisioningOptions"); }
+            set { if (workloadProvisioningOptions != null) workloadProvisioningOptions.PropertyChanged -= WorkloadProvisioningOptions_PropertyChanged;
+                  workloadProvisioningOptions = value;
+                  if (workloadProvisioningOptions != null) workloadProvisioningOptions.PropertyChanged += WorkloadProvisioningOptions_PropertyChanged;
+                  OnPropertyChanged("WorkloadProvisioningOptions"); }
         }
 
         [Bindable(true), Browsable(true)]   // For a UseCase, Browsable == true means "Yes, show this in the properties across all selected use cases".
