@@ -120,7 +120,15 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
 
         public SolutionOptions Options { 
             get { return this.options; }
-            set { this.options = value; }
+            set {
+                if (this.options != null)
+                    this.options.PropertyChanged -= SolutionOptions_PropertyChanged;
+                this.options = value;
+                if (this.options != null) {
+                    this.options.PropertyChanged += SolutionOptions_PropertyChanged;
+                    SolutionOptions_PropertyChanged(this.options, new PropertyChangedEventArgs("Options"));
+                }
+            }
         }
 
         public int Count { get { return useCases.Count; } }
@@ -151,9 +159,12 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
                 useCase.DataOntapVersion = this.options.DataONTAPVersion;
                 GenericUseCase genericUseCase = (GenericUseCase)useCase;
 
-                // Compression stays editable only when the options' version is 8.0.1 or later;
+                // Compression stays editable only when the options' version (with Auto, the default release) is 8.0.1 or later;
                 // otherwise the compression properties are made read-only.
-                bool useCompression = !((OntapVersion)this.options.DataONTAPVersion < (OntapVersion)"8.0.1");
+                OntapVersion optionsVersion = this.options.DataONTAPVersion.Equals("Auto")
+                    ? OntapVersion.FromVersionString((new PlatformModelRequest()).EffectiveRelease.Version)
+                    : (OntapVersion)this.options.DataONTAPVersion;
+                bool useCompression = !(optionsVersion < (OntapVersion)"8.0.1");
                 SetReadonlyAttributeOfCompressionProperties(genericUseCase, useCompression);
 
                 // ... and stick it into the dictionary
@@ -161,6 +172,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
             }
 
             // Start watching for notifications
+            useCase.PropertyChanged -= UseCase_PropertyChanged;
             useCase.PropertyChanged += UseCase_PropertyChanged;
 
             OnPropertyChanged("UseCases");
@@ -298,6 +310,8 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
             else {
                 if (this.SensedEndOfYear3HardwareIsAvailable()) {
                     var modelRow = this.FindBiggestModelInUseInSensedHardware(site);
+                    if (modelRow == null)
+                        return request;
                     if(request == null) {
                         return new PlatformModelRequest {
                             SiteBasis = null,
@@ -351,7 +365,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
                 .Select(sysInfo => (GaldaLor.Synergy.Data.DM.BoundPlatformOSRow)(sysInfo.Tag))
                 .Where(bp => null != bp)
                 .OrderBy(bp => bp.MaxRawCapacity_GB)
-                .Reverse().First();
+                .Reverse().FirstOrDefault();
             return largestBoundPlatformAndOS;
         }
 
@@ -450,6 +464,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
         /// <summary>
         /// The NonSerialized caches come back null after deserialization, so they are recreated
         /// empty and the sensed result is cleared. Options are created if the stream held none.
+        /// Their handlers are NonSerialized too, so the options and use cases are watched again.
         /// </summary>
         [OnDeserialized]
         protected void OnDeserialized(StreamingContext context) {
@@ -458,6 +473,10 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
             this.sensedEndOfYear3 = null;
             if (this.options == null)
                 this.options = new SolutionOptions();
+            this.options.PropertyChanged += SolutionOptions_PropertyChanged;
+            ((IDeserializationCallback)this.useCases).OnDeserialization(this); // fills the dictionary now, not after this method
+            foreach (IUseCase useCase in this.useCases.Values)
+                useCase.PropertyChanged += UseCase_PropertyChanged;
         }
     }
 }
