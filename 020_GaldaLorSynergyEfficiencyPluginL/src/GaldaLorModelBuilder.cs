@@ -423,7 +423,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
                 // rows must match below.
                 var driveVitals = new DriveVitalsByType(boundModel, shelfType)[driveType];
 
-                // Example: 24 drives become DS2246 only for class DS224Q and DS4243 otherwise,
+                // Example: 24 drives become DS2246 only for class DS224Q or DS2246 and DS4243 otherwise,
                 // while 14 depends on the drive type; any unlisted count leaves ShelfIdentifier
                 // null, so the shelf lookup below matches nothing and Single throws.
                 switch (drivesPerShelf)
@@ -435,7 +435,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
                         ShelfIdentifier = "DS20-ESAS";
                         break;
                     case 24:
-                        if (shelfType.Equals(ShelfClass.DS224Q))
+                        if (shelfType.Equals(ShelfClass.DS224Q) || shelfType.Equals(ShelfClass.DS2246))
                         {
                             ShelfIdentifier = "DS2246";
                         }
