@@ -26,14 +26,14 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
         private GetsModelHint modelHinter;
         /// <summary>
         /// The whole solution is computed during construction, so sizing failures surface as
-        /// exceptions from here. SingleSiteSolutionFactory is assigned only after the build has
-        /// finished.
+        /// exceptions from here. SingleSiteSolutionFactory is assigned before the build starts,
+        /// and the build uses it.
         /// </summary>
         public GaldaLorMultipleSystemSolutionDetails(Site site, GetsModelHint modelHinter, SingleSiteSolutionFactoryDelegate singleSiteSolutionFactory) {
             Site = site;
             this.modelHinter = modelHinter;
-            BuildSolutionWithOneOrMoreSystemsPerPool(site);
             SingleSiteSolutionFactory = singleSiteSolutionFactory;
+            BuildSolutionWithOneOrMoreSystemsPerPool(site);
         }
         public GaldaLorMultipleSystemSolutionDetails(Site site, GetsModelHint modelHinter) : this(site, modelHinter, DefaultSingleSiteSolutionFactory) {
             
@@ -83,7 +83,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
                         // All i systems get the same dedicated site, since the same requirements
                         // are sliced the same way for each.
                         Site dedicatedSite = MakeDedicatedSiteForPool(pool, i);
-                        GaldaLorSingleSystemSolutionDetails singleSiteSoluiton = new GaldaLorSingleSystemSolutionDetails(dedicatedSite, modelHinter, pool);
+                        IGaldaLorSiteSolutionDetails singleSiteSoluiton = SingleSiteSolutionFactory(dedicatedSite, modelHinter);
                         results.Add(singleSiteSoluiton);
                     }
                     success = true;
@@ -115,6 +115,9 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
             // The hinter is asked about the whole site, not the pool, so every pool shares the
             // same model hint.
             PlatformModelRequest hint = modelHinter(Site, null);
+            if (hint == null) {
+                return null;
+            }
             if (hint.VersionedPlatform != null) {
                 return hint.VersionedPlatform;
             } else if (hint.RequestedModel != null) {
