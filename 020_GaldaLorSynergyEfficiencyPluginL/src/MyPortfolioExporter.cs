@@ -134,15 +134,14 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
         /// <param name="resultNode">The UseCase node</param>
         public void PopulateResultNode(ResultsForYearForVendor results, MyPortfolioNode resultNode)
         {
-            // The hardware bullets use the results passed in, while the Sites list below comes
-            // from the engine's year-0 results, fetched again here.
+            // The hardware bullets and the Sites list below both use the results passed in.
             MyPortfolioNode hardwareBySiteNode = MyPortfolioNodeFactory.Instance.createDataNode(resultNode);
             hardwareBySiteNode.Label = "GaldaLor Hardware by Site (EOY3)";
             AddHardwareBySiteDetailsToParent(results, hardwareBySiteNode);
 
             MyPortfolioNode sitesNode = MyPortfolioNodeFactory.Instance.createDataNode(resultNode);
             sitesNode.Label = "Sites";
-            foreach (Site site in this.EfficiencyEngine.GetResultsForYearForGaldaLor(0).Sites)
+            foreach (Site site in results.Sites)
             {
                 AddSiteResultDetailNodeToParent(site, sitesNode);
             }
@@ -327,10 +326,10 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             if (hasLabelValue == true)
             {
                 MPLabelValue = MPLabel;
-                // The value is read through InvokeMember and turned into text with ToString. A
-                // null value throws NullReferenceException and stops the export, as does a
-                // property that needs index arguments or has no public getter.
-                MPValueFormat = t.InvokeMember(info.Name, BindingFlags.GetProperty, null, obj, null).ToString();
+                // The value is read through InvokeMember and turned into text with Convert.ToString.
+                // A null value becomes empty text; a property that needs index arguments or has no
+                // public getter throws and stops the export.
+                MPValueFormat = Convert.ToString(t.InvokeMember(info.Name, BindingFlags.GetProperty, null, obj, null));
             }
             MyPortfolioNode retVal = MyPortfolioNodeFactory.Instance.createByteDataNode(parent,
                 info.Name, cogIndex, MPLabelValue, MPValueFormat, null);
