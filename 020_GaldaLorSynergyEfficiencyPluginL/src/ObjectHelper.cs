@@ -18,6 +18,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 		/// </summary>
 		public static T Clone<T>(T originalObject)
 		{
+				AppDomain.CurrentDomain.AssemblyResolve -= new ResolveEventHandler(CurrentDomain_AssemblyResolve);
 				AppDomain.CurrentDomain.AssemblyResolve += new ResolveEventHandler(CurrentDomain_AssemblyResolve);
 
 				using (Stream stream = new MemoryStream())
