@@ -12,6 +12,7 @@ using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Linq;
+using System.Text.RegularExpressions;
 using GaldaLor.Synergy.Data;
 using static GaldaLor.Synergy.Data.DM;
 
@@ -260,7 +261,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
                 .Distinct()
                 .Where(release => SelectedShelfIsSupportedInThisRelease(release))
                 .Where(release => SelectedPlatformIsSupportedInThisRelease(release))
-                .OrderBy(release => release.Version)
+                .OrderBy(release => VersionSortKey(release.Version))
                 .Reverse();
 
             List<OperatingSystemReleaseRow> releases = new List<OperatingSystemReleaseRow>();
@@ -469,12 +470,20 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
                 .Distinct()
                 .Where(release => SelectedShelfIsSupportedInThisRelease(release))
                 .Where(release => SelectedPlatformIsSupportedInThisRelease(release))
-                .OrderByDescending(release => release.Version)
+                .OrderByDescending(release => VersionSortKey(release.Version))
                 .Select(release => release.Version);
 
             // Concat puts Auto first, and ToArray runs the query now, so the array reflects the
             // selections at the time of the call.
             return autoVersion.Concat(ensemble).ToArray();
+        }
+
+        /// <summary>
+        /// Pads each run of digits in a version so that numeric parts compare by value.
+        /// </summary>
+        private static string VersionSortKey(string version)
+        {
+            return version == null ? null : Regex.Replace(version, @"\d+", m => m.Value.PadLeft(10, '0'));
         }
         #endregion
     }
