@@ -76,6 +76,9 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
                 Picture picture = new Picture(ppt, ChartHelper.RenderBitmap(chart, chart.Size));
                 int pictureId = ppt.Pictures.Add(picture);
                 pictureFrame.PictureId = pictureId;
+                Font titleFont = chart.Titles[0].Font;
+                chart.Dispose();
+                titleFont.Dispose();
                 chartSlide.SubstituteVariables(new SlideSubstitutions { { "<_ChartName>", seriesFactory.Name } });
             }
 
