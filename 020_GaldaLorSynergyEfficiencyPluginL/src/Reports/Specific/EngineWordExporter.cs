@@ -33,6 +33,8 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
         /// </summary>
         private static readonly Func<List<string>, string> ROW_TO_BULLET = row => string.Format("{0}: {1}", row[0], row[1]);
 
+        private readonly List<IDisposable> _mergedImages = new List<IDisposable>();
+
         public EngineWordExporter(EfficiencyEngine engine, string templateFileName)
         {
             EfficiencyEngine = engine;
@@ -77,7 +79,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
             var diskCapacityChart = MakeChart(chartDim, new FourYearDiskType());
             // The currency display string from the options' cost basis is passed in for the
             // cost-of-environment chart.
-            var opExChart = MakeChart(chartDim, new FourYearCostOfEnvironment(EfficiencyEngine.Options.CostBasis.CurrencyDisplayStr));
+            var opExChart = MakeChart(chartDim, new FourYearCostOfEnvironment(EfficiencyEngine.Options != null ? EfficiencyEngine.Options.CostBasis.CurrencyDisplayStr : string.Empty));
             var rackUnitsChart = MakeChart(chartDim, new FourYearRackSpaceRequirement());
             var shelvesChart = MakeChart(chartDim, new FourYearShelfCount());
             var storageSystemsChart = MakeChart(chartDim, new FourYearStorageSystemCount());
@@ -176,6 +178,16 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
             doc.MailMerge.MergeImageField += HandleMergeImageField;
             // The charts are cast to object because Execute takes an object array of field values.
             doc.MailMerge.Execute(graphFieldNames, graphs.Cast<object>().ToArray());
+
+            foreach (var image in _mergedImages)
+                image.Dispose();
+            _mergedImages.Clear();
+            foreach (var graph in graphs)
+            {
+                graph.Dispose();
+                foreach (Title t in graph.Titles)
+                    t.Font.Dispose();
+            }
 
             return doc;
         }
@@ -297,6 +309,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
                 var chart = (Chart) e.FieldValue;
                 var image = DundasChartUtil.Instance.RenderChartBitmap(chart, chart.Width, chart.Height);
                 e.Image = image;
+                _mergedImages.Add(image);
             }
         }
 
