@@ -22,14 +22,13 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
                 // or recursion did not apply, the property itself is yielded. For example, with
                 // recurse set, a same-namespace property Options that has properties A and B
                 // yields (Options' value, A) and (Options' value, B) instead of Options itself. A
-                // null nested value makes the nested call throw NullReferenceException when it is
-                // iterated.
+                // null nested value yields the property itself.
                 int count = 0;
                 // a user type (has our namespace)
                 if (recurse && o.GetType().Namespace == propInfo.PropertyType.Namespace)
                 {
                     var value = propInfo.GetValue(o, null);
-                    foreach (var map in GetProperties(value, true))
+                    foreach (var map in value == null ? new PropertyMap[0] : GetProperties(value, true))
                     {
                         ++count;
                         yield return map;
