@@ -49,7 +49,11 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
                 var seriesDefinitions = graph.GetSeries(this.engine);
 
                 // Labels come from the first series only and head every column; with no series,
-                // First throws InvalidOperationException.
+                // only the name and title lines are written.
+                if (!seriesDefinitions.Any())
+                {
+                    return;
+                }
                 var dummySeries = seriesDefinitions.Take(1).First();
                 AppendSeriesLabelsRow(dummySeries);
                 foreach (var series in seriesDefinitions)
