@@ -44,8 +44,8 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
         }
 
         /// <summary>
-        /// With shared systems, more than one pool gives the shared multi-pool maker, and one pool
-        /// or none gives the shared single-pool maker. Without shared systems, exactly one pool
+        /// With shared systems, exactly one pool gives the shared single-pool maker, and any other
+        /// count, zero included, gives the shared multi-pool maker. Without shared systems, exactly one pool
         /// gives the dedicated single-pool maker. Any other count, zero included, gives the
         /// no-shared multi-pool maker, which yields just the site name when there are no pools.
         /// </summary>
@@ -54,7 +54,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
             var site = siteHardware.Site;
             if (HasStorageSystems(siteHardware.SiteSharedStorageSystemInformation))
             {
-                return siteHardware.PoolHardware.Count > 1
+                return siteHardware.PoolHardware.Count != 1
                     ? (Func<ISiteHardware, AbstractBullet>)MakeBulletForSiteWithMultiplePoolsWithSharedHardware
                     : MakeBulletForSiteWithSinglePoolWithSharedHardware;
             }
