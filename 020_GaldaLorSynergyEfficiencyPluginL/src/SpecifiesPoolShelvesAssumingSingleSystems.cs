@@ -206,9 +206,8 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
                     return false;
                 }
 
-                // ShelfInformation.TotalCount adds internal and external shelves, so an internal
-                // shelf also counts toward MaxExtDiskShelves here.
-                var shelfCount = pools.Sum(ph => ph.ShelfInformation.TotalCount);
+                // Only external shelves count toward MaxExtDiskShelves; an internal shelf does not.
+                var shelfCount = pools.Sum(ph => ph.ShelfInformation.ShelfInformation.ExternalShelfCount);
                 if (shelfCount > this.versionedModel.MaxExtDiskShelves)
                 {
                     return false;
