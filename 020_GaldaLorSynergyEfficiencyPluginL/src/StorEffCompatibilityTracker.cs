@@ -63,10 +63,9 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             foreach (PlatformModelRow supportedPlatform in supportedPlatforms)
             {
                 // For each admitted platform, this lists every release it is bound to that appears
-                // in SupportedReleases, in descending Version order. The filter checks the release
-                // against SupportedReleases, not whether this platform's own binding with that
-                // release was admitted.
-                cachedPlatformToReleaseMap[supportedPlatform] = supportedPlatform.GetBoundPlatformOSRows().Select(bp => bp.OperatingSystemReleaseRow)
+                // in SupportedReleases, in descending Version order. The filter also checks that
+                // this platform's own binding with that release was admitted.
+                cachedPlatformToReleaseMap[supportedPlatform] = supportedPlatform.GetBoundPlatformOSRows().Where(bp => cachedShelfClassCompatibility.ContainsKey(bp)).Select(bp => bp.OperatingSystemReleaseRow)
                     .Where(os => SupportedReleases.Contains(os)).OrderBy(os => os.Version).Reverse();
             }
         }
