@@ -32,7 +32,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 			this.DiskChoice = new UseCaseDiskChoiceOptions();
 			// Any property change on the disk-choice object is reported as one notification from
 			// this object, whatever property changed inside it.
-			this.DiskChoice.PropertyChanged += (o, e) => this.OnPropertyChanged("DiskChoices");
+			this.DiskChoice.PropertyChanged += (o, e) => this.OnPropertyChanged("DiskChoice");
 			this.ThinProvisioning = new UseCaseThinProvOptions();
 			this.ThinProvisioning.PropertyChanged += (o, e) => this.OnPropertyChanged("ThinProvisioning");
 			// Goes through the setter rather than the field so that the compression property's
@@ -324,7 +324,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 		[Browsable(true)]
 		[GaldaLorDisplayName("DisplayName_OffsiteMirrorKept")]
 		[GaldaLorDescription("Description_OffsiteMirrorKept")]
-		[GaldaLorCategory("SnapMirror")]
+		[GaldaLorCategory("Category_SnapMirror")]
 		[DesignOnly(false)]
 		[Bindable(true)]
 		[ReadOnly(false)]
