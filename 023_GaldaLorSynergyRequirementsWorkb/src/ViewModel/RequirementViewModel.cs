@@ -328,7 +328,9 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.Plugin.ViewModel
                      if (rwbWorkspaceViewModel.ScenarioModel.Requirements.Count > 0)
                    {
                         // Pick the first visible requirement left after the deletion
-                         rwbWorkspaceViewModel.RWBApplicationListViewModel.Requirements.Where(req => req.Visible == Visibility.Visible).FirstOrDefault().IsSelected = true;
+                         var firstVisible = rwbWorkspaceViewModel.RWBApplicationListViewModel.Requirements.Where(req => req.Visible == Visibility.Visible).FirstOrDefault();
+                         if (firstVisible != null)
+                             firstVisible.IsSelected = true;
                         return;
                     }
                 }
@@ -345,7 +347,9 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.Plugin.ViewModel
                      if (rwbWorkspaceViewModel.ScenarioModel.Requirements.Count > 0)
                    {
                         // Pick the first visible requirement left after the deletion
-                            rwbWorkspaceViewModel.RWBApplicationListViewModel.Requirements.Where(req => req.Visible == Visibility.Visible).FirstOrDefault().IsSelected = true;
+                            var firstVisible = rwbWorkspaceViewModel.RWBApplicationListViewModel.Requirements.Where(req => req.Visible == Visibility.Visible).FirstOrDefault();
+                            if (firstVisible != null)
+                                firstVisible.IsSelected = true;
                     }
                 }
             }
