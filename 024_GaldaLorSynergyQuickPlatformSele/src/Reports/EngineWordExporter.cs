@@ -188,7 +188,7 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.Reports
 			// Each shelf beyond the first in a stack adds two shelf-to-shelf cables. For example,
 			// 5 shelves in 2 stacks give 2 * 3 = 6. Zero shelves and zero stacks give 0, which
 			// removes that row below.
-			int CablesShelfToShelf = 2 * (shelves - stacks);
+			int CablesShelfToShelf = 2 * (GatheredResults.Consumption.ConsumedShelvesAndPorts.ExternalShelfCount - stacks);
 
 			//Apply values with correct formatting
 			util.SetDocumentProperty(doc, "_PCICardQty", PCICardQty.ToString());
