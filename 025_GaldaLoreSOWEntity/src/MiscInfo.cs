@@ -60,15 +60,22 @@ namespace GaldaLor.eSOW.Entity
             private string _value="";
             /// <summary>
             /// Looks up the local host name, resolves it and keeps the first address in the
-            /// returned list as text. The lookup runs on every construction, and with no try/catch,
-            /// any exception from it propagates out of new MiscInfo().
+            /// returned list as text. The lookup runs on every construction; if it fails or returns
+            /// no address, the value stays empty.
             /// </summary>
             public IP()
             {
-                string strHostName = Dns.GetHostName();
-                IPHostEntry IPEntry = Dns.GetHostByName(strHostName);
-                IPAddress[] addr = IPEntry.AddressList;
-                _value = addr[0].ToString();
+                try
+                {
+                    string strHostName = Dns.GetHostName();
+                    IPHostEntry IPEntry = Dns.GetHostByName(strHostName);
+                    IPAddress[] addr = IPEntry.AddressList;
+                    if (addr.Length > 0)
+                        _value = addr[0].ToString();
+                }
+                catch (System.Net.Sockets.SocketException)
+                {
+                }
 
             }
             /// <summary>
