@@ -36,9 +36,9 @@ namespace GaldaLor.eSOW.Entity
         /// </summary>
         public ProjectNote(SerializationInfo info, StreamingContext ctxt)
         {
-            this.ProjectType = info.GetValue("ProjectType", typeof(string)).ToString();
-            this.ProjectTitle = info.GetValue("ProjectTitle", typeof(string)).ToString();
-            this.ProjectDetails = info.GetValue("ProjectDetails", typeof(string)).ToString();
+            this.ProjectType = (string)info.GetValue("ProjectType", typeof(string));
+            this.ProjectTitle = (string)info.GetValue("ProjectTitle", typeof(string));
+            this.ProjectDetails = (string)info.GetValue("ProjectDetails", typeof(string));
         }
         #endregion
 
