@@ -76,7 +76,7 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.Common.ViewModel
             // Reset first so that an earlier true does not persist when nothing differs now.
             checkRequirementName.AskforSave = false;
             // The loop stops at the first added key or changed value; keys present only in the
-            // snapshot are never visited.
+            // snapshot show as a difference in the key counts below.
             foreach (string key in requirement.ApplicationSpecificRequirements.Keys)
             {
                 if (orignalDictionary.ContainsKey(key))
@@ -92,6 +92,10 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.Common.ViewModel
                     checkRequirementName.AskforSave = true;
                     break;
                 }
+            }
+            if (requirement.ApplicationSpecificRequirements.Keys.Count() != orignalDictionary.Keys.Count())
+            {
+                checkRequirementName.AskforSave = true;
             }
         }
         #endregion
