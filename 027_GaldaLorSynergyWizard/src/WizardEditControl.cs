@@ -140,7 +140,7 @@ namespace GaldaLor.Synergy.Wizard
             // against the right edge of the auto-sized second column.
             ctrl.Anchor = AnchorStyles.Top | AnchorStyles.Right;
             ctrl.Dock = DockStyle.None;
-            ctrl.Margin = new Padding(0, 0, 0, 10);
+            ctrl.Margin = this.ControlMargin;
             // Tab order follows row order, so the first control added gets tab index 0.
             ctrl.TabIndex = currentRow;
 
