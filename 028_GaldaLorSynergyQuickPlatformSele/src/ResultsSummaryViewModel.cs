@@ -457,7 +457,7 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.ViewModel
         {
             // Names every result-derived getter, including IOPSLabel, which depends on the
             // selected drive type.
-            FirePropertyChangedEvent(new string[] { "DiskShelfCount", "InternalDiskCount", "InternalDisksVisibility", "MarketingTB", "MarketingTiB", "SASPortCount", "FCPortCount", "StackCount", "DataDisks", "ParityDisks", "SpareDisks", "PolicySpareDisks", "DedicatedDisks", "MirrorDisks", "TotalDisks", "IOPS", "IOPSLabel", "YieldProvidedTiB", "YieldProvidedTB" });
+            FirePropertyChangedEvent(new string[] { "DiskShelfCount", "InternalDiskCount", "InternalDisksVisibility", "MarketingTB", "MarketingTiB", "SASPortCount", "FCPortCount", "StackCount", "DataDisks", "ParityDisks", "SpareDisks", "PolicySpareDisks", "DedicatedDisks", "MirrorDisks", "TotalDisks", "IOPS", "IOPSLabel", "YieldProvidedTiB", "YieldProvidedTB", "SANYieldNeededTiB", "SANYieldNeededTB", "NASYieldNeededTiB", "NASYieldNeededTB", "YieldNeededTiB", "YieldNeededTB" });
         }
 
         #endregion
