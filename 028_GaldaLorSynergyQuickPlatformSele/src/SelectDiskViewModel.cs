@@ -165,6 +165,7 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.ViewModel
                     // Returning to the placeholder empties the shelf choices and drops any SSD
                     // warning.
                     this.Shelves.Clear();
+                    this.SelectedShelf = null;
                     this.SelectDiskErrorMessage = string.Empty;
                 }
             }
@@ -206,9 +207,9 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.ViewModel
                 }
                 else
                 {
-                    // Clearing leaves SelectedOperatingSystem as it was, and Selections is not
-                    // rebuilt on this path.
+                    // Clearing also resets SelectedOperatingSystem, which rebuilds Selections.
                     this.OperatingSystems.Clear();
+                    this.SelectedOperatingSystem = null;
                 }
             }
         }
