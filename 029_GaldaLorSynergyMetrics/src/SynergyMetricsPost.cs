@@ -2,6 +2,7 @@ using System;
 using System.Net;
 using System.Web;
 using System.Text;
+using System.Security;
 using com.galdalor.pelnevan.synergy.bootstrap;
 using GaldaLor.Synergy.Common;
 using InternetUtil = com.galdalor.pelnevan.synergy.common.InternetUtil;
@@ -42,18 +43,18 @@ namespace GaldaLor.Synergy.Metrics
             StringBuilder sbUser = new StringBuilder();
             sbUser.AppendLine("<SynergyMetricsPost>");
             sbUser.AppendFormat("<ApplicationVersion>{0}</ApplicationVersion>{1}", AssemblyUtil.Instance.GetSynergyFrameworkVersion().ToString(), "\r\n");
-            sbUser.AppendFormat("<UserName>{0}</UserName>{1}", loginUtil.User.LoginName, "\r\n");
+            sbUser.AppendFormat("<UserName>{0}</UserName>{1}", SecurityElement.Escape(loginUtil.User.LoginName), "\r\n");
             sbUser.AppendFormat("<DeveloperMode>{0}</DeveloperMode>{1}", ModCommon.DeveloperFlag.ToString(), "\r\n");
             sbUser.AppendFormat("<ActivationKey>{0}</ActivationKey>{1}", activationKey, "\r\n");
             sbUser.AppendFormat("<Metrics>{0}</Metrics>{1}", HttpUtility.UrlEncode(encryptedMetricsFilePath), "\r\n");
-            sbUser.AppendFormat("<LoginName>{0}</LoginName>{1}", loginUtil.User.LoginName, "\r\n");
+            sbUser.AppendFormat("<LoginName>{0}</LoginName>{1}", SecurityElement.Escape(loginUtil.User.LoginName), "\r\n");
             if (loginUtil.User.SessionCookie != null)
             {
                 sbUser.AppendLine("<LoginCookie>");
-                sbUser.AppendFormat("<Name>{0}</Name>{1}", loginCookie.Name, "\r\n");
-                sbUser.AppendFormat("<Value>{0}</Value>{1}", loginCookie.Value, "\r\n");
-                sbUser.AppendFormat("<Path>{0}</Path>{1}", loginCookie.Path, "\r\n");
-                sbUser.AppendFormat("<Domain>{0}</Domain>{1}", loginCookie.Domain, "\r\n");
+                sbUser.AppendFormat("<Name>{0}</Name>{1}", SecurityElement.Escape(loginCookie.Name), "\r\n");
+                sbUser.AppendFormat("<Value>{0}</Value>{1}", SecurityElement.Escape(loginCookie.Value), "\r\n");
+                sbUser.AppendFormat("<Path>{0}</Path>{1}", SecurityElement.Escape(loginCookie.Path), "\r\n");
+                sbUser.AppendFormat("<Domain>{0}</Domain>{1}", SecurityElement.Escape(loginCookie.Domain), "\r\n");
                 sbUser.AppendLine("</LoginCookie>");
             }
             sbUser.AppendFormat("<{0}>{1}</{0}>{2}", "TargetServerMode", SynergySettings.Instance.GetAuthenticationServerMode(), "\r\n");
