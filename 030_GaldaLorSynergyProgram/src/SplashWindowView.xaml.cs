@@ -102,6 +102,10 @@ namespace GaldaLor.Synergy.Program
             }
             else
             {
+                if (e.Error != null)
+                {
+                    SupportUtil.Instance.HandleException(e.Error, true, true, true);
+                }
                 Application.Current.Shutdown();
             }
         }
@@ -220,7 +224,7 @@ namespace GaldaLor.Synergy.Program
                     applicationException.Message);
 
                     MessageBox.Show(message, "GaldaLor Synergy", MessageBoxButton.OK, MessageBoxImage.Error);
-                    SupportUtil.Instance.HandleException(applicationException.InnerException, true, true, true);
+                    SupportUtil.Instance.HandleException(applicationException.InnerException ?? applicationException, true, true, true);
                 }
                 catch (Exception exception)
                 {
