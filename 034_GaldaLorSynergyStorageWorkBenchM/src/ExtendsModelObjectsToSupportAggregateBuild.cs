@@ -89,7 +89,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
             {
                 DriveSummary = aggr.Drives.First().PhysicalModelIfKnown.GetCapacitySummary();
             }
-            NumberOfDrives = aggr.Drives.Count;
+            NumberOfDrives = aggr.Drives != null ? aggr.Drives.Count : 0;
         }
 
         public Aggregate Aggregate { get; set; }
