@@ -72,7 +72,11 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
 
             // The system, not this settings object, is passed as sender so handlers can tell which
             // system changed; the property name is the same for every change.
-            this.SettingChanged(system, new System.ComponentModel.PropertyChangedEventArgs("UserWantsAutoAggrBuildForSystem"));
+            var handler = this.SettingChanged;
+            if (handler != null)
+            {
+                handler(system, new System.ComponentModel.PropertyChangedEventArgs("UserWantsAutoAggrBuildForSystem"));
+            }
         }
 
         /// <summary>
@@ -84,7 +88,11 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
             this.UserWantsAutoAggrBuildForSystem.Remove(system.Identifier);
             // Raised even when no entry existed for the system, since the result of the removal is
             // not checked.
-            this.SettingChanged(system, new System.ComponentModel.PropertyChangedEventArgs("UserWantsAutoAggrBuildForSystem"));
+            var handler = this.SettingChanged;
+            if (handler != null)
+            {
+                handler(system, new System.ComponentModel.PropertyChangedEventArgs("UserWantsAutoAggrBuildForSystem"));
+            }
         }
 
         /// <summary>
