@@ -101,7 +101,14 @@ namespace GaldaLor.Synergy.Asup.Wrangler
                     // The resize is posted to run after binding has built the rows, so wrapped
                     // Message text gets full row height. BeginInvoke needs the control's window
                     // handle to exist.
-                    this.BeginInvoke((MethodInvoker)(() => this.dataGridView1.AutoResizeRows()));
+                    if (this.IsHandleCreated)
+                    {
+                        this.BeginInvoke((MethodInvoker)(() => this.dataGridView1.AutoResizeRows()));
+                    }
+                    else
+                    {
+                        this.dataGridView1.AutoResizeRows();
+                    }
                 }
             }
         }
