@@ -713,6 +713,7 @@ namespace GaldaLor.Synergy.Asup.Wrangler
             catch (Exception e)
             {
                 String crashMessage = e.Message;
+                throw;
             }
             return parsables.Values.AsEnumerable();
         }
