@@ -903,6 +903,7 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
             }
             catch (Exception)
             {
+                throw;
             }
 
             return mapOfProvidersToContents.Values.AsEnumerable<AsupContents>();
