@@ -61,6 +61,7 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
             }
             else
             {
+                Provider = null;
                 Message = chooser.ErrorMessage;
                 OK = false;
             }
