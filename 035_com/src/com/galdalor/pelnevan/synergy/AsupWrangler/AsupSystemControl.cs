@@ -38,6 +38,7 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
             set
             {
                 transport = value;
+                SetStorageSystemIsNotConfigured(this, EventArgs.Empty);
                 // A null or empty value disables and clears every text box, but the next call
                 // refills username and password, so only the hostname stays blank. Any resulting
                 // text change also resets the tested flag.
@@ -173,7 +174,8 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
                         break;
 
                     case CommandRunnerExceptionStatus.MissingUsernameOrPassword:
-                        ErrorProvider.SetError(hostnameControl, commandException.Message);
+                        ErrorProvider.SetError(usernameControl, commandException.Message);
+                        ErrorProvider.SetError(passwordControl, commandException.Message);
                         break;
 
                     case CommandRunnerExceptionStatus.CommandExecutionError:
@@ -189,7 +191,7 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
                         break;
 
                     case CommandRunnerExceptionStatus.TransportErrorWhilstReceivingResponse:
-                        ErrorProvider.SetError(usernameControl, commandException.Message);
+                        ErrorProvider.SetError(hostnameControl, commandException.Message);
                         break;
 
                     default:
