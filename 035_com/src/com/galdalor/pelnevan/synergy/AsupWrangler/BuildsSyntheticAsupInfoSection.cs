@@ -57,12 +57,12 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
 
 			using (var sr = new StringReader(sysConfigAContent))
 			{
-				// The loop compares the number of stored keys, not of matched patterns, with the
-				// pattern count of five. For example, a partner ID line stores four keys, so one
-				// more matching line ends the scan.
-				int answerCount = expressions.Keys.Count;
+				// The loop compares the number of stored keys with the number of distinct keys the
+				// patterns can store, less the partner keys when the System ID line names no partner.
+				int answerCount = expressions.Values.SelectMany(keys => keys).Distinct().Count();
 
-				while (foundValues.Count < answerCount)
+				while (foundValues.Count < answerCount
+					- (foundValues.ContainsKey("system_id") && !foundValues.ContainsKey("p0_system_id") ? 2 : 0))
 				{
 					line = sr.ReadLine();
 
