@@ -33,6 +33,7 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
     /// </summary>
     public IEnumerable<Dictionary<string, string>> Search(string query)
     {
+      searchRunners.Clear();
       query = CreateSearchRunners(query);
 
       foreach(SearchRunner searchRunner in searchRunners)
