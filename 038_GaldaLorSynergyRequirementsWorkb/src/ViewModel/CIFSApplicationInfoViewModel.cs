@@ -293,10 +293,10 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.CIFSApplication.ViewModel
 
                 } while (numberDisplayedControlsViewModels > NumberofUserProfiles);
             }
-            else
+            else if (numberDisplayedControlsViewModels > 0)
             {
-                // When the counts already match, only the last panel's header is refreshed with
-                // the current type.
+                // When the counts already match and at least one panel exists, only the last
+                // panel's header is refreshed with the current type.
                 CIFSApplicationParametersViewModel cifsApplicationParametersViewModel =
                     cifsViewModel.CIFSApplicationParametersViewModels[numberDisplayedControlsViewModels - 1];
 
