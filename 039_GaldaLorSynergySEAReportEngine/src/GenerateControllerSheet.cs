@@ -321,7 +321,7 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
                 // otherwise.
                 if (volume.CloneUsedInKB > 0)
                 {
-                    sheet.Cells["R" + (cellNumber)].PutValue(volume.CloneUsedInKB);
+                    sheet.Cells["R" + (cellNumber)].PutValue((volume.CloneUsedInKB) / 1024);
                     SheetStyles.SetNumberStyleWithThousandSeparator(sheet, "R" + (cellNumber));
                 }
                 else
