@@ -187,11 +187,10 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
                 curLine += Convert.ToInt32(4);
             }
 
-            // Recommendations are written only if one of these four conditions holds. noClone and
-            // WhatIfThin are not part of this test, so their lines appear only when another
-            // condition is also true. Each line increments curLine before writing, so the rows
-            // follow in the order below with no gaps.
-            if (noDedupe || noThin || noSnaps || summaryInformation.TotalReservedSpace > 0)
+            // Recommendations are written only if one of these six conditions holds. Each line
+            // increments curLine before writing, so the rows follow in the order below with no
+            // gaps.
+            if (noDedupe || noThin || noSnaps || noClone || summaryInformation.WhatIfThin > 0 || summaryInformation.TotalReservedSpace > 0)
             {
                 if (summaryInformation.TotalReservedSpace > 0)
                 {
