@@ -137,10 +137,12 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
            
             worksheet.Cells["D142"].PutValue(summaryInformation.Raw);
             worksheet.Cells["E142"].PutValue(summaryInformation.Total_Usage_Capacity);
-            // Shows usage as a percentage of raw. Raw must be nonzero, because no check precedes
-            // this division.
-            txt = Math.Round(((summaryInformation.Total_Usage_Capacity / summaryInformation.Raw) * 100), 2) + "%";
-            worksheet.Cells["N45"].PutValue(txt);
+            // Shows usage as a percentage of raw, written only when raw is positive.
+            if (summaryInformation.Raw > 0)
+            {
+                txt = Math.Round(((summaryInformation.Total_Usage_Capacity / summaryInformation.Raw) * 100), 2) + "%";
+                worksheet.Cells["N45"].PutValue(txt);
+            }
              
             double tValue = 0.0d;
             // Each ratio is rounded to two decimals and written only when its denominator is
