@@ -92,7 +92,7 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
             string text = "Please refer to notes (" + beginNote.ToString() + ") - (" + endNote.ToString() + ") on the Notes tab";
             sheet.Cells.Merge(line - 1, col - 1, 1, col + 3);
             sheet.Cells[colName + line].PutValue(text);
-            var temp = sheet.Cells[colName + col].GetStyle();
+            var temp = sheet.Cells[colName + line].GetStyle();
             temp.Font.IsItalic = true;
             temp.Font.IsBold = true;
             temp.Font.Color = Color.Black;
