@@ -361,7 +361,7 @@ namespace GaldaLor.Synergy.Resources
         /// <value>The icon for the QBW Plugin for 64x64 pixels.</value>
         public static ImageSource QBW64x64
         {
-            get { return GetImage("QBW48x48", Resources); }
+            get { return GetImage("QBW64x64", Resources); }
         }
         #endregion
 
@@ -373,7 +373,7 @@ namespace GaldaLor.Synergy.Resources
         /// <value>The icon for the QBW Plugin for 128x128 pixels.</value>
         public static ImageSource QBW128x128
         {
-            get { return GetImage("QBW48x48", Resources); }
+            get { return GetImage("QBW128x128", Resources); }
         }
         #endregion
 
