@@ -188,7 +188,7 @@ namespace GaldaLor.Synergy.Asup.Parsing
                     // partNumberMask stays empty, so no card row is recorded for the slot.
                     var anotherSDSCardType = from row in filteredResultByOSId where row.SDSCardType != filteredResultByOSId.FirstOrDefault().SDSCardType select row;
                     if (anotherSDSCardType.Count() == 0)
-                        return matchedPartNumberMasks.FirstOrDefault().PartNumberMask;
+                        return filteredResultByOSId.FirstOrDefault().PartNumberMask;
 
                     return partNumberMask;
             }
@@ -325,7 +325,7 @@ namespace GaldaLor.Synergy.Asup.Parsing
                 else
                 {
                     versionLevel--;
-                    if (versionLevel == 1) return null;
+                    if (versionLevel <= 1) return null;
                 }
 
                 model = GetModelByUpperVersion(versionSelves, versionLevel, major, minor, build, revision);
