@@ -95,10 +95,10 @@ namespace GaldaLor.Synergy.Asup.Parsing
 
         private void CheckAggregateStatusForFailed(string name, string status)
         {
-            // The status is lowercased and split on commas without trimming. A token exactly equal
+            // The status is lowercased, split on commas and each token trimmed. A token exactly equal
             // to "failed" or "partial" throws a failure exception; for example, "online,failed"
             // gives the tokens "online" and "failed".
-            string[] keywords = status.ToLower().Split(",".ToCharArray());
+            string[] keywords = status.ToLower().Split(",".ToCharArray()).Select(k => k.Trim()).ToArray();
             if (keywords.Contains("failed") || keywords.Contains("partial"))
             {
                 throw Messenger.MakeFailureException("Failed/Partial aggregate found: {0}", name);
