@@ -100,7 +100,7 @@ namespace Synergy.AsupParsing
             }.Parse();
             // When asup_info was absent, the synthetic text was already parsed above, so this
             // second pass only tops up a real asup_info section.
-            if (sectionContentForThisAsup.ContainsKey("asup_info")) // AFTER asup_info is done, override any missing information from synthetic asup_info
+            if (sectionContentForThisAsup.ContainsKey("asup_info") && sectionContentForThisAsup.ContainsKey("SYSCONFIG-A")) // AFTER asup_info is done, override any missing information from synthetic asup_info
                 GetMissingAsupInfoFromSYSCONFIG_A();
         }
 
