@@ -74,7 +74,7 @@ namespace Synergy.AsupParsing
             // Without a Model Name line, the slot 0 board name stands in: a board captured as (B1)
             // gives sys_model unknown_B1. The helper key is always removed, so it never reaches
             // the output.
-            if (!foundValues.ContainsKey("sys_model"))
+            if (!foundValues.ContainsKey("sys_model") && foundValues.ContainsKey("unknown_sys_model"))
                 foundValues.Add("sys_model", "unknown_" + foundValues["unknown_sys_model"]);
             foundValues.Remove("unknown_sys_model");
         }
@@ -92,7 +92,7 @@ namespace Synergy.AsupParsing
                 //Stop checking if you have all valid serial numbers
                 if (foundValues.ContainsKey("sys_serialno") && propertyNames[0] == "sys_serialno")
                 {
-                    return;
+                    continue;
                 }
                 // The first pattern that matches ends the scan of this line. For example, "System
                 // ID: 0118 (f1); partner ID: 0119 (f2)" fills system_id 0118, hostname f1,
