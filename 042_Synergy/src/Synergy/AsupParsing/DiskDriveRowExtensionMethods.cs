@@ -50,7 +50,7 @@ namespace Synergy.AsupParsing
             CommaDelimitedDictionary devicesByController = new CommaDelimitedDictionary(diskDriveRow.ImportedDevice);
             if (devicesByController.ContainsKey(controller.ImportedSystemID))
             {
-                var deviceList = devicesByController[controller.ImportedSystemID].Split('|');
+                var deviceList = devicesByController[controller.ImportedSystemID].Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries);
                 return deviceList.ToList();
             }
             return new List<string>();
