@@ -29,7 +29,7 @@ namespace GaldaLor.Synergy.Asup.Parsing.Expressions
             #autosupport.from             filer01@mail.example 
             
             (?<option>[^=]\S+)
-            \s*(?<value>[^=]\S+)
+            \s*(?<value>[^=\s]\S*)
             (\s*\((\S+\s)+\S+\))?", RegexOptions.IgnorePatternWhitespace);
     }
 }
