@@ -20,7 +20,7 @@ namespace GaldaLor.Synergy.Asup.Parsing.Expressions
             # 17  : GALDALOR   X276_FAL9E288F10 NA05 272.0GB 520B/sect (DH07P840B7ML)
             ^(\s+)?(?<device_number>\S+) # 16
             (\s+)?(?<col2>:) # :
-            \s+(?<vendor>[^(Tape:)|^(Medium\s+Changer:)]\S+|COMPAQ) # GALDALOR
+            \s+(?<vendor>(?!Tape:)(?!Medium\s+Changer:)\S\S+|COMPAQ) # GALDALOR
             \s+(?<model_identifier>\S+) # X276_FAL9E288F10
             \s+(?<col5>\S+) # NA05
             \s+(?<col6>\S+) # 272.0GB
