@@ -102,7 +102,7 @@ namespace GaldaLor.Synergy.Asup.Parsing
             var partner_system_id = TryGet(AsupInfo, "p0_system_id");
             var partner_hostname = TryGet(AsupInfo, "p0_hostname");
             ControllerRow sendingController;
-            if (!string.IsNullOrEmpty(partner_system_id))
+            if (!string.IsNullOrEmpty(partner_system_id) && !partner_system_id.Equals("-"))
             {
                 sendingController = PortableModel.AssertNewSystemFromImport(sys_model, system_id, partner_system_id);
             }
