@@ -151,12 +151,12 @@ namespace Synergy.AsupParsing
                     return filteredResultByOSId.Single().PartNumberMask;
                 default:
                     // With several OS matches, if all share the first one's card type, the first
-                    // detail of the full list supplies the mask. If the types differ, an empty
+                    // OS match supplies the mask. If the types differ, an empty
                     // mask is returned and no card is recorded.
                     var filteredResult = filteredResultByOSId.Where(row => row.SDSCardType != filteredResultByOSId.FirstOrDefault().SDSCardType);
                     if(filteredResult.Count() == 0)
                     {
-                        return matchedPartNumberMasks.FirstOrDefault().PartNumberMask;
+                        return filteredResultByOSId.First().PartNumberMask;
                     }
                     else
                     {
@@ -311,7 +311,7 @@ namespace Synergy.AsupParsing
                 else
                 {
                     versionLevel--;
-                    if (versionLevel == 1) { return null; }
+                    if (versionLevel <= 1) { return null; }
                 }
 
                 result = GetModelByUpperVersion(versionSelves, versionLevel, major, minor, build, revision);
