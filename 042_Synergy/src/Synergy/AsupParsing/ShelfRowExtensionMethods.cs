@@ -62,9 +62,9 @@ namespace GaldaLor.Synergy.Asup.Parsing
             {
                 return new List<string>();
             }
-            // A stored value of "a|b" yields ["a","b"], while an empty stored value yields one
-            // empty string, not an empty list.
-            return controllerToChannels[controller.ImportedSystemID].Split('|').ToList(); 
+            // A stored value of "a|b" yields ["a","b"], while an empty stored value yields an
+            // empty list.
+            return controllerToChannels[controller.ImportedSystemID].Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries).ToList(); 
         }
 
         public static void SetChannelsForController(this ShelfRow shelfRow, ControllerRow controller, IEnumerable<string> channels)
