@@ -460,6 +460,7 @@ namespace GaldaLor.eSOW.Library
                 strFinal = strFinal.Replace("\n", "");
                 strFinal = strFinal.Replace("\r", "");
 
+                rich.Dispose();
                 return strFinal;
             }
 
@@ -1063,7 +1064,7 @@ namespace GaldaLor.eSOW.Library
         public static bool ValidateEmailAddress(string strEmailAddress)
         {
 
-            string checkemail = "^([0-9a-zA-Z]([-.\\w]*[0-9a-zA-Z])*@([0-9a-zA-Z][-\\w]*[0-9a-zA-Z]\\.)+[a-zA-Z]{2,3})$";
+            string checkemail = "^([0-9a-zA-Z]([-.\\w]*[0-9a-zA-Z])*@([0-9a-zA-Z][-\\w]*[0-9a-zA-Z]\\.)+[a-zA-Z]{2,})$";
 
             Match emailAddressMatch = Regex.Match(strEmailAddress, checkemail, RegexOptions.IgnoreCase);
 
@@ -1145,6 +1146,7 @@ namespace GaldaLor.eSOW.Library
                     }
                     else
                     {
+                        errorProvider.SetError(control, "");
                         this.DeleteErrorEntry(control.Name);
                         e.Cancel = false;
                     }
@@ -1165,6 +1167,7 @@ namespace GaldaLor.eSOW.Library
                     }
                     else
                     {
+                        errorProvider.SetError(control, "");
                         this.DeleteErrorEntry(control.Name);
                         e.Cancel = false;
                     }
@@ -1186,6 +1189,7 @@ namespace GaldaLor.eSOW.Library
                     }
                     else
                     {
+                        errorProvider.SetError(control, "");
                         this.DeleteErrorEntry(control.Name);
                         e.Cancel = false;
                     }
@@ -1266,7 +1270,7 @@ namespace GaldaLor.eSOW.Library
                 {
                     // type stores the provider's Tag, the same mode list GetErrorDataSource
                     // filters on.
-                    errorRow.type = errorProvider.Tag.ToString();
+                    errorRow.type = (errorProvider.Tag != null) ? errorProvider.Tag.ToString() : Convert.ToInt32(projectMode).ToString();
                     errorRow.parent_control = errorProvider.ContainerControl.Name;
                     errorRow.control_display_name = control_display_name;
                     // The text of the enclosing main tab lets the error list say where the field
@@ -1281,7 +1285,7 @@ namespace GaldaLor.eSOW.Library
                 {
                     // Grid entries take the mode list from the grid's Tag and always name the
                     // general-info control as parent.
-                    errorRow.type = dgGrid.Tag.ToString();
+                    errorRow.type = (dgGrid.Tag != null) ? dgGrid.Tag.ToString() : Convert.ToInt32(projectMode).ToString();
                     errorRow.parent_control = "ucGeneralInfo";
                     errorRow.control_display_name = control_display_name;
                     TabPage page = GetParentTabPageControl(dgGrid);
@@ -1357,6 +1361,9 @@ namespace GaldaLor.eSOW.Library
             }
         }
 
+        [System.Runtime.InteropServices.DllImport("user32.dll")]
+        private static extern bool DestroyIcon(IntPtr hIcon);
+
         public static Icon ConvertIntoIconFromImage(Image img)
         {
             try
@@ -1369,7 +1376,15 @@ namespace GaldaLor.eSOW.Library
                 gd.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic;
                 gd.DrawImage(img, new Point());
                 gd.Flush();
-                return Icon.FromHandle(bmp.GetHicon());
+                gd.Dispose();
+                IntPtr hIcon = bmp.GetHicon();
+                Icon icon = (Icon)Icon.FromHandle(hIcon).Clone();
+                if (Environment.OSVersion.Platform == PlatformID.Win32NT)
+                {
+                    DestroyIcon(hIcon);
+                }
+                bmp.Dispose();
+                return icon;
             }
             catch
             {
@@ -1604,6 +1619,7 @@ namespace GaldaLor.eSOW.Library
             // another after the digits, so size=3 becomes size="3".
             strXML = Regex.Replace(strXML, "size=", "$&\"");
             strXML = Regex.Replace(strXML, "size=\\S\\d+", "$&\"");
+            strXML = Regex.Replace(strXML, "size=\"\"", "size=\"");
             strXML = Regex.Replace(strXML, "color=", "$&\"");
             // Same two passes for colours, with an optional #, so color=#ff0000 becomes
             // color="#ff0000".
