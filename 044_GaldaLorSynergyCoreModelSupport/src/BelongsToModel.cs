@@ -46,14 +46,17 @@ namespace GaldaLor.Synergy.Core.ModelSupport {
 			set {
 				if (model == value) { return; }
 				if (model == null) { AssignThisToModel (value); }
-				else { RemoveThisFromModel (); }
+				else {
+					RemoveThisFromModel ();
+					if (value != null) { AssignThisToModel (value); }
+				}
 			}
 		}
 		
 		private void AssignThisToModel (IModel value) { value.Add (this); model = value; PushMyModelToMyProperties (); }
 		private void RemoveThisFromModel () { model.Remove (this); model = null; }
 		
-		public virtual void Delete () { RemoveThisFromModel (); }
+		public virtual void Delete () { if (model != null) { RemoveThisFromModel (); } }
 		
 		private void ObserveSelfToPropagateModelMembership () {
 			((INotifyPropertyChanged)this).PropertyChanged += new PropertyChangedEventHandler (
@@ -145,6 +148,7 @@ namespace GaldaLor.Synergy.Core.ModelSupport {
 		[System.Runtime.Serialization.OnDeserializing]
 		public void OnDeserializing (System.Runtime.Serialization.StreamingContext streamingContext) {
 			InitializeAutoNotification ();
+			ObserveSelfToPropagateModelMembership ();
 		}
 		#endregion
 	}
