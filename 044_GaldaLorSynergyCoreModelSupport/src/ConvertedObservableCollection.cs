@@ -168,9 +168,9 @@ namespace GaldaLor.Synergy.Core.ModelSupport
 
         int IEqualityComparer<TSource>.GetHashCode(TSource obj)
         {
-            // Hashing uses the item's own GetHashCode while equality is by reference, so the same
+            // Hashing uses the reference identity, matching equality by reference, so the same
             // reference always hashes alike.
-            return obj.GetHashCode();
+            return System.Runtime.CompilerServices.RuntimeHelpers.GetHashCode(obj);
         }
 
         #endregion
