@@ -148,9 +148,9 @@ namespace GaldaLor.Synergy.Core.ModelSupport
         
         void IMaintainIndex.Add(object item)
         {
-            // The cast is unchecked: an object that is not T throws InvalidCastException, unlike
-            // the other untyped members below, which ignore it.
-            Add((T) item);
+            // An object that is not T is ignored, like the other untyped members below.
+            if (item is T)
+                Add((T) item);
         }
 
         /// <summary>
