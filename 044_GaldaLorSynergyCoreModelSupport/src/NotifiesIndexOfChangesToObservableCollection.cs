@@ -46,7 +46,7 @@ namespace GaldaLor.Synergy.Core.ModelSupport {
 				case NotifyCollectionChangedAction.Add: { AddNewItems (e); break; }
 				case NotifyCollectionChangedAction.Remove: { RemoveOldItems (e); break; }
 				case NotifyCollectionChangedAction.Move: { break; }
-				case NotifyCollectionChangedAction.Replace: { AddNewItems (e); RemoveOldItems (e); break; }
+				case NotifyCollectionChangedAction.Replace: { RemoveOldItems (e); AddNewItems (e); break; }
 				case NotifyCollectionChangedAction.Reset: { throw new NotImplementedException(); }
 			}
 		}
