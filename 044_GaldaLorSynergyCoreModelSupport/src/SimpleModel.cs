@@ -38,12 +38,13 @@ namespace GaldaLor.Synergy.Core.ModelSupport {
 		public virtual void Add (object domainObject) {
 			if (domainObject == objectBeingAdded) { return; }
 			objectBeingAdded = domainObject;
+			try {
 			
 			if (domainObject is BelongsToModel) { SetModelPropertyOnMember ((BelongsToModel)domainObject); }
 			Storage.Add(domainObject);
 			OnCollectionChanged (NotifyCollectionChangedAction.Add, domainObject);
 			
-			objectBeingAdded = null;
+			} finally { objectBeingAdded = null; }
 		}
 		
 		private void SetModelPropertyOnMember (BelongsToModel member) { if (member.Model == null) { member.Model = this; } }
@@ -51,12 +52,13 @@ namespace GaldaLor.Synergy.Core.ModelSupport {
 		public virtual void Remove (object domainObject) {
 			if (domainObject == objectBeingRemoved) { return; }
 			objectBeingRemoved = domainObject;
+			try {
 			
 			Storage.Remove (domainObject);
  			if (domainObject is BelongsToModel && ((BelongsToModel)domainObject).Model != null) { ((BelongsToModel)domainObject).Model = null; }
 			OnCollectionChanged (NotifyCollectionChangedAction.Remove, domainObject);
 			
-			objectBeingRemoved = null;
+			} finally { objectBeingRemoved = null; }
 		}
 		
 		protected void OnCollectionChanged (NotifyCollectionChangedAction action, object domainObject) {
