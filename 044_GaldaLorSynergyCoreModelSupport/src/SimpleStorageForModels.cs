@@ -77,7 +77,7 @@ namespace GaldaLor.Synergy.Core.ModelSupport {
 			using (MemoryStream streamToCaptureContents = new MemoryStream()) {
 				
 				formatter.Serialize (streamToCaptureContents, BackingStorage);
-				return streamToCaptureContents.GetBuffer();
+				return streamToCaptureContents.ToArray();
 			}
 		}
 		
