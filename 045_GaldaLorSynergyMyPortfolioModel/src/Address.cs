@@ -63,13 +63,28 @@ namespace GaldaLor.Synergy.MyPortfolio.Model
             var country = this.Country == null ? string.Empty : this.Country;
             var postal = this.PostalCode == null ? string.Empty : this.PostalCode;
 
-            bool returnValue = str1.Equals(address.Street1) &&
-                               str2.Equals(address.Street2) &&
-                               city.Equals(address.City) &&
-                               state.Equals(address.State) &&
-                               country.Equals(address.Country) &&
-                               postal.Equals(address.PostalCode);
+            bool returnValue = str1.Equals(address.Street1 ?? string.Empty) &&
+                               str2.Equals(address.Street2 ?? string.Empty) &&
+                               city.Equals(address.City ?? string.Empty) &&
+                               state.Equals(address.State ?? string.Empty) &&
+                               country.Equals(address.Country ?? string.Empty) &&
+                               postal.Equals(address.PostalCode ?? string.Empty);
             return returnValue;
+        }
+
+        public override int GetHashCode()
+        {
+            unchecked
+            {
+                int hash = 17;
+                hash = (hash * 31) + (this.Street1 ?? string.Empty).GetHashCode();
+                hash = (hash * 31) + (this.Street2 ?? string.Empty).GetHashCode();
+                hash = (hash * 31) + (this.City ?? string.Empty).GetHashCode();
+                hash = (hash * 31) + (this.State ?? string.Empty).GetHashCode();
+                hash = (hash * 31) + (this.Country ?? string.Empty).GetHashCode();
+                hash = (hash * 31) + (this.PostalCode ?? string.Empty).GetHashCode();
+                return hash;
+            }
         }
 
         /// <summary>
