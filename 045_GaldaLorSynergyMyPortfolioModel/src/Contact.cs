@@ -106,10 +106,10 @@ namespace GaldaLor.Synergy.MyPortfolio.Model
             var repDisposition = this.StakeHolderDisposition == null ? string.Empty : this.StakeHolderDisposition;
 
             bool returnValue = this.GUID.Equals(contact.GUID) &&
-                                firstName.Equals(contact.FirstName) &&
-                               lastName.Equals(contact.LastName) &&
-                               title.Equals(contact.Title) &&
-                               repDisposition.Equals(contact.StakeHolderDisposition) &&
+                                firstName.Equals(contact.FirstName ?? string.Empty) &&
+                               lastName.Equals(contact.LastName ?? string.Empty) &&
+                               title.Equals(contact.Title ?? string.Empty) &&
+                               repDisposition.Equals(contact.StakeHolderDisposition ?? string.Empty) &&
                                this.IsStakeHolder.Equals(contact.IsStakeHolder); 
 
             return returnValue;
