@@ -64,9 +64,18 @@ namespace GaldaLor.Synergy.MyPortfolio.Model
             var emailAdress = this.EmailAdress == null ? string.Empty : this.EmailAdress;
             
             bool returnValue = this.GUID.Equals(pEmail.GUID) && 
-                               emailAdress.Equals(pEmail.EmailAdress)
+                               emailAdress.Equals(pEmail.EmailAdress == null ? string.Empty : pEmail.EmailAdress)
                                && this.Type == pEmail.Type;
             return returnValue;
+        }
+
+        /// <summary>
+        /// Uses only the GUID, which Equals also requires, so equal emails hash alike and editing
+        /// the address or type leaves the hash unchanged.
+        /// </summary>
+        public override int GetHashCode()
+        {
+            return this.GUID == null ? 0 : this.GUID.GetHashCode();
         }
 
         public Email Clone()
