@@ -55,14 +55,22 @@ namespace GaldaLor.Synergy.MyPortfolio.Model
                 return false;
             }
 
-            // A null number on this instance is compared as an empty string, using ordinal,
+            // A null number on either instance is compared as an empty string, using ordinal,
             // case-sensitive equality.
             var number = this.Number == null ? string.Empty : this.Number;
 
             bool returnValue = this.GUID.Equals(phone.GUID) &&
-                               number.Equals(phone.Number)
+                               number.Equals(phone.Number ?? string.Empty)
                                && this.Type == phone.Type;
             return returnValue;
+        }
+
+        /// <summary>
+        /// Uses only the GUID, which Equals also requires, so equal phones hash alike.
+        /// </summary>
+        public override int GetHashCode()
+        {
+            return this.GUID == null ? 0 : this.GUID.GetHashCode();
         }
 
         public Phone Clone()
