@@ -52,14 +52,15 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
         DependencyPropertyChangedEventArgs e)
     {
       Selector element = d as Selector;
-      // Only a Selector whose new value is true gets hooked. Other elements, and a change to
-      // false, leave the event subscriptions as they are.
-      if (element != null && (bool)e.NewValue)
+      // Only a Selector whose new value is true gets hooked. Other elements are left as they
+      // are, and a change to false on a Selector removes its subscription.
+      if (element != null)
       {
         // Removing the handler before adding it keeps exactly one subscription, even if the flag
         // is set to true again later.
         element.MouseDoubleClick -= OnMouseDoubleClick;
-        element.MouseDoubleClick += OnMouseDoubleClick;
+        if ((bool)e.NewValue)
+          element.MouseDoubleClick += OnMouseDoubleClick;
       }
     }
 
