@@ -551,7 +551,14 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
             {
                 //Error in writing to a file, etc... Treat it like its the same closing, but dont save.
                 //Remove the window from the list of open windows
+                window.Closing -= this.Window_Closing;
                 this.windowsList.Remove((RadRibbonWindow)sender);
+
+                // Shut down application if no other windows are opened
+                if (this.windowsList.Count == 0 && this.CloseMainWindow)
+                {
+                    Application.Current.Shutdown();
+                }
             }
         }
 
