@@ -22,7 +22,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
             // The "(" must not be the first character and must come before the last ")".
             if (startIndex > 0 && endIndex > startIndex)
             {
-                String strNumber = name.Trim().Substring(startIndex + 1, (endIndex - 1 - startIndex));
+                String strNumber = name.Substring(startIndex + 1, (endIndex - 1 - startIndex));
                 if (!String.IsNullOrEmpty(strNumber))
                 {
                     try
