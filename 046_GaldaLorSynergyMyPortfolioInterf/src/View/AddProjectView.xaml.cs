@@ -19,12 +19,12 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.View
 
 		/// <summary>
 		/// Marking the command handled in the preview stage stops the text box from running it.
-		/// Commands are matched by their Text string.
+		/// Commands are matched against the standard application commands.
 		/// </summary>
 		private void TextBox_PreviewExecuted(object sender, ExecutedRoutedEventArgs e)
 		{
 			string command = ((RoutedUICommand)e.Command).Text;
-			if (command == "Copy" || command == "Cut" || command == "Paste")
+			if (e.Command == ApplicationCommands.Copy || e.Command == ApplicationCommands.Cut || e.Command == ApplicationCommands.Paste)
 			{
 				e.Handled = true;
 			}
