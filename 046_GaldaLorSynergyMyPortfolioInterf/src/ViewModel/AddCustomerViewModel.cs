@@ -513,7 +513,10 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             addressType = this.Contact == null ? new Address()
             {
                 Type = Address.AddressType.Customer
-            } : addressesRequired.FirstOrDefault();
+            } : addressesRequired.FirstOrDefault() ?? new Address()
+            {
+                Type = Address.AddressType.Customer
+            };
 
             // Editing works on a clone of the address. SaveEditButtonPressed compares it with the
             // contact's first address using Equals.
@@ -577,9 +580,14 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
 
             // Prepare CustomerAddress to add contact
             ObservableCollection<Address> customerAddress = new ObservableCollection<Address>();
-            // The saved contact carries exactly one address, the one held by
-            // CustomerAddressViewModel.
+            // The saved contact carries the address held by CustomerAddressViewModel first,
+            // followed by the contact's other addresses.
             customerAddress.Add(this.CustomerAddressViewModel.Address);
+            if (this.Contact != null)
+            {
+                Address editedAddress = this.Contact.Addresses.FirstOrDefault(address => address.Type == Address.AddressType.Customer);
+                this.Contact.Addresses.Where(address => !object.ReferenceEquals(address, editedAddress)).ToList().ForEach(address => customerAddress.Add(address));
+            }
             contactToAdd.Addresses = customerAddress;
 
             if (this.mode == ProjectsListViewModel.Mode.Add)
@@ -595,7 +603,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 contactToAdd.GUID = this.Contact.GUID;
 
                 // Check if there is any changes in the UI and generates an undo event.
-                if (!this.Contact.Equals(contactToAdd) || this.IsCustomerEmailsOrPhonesChanged(contactToAdd) || !this.Contact.Addresses.FirstOrDefault().Equals(contactToAdd.Addresses.FirstOrDefault()))
+                if (!this.Contact.Equals(contactToAdd) || this.IsCustomerEmailsOrPhonesChanged(contactToAdd) || !object.Equals(this.Contact.Addresses.FirstOrDefault(), contactToAdd.Addresses.FirstOrDefault()))
                 {
                     // AddProjectViewModel must be assigned by the caller before an edit is saved,
                     // because this line dereferences it. The pre-edit object is what gets stored.
