@@ -1329,9 +1329,9 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 this.EditButtonPressed(project, bool.Parse(isSelected.ToString()));
             }
             
-            // Depends only on the opportunity comparison above, so it runs whether or not the
-            // duplicate-name check let the save through.
-            if (isOppotunityIDChanged)
+            // Logged only when the opportunity comparison above matched and no other project
+            // holds the saved name, so a save rejected as a duplicate logs nothing.
+            if (isOppotunityIDChanged && !this.projectsListViewModel.Projects.Any(pr => string.Compare(pr.Project.Name.ToLower(), project.Name.ToLower()) == 0 && pr.Project.GUID != project.GUID))
             {
                 // Logged with code 601 and a text made of the project GUID, an underscore and the
                 // opportunity ID.
