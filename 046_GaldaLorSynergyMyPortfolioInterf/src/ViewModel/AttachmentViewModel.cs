@@ -118,6 +118,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             set
             {
                 attachmentChecked = value;
+                OnPropertyChanged("AttachmentChecked");
                 // Broadcast on every assignment, even when the value is unchanged, carrying the
                 // new checked state.
                 Mediator.Instance.NotifyColleagues(ViewModelMessages.AttachmentChecked, value);
@@ -236,11 +237,15 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             }
             catch (Win32Exception noappexception)
             {
-                // Only the no-association error, matched by its exact message text, leads to the
-                // Open With dialog, and any other Win32Exception is caught and ignored.
-                if (noappexception.Message == "No application is associated with the specified file for this operation")
+                // Only the no-association error (ERROR_NO_ASSOCIATION) leads to the Open With
+                // dialog, and any other Win32Exception is reported to the user.
+                if (noappexception.NativeErrorCode == 1155)
                 {
                     GaldaLor.Synergy.Common.Utility.Win32Helper.ShowOpenWithDialog(FilePath);
+                }
+                else
+                {
+                    System.Windows.MessageBox.Show(noappexception.Message, "Cannot open the attachement", MessageBoxButton.OK, MessageBoxImage.Hand);
                 }
             }
         }
@@ -259,7 +264,16 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             else
             {
                 // For a missing file, the folder it was recorded in is opened instead.
-                Process.Start(new FileInfo(FilePath).Directory.FullName);
+                DirectoryInfo folder = new FileInfo(FilePath).Directory;
+                if (folder != null && folder.Exists)
+                {
+                    Process.Start(folder.FullName);
+                }
+                else
+                {
+                    System.Windows.MessageBox.Show("Cannot show the attachement, its folder is removed or moved from the location", "Folder does not exists", MessageBoxButton.OK,
+                       MessageBoxImage.Hand);
+                }
             }
         }
 
