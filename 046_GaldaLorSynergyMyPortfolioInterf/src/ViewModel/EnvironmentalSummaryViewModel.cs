@@ -469,7 +469,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                     // Null source columns become 0 rather than failing, so such a row just adds
                     // nothing to the totals.
                     environment.Amps = isTypical ? !powerSpecsRow.IsAmpsTypicalNull() ? powerSpecsRow.AmpsTypical : 0 
-                        : !powerSpecsRow.IsWattsWorstNull() ? powerSpecsRow.AmpsWorst : 0;
+                        : !powerSpecsRow.IsAmpsWorstNull() ? powerSpecsRow.AmpsWorst : 0;
                     environment.Watts = isTypical ? !powerSpecsRow.IsWattsTypicalNull() ? powerSpecsRow.WattsTypical : 0 
                         : !powerSpecsRow.IsWattsWorstNull() ? powerSpecsRow.WattsWorst : 0;
 
@@ -482,6 +482,18 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                     if (updateSpecsAlso)
                     { 
                         environment.Inrush = !powerSpecsRow.IsInrushPeakAmpsNull() ? powerSpecsRow.InrushPeakAmps : 0;
+                    }
+                }
+                else
+                {
+                    // No power data for this voltage: clear the power columns so nothing stale is scaled.
+                    environment.Amps = 0;
+                    environment.Watts = 0;
+                    environment.BTU = 0;
+                    environment.VA = 0;
+                    if (updateSpecsAlso)
+                    {
+                        environment.Inrush = 0;
                     }
                 }
         }

@@ -677,6 +677,7 @@ namespace GaldaLor.Synergy.Data
 			public decimal AmpsTypical => Get<decimal>("AmpsTypical");
 			public bool IsAmpsTypicalNull() => IsNull("AmpsTypical");
 			public decimal AmpsWorst => Get<decimal>("AmpsWorst");
+			public bool IsAmpsWorstNull() => IsNull("AmpsWorst");
 			public decimal WattsTypical => Get<decimal>("WattsTypical");
 			public bool IsWattsTypicalNull() => IsNull("WattsTypical");
 			public decimal WattsWorst => Get<decimal>("WattsWorst");
