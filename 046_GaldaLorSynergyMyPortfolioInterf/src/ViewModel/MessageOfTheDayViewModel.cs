@@ -111,14 +111,14 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         }
 
         private Visibility isDevVisible;
-        private Visibility IsDevVisible
+        public Visibility IsDevVisible
         {
             get { return isDevVisible; }
             set { isDevVisible = value; }
         }
 
         private Visibility isAcknowledgeVisible;
-        private Visibility IsAcknowledgeVisible
+        public Visibility IsAcknowledgeVisible
         {
             get { return isAcknowledgeVisible; }
             set { isAcknowledgeVisible = value; }
