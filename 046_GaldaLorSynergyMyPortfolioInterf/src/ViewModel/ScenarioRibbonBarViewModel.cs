@@ -51,7 +51,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         private ImageSource restoreRibbonBarImage;
         /// <summary>
         /// Holds the result of the most recent save dialog, true when it was closed or cancelled.
-        /// Save paths that return before showing a dialog leave the earlier value in place, and
+        /// Each save starts it at false and paths that return early set it to true;
         /// SaveScenario, SaveAsScenario and the close prompt all read it afterwards.
         /// </summary>
         private bool cancelSaveScenario;
@@ -477,6 +477,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         {
             ProjectViewModel parentViewModelForScenario = this.scenarioViewModel.ParentViewModel;
             ProjectViewModel selectedProjectViewModel = this.ProjectsListViewModel.SelectedProjectView;
+            this.cancelSaveScenario = false;
 
             // The lambda ignores its scenario argument, so the dialog always works on the current
             // scenarioViewModel, with the project passed in as its parent.
@@ -498,6 +499,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
 
                         if (selectedProjectViewModel == null)
                         {
+                            this.cancelSaveScenario = true;
                             return null;
                         }
 
@@ -518,6 +520,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                     }
                     else
                     {
+                        this.cancelSaveScenario = true;
                         return null;
                     }
                 }
@@ -556,7 +559,8 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
 
                     if (!this.cancelSaveScenario)
                     {
-                        var projViewModel = parentViewModelForScenario.Scenarios.Where(s => s.IsSelected).SingleOrDefault();
+                        var selectedInProject = parentViewModelForScenario.Scenarios.Where(s => s.IsSelected).Take(2).ToList();
+                        var projViewModel = selectedInProject.Count == 1 ? selectedInProject[0] : null;
                         this.scenarioViewModel = projViewModel != null ? projViewModel : this.ProjectsListViewModel.SelectedProjectView.SelectedScenarioView;
                     }
                 }
