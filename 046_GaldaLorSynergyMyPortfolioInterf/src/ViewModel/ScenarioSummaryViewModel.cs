@@ -304,9 +304,9 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         public int LUNParityDisksCount { get { return parityDisksCountLUN; } }
         public int LUNSparesDisksCount { get { return sparesDisksCountLUN; } }
         /// <summary>
-        /// Sums the data, parity and spare LUN counts.
+        /// Sums the data, parity, spare and dedicated LUN counts.
         /// </summary>
-        public int LUNTotalDisksCount { get { return dataDisksCountLUN + parityDisksCountLUN + sparesDisksCountLUN; } }
+        public int LUNTotalDisksCount { get { return dataDisksCountLUN + parityDisksCountLUN + sparesDisksCountLUN + dedicatedDisksCountLUN; } }
         /// <summary>
         /// Adds the raw per-type counts and the LUN count from the hardware pass, not the role
         /// breakdown.
