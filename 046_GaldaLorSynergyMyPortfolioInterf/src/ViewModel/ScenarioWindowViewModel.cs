@@ -283,6 +283,10 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             // Closes any open plugin first, which also shows the summary view; a new plugin's view
             // then replaces it.
             CloseCurrentViewAfterSavingIfNecessary();
+            if (null != this.currentPlugin)
+            {
+                return;
+            }
             // A null or empty id means the summary view: the close-and-summary sequence runs again
             // and listeners receive a null plugin.
             if (string.IsNullOrEmpty(pluginId))
@@ -421,7 +425,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 {
                     // If this isn't Save As, don't do this!  It will create a new model with a same
                     // identifier that looks like it's not dirty and results in no saving.
-                    if (!this.modelAndSaver.Model.Identifier.Equals(scenarioGuid))
+                    if (!this.modelAndSaver.Model.Identifier.Equals(new System.Guid(scenarioGuid)))
                     {
                         // Wraps the same model and saver in a new ModelAndSaver; the identifier
                         // change and the save below go through this new pair.
