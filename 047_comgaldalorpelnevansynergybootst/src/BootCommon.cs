@@ -88,10 +88,11 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
             int nWaitToComplete)
         {
             bool bSuccessful = false;
+            Process p = null;
 
             try
             {
-                Process p = new Process();
+                p = new Process();
                 p.StartInfo.FileName = strFileName;
                 if (!haveAdminRights())
                 {
@@ -116,6 +117,13 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
                 bSuccessful = true;
             }
             catch (Exception) { }
+            finally
+            {
+                if (p != null)
+                {
+                    p.Dispose();
+                }
+            }
 
             return bSuccessful;
         }
