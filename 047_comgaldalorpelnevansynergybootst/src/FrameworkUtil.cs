@@ -91,11 +91,11 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
         {
             bool bSuccess = false;
 
-            // Reading Framework here loads the library if it was never loaded before; shutdown
-            // then runs with null arguments before the process is killed.
-            if (Framework != null)
+            // Only a framework that was already loaded is shut down; shutdown runs with null
+            // arguments before the process is killed.
+            if (framework != null)
             {
-                Framework.shutdown(null, null);
+                framework.shutdown(null, null);
             }
 
             System.Diagnostics.Process.GetCurrentProcess().Kill();
