@@ -435,6 +435,11 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
                             {
                                 Version vRequired = new Version(strVersion);
                                 Version vRequireFile = assy.getAssemblyVersion(strFile);
+                                if (vRequireFile == null)
+                                {
+                                    nCompare = 1;
+                                    break;
+                                }
                                 bool bRequireExact = false;
                                 if (!(xParse.getChildElementBoolean(xNode, "RequireExactVersion", ref bRequireExact)))
                                 {
@@ -468,6 +473,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
         private bool downloadPatch(String strURL, String strLocalFileName, bool bEncGzipFile)
         {
             Stream outStream = null;
+            HttpWebResponse httpResponse = null;
             bool bFileOpen = false;
             bool bSuccess = false;
             try
@@ -494,7 +500,7 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
                 if (strDirName != null)
                 {
                     HttpWebRequest httpRequest = (HttpWebRequest)WebRequest.Create(strURL);
-                    HttpWebResponse httpResponse = (HttpWebResponse)httpRequest.GetResponse();
+                    httpResponse = (HttpWebResponse)httpRequest.GetResponse();
                     Stream httpStream = httpResponse.GetResponseStream();
                     if (bEncGzipFile)
                     {
@@ -526,6 +532,10 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
                 if (bFileOpen)
                 {
                     outStream.Close();
+                }
+                if (httpResponse != null)
+                {
+                    httpResponse.Close();
                 }
             }
             return bSuccess;
