@@ -179,7 +179,7 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.CustomApplication.ViewModel
                     this.customApplicationViewModel.CustomApplicationParametersViewModels.RemoveAt(workLoadsIndex - 1);
                     workLoadsIndex = this.customApplicationViewModel.CustomApplicationParametersViewModels.Count;
                 }
-                while (workLoadsIndex > this.NumberofWorkloads);
+                while (workLoadsIndex > this.NumberofWorkloads && workLoadsIndex > 0);
                 {
                     return;
                 }
@@ -187,6 +187,11 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.CustomApplication.ViewModel
 
             // Reached only when the counts already match; the last section's heading is refreshed
             // with its number, for example 2 when two workloads exist.
+            if (workLoadsIndex == 0)
+            {
+                return;
+            }
+
             var customApplicatio = this.customApplicationViewModel.CustomApplicationParametersViewModels[workLoadsIndex - 1];
             customApplicatio.ShowHeading(workLoadsIndex);
         }
