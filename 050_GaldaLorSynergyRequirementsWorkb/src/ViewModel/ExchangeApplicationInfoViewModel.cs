@@ -127,6 +127,7 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.ExchangeApplication.ViewModel
                                                     (Action)(() => {
                                                         application = oldValue;
                                                         applicationSpecificRequirements[Resources.ApplicationKey] = oldValue;
+                                                        exchangeViewModel.CheckIfValueChangedInDictionary();
                                                         (this as IHaveOnPropertyChangedMethod).OnPropertyChanged("Application"); }));
                 }
                 else
@@ -193,8 +194,9 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.ExchangeApplication.ViewModel
                         exchangeViewModel.ExchangeApplicationParametersViewModels.Add(item);
                     }
                     // The count now equals the list size, so the resize takes its equal-count
-                    // branch and reconfigures only the first editor for advanced mode.
+                    // branch; ChangeExchangeVersion then reconfigures every editor for advanced mode.
                     NumberofMailboxProfiles = exchangeViewModel.ExchangeApplicationParametersViewModels.Count;
+                    ChangeExchangeVersion();
                 }
             }
         }
@@ -306,7 +308,7 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.ExchangeApplication.ViewModel
                     currentCount = exchangeViewModel.ExchangeApplicationParametersViewModels.Count;
                 } while (currentCount > NumberofMailboxProfiles);
             }
-            else
+            else if (currentCount > 0)
             {
                 // With sizes equal, only the first editor is refreshed for the current mode and
                 // version.
