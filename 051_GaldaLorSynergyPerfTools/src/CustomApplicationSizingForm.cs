@@ -99,8 +99,8 @@ namespace GaldaLor.Synergy.PerfTools
             if (browser.Document.Forms.Count > 0)
             {
                 // Index 1 selects the second form in document order. The page's first form is
-                // therefore never submitted by this path.
-                DoFormSubmit(browser.Document.Forms[1]);
+                // submitted by this path only when it is the page's sole form.
+                DoFormSubmit(browser.Document.Forms[browser.Document.Forms.Count > 1 ? 1 : 0]);
             }
         }
 
