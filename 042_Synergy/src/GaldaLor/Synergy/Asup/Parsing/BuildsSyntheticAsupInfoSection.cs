@@ -76,7 +76,7 @@ namespace GaldaLor.Synergy.Asup.Parsing
             // When no model line matched, the value from the unknown-model pattern gets a prefix,
             // e.g. X becomes unknown_X. The helper key is always removed, so it never appears in
             // the output.
-            if (!foundValues.ContainsKey("sys_model"))
+            if (!foundValues.ContainsKey("sys_model") && foundValues.ContainsKey("unknown_sys_model"))
             {
                 foundValues.Add("sys_model", "unknown_" + foundValues["unknown_sys_model"]);
             }
@@ -94,11 +94,11 @@ namespace GaldaLor.Synergy.Asup.Parsing
             foreach (var expression in this.expressions.Keys)
             {
                 var keys = this.expressions[expression];
-                // Once a serial number is recorded, reaching the serial pattern ends the scan of
-                // this line, so the first serial found is kept.
+                // Once a serial number is recorded, the serial pattern is skipped, so the first
+                // serial found is kept and the later patterns are still tried.
                 if (foundValues.ContainsKey("sys_serialno") && keys[0] == "sys_serialno")
                 {
-                    return;
+                    continue;
                 }
 
                 var match = expression.Match(line);
