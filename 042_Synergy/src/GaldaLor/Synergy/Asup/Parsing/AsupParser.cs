@@ -173,15 +173,17 @@ namespace GaldaLor.Synergy.Asup.Parsing
         private void GetMissingAsupInfoFromSYSCONFIG_A()
         {
             // Requires SendingController from the asup_info pass. If any of the five identity
-            // fields is empty, details are rebuilt once from SYSCONFIG-A, only the empty fields
-            // are filled, and the model and version refusal check runs on the extracted values.
+            // fields is empty and SYSCONFIG-A is present, details are rebuilt once from it, only
+            // the empty fields are filled, and the model and version refusal check runs on the
+            // extracted values.
             // The storage system is marked imported whether or not anything was missing.
             PortableModel.StorageSystemRow storageSystemRow = this.SendingController.StorageSystemRow;
-            if (string.IsNullOrEmpty(this.SendingController.ImportedSystemID) ||
+            if (this.sectionContentForThisAsup.ContainsKey("SYSCONFIG-A") &&
+                (string.IsNullOrEmpty(this.SendingController.ImportedSystemID) ||
                 string.IsNullOrEmpty(this.SendingController.ImportedSerialNumber) ||
                 string.IsNullOrEmpty(this.SendingController.Name) ||
                 string.IsNullOrEmpty(storageSystemRow.ImportedModel) ||
-                string.IsNullOrEmpty(storageSystemRow.ImportedOperatingSystemVersion))
+                string.IsNullOrEmpty(storageSystemRow.ImportedOperatingSystemVersion)))
             {
                 // This can throw a refusal when SYSCONFIG-A reports a cluster takeover.
                 string asupInfoSection = this.BuildAsupInfoFromSYSCONFIG_AContent();
