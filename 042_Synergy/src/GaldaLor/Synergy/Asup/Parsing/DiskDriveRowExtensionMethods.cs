@@ -3,6 +3,7 @@
  * holds a comma-delimited map from controller system ID to a pipe-joined name list. Reads return a
  * fresh list, and writes replace only the given controller's entry.
  */
+using System;
 using System.Collections.Generic;
 using System.Linq;
 using GaldaLor.Synergy.Model.Portability;
@@ -53,7 +54,7 @@ namespace GaldaLor.Synergy.Asup.Parsing
                 return new List<string>();
             }
 
-            return devices[controller.ImportedSystemID].Split('|').ToList<string>();
+            return devices[controller.ImportedSystemID].Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries).ToList<string>();
         }
 
         public static void SetDevicesForController(
