@@ -114,9 +114,9 @@ namespace Synergy.AsupParsing
 
 		void CheckAggregateStatusForFailed (string name, string status)
 		{
-			// Status is split on commas and lowercased, and whole entries are compared. For
+			// Status is split on commas, lowercased and trimmed, and whole entries are compared. For
 			// example, "failed" or "Partial" throws, while "online,raid_dp" passes.
-			var statuses = status.ToLower().Split(",".ToCharArray());
+			var statuses = status.ToLower().Split(",".ToCharArray()).Select(s => s.Trim()).ToArray();
 			if (statuses.Contains("failed") || statuses.Contains("partial")) {
 				throw Messenger.MakeFailureException("Failed/Partial aggregate found: {0}", name);
 			}
