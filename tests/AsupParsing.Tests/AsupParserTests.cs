@@ -137,6 +137,8 @@ namespace AsupParsing.Tests
         [InlineData(Info + "===== INITIATOR-GROUPS =====\nesx (FCP):\n===== LUN-CONFIGURATION =====\n/vol/vol1/lun0 20g (21474836480) (r/w, online, mapped)\n  Maps: win_hosts=0\n", "Mismatch between the files: Lun /vol/vol1/lun0 maps to igroup win_hosts, which doesn't exist.")]
         [InlineData(Info + "===== AGGR-STATUS =====\naggr1 failed raid_dp, aggr  raidtype=raid_dp\n", "Failed aggregate found: aggr1")]
         [InlineData("===== SYSCONFIG-A =====\nSystem ID: 0151234509 (filer9)\nSystem Serial Number: 700000009 (filer9)\nslot 0: System Board 2.4 GHz (System Board XVI D0)\n", "required key not found in asup_info (sys_version)")]
+        [InlineData("===== SYSCONFIG-A =====\nGaldaLor Release 7.3.1: Thu Jan  8 01:31:42 PST 2009\nSystem ID: 0151234509 (filer9)\nSystem Serial Number: 700000009 (filer9)\n", "required key not found in asup_info (sys_model)")]
+        [InlineData(Info + "===== SYSCONFIG-R =====\nAggregate aggr0 (online, raid_dp, partial) (block checksums)\n  data 0a.16 0a 1 0 FC:A - FCAL 15000 272000/557056000 280104/573653840\n", "Failed/Partial aggregate found: aggr0")]
         public void UnreadableOrInconsistentAsupsFail(string text, string reason)
         {
             var failure = Assert.Throws<ParsingFailureException>(() => Parse(text));
@@ -192,6 +194,33 @@ namespace AsupParsing.Tests
 
             Assert.Equal("filer9", parser.SendingController.Name);
             Assert.Equal("700000009", parser.SendingController.ImportedSerialNumber);
+        }
+
+        [Fact]
+        public void EmptyAsupInfoFieldsWithoutSysconfigAStayEmpty()
+        {
+            var parser = Parse(Info.Replace("hostname:filer9", "hostname:"));
+
+            Assert.Equal("", parser.SendingController.Name);
+        }
+
+        [Fact]
+        public void SysconfigAGivesTheReleaseThatFollowsTheSerialNumber()
+        {
+            var parser = Parse("===== SYSCONFIG-A =====\nSystem ID: 0151234509 (filer9)\nSystem Serial Number: 700000009 (filer9)\n" +
+                "GaldaLor Release 7.3.1: Thu Jan  8 01:31:42 PST 2009\nModel Name: FAS3140\n");
+
+            Assert.Equal("7.3.1", parser.SendingController.StorageSystemRow.ImportedOperatingSystemVersion);
+        }
+
+        [Fact]
+        public void DisksOfAnyVendorAreReadFromSysconfigA()
+        {
+            var parser = Parse(Info + "===== SYSCONFIG-D =====\nDevice          HA    SHELF BAY CHAN    Disk Vital Product Information\n" +
+                "----------      --------------- -----   ------------------------------\n0a.16           0a    1   0     FC:A    3LM0A001\n" +
+                "===== SYSCONFIG-A =====\nSystem ID: 0151234509 (filer9)\nslot 0: FC Host Adapter 0a (Dual-channel)\n  16 : TOSHIBA  X279_S15K5288F15 NA02 272.0GB 520B/sect (3LM0A001)\n");
+
+            Assert.Equal("TOSHIBA", parser.Model.DiskDrive.Single().ImportedVendor);
         }
 
         [Fact]
