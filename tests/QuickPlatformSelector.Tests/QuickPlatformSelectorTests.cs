@@ -140,6 +140,16 @@ namespace QuickPlatformSelector.Tests
         }
 
         [Fact]
+        public void A_platform_with_one_external_shelf_beside_its_internal_one_needs_no_shelf_to_shelf_cables()
+        {
+            var qps = Sized(5, "TiB", "0", "450GB FC_SAS_HDD", "DS4243", "7.3.1");
+            qps.SelectPlatformVM.SelectedPlatformModelNumber = "FAS2040";
+            var (properties, _) = Exported(qps, "qps-internal");
+            Assert.Equal("2", properties["_ShelfQuantity"]);
+            Assert.Equal("0", properties["_Cables_ShelfToShelf"]);
+        }
+
+        [Fact]
         public void The_storage_pool_follows_the_units_the_SAN_share_and_the_options()
         {
             var qps = new QPSViewModel();
@@ -232,6 +242,17 @@ namespace QuickPlatformSelector.Tests
             disk.SelectedDrive = disk.Drives[0];
             Assert.Empty(disk.Shelves);
             Assert.Equal(string.Empty, disk.SelectDiskErrorMessage);
+        }
+
+        [Fact]
+        public void A_new_drive_withdraws_the_old_drive_shelf_and_version_from_the_platform_list()
+        {
+            var qps = HundredTB();
+            var disk = qps.SelectDiskVM;
+            disk.SelectedDrive = disk.Drives.Single(d => d.ToString() == "450GB FC_SAS_HDD");
+            Assert.Null(disk.Selections.SelectedShelf);
+            Assert.Equal(string.Empty, disk.Selections.SelectedOperatingSystem);
+            Assert.Empty(qps.SelectPlatformVM.Platforms);
         }
 
         [Fact]
