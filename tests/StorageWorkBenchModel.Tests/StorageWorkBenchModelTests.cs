@@ -180,5 +180,16 @@ namespace StorageWorkBenchModel.Tests
             Assert.Empty(settings.UserWantsAutoAggrBuildForSystem);
             Assert.False(settings.GetSystemAutoAggrBuildSetting(system).AutoAggregateBuild);
         }
+
+        [Fact]
+        public void Settings_take_changes_while_nobody_listens()
+        {
+            var system = HaPair(NewModel());
+            var settings = new StorageWorkbenchSettings();
+            settings.SetAutoAggrBuild(system, new AutoAggregateBuildSetting { AutoAggregateBuild = true });
+            Assert.True(settings.GetSystemAutoAggrBuildSetting(system).AutoAggregateBuild);
+            settings.RemoveAutoAggrBuild(system);
+            Assert.Empty(settings.UserWantsAutoAggrBuildForSystem);
+        }
     }
 }
