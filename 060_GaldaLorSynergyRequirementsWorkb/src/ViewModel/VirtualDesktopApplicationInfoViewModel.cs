@@ -141,6 +141,10 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.VirtualDesktopApplication.ViewM
                 } while (currentNumberofUserProfiles > NumberofUserProfiles);
                 return;
             }
+            if (currentNumberofUserProfiles == 0)
+            {
+                return;
+            }
             var virtualDesktopApplicationParamentersViewModelLast = virtualDesktopViewModel.VirtualDesktopApplicationParametersViewModels[currentNumberofUserProfiles - 1];
             virtualDesktopApplicationParamentersViewModelLast.UpdateApplicationParamHeader(Application, currentNumberofUserProfiles);
         }
