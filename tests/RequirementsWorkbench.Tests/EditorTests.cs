@@ -44,5 +44,13 @@ namespace RequirementsWorkbench.Tests
             Assert.Equal("Application Parameters (Virtual Desktop - Profile 2)", desktops.VirtualDesktopApplicationParametersViewModels[1].ApplicationParameterHeading);
             Assert.Equal("FCP", desktops.VirtualDesktopApplicationInfoViewModel.Protocol);
         }
+
+        [Fact]
+        public void A_saved_requirement_with_no_profiles_opens_with_no_panels()
+        {
+            Assert.Empty(new CIFSViewModel(Saved("CIFS", "NumberofUserProfiles", "0"), null).CIFSApplicationParametersViewModels);
+            Assert.Empty(new CustomApplicationViewModel(Saved("Custom Application", "NumberofWorkloads", "0"), null).CustomApplicationParametersViewModels);
+            Assert.Empty(new VirtualDesktopViewModel(Saved("Virtual Desktop", "NumberofUserProfiles", "0"), null).VirtualDesktopApplicationParametersViewModels);
+        }
     }
 }
