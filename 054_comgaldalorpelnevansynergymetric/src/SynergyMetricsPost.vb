@@ -1,4 +1,5 @@
 Imports System.Net
+Imports System.Security
 Imports System.Text
 Imports System.Web
 Imports com.galdalor.pelnevan.synergy.common
@@ -36,21 +37,21 @@ Public Class SynergyMetricsPost
 
         sb.AppendLine("<SynergyMetricsPost>")
         sb.AppendFormat("   <ApplicationVersion>{0}</ApplicationVersion>{1}", AssemblyUtil.Instance.getSynergyFrameworkVersion().ToString(), vbCrLf)
-        sb.AppendFormat("   <UserName>{0}</UserName>{1}", lu.LoginName, vbCrLf)
+        sb.AppendFormat("   <UserName>{0}</UserName>{1}", SecurityElement.Escape(lu.LoginName), vbCrLf)
         sb.AppendFormat("   <DeveloperMode>{0}</DeveloperMode>{1}", modCommon.bDeveloperFlag.ToString(), vbCrLf)
         sb.AppendFormat("   <ActivationKey>{0}</ActivationKey>{1}", strLicenseKey, vbCrLf)
         ' UrlEncode escapes characters such as <, > and &, so the encrypted text cannot break
         ' the surrounding XML element.
         sb.AppendFormat("   <Metrics>{0}</Metrics>{1}", HttpUtility.UrlEncode(strEncMetrics), vbCrLf)
-        sb.AppendFormat("   <LoginName>{0}</LoginName>{1}", lu.LoginName, vbCrLf)
+        sb.AppendFormat("   <LoginName>{0}</LoginName>{1}", SecurityElement.Escape(lu.LoginName), vbCrLf)
         ' The cookie block is written only when a session cookie exists; its values come from
         ' the cookie captured in cookie above.
         If LoginUtil.Instance.SessionCookie IsNot Nothing Then
             sb.AppendLine("   <LoginCookie>")
-            sb.AppendFormat("      <Name>{0}</Name>{1}", cookie.Name, vbCrLf)
-            sb.AppendFormat("      <Value>{0}</Value>{1}", cookie.Value, vbCrLf)
-            sb.AppendFormat("      <Path>{0}</Path>{1}", cookie.Path, vbCrLf)
-            sb.AppendFormat("      <Domain>{0}</Domain>{1}", cookie.Domain, vbCrLf)
+            sb.AppendFormat("      <Name>{0}</Name>{1}", SecurityElement.Escape(cookie.Name), vbCrLf)
+            sb.AppendFormat("      <Value>{0}</Value>{1}", SecurityElement.Escape(cookie.Value), vbCrLf)
+            sb.AppendFormat("      <Path>{0}</Path>{1}", SecurityElement.Escape(cookie.Path), vbCrLf)
+            sb.AppendFormat("      <Domain>{0}</Domain>{1}", SecurityElement.Escape(cookie.Domain), vbCrLf)
             sb.AppendLine("   </LoginCookie>")
         End If
         sb.AppendLine("</SynergyMetricsPost>")
