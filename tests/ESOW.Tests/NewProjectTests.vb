@@ -222,4 +222,17 @@ Public Class NewProjectTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub NewProjectShowsTheNewLabourCostsInTheLabourGrids()
+        OnUi(Sub()
+                 Dim frm As MainForm = OpenEsow()
+                 ShowTab(frm, "tbPageFinance")
+                 Dim fin As UserControls.Financials = Member(frm, "ucFinancial")
+                 Invoke(frm, "NewProject")
+                 Dim labour As Object = Member(Member(Member(Member(fin, "_manager"), "Financial_Manager"), "FinancialInfo"), "projectlabourcost")
+                 Assert.Same(labour, Find(Of Syncfusion.Windows.Forms.Grid.GridDataBoundGrid)(fin, "grdLabourCost").DataSource)
+                 frm.Close()
+             End Sub)
+    End Sub
+
 End Class
