@@ -33,4 +33,11 @@ Public Class ValidationTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub QuotedFontSizeStaysWellFormed()
+        Dim doc As New Xml.XmlDocument
+        doc.LoadXml(Library.Common.getXml("<font size=""3"">Scope</font>"))
+        Assert.Equal("3", doc.SelectSingleNode("//font/@size").Value)
+    End Sub
+
 End Class
