@@ -44,10 +44,11 @@ namespace Synergy.AsupFetch
             Dictionary<String, String> foundValues = new Dictionary<string, string>();
             
             using (StringReader sysconfigReader = new StringReader(sysConfigAContent)) {
-                int numberOfExpectedResults = expressions.Keys.Count;
-                // Reading ends at the end of the text or once the count of found values reaches
-                // the number of patterns.
-                while (foundValues.Count < numberOfExpectedResults) {
+                int numberOfExpectedResults = expressions.Values.SelectMany(names => names).Distinct().Count();
+                // Reading ends at the end of the text or once every name is found, less the partner
+                // names when the System ID line names no partner.
+                while (foundValues.Count < numberOfExpectedResults
+                    - (foundValues.ContainsKey("system_id") && !foundValues.ContainsKey("p0_system_id") ? 2 : 0)) {
                     String line = sysconfigReader.ReadLine();
                     if (line == null) {
                         break;
