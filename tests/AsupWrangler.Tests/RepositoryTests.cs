@@ -24,5 +24,13 @@ namespace AsupWrangler.Tests
             Assert.Equal("filer02", hostsFound("FILER02"));
             Assert.Equal("", hostsFound("nosuchfiler"));
         }
+
+        [Fact]
+        public void A_second_search_with_the_same_finder_runs_only_its_own_kinds_of_search()
+        {
+            var finder = new FindsSystemsUsingRestApi();
+            Assert.Equal("filer01", string.Join(" ", finder.Search("name:FILER01").Select(f => f["HostName"])));
+            Assert.Equal("filer02", string.Join(" ", finder.Search("name:FILER02").Select(f => f["HostName"])));
+        }
     }
 }
