@@ -37,7 +37,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Reporting
                     var last = text.Substring(index + kvp.Key.Length);
                     text = string.Format("{0}{1}{2}", first, kvp.Value, last);
 
-                    index = text.IndexOf(kvp.Key);
+                    index = text.IndexOf(kvp.Key, text.Length - last.Length);
                 }
             }
 
