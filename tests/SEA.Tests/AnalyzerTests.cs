@@ -190,6 +190,16 @@ namespace SEA.Tests
         }
 
         [Fact]
+        public void A_volumes_actually_used_space_is_written_in_MB_like_its_other_sizes()
+        {
+            AddThroughWizard("sea1.txt", "sea2.txt");
+            var report = Read(Generate("Acme", 0.15, 1.218));
+            // vol1 (thin, guarantee none): 4096 MB of data, 4159 MB used with its metadata.
+            Assert.Equal("/vol/vol1/", At(report, "EfficiencyData-700000101", "B14").StringCellValue);
+            Assert.Equal(4159, At(report, "EfficiencyData-700000101", "R14").NumericCellValue);
+        }
+
+        [Fact]
         public void A_licence_text_tells_whether_it_is_licensed_and_temporary()
         {
             var system = new StorageSystem();
