@@ -87,5 +87,14 @@ namespace Efficiency.Tests
             var engine = EngineWith("Database");
             Assert.Throws<System.ArgumentException>(() => engine.AddUseCase(engine.UseCaseFactories.Single(f => f.Name == "Database").MakeUseCase("Database 1")));
         }
+
+        [Fact]
+        public void A_use_case_is_added_while_the_release_is_left_on_auto()
+        {
+            var engine = EfficiencyEngineFactory.BuildEngine();
+            engine.Options.DataONTAPVersion = "Auto";
+            engine.AddUseCase(engine.UseCaseFactories.Single(f => f.Name == "Database").MakeUseCase());
+            Assert.Single(engine.UseCases);
+        }
     }
 }
