@@ -40,5 +40,14 @@ namespace Efficiency.Tests
             var scenario = ((PortableModel)root.Model).TranslateToScenarioModel(new ScenarioModel(new SimpleStorageForModels()));
             Assert.Equal(engine.GetResultsForYearForGaldaLor(3).SummarizeStorageSystemInformation().Sum(s => s.TotalCount), scenario.StorageSystems.Count);
         }
+
+        [Fact]
+        public void A_restored_engine_sizes_again_after_its_use_case_is_edited()
+        {
+            var restored = ObjectHelper.Clone(EngineTests.EngineWith("Database"));
+            var before = restored.GetResultsForYearForGaldaLor(0);
+            ((GenericUseCase)restored.UseCases.Single()).DataSize_TiB = 500;
+            Assert.NotSame(before, restored.GetResultsForYearForGaldaLor(0));
+        }
     }
 }
