@@ -68,6 +68,20 @@ namespace ModelBuilding.Tests
         }
 
         [Fact]
+        public void AssignUnusedDrives_on_one_controller_leaves_aggregate_drives_in_place()
+        {
+            var system = HaPair(NewModel());
+            new AggregateBuilder(system).FillWithAggregates();
+            system.Controllers.Last().Delete();
+            var aggregateDrives = system.Controllers.Single().Aggregates.SelectMany(a => a.Drives).ToList();
+#pragma warning disable 618
+            using (var assigner = new AssignsUnusedDrives(system))
+                assigner.AssignUnusedDrives();
+#pragma warning restore 618
+            Assert.All(aggregateDrives, d => Assert.NotEqual("spare", d.Role));
+        }
+
+        [Fact]
         public void StackBuilder_groups_FC_shelves_by_six_and_SAS_shelves_by_ten()
         {
             var builder = new StorageSystemBuilder().CreateSystem(NewModel(), "FAS6080HA", "8.1");
@@ -88,6 +102,15 @@ namespace ModelBuilding.Tests
             new CardBuilder(system, true).BuildCards();
             Assert.All(system.Controllers, c => Assert.Equal("X1001A", c.Cards.Single().PartNumberMask));
             Assert.All(system.Controllers, c => Assert.Equal(1, c.Cards.Single().Slot));
+        }
+
+        [Fact]
+        public void CardBuilder_builds_one_four_port_card_for_four_ports()
+        {
+            var builder = new StorageSystemBuilder().CreateSystem(NewModel(), "FAS3140HA", "8.1");
+            StorageSystem system = builder.WithExternalShelves(Shelf("DS4243"), 12).Containing(Drive("X291A"));
+            new StackBuilder(system).BuildStacks();
+            Assert.Equal(1, new CardBuilder(system, true).GetPCICardRequired().Single().Value);
         }
 
         [Fact]
@@ -133,6 +156,21 @@ namespace ModelBuilding.Tests
             Assert.Equal("FAS3140HA", system.BoundPlatformIfKnown.PlatformModelRow.Name);
             Assert.Equal("8.1", system.ImportedOperatingSystemVersion);
             Assert.Contains("Model FAS3140 version is automatically adjusted from 8.1.2 to 8.1", fixer.WarningMessages());
+        }
+
+        [Fact]
+        public void FixEverything_warns_once_and_leaves_an_unknown_model_unbound()
+        {
+            var model = NewModel();
+            var system = new StorageSystem { Model = model, ImportedModel = "FAS3140", ImportedOperatingSystemVersion = "8.1.2" };
+            new Controller { StorageSystem = system };
+            var unknown = new StorageSystem { Model = model, ImportedModel = "NOSUCH", ImportedOperatingSystemVersion = "8.1" };
+
+            var fixer = new FixesCompatibilityProblems();
+            fixer.FixEverything(system);
+            fixer.FixEverything(unknown);
+            Assert.Single(fixer.WarningMessages());
+            Assert.Null(unknown.BoundPlatformIfKnown);
         }
 
         [Fact]
