@@ -68,6 +68,21 @@ namespace CoreModel.Tests
         }
 
         [Fact]
+        public void A_member_moves_to_another_model_and_one_outside_any_model_deletes()
+        {
+            var first = new SimpleModel(new SimpleStorageForModels());
+            var second = new SimpleModel(new SimpleStorageForModels());
+            var shelf = new Shelf { Model = first };
+
+            shelf.Model = second;
+            new Drive().Delete();
+
+            Assert.Same(second, shelf.Model);
+            Assert.Equal(new object[] { shelf }, second);
+            Assert.Empty(first);
+        }
+
+        [Fact]
         public void Declared_indexes_follow_property_changes_and_deletion()
         {
             var model = new SimpleModel(new SimpleStorageForModels());
@@ -110,6 +125,22 @@ namespace CoreModel.Tests
             Assert.NotSame(drive, restored);
             Assert.Equal(drive.GetHashCode(), restored.GetHashCode());
             Assert.Equal(new[] { "Size", "IsLarge" }, names);
+        }
+
+        [Fact]
+        public void A_restored_member_joins_the_model_of_a_shelf_it_is_given()
+        {
+            var storage = new SimpleStorageForModels();
+            var model = new SimpleModel(storage);
+            var drive = new Drive();
+            model.Add(drive);
+            var memento = ((IssuesMementos)storage).IssueMemento();
+            ((IssuesMementos)storage).RevertFrom(memento);
+            var restored = model.GetById<Drive>(drive.Identifier.ToString());
+
+            restored.Shelf = new Shelf { Model = model };
+
+            Assert.Same(model, restored.Model);
         }
 
         [Fact]
