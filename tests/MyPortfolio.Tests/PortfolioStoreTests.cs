@@ -51,6 +51,22 @@ namespace MyPortfolio.Tests
         }
 
         [Fact]
+        public void Contact_details_with_blank_fields_equal_themselves_and_their_copies_and_are_found_by_hash()
+        {
+            var address = new Address { City = "Shelbyville" };
+            var email = new Email();
+            var phone = new Phone();
+            var contact = new Contact();
+
+            Assert.True(address.Equals(address) && address.Clone().Equals(address));
+            Assert.True(email.Equals(email) && email.Clone().Equals(email));
+            Assert.True(phone.Equals(phone) && phone.Clone().Equals(phone));
+            Assert.True(contact.Equals(contact));
+            var set = new System.Collections.Generic.HashSet<object> { address, email, phone };
+            Assert.True(set.Contains(address.Clone()) && set.Contains(email.Clone()) && set.Contains(phone.Clone()));
+        }
+
+        [Fact]
         public void Projects_and_scenarios_are_kept_in_MyPortfolio_xml_and_guid_scn_and_read_back()
         {
             using (var portfolio = new TempPortfolio())
