@@ -221,4 +221,37 @@ Public Class OutputTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub QuestionnaireImportTakesATableNamedWithOneUnderscore()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "RDSNotes")
+                 Dim strFile As String = Path.Combine(TempDir, "RDSNotes.xls")
+                 ' A completed questionnaire: a two-cell range "_Notes" before the site name's cell.
+                 Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook()
+                 book.CreateSheet("Site Info").CreateRow(2).CreateCell(2).SetCellValue("Main site")
+                 With book.CreateName() : .NameName = "_Notes" : .RefersToFormula = "'Site Info'!$C$3:$C$4" : End With
+                 With book.CreateName() : .NameName = "_Site_Name" : .RefersToFormula = "'Site Info'!$C$3" : End With
+                 Using s As New FileStream(strFile, FileMode.Create)
+                     book.Write(s, False)
+                 End Using
+                 Dim err As Exception = Nothing
+                 Answers("Import Completed RDS Questionnaire") = Sub(f)
+                                                                     All(f).OfType(Of ComboBox)().Single(Function(c) c.Text = "").Text = strFile
+                                                                     All(f).OfType(Of Button)().Single(Function(b) b.Text = "Open").PerformClick()
+                                                                 End Sub
+                 Answers("RDS+ Start") = Sub(f) f.BeginInvoke(Sub()
+                                                                  Try
+                                                                      CType(All(f).Single(Function(c) c.Name = "Button2"), Button).PerformClick()
+                                                                  Catch ex As Exception
+                                                                      err = ex
+                                                                  End Try
+                                                                  f.DialogResult = DialogResult.OK
+                                                              End Sub)
+                 OutputPlugin("RDS+ Questionnaire").Run(proj)
+
+                 Assert.Null(err)
+                 Assert.Equal("Main site", proj.FilerDS.RDS_Questionaire.Single(Function(r) r.Tag = "_Site_Name").Value)
+             End Sub)
+    End Sub
+
 End Class
