@@ -80,6 +80,30 @@ namespace CommonMath.Tests
         }
 
         [Fact]
+        public void Aggregate_limit_finder_keeps_a_small_drive_count_within_the_policy_raid_size()
+        {
+            var finder = new AggregateLimitFinder(Platform("8.1", 10m), Fc512);
+            finder.RaidSizePolicyMaximum = 10;
+
+            // 14 drives fit one preferred group of 20, but the policy allows 10: two groups of 7.
+            finder.SelectedDriveCount = 14;
+
+            Assert.Equal(7, finder.SelectedRaidSize);
+            Assert.Equal(2, finder.RaidGroupsAtSelectedRaidSize);
+        }
+
+        [Fact]
+        public void Aggregate_details_follow_the_requested_raid_type()
+        {
+            // 9000 GiB needs 20 data drives; RAID 4 groups hold at most 8 drives, one of them parity.
+            var aggregate = Fc512.GetDetailsOfAggregatesRequiredToSatisfyCapacityRequirement((GiB)9000m, Platform("8.1", 10m), RaidType.RAID_4).Single();
+
+            Assert.Equal(8, aggregate.RaidSize);
+            Assert.Equal(20, aggregate.DriveCountSummary.DataCount);
+            Assert.Equal(3, aggregate.DriveCountSummary.ParityCount);
+        }
+
+        [Fact]
         public void A_raid_size_past_its_bounds_is_refused()
         {
             var finder = new AggregateLimitFinder(Platform("8.1", 10m), Fc512);
@@ -198,6 +222,33 @@ namespace CommonMath.Tests
             Assert.Equal(release, resolved.BoundPlatform.OperatingSystemReleaseRow);
             Assert.Equal(drive.RawMarketingCapacity_GB, (int)driveRow.MarketingCapacity_GB);
             Assert.Equal(drive.DriveType, drive.GetFuzzyDriveSizingDetails().DriveCapacitySummary.DriveType);
+        }
+
+        [Fact]
+        public void Ssd_drives_on_an_embedded_platform_fill_external_shelves_without_internal_padding()
+        {
+            // An embedded platform with 12 internal slots; SSDs go to external shelves only.
+            var dm = new DM();
+            Add(dm.Shelf, "ShelfId", 2, "ShelfName", "internal", "DriveSlotCount", 12);
+            Add(dm.OperatingSystemRelease, "OSId", 1, "Version", "8.1");
+            Add(dm.PlatformModel, "PlatformModelId", 1, "Name", "FAS2240", "ControllerCountPerChassis", 2, "ChassisCount", 1, "EmbeddedShelfId", 2);
+            var determiner = new DeterminesDriveCountSummary
+            {
+                DriveSummary = new DriveSummary(DriveType.SSD, 0m, 200m, 186.26m, 190m),
+                ShelfModel = Add(dm.Shelf, "ShelfId", 1, "ShelfName", "DS4243", "DriveSlotCount", 24),
+                DataCapacityRequired = (GiB)100m,
+                BoundModel = Add(dm.BoundPlatformOS, "BoundPlatformOSId", 1, "OSId", 1, "PlatformModelId", 1, "Version", "8.1",
+                                 "MaxAggrSize32bit_TB", 16m, "MaxAggrSize64bit_TB", 10m, "MinRootVolume_GiB", 0m),
+                BuildOptions = new SystemBuildOptions { WholeDiskShelf = true }
+            };
+
+            var summary = determiner.DetermineDriveShelfAndPortCounts();
+
+            // Every planned drive is external, and the rest of the one shelf is rounding spares.
+            var planned = summary.DriveCountSummary.TotalCount - summary.DriveCountSummary.ShelfRoundingSpareCount;
+            Assert.Equal(0, summary.ShelfAndPortCountSummary.InternalDiskCount);
+            Assert.Equal(planned, summary.ShelfAndPortCountSummary.ExternalDiskCount);
+            Assert.Equal(24, summary.DriveCountSummary.TotalCount);
         }
 
         [Fact]
