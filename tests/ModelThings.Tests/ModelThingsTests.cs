@@ -65,5 +65,60 @@ namespace ModelThings.Tests
             Assert.Equal("kept", model.Requirements.Single().Notes);
             Assert.Empty(model.OfType<Drive>());
         }
+
+        static StorageSystem SystemWithUnassignedDrives(ScenarioModel model, int driveCount)
+        {
+            var dm = LazyDataManagerLoader.DataManager;
+            var system = new StorageSystem { Name = "sys", BoundPlatformIfKnown = dm.BoundPlatformOS.First(b => b.PlatformModelRow.GetControllerCount() == 2) };
+            system.Model = model;
+            system.WithControllers();
+            var shelf = new Shelf { StorageSystem = system, ShelfModelIfKnown = dm.Shelf.First(s => s.DriveSlotCount == 24) };
+            var driveRow = dm.Drive.First(d => d.DriveType == "SAS");
+            for (var i = 0; i < driveCount; i++)
+                new Drive(driveRow) { Shelf = shelf };
+            return system;
+        }
+
+        [Fact]
+        public void Growing_an_aggregate_keeps_the_policy_spare_it_reserves()
+        {
+            var system = SystemWithUnassignedDrives(new ScenarioModel(new SimpleStorageForModels()), 6);
+            var controller = system.Controllers.First();
+            var aggregate = new Aggregate { Name = "aggr1", Controller = controller, RaidSize = 3 };
+
+            // A new RAID group takes three drives, and the controller first reserves one policy spare.
+            aggregate.ExpandByOneDataDisk();
+
+            Assert.Equal(3, aggregate.Drives.Count);
+            Assert.Single(controller.OwnedDrives, d => d.Role == "policyspare");
+            Assert.Equal(4, controller.OwnedDrives.Count);
+        }
+
+        [Fact]
+        public void A_second_raid_group_gets_the_next_number()
+        {
+            var system = SystemWithUnassignedDrives(new ScenarioModel(new SimpleStorageForModels()), 8);
+            var aggregate = new Aggregate { Name = "aggr1", Controller = system.Controllers.First(), RaidSize = 3 };
+
+            aggregate.ExpandByOneDataDisk();
+            aggregate.ExpandByOneDataDisk();
+
+            Assert.Equal(new[] { 0, 1 }, aggregate.RaidGroups.Select(rg => rg.RaidGroupNumber).OrderBy(n => n).ToArray());
+        }
+
+        [Fact]
+        public void Deleting_a_system_keeps_the_policies_shared_by_all_systems()
+        {
+            var model = new ScenarioModel(new SimpleStorageForModels());
+            var system = SystemWithUnassignedDrives(model, 0);
+            var shared = new RaidPolicy();
+            shared.Model = model;
+            var own = new RaidPolicy { StorageSystem = system };
+            own.Model = model;
+
+            system.Delete();
+
+            Assert.Same(shared, model.OfType<Policy>().Single());
+        }
     }
 }
