@@ -116,10 +116,10 @@ Public Class SystemInfo
             ' Builds a WQL query such as "select SerialNumber from Win32_BIOS" from the
             ' property and class names exactly as given.
             Dim strQuery As String = String.Format("select {0} from {1}", strItem, strKey)
-            Dim query As New ManagementObjectSearcher(strQuery)
-            Dim colObjects As ManagementObjectCollection = query.Get
+            Using query As New ManagementObjectSearcher(strQuery), colObjects As ManagementObjectCollection = query.Get
             If (Not colObjects Is Nothing) Then
                 For Each objItem As ManagementObject In colObjects
+                    Using objItem
                     For Each propData As PropertyData In objItem.Properties
                         Dim strValue As String = getPropertyValue(propData)
                         If strValue.Length > 0 Then
@@ -137,8 +137,10 @@ Public Class SystemInfo
                             End If
                         End If
                     Next
+                    End Using
                 Next
             End If
+            End Using
         Catch ex As Exception
             ' On any WMI failure the user is told and the error is handed on. Whatever was
             ' collected before the failure, often nothing, is still returned.
@@ -180,10 +182,10 @@ Public Class SystemInfo
                 Dim strDriveId2 As String = fixBackSlashes(strDriveId)
                 If strDriveId.Length > 0 Then
                     Dim strQuery As String = "select * from Win32_DiskDrive"
-                    Dim query As New ManagementObjectSearcher(strQuery)
-                    Dim colQuery As ManagementObjectCollection = query.Get
+                    Using query As New ManagementObjectSearcher(strQuery), colQuery As ManagementObjectCollection = query.Get
                     If (Not colQuery Is Nothing) Then
                         For Each objDisk As ManagementObject In colQuery
+                            Using objDisk
                             Dim strDeviceId As String = getPropertyValue(objDisk.Properties, "DeviceID")
                             If (strDeviceId = strDriveId) Or (strDeviceId = strDriveId2) Then
                                 Dim strModel As String = getPropertyValue(objDisk.Properties, "Model")
@@ -196,8 +198,10 @@ Public Class SystemInfo
                                 strResult = String.Format("{0}+++{1}", strModel, strSerialNumber)
                                 Exit For
                             End If
+                            End Using
                         Next
                     End If
+                    End Using
                 End If
             End If
         Catch ex As Exception
@@ -229,10 +233,10 @@ Public Class SystemInfo
         Dim strResult As String = String.Empty
         Try
             Dim strQuery As String = String.Format("select * from {0}", strKey)
-            Dim query As New ManagementObjectSearcher(strQuery)
-            Dim colQuery As ManagementObjectCollection = query.Get
+            Using query As New ManagementObjectSearcher(strQuery), colQuery As ManagementObjectCollection = query.Get
             If (Not colQuery Is Nothing) Then
                 For Each objPath As ManagementObject In colQuery
+                    Using objPath
                     Dim strDeviceId As String = getPropertyValue(objPath.Properties, "Dependent")
                     If strDeviceId.EndsWith(strDepCheck) Then
                         Dim strResultPath As String = getPropertyValue(objPath.Properties, "Antecedent")
@@ -249,8 +253,10 @@ Public Class SystemInfo
                             Exit For
                         End If
                     End If
+                    End Using
                 Next
             End If
+            End Using
         Catch ex As Exception
             HandleWmiException(ex)
         End Try
