@@ -95,11 +95,8 @@ Partial Public Class frmAdHocCapacityVisualizer
         Using tmpIcon As Icon = Icon.FromHandle(hIcon)
             Me.Icon = CType(tmpIcon.Clone(), Icon)
         End Using
-        Try
-            DestroyIcon(hIcon)
-        Catch ex As EntryPointNotFoundException
-            ' Mono's user32 stand-in has no DestroyIcon; there the handle is left to the runtime.
-        End Try
+        ' The form keeps a copy; the Windows handle is destroyed (user32 exists on Windows only).
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
 
 
     End Sub
