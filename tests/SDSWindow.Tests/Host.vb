@@ -298,11 +298,21 @@ Friend Module Host
         tree.SelectedNode = source
         tree.EnsureVisible(target)
         Application.DoEvents()
-        Dim over As Point = tree.PointToScreen(New Point(target.Bounds.X + target.Bounds.Width \ 2, target.Bounds.Y + target.Bounds.Height \ 2))
+        Dim over As Point = tree.PointToScreen(Middle(tree, target))
         Dim drag As New DragEventArgs(New DataObject(source), keyState Or 1, over.X, over.Y, DragDropEffects.All, DragDropEffects.None)
         Invoke(tree, "OnDragOver", drag)
         If drag.Effect <> DragDropEffects.None Then Invoke(tree, "OnDragDrop", New DragEventArgs(drag.Data, keyState, over.X, over.Y, drag.AllowedEffect, drag.Effect))
         Return drag.Effect
+    End Function
+
+    ''' <summary>
+    ''' The middle of the rows where the tree's GetNodeAtPoint, which the drag handlers ask, finds the node: a
+    ''' node's Bounds can lag behind the tree's scrolling until it has painted.
+    ''' </summary>
+    Private Function Middle(ByVal tree As TreeViewAdv, ByVal node As TreeNodeAdv) As Point
+        Dim x As Integer = node.Bounds.X + node.Bounds.Width \ 2
+        Dim rows As Integer() = Enumerable.Range(0, tree.ClientSize.Height).Where(Function(y) tree.GetNodeAtPoint(New Point(x, y), True) Is node).ToArray()
+        Return New Point(x, (rows.First() + rows.Last()) \ 2)
     End Function
 
     ''' <summary>
@@ -312,7 +322,7 @@ Friend Module Host
     Public Function MouseDrop(ByVal tree As TreeViewAdv, ByVal target As TreeNodeAdv, ByVal dragged As TreeNodeAdv) As DragDropEffects
         tree.EnsureVisible(target)
         Application.DoEvents()
-        Cursor.Position = tree.PointToScreen(New Point(target.Bounds.X + target.Bounds.Width \ 2, target.Bounds.Y + target.Bounds.Height \ 2))
+        Cursor.Position = tree.PointToScreen(Middle(tree, target))
         Dim drag As New DragEventArgs(New DataObject("Syncfusion.Windows.Forms.Tools.TreeNodeAdv", dragged), 1, Control.MousePosition.X, Control.MousePosition.Y, DragDropEffects.All, DragDropEffects.None)
         Invoke(tree, "OnDragOver", drag)
         If drag.Effect <> DragDropEffects.None Then Invoke(tree, "OnDragDrop", New DragEventArgs(drag.Data, 0, drag.X, drag.Y, drag.AllowedEffect, drag.Effect))
