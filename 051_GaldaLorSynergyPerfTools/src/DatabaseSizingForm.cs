@@ -1064,7 +1064,7 @@ namespace GaldaLor.Synergy.PerfTools
 			{
 				//First remove the previously added key
 				this.HeaderTable.Remove("3." + i);
-				MyPortfolioNode myPortfolioNode3 = MyPortfolioNodeFactory.Instance.createDataNode(myPortfolioNode2, "synergyUserProfilesNode", GetCogIndex(), null, "Databases " + i, "Database " + i);
+				MyPortfolioNode myPortfolioNode3 = MyPortfolioNodeFactory.Instance.createDataNode(myPortfolioNode2, "synergyUserProfilesNode", GetCogIndex(), null, "Database " + i, "Database " + i);
 				// Because the key is removed just before this Add, each key points at the newly
 				// created node and never clashes with one left by an earlier call.
 				this.HeaderTable.Add("3." + i, myPortfolioNode3);
