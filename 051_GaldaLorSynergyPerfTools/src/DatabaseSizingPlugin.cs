@@ -176,16 +176,18 @@ namespace GaldaLor.Synergy.PerfTools
         /// <summary>
         /// Passed as the DetectSizerVersion delegate above, and the search is case-sensitive. The
         /// prefix is 31 characters long, so starting at its index plus 32 skips the prefix and one
-        /// more character, then takes six. For "&lt;title&gt;Universal Database Sizer 10.2.1 x" the
+        /// more character, then takes the characters up to the next whitespace or '&lt;'. For "&lt;title&gt;Universal Database Sizer 10.2.1 x" the
         /// space is skipped and "10.2.1" is returned.
         /// </summary>
         private static string DetectSizerVersion(string documentText)
         {
             if (documentText.Contains("<title>Universal Database Sizer"))
             {
-                // Only the first occurrence of the title is used, and Substring throws
-                // ArgumentOutOfRangeException if fewer than six characters follow the skipped one.
-                return documentText.Substring(documentText.IndexOf("<title>Universal Database Sizer") + 33 - 1, 6);
+                // Only the first occurrence of the title is used, and the version runs to the next
+                // whitespace or '<', or to the end of the text if neither follows.
+                int start = documentText.IndexOf("<title>Universal Database Sizer") + 33 - 1;
+                int end = documentText.IndexOfAny(new[] { ' ', '<', '\t', '\r', '\n' }, start);
+                return end < 0 ? documentText.Substring(start) : documentText.Substring(start, end - start);
             }
             // Null means no version was found because the title text is absent.
             return null;
