@@ -286,8 +286,8 @@ namespace GaldaLor.Synergy.PerfTools
         private void AddDiskDistributionSubNodes(MyPortfolioNode diskDistributionNode, ExchangeSuggestedConfig suggestedConfig, int index)
         {
             MyPortfolioNodeFactory.Instance.createDataNode(diskDistributionNode, "nodeSuggestedConfigurationValue", GetCogIndex(), "Total Disks needed (Data + Parity)", suggestedConfig.TotalDisksNeededArray[index], suggestedConfig.TotalDisksNeededArray[index]);
-            MyPortfolioNodeFactory.Instance.createDataNode(diskDistributionNode, "nodeSuggestedConfigurationValue", GetCogIndex(), "Initial Shelves Estimate", suggestedConfig.InitialShelvesEstimateArray[index], suggestedConfig.TotalDisksNeededArray[index]);
-            MyPortfolioNodeFactory.Instance.createDataNode(diskDistributionNode, "nodeSuggestedConfigurationValue", GetCogIndex(), "Disks Determined by", suggestedConfig.DisksDeterminedByArray[index], suggestedConfig.TotalDisksNeededArray[index]);
+            MyPortfolioNodeFactory.Instance.createDataNode(diskDistributionNode, "nodeSuggestedConfigurationValue", GetCogIndex(), "Initial Shelves Estimate", suggestedConfig.InitialShelvesEstimateArray[index], suggestedConfig.InitialShelvesEstimateArray[index]);
+            MyPortfolioNodeFactory.Instance.createDataNode(diskDistributionNode, "nodeSuggestedConfigurationValue", GetCogIndex(), "Disks Determined by", suggestedConfig.DisksDeterminedByArray[index], suggestedConfig.DisksDeterminedByArray[index]);
         }
 
         /// <summary>
