@@ -306,7 +306,7 @@ namespace GaldaLor.Synergy.PerfTools
 				// header nodes never reach the request.
 				if(label.StartsWith("dbSizerGlobals:"))
 				{
-					this.RehydrateStringBuilder.Append(myPortfolioNode.TextData);
+					this.RehydrateStringBuilder.Append(System.Security.SecurityElement.Escape(myPortfolioNode.TextData));
 				}
 			}
 			this.RehydrateStringBuilder.Append("</value></param></params></sizing_input></sizing_data></sizing></xmlapi>");

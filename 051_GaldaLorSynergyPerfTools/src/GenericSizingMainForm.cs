@@ -37,8 +37,9 @@ namespace GaldaLor.Synergy.PerfTools
         private IPluginContext owner;
         /// <summary>
         /// Maps unique key to saved value and is filled while saved state is turned into replay
-        /// XML; CreateSelectionNodes compares current values against it to decide whether anything
-        /// changed. Only the first value seen for a key is kept.
+        /// XML, then updated after each write to the host; CreateSelectionNodes compares current
+        /// values against it to decide whether anything changed. While filling from saved state,
+        /// only the first value seen for a key is kept.
         /// </summary>
         private Hashtable inputsSavedInResult = new Hashtable();
         /// <summary>
@@ -276,6 +277,7 @@ namespace GaldaLor.Synergy.PerfTools
         private void HandleBackButtonClick()
         {
             bbBack.Enabled = false;
+            RehydrateStringBuilder = new StringBuilder();
             Rehdyrate(PortfolioDataRootNode);
             Rehydrate();
         }
@@ -576,6 +578,10 @@ namespace GaldaLor.Synergy.PerfTools
         private void CopyToMyPortfolio()
         {
             owner.SerializedPluginState = PortfolioDataRootNode.toXML(String.Empty);
+            foreach (string[] data in VisibleElementList)
+            {
+                InputsSavedInResult[data[3]] = data[3].StartsWith("synergySpl") ? data[4] : data[2];
+            }
         }
 
         private com.galdalor.pelnevan.synergy.pluginAPI.MyPortfolioDataRootNode dataRootNode;
@@ -833,6 +839,11 @@ namespace GaldaLor.Synergy.PerfTools
         /// </summary>
         private bool IsVisible(HtmlElement inputElement)
         {
+            if (inputElement == null)
+            {
+                // walked past the document root without finding anything hidden
+                return true;
+            }
             string inputElementStyle = inputElement.Style;
             if (inputElement.TagName == "FORM")
             {
@@ -928,7 +939,7 @@ namespace GaldaLor.Synergy.PerfTools
         /// <summary>
         /// Wraps the leaf nodes of all user-selection groups in the xmlapi, sizing, sizing_data,
         /// sizing_input and params envelope that Rehydrate posts. It appends to whatever the
-        /// builder already holds; PrepareSelections is where a fresh builder is made.
+        /// builder already holds; PrepareSelections and HandleBackButtonClick make a fresh builder.
         /// </summary>
         protected virtual void Rehdyrate(MyPortfolioDataRootNode data)
         {
@@ -998,14 +1009,14 @@ namespace GaldaLor.Synergy.PerfTools
                                 foreach (string value in multiValues)
                                 {
                                     RehydrateStringBuilder.Append("<value>");
-                                    RehydrateStringBuilder.Append(value);
+                                    RehydrateStringBuilder.Append(System.Security.SecurityElement.Escape(value));
                                     RehydrateStringBuilder.Append("</value>");
                                 }
                             }
                             else
                             {
                                 RehydrateStringBuilder.Append("<value>");
-                                RehydrateStringBuilder.Append(parameterValue);
+                                RehydrateStringBuilder.Append(System.Security.SecurityElement.Escape(parameterValue));
                                 RehydrateStringBuilder.Append("</value>");
                             }
                             RehydrateStringBuilder.Append("</param>");
