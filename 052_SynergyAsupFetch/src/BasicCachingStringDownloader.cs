@@ -29,8 +29,8 @@ namespace Synergy.AsupFetch
         {
             try {
                 return webClient.DownloadString(address);
-            } catch (Exception e) {
-                throw new Exception(e.Message);
+            } catch (Exception) {
+                throw;
             }
         }
     }
