@@ -2,8 +2,8 @@
  * Gathers sections from several providers, filters them, then loads their content one by one while
  * raising a progress event. Providers are added first with AddConfiguredProvider. Load builds the
  * full list of wanted sections for all providers before it fetches any content, so the expected
- * total is known for every progress report. Cancellation is polled through the
- * TellsMeWhetherToCancel callback before each section.
+ * total is known for every progress report. Cancellation, by Cancel or through the
+ * TellsMeWhetherToCancel callback, is polled before each section.
  */
 using System;
 using System.Collections.Generic;
@@ -38,7 +38,8 @@ namespace Synergy.AsupFetch
             foreach (FetchedAsupSectionDetail detail in fetchedSections) {
                 // Polled before each section. Returning true stops loading, and the returned list
                 // still holds entries whose Content is null for the sections not reached.
-                if (TellsMeWhetherToCancel != null && TellsMeWhetherToCancel()) {
+                if (Cancelled || (TellsMeWhetherToCancel != null && TellsMeWhetherToCancel())) {
+                    Cancelled = true;
                     break;
                 }
                 
@@ -121,7 +122,7 @@ namespace Synergy.AsupFetch
         
         public event EventHandler<ProgressEventArgs> ProgressReported;
         /// <summary>
-        /// Optional; when it is null, Load never stops early.
+        /// Optional; when it is null, only Cancel stops Load early.
         /// </summary>
         public Func<bool> TellsMeWhetherToCancel { get; set; }
         
