@@ -101,9 +101,9 @@ namespace Pelberia.AsupFetch
 
         protected override string GetShortUserFriendlyIdentifier()
         {
-            // Gives the parent path: "C:\bundles\case1" yields "C:\bundles", but with a trailing
-            // separator it yields the folder itself.
-            return Path.GetDirectoryName(FolderPath);
+            // Gives the folder's own name: "C:\bundles\case1" yields "case1", with or without a
+            // trailing separator.
+            return new DirectoryInfo(FolderPath).Name;
         }
 
         protected override DateTime GetGenerationDate()
