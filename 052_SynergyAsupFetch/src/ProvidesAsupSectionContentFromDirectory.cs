@@ -83,8 +83,8 @@ namespace Synergy.AsupFetch
         
         protected override String GetShortUserFriendlyIdentifier()
         {
-            // Returns the folder path with its last component removed.
-            return Path.GetDirectoryName(FolderPath);
+            // Returns the last component of the folder path.
+            return Path.GetFileName(FolderPath);
         }
         
         protected override DateTime GetGenerationDate()
