@@ -43,7 +43,7 @@ namespace Synergy.AsupFetch
         {
             // An unknown name gives null rather than throwing.
             if (sectionPathMap.ContainsKey(name)) {
-                using (FileStream sectionStream = new FileStream(sectionPathMap[name], FileMode.Open, FileAccess.Read)) {
+                using (FileStream sectionStream = new FileStream(sectionPathMap[name], FileMode.Open, FileAccess.Read, FileShare.ReadWrite)) {
                     using (StreamReader reader = new StreamReader(sectionStream)) {
                         return reader.ReadToEnd();
                     }

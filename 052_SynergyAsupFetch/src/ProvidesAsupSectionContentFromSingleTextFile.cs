@@ -36,7 +36,7 @@ namespace Synergy.AsupFetch
             
             currentSectionName = null;
             currentSectionContent = new StringBuilder();
-            using (FileStream inputFileReader = File.Open(filename, FileMode.Open)) {
+            using (FileStream inputFileReader = File.Open(filename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)) {
                 using (StreamReader reader = new StreamReader(inputFileReader)) {
                     while (!reader.EndOfStream) {
                         String line = reader.ReadLine();

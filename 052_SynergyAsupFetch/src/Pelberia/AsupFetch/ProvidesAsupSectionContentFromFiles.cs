@@ -43,7 +43,7 @@ namespace Pelberia.AsupFetch
             {
                 // Opened read-only and read to the end on every call; a file deleted after the
                 // scan throws here.
-                using (FileStream fileStream = new FileStream(sectionPathMap[name], FileMode.Open, FileAccess.Read))
+                using (FileStream fileStream = new FileStream(sectionPathMap[name], FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
                 {
                     using (StreamReader streamReader = new StreamReader(fileStream))
                     {
