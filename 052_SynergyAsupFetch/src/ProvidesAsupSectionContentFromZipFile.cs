@@ -31,8 +31,8 @@ namespace Synergy.AsupFetch
 
         /// <summary>
         /// Any failure while reading, including the flag check below, is rethrown as
-        /// ArgumentException carrying ErrorMessage, so callers see one exception type for every bad
-        /// archive.
+        /// ArgumentException with the failure as its inner exception, so callers see one exception
+        /// type for every bad archive.
         /// </summary>
         private void ScanZipFileUpdatingCacheAndSettingErrorMessage(string filename)
         {
@@ -48,9 +48,9 @@ namespace Synergy.AsupFetch
                 if (!doesContainValidAsupFiles)
                     throw new ArgumentException(ErrorMessage);
             }
-            catch (Exception)
+            catch (Exception ex)
             {
-                throw new ArgumentException(ErrorMessage);
+                throw new ArgumentException(string.IsNullOrEmpty(ErrorMessage) ? ex.Message : ErrorMessage, ex);
             }
         }
 
