@@ -305,17 +305,17 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
         private ObservableCollection<DriveSummary> diskModelSelections;
 
         /// <summary>
-        /// Treats the requested number as TiB, converts it to GiB and asks for the fewest drives
+        /// Treats the requested number as TB, converts it to GiB and asks for the fewest drives
         /// giving that capacity with the selected RAID type. Spares are zeroed so only live drives
         /// count, and the result is capped at the available maximum.
         /// </summary>
         private void SetDiskQuantityBasedOnRequestedSize()
         {
-            DriveCountSummary driveCountSummary = PerformsRAIDCalculations.FewestLiveDrivesSatisfyingCapacityRequirementBasedOnRaidType(SelectedDrive, (GiB)(TiB)(decimal)requestedAggregateSize, System.BoundPlatformIfKnown, aggregateLimiter.SelectedRaidType, 1);
+            DriveCountSummary driveCountSummary = PerformsRAIDCalculations.FewestLiveDrivesSatisfyingCapacityRequirementBasedOnRaidType(SelectedDrive, (GiB)(TiB)(TB)(decimal)requestedAggregateSize, System.BoundPlatformIfKnown, aggregateLimiter.SelectedRaidType, 1);
 
             driveCountSummary.PolicyBasedSpareCount = 0;
 
-            aggregateLimiter.SelectedDriveCount = driveCountSummary.TotalCount > GetMaximumDrivesCountAvailable() ? GetMaximumDrivesCountAvailable() : driveCountSummary.TotalCount;
+            this.SelectedDriveCount = Math.Min(SyncMirrored ? driveCountSummary.TotalCount * 2 : driveCountSummary.TotalCount, GetMaximumDrivesCountAvailable());
             ((IHaveOnPropertyChangedMethod)this).OnPropertyChanged("SelectedDriveCount");
         }
 
@@ -343,7 +343,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
             if (aggregate == null)
             {
                 AggregateLimiter = new AggregateLimitFinder(System.BoundPlatformIfKnown, selectedDrive);
-                aggregateLimiter.SelectedDriveCount = GetMaximumDrivesCountAvailable();
+                this.SelectedDriveCount = GetMaximumDrivesCountAvailable();
             }
             else
             {
@@ -635,7 +635,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
                 if (aggregateLimiter == null)
                 {
                     AggregateLimiter = new AggregateLimitFinder(System.BoundPlatformIfKnown, selectedDrive);
-                    aggregateLimiter.SelectedDriveCount = GetMaximumDrivesCountAvailable();
+                    this.SelectedDriveCount = GetMaximumDrivesCountAvailable();
                 }
                 else
                 {
@@ -647,11 +647,11 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
                     };
                     // Must run after the new limiter is assigned, since the maximum reads its
                     // largest possible count.
-                    aggregateLimiter.SelectedDriveCount = GetMaximumDrivesCountAvailable();
+                    this.SelectedDriveCount = GetMaximumDrivesCountAvailable();
                     
                     // The previous count survives only when it is below the new maximum. Example:
                     // a saved 30 with a new maximum of 24 gives 24, and a saved 12 stays 12.
-                    if (savedSelectedDriveCount < GetMaximumDrivesCountAvailable())
+                    if (savedSelectedDriveCount < aggregateLimiter.SelectedDriveCount)
                     {
                         aggregateLimiter.SelectedDriveCount = savedSelectedDriveCount;
                     }
@@ -748,7 +748,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
                 MessageBox.Show("Please select Drive first");
                 return;
             }
-            aggregateLimiter.SelectedDriveCount = GetMaximumDrivesCountAvailable();
+            this.SelectedDriveCount = GetMaximumDrivesCountAvailable();
             this.requestedAggregateSize = (int)(decimal)(WrappedDecimal)(TB)(TiB)AggregateSummary.AggregateSize;
             ((IHaveOnPropertyChangedMethod)this).OnPropertyChanged("RequestedAggregateSize");
             ((IHaveOnPropertyChangedMethod)this).OnPropertyChanged("SelectedDriveCount");
@@ -812,13 +812,13 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
         }
 
         /// <summary>
-        /// Disabled once the limiter's count already equals the available maximum.
+        /// Disabled once the displayed count already equals the available maximum.
         /// </summary>
         public bool IsMaxSizeAggregateEnabled
         {
             get
             {
-                if (aggregateLimiter.SelectedDriveCount != GetMaximumDrivesCountAvailable())
+                if (this.SelectedDriveCount != GetMaximumDrivesCountAvailable())
                     return true;
                 return false;
             }
@@ -826,8 +826,8 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
 
         /// <summary>
         /// The estimate uses the balanced effective RAID size, the displayed drive count and snap
-        /// reserve as a proportion. Any exception in the calculation yields null, and with no drive
-        /// selected an all-zero summary is returned.
+        /// reserve as a proportion. Any exception in the calculation, or no drive selected, yields
+        /// an all-zero summary.
         /// </summary>
         public AggregateDriveCountAndCapacitySummary AggregateSummary
         {
@@ -846,7 +846,12 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
                     }
                     catch
                     {
-                        return null;
+                        return new AggregateDriveCountAndCapacitySummary()
+                        {
+                            DriveCountSummary = new DriveCountSummary(0, 0),
+                            AggregateSize = (GiB)0m,
+                            SnapReserveSize = (GiB)0m
+                        };
                     }
                 }
                 else
@@ -897,7 +902,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
             set
             {
                 aggregateLimiter.SelectedAggregateType = value ? AggregateType.B32 : AggregateType.B64;
-                aggregateLimiter.SelectedDriveCount = GetMaximumDrivesCountAvailable();
+                this.SelectedDriveCount = GetMaximumDrivesCountAvailable();
             }
         }
 
@@ -1023,7 +1028,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
                 // fraction is truncated.
                 this.SnapReservePercent = (int)(this.Aggregate.SnapReserve * 100);
                 syncMirrored = this.Aggregate.IsSyncMirrored;
-                Header = "Editing Aggregate: " + this.AggregateName;
+                Header = "Editing Aggregate: " + aggregate.Name;
                 Aggregate = aggregate;
                 // GetAllDisks groups equal summaries, so at most one entry matches, as
                 // SingleOrDefault requires; when no entry matches the field stays null.
