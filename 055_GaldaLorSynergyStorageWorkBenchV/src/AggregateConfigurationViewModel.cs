@@ -157,6 +157,8 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
             ((IHaveOnPropertyChangedMethod)this).OnPropertyChanged("SnapReserve");
             ((IHaveOnPropertyChangedMethod)this).OnPropertyChanged("AggregateUsableSize");
             ((IHaveOnPropertyChangedMethod)this).OnPropertyChanged("DiskConfiguration");
+            ((IHaveOnPropertyChangedMethod)this).OnPropertyChanged("RootAggregateStr");
+            ((IHaveOnPropertyChangedMethod)this).OnPropertyChanged("EditDeleteVisible");
         }
 
         public void ResetCanEditAggregate()

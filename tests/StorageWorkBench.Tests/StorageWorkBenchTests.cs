@@ -324,7 +324,7 @@ namespace StorageWorkBench.Tests
 
             row.ResetValues(aggregates[1]);
             Assert.Equal(aggregates[1].Name, row.AggregateName);
-            Assert.Equal(new[] { "Aggregate", "AggregateName", "SyncMirrored", "SnapReserve", "AggregateUsableSize", "DiskConfiguration" }, changes);
+            Assert.Equal(new[] { "Aggregate", "AggregateName", "SyncMirrored", "SnapReserve", "AggregateUsableSize", "DiskConfiguration", "RootAggregateStr", "EditDeleteVisible" }, changes);
         }
 
         [Fact]
