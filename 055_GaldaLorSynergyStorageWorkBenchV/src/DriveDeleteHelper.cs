@@ -70,7 +70,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
 
             // Aggregates are recorded while the shelves still hold their drives, so the rebuild
             // below knows what to recreate.
-            var aggrRecords = GetAggregatesAffectedByDriveDeleting(shelfGroup.Shelves.ToList());
+            var aggrRecords = GetAggregatesAffectedByDriveDeleting(numberOfDeletedShelves > 0 ? shelfGroup.Shelves.Take(numberOfDeletedShelves).ToList() : shelfGroup.Shelves.ToList());
 
 
             RemoveShelfAndDrives(shelfGroup.Shelves.ToList(), numberOfDeletedShelves);
@@ -239,9 +239,9 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
         {
             if (aggrAutoSetting.AutoAggregateBuild)
             {
-                // In auto mode, drives held by auto-created aggregates count as available, since
-                // those aggregates are removed before reallocation.
-                return system.AllDrives.Where(d => d.PhysicalModelIfKnown.GetCapacitySummary().Equals(driveSummary)).Where(d => IsAggrAutoCreated(d.Aggregate)).Count();
+                // In auto mode, spare drives and drives held by auto-created aggregates count as
+                // available, since those aggregates are removed before reallocation.
+                return system.AllDrives.Where(d => d.PhysicalModelIfKnown.GetCapacitySummary().Equals(driveSummary)).Where(d => IsAggrAutoCreated(d.Aggregate) || d.Role.Equals("spare")).Count();
             }
 
             return system.AllDrives.Where(d => d.PhysicalModelIfKnown.GetCapacitySummary().Equals(driveSummary)).Where(d => d.Role.Equals("spare")).Count();
