@@ -362,6 +362,12 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
                                 // bound platform, the aggregate views are refreshed and the image
                                 // is reloaded.
                                 this.GetSupportedBoundPlatformBasedOnPlatformAndDrives(value, true);
+                                if (this.SelectedSystem.BoundPlatformIfKnown.Version.StartsWith("7.") && this.Has64BitAggr())
+                                {
+                                    resetSelection();
+                                    return;
+                                }
+
                                 this.AccomodateChangesRaisedByBoundPlatformUpdate();
                                 this.SelectedAggregates.UpdateAggregateViews();
                                 this.UpdateImage();
@@ -757,8 +763,8 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
                     if (internalShelves.Count() > 0)
                     {
                         // Compares the physical model of the first drive on the first embedded
-                        // shelf with the chosen model, so that shelf must hold at least one drive.
-                        if (internalShelves.FirstOrDefault().Drives.FirstOrDefault().PhysicalModelIfKnown.Equals(selectedDrive.DriveRow))
+                        // shelf with the chosen model; a shelf with no drive is replaced below.
+                        if (internalShelves.FirstOrDefault().Drives.FirstOrDefault() != null && internalShelves.FirstOrDefault().Drives.FirstOrDefault().PhysicalModelIfKnown.Equals(selectedDrive.DriveRow))
                         {
                             // Same drive model on the internal shelf: only the difference in count is added or removed.
                             diskNumberNeedToBeAdded = numberOfinternalDisks - internalShelves.FirstOrDefault().Drives.Count;
