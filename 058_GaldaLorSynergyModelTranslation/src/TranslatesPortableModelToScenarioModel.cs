@@ -586,7 +586,7 @@ namespace GaldaLor.Synergy.Model.Translation
             // set later in WireCardMap.
             var result = new Card  
             {
-                PartNumberMask = card.IsControllerIdNull() ? null : card.PartNumberMask,
+                PartNumberMask = card.PartNumberMask,
                 Slot = card.Slot
             };
             return result;
