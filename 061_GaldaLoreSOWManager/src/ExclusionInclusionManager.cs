@@ -126,9 +126,9 @@ namespace GaldaLor.eSOW.Manager
                 }
                 catch (Exception ex)
                 {
-                    // Any failure in loading is passed on to the caller, and the cache keeps the
-                    // empty table created above, so the next read returns that empty table instead
-                    // of retrying.
+                    // Any failure in loading is passed on to the caller, and the cache is cleared,
+                    // so the next read tries the load again.
+                    _exclusionDataTable = null;
                     throw ex;
                 }
             }
@@ -174,6 +174,7 @@ namespace GaldaLor.eSOW.Manager
                 }
                 catch (Exception ex)
                 {
+                    _assumptionDataTable = null;
                     throw ex;
                 }
             }
