@@ -139,7 +139,7 @@ namespace GaldaLor.eSOW.Manager
                         break;
                 }
             }
-            catch (Exception ex) { }
+            catch (Exception ex) { oCommon.WriteExceptionLog(ex, false); }
         }
 
         /// <summary>
@@ -175,11 +175,12 @@ namespace GaldaLor.eSOW.Manager
                             using (StreamReader oStream = new StreamReader(_fileName))
                             {
                                 // Queued files hold encrypted text as AddFileToQueue writes it.
-                                // The full path is passed as the name, and PostData keeps only the
-                                // part after the last backslash.
+                                // The full path, without the stamp after the last dot of its file
+                                // name, is passed as the name, and PostData keeps only the part
+                                // after the last backslash.
                                 string decryptedText = oStream.ReadToEnd();
                                 decryptedText = EncryptDecrypt.Decrypt(decryptedText);
-                                postd = PostData(decryptedText, _fileName);
+                                postd = PostData(decryptedText, _fileName.LastIndexOf('.') > _fileName.LastIndexOf('\\') ? _fileName.Substring(0, _fileName.LastIndexOf('.')) : _fileName);
                             }
                             // A file that fails stays in the folder and is logged, so it is
                             // retried at the next start, and the loop goes on to the remaining
@@ -307,7 +308,7 @@ namespace GaldaLor.eSOW.Manager
                 {
                     // AddFileToQueue takes a stream, so the string is wrapped in one; the using
                     // block disposes it after the queue file is written.
-                    using (Stream stream = new MemoryStream(System.Text.Encoding.ASCII.GetBytes(FileDataInString)))
+                    using (Stream stream = new MemoryStream(System.Text.Encoding.UTF8.GetBytes(FileDataInString)))
                     {
                         AddFileToQueue(stream, _fileName);
                     }
@@ -386,7 +387,7 @@ namespace GaldaLor.eSOW.Manager
 
                 HttpWebRequest objWebRequest;
 
-                objWebRequest = WebRequest.Create(AdminURL + "?timestamp=" + timeStamp + "&fileName=" + fileNameParts[fileNameParts.Length - 1] + "&ipAddress=" + ip) as HttpWebRequest;
+                objWebRequest = WebRequest.Create(AdminURL + "?timestamp=" + timeStamp + "&fileName=" + Uri.EscapeDataString(fileNameParts[fileNameParts.Length - 1]) + "&ipAddress=" + ip) as HttpWebRequest;
                 objWebRequest.Method = "POST";
                 objWebRequest.ContentType = "text/xml";
                 objWebRequest.CookieContainer = new CookieContainer();
@@ -396,13 +397,16 @@ namespace GaldaLor.eSOW.Manager
                 StreamWriter myWriter = new StreamWriter(objWebRequest.GetRequestStream());
                 myWriter.Write(strPostData);
                 myWriter.Close();
-                HttpWebResponse response = (HttpWebResponse)objWebRequest.GetResponse();
-                CookieCollection cookies = response.Cookies;
-                Stream dataStream = response.GetResponseStream();
-                StreamReader sr = new StreamReader(dataStream, Encoding.UTF8);
-                string str = sr.ReadToEnd();
-                // Closed at once: an open response holds one of the two connections a host is allowed.
-                response.Close();
+                string str;
+                using (HttpWebResponse response = (HttpWebResponse)objWebRequest.GetResponse())
+                {
+                    CookieCollection cookies = response.Cookies;
+                    Stream dataStream = response.GetResponseStream();
+                    using (StreamReader sr = new StreamReader(dataStream, Encoding.UTF8))
+                    {
+                        str = sr.ReadToEnd();
+                    }
+                }
                 // The server reports success with a body of exactly "1". Any other body is logged
                 // as an exception message, and the method returns false.
                 if (str == "1")
@@ -445,12 +449,11 @@ namespace GaldaLor.eSOW.Manager
                     CreateDirectory(dirPath);
                 }
 
-                // Example: "C:\Out\Plan.v2.xml" becomes "Plan.v2.xml", then "Plan", so the queued
-                // file is PendingFiles\Plan followed by the tStamp digits, with no extension.
+                // Example: "C:\Out\Plan.v2.xml" becomes "Plan.v2.xml", so the queued file is
+                // PendingFiles\Plan.v2.xml followed by a dot and the tStamp digits.
                 string[] nameParts = _fileName.Split('\\');
                 string tempFileName = nameParts[nameParts.Length - 1];
-                nameParts = tempFileName.Split('.');
-                string finalFileName = dirPath + "\\" + nameParts[0] + tStamp;
+                string finalFileName = dirPath + "\\" + tempFileName + "." + tStamp;
                 // The content is encrypted, so PostFileOnStart must decrypt it before posting. If
                 // this method fails, the error is only logged and the content is not queued.
                 string xmlData = EncryptDecrypt.Encrypt(oStream.ReadToEnd());
