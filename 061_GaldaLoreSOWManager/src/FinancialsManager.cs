@@ -667,6 +667,7 @@ namespace GaldaLor.eSOW.Manager
             dtExpense.Columns.Add("total_expenses", typeof(String));
 
             // The per-type table is rebuilt from scratch on every call.
+            FinancialInfo.projecttypeexpenseDataTable dtSavedTypeExpense = (FinancialInfo.projecttypeexpenseDataTable)FinancialInfo.projecttypeexpense.Copy();
             FinancialInfo.projecttypeexpense.Rows.Clear();
             int iCounter = 1;
             DataRow drExpense;
@@ -681,7 +682,7 @@ namespace GaldaLor.eSOW.Manager
                     drExpense["id"] = iCounter;
                     // The id is compared without quotes, so expense type ids must read as numbers
                     // in a filter expression.
-                    drPrjTypeExpense = (FinancialInfo.projecttypeexpenseRow[])FinancialInfo.projecttypeexpense.Select("expensetype_id = " + drExpenseType.id);
+                    drPrjTypeExpense = (FinancialInfo.projecttypeexpenseRow[])dtSavedTypeExpense.Select("expensetype_id = " + drExpenseType.id);
                     drExpense["expense_type"] = drExpenseType.type;
                     drExpense["percentage"] = "%";
                     if (drPrjTypeExpense.Length > 0)
