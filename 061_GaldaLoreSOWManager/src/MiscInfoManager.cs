@@ -41,9 +41,9 @@ namespace GaldaLor.eSOW.Manager
                 resManager = new ResourceManager(resourceName,
                 myAssembly);
 
-                Stream s = myAssembly.GetManifestResourceStream(resourceName);
-                ResourceReader resReader = new ResourceReader(s);
-
+                using (Stream s = myAssembly.GetManifestResourceStream(resourceName))
+                using (ResourceReader resReader = new ResourceReader(s))
+                {
                 IDictionaryEnumerator enumerator =
                 resReader.GetEnumerator();
 
@@ -52,6 +52,7 @@ namespace GaldaLor.eSOW.Manager
                     // ToString turns each value into text, so the list holds one string per
                     // resource entry.
                     resourceList.Add(enumerator.Value.ToString());
+                }
                 }
 
                 return resourceList;
