@@ -105,10 +105,9 @@ namespace GaldaLor.eSOW.Manager
                 else if (Common.projectSource == GaldaLor.eSOW.Library.Enumerations.ProjectSource.XML)
                 {
                     string strZoneXml = EncryptDecrypt.DecryptFile(ZONE_FILE_PATH);
-                    // The decrypted text is turned back into ASCII bytes so ReadXml can parse it
-                    // from a stream; any character outside ASCII becomes a question mark.
-                    byte[] strBytes = System.Text.Encoding.ASCII.GetBytes(strZoneXml);
-                    MemoryStream streamZoneXml = new MemoryStream(strBytes);
+                    // The decrypted text is read through a text reader so ReadXml can parse it
+                    // with every character kept as decrypted.
+                    StringReader streamZoneXml = new StringReader(strZoneXml);
                     using (streamZoneXml)
                     {
                         _dtZone.ReadXml(streamZoneXml);
@@ -160,8 +159,7 @@ namespace GaldaLor.eSOW.Manager
                 {
                     _solutionTypeDT = new solutions.solutionDataTable();
                     string strSolutionXml = EncryptDecrypt.DecryptFile(SOLUTION_FILE_PATH);
-                    byte[] strBytes = System.Text.Encoding.ASCII.GetBytes(strSolutionXml);
-                    MemoryStream streamSolutionXml = new MemoryStream(strBytes);
+                    StringReader streamSolutionXml = new StringReader(strSolutionXml);
                     using (streamSolutionXml)
                     {
                         _solutionTypeDT.ReadXml(streamSolutionXml);
