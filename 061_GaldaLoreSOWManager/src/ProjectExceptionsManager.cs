@@ -62,8 +62,14 @@ namespace GaldaLor.eSOW.Manager
 
                 xslt.Load(ProjectExceptionXsltPath, settings, null);
                 sw = new StreamWriter(fileName);
-                xslt.Transform(xml, args, sw);
-                sw.Close();
+                try
+                {
+                    xslt.Transform(xml, args, sw);
+                }
+                finally
+                {
+                    sw.Close();
+                }
                 sw = null;
                 xslt = null;
                 xml = null;
