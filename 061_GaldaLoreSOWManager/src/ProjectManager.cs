@@ -439,16 +439,19 @@ namespace GaldaLor.eSOW.Manager
                                 detailNode = subtaskNode.SelectSingleNode("uom");
                                     attribute = document.CreateAttribute("edit_flag");
                                     attribute.Value = "true";                                
+                                    if (detailNode != null)
                                     detailNode.Attributes.Append(attribute);
 
                                     detailNode = subtaskNode.SelectSingleNode("desc_short");
                                         attribute = document.CreateAttribute("edit_flag");
                                         attribute.Value = "true";
+                                    if (detailNode != null)
                                     detailNode.Attributes.Append(attribute);
 
                                     detailNode = subtaskNode.SelectSingleNode("desc_long");
                                         attribute = document.CreateAttribute("edit_flag");
                                         attribute.Value = "true";
+                                    if (detailNode != null)
                                     detailNode.Attributes.Append(attribute);                              
                             }
                         }
@@ -494,6 +497,7 @@ namespace GaldaLor.eSOW.Manager
                         if (detailNode != null && detailNode.InnerText == "ADHOC")
                         {
                             detailNode = deliverableNode.SelectSingleNode("desc");
+                            if (detailNode == null) continue;
                             attribute = document.CreateAttribute("edit_flag");                            
                             attribute.Value = "true";
                             detailNode.Attributes.Append(attribute);                            
