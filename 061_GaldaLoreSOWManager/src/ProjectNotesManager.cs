@@ -136,10 +136,12 @@ namespace GaldaLor.eSOW.Manager
                 oXslSettings.EnableDocumentFunction = true;
                 oTransform.Load(Project_Notes_Xslt_File_Path, oXslSettings, null);
                 // The writer creates the file or overwrites an existing one at the given path.
-                sw = new StreamWriter(_filePath);
-                oTransform.Transform(oDataDoc, oXslArg, sw);
-                sw.Close();
-                sw = null;
+                using (sw = new StreamWriter(_filePath))
+                {
+                    oTransform.Transform(oDataDoc, oXslArg, sw);
+                    sw.Close();
+                    sw = null;
+                }
                 oTransform = null;
                 oDataDoc = null;
                 return true;
