@@ -4,7 +4,7 @@
  * by decrypting its file and parsing the XML, then cached until the setter replaces it. Find, list
  * and save calls all go through those cached tables, and every save or deliverable removal
  * rewrites the whole file from the table. Removing a subtask instead reads the file into a fresh
- * table and leaves the cache as it was.
+ * table and then drops the row from the cache as well.
  */
 using System;
 using System.IO;
@@ -99,9 +99,8 @@ namespace GaldaLor.eSOW.Manager
             // An empty decrypted string means nothing is stored, and the empty table is returned.
             if (s != "")
             {
-                // Encoding.ASCII turns every character above 127 into '?', so the XML is parsed
-                // from 7-bit text.
-                byte[] byteArray = Encoding.ASCII.GetBytes(s);     
+                // Encoding.UTF8 keeps every character, so the XML is parsed from the full text.
+                byte[] byteArray = Encoding.UTF8.GetBytes(s);     
                 MemoryStream Rfilestream = new MemoryStream(byteArray);        
                 using (Rfilestream)
                 {
@@ -158,6 +157,7 @@ namespace GaldaLor.eSOW.Manager
             }
             // The whole table is written back, not just this row.
             AdHocLibrarySubTaskDS.WriteXml(this.ADHOC_SUBTASK_FILE_PATH);
+            _Success = true;
             return _Success;
         }
 
@@ -165,8 +165,8 @@ namespace GaldaLor.eSOW.Manager
         {
             bool _bSuccess = false;
             string _strAdHocSubTasksFilePath = ADHOC_SUBTASK_FILE_PATH;
-            // Works on a fresh table read straight from the file, not on the cache, so
-            // AdHocLibrarySubTaskDS still holds the row until it is reloaded.
+            // Works on a fresh table read straight from the file; the row is then also dropped
+            // from AdHocLibrarySubTaskDS so a later save does not write it back.
             GaldaLor.eSOW.Schema.wbs.subtaskDataTable dsTemp = new GaldaLor.eSOW.Schema.wbs.subtaskDataTable();
             dsTemp.ReadXml(_strAdHocSubTasksFilePath);
             if (dsTemp.Rows.Find(Row.id) != null)
@@ -177,6 +177,9 @@ namespace GaldaLor.eSOW.Manager
                 itemRow.Delete();
                 dsTemp.AcceptChanges();
                 dsTemp.WriteXml(_strAdHocSubTasksFilePath);
+                GaldaLor.eSOW.Schema.wbs.subtaskRow cachedRow = dsAdhocLibrarySubTask == null ? null : dsAdhocLibrarySubTask.FindByid(Row.id);
+                if (cachedRow != null)
+                    dsAdhocLibrarySubTask.Rows.Remove(cachedRow);
                  _bSuccess = true;
             }
 
@@ -198,6 +201,7 @@ namespace GaldaLor.eSOW.Manager
                 AdHocLibraryDeliverableDT.LoadDataRow(adHocDeliverable.ItemArray, LoadOption.OverwriteChanges);
             }
             AdHocLibraryDeliverableDT.WriteXml(this.ADHOC_DELIIVERABLE_FILE_PATH);
+            _Success = true;
             return _Success;
         }
 
@@ -248,7 +252,7 @@ namespace GaldaLor.eSOW.Manager
                     string s = EncryptDecrypt.DecryptFile(this.ADHOC_DELIIVERABLE_FILE_PATH);
                     if (s != "")
                     {
-                        byte[] byteArray = Encoding.ASCII.GetBytes(s);
+                        byte[] byteArray = Encoding.UTF8.GetBytes(s);
                         MemoryStream Rfilestream = new MemoryStream(byteArray);
                         using (Rfilestream)
                         {
