@@ -162,7 +162,7 @@ namespace GaldaLor.eSOW.Manager
                 {
                     try
                     {
-                        xmlWBS = new System.Xml.XmlDocument();
+                        XmlDocument loadedDoc = new System.Xml.XmlDocument();
                         // In database mode the loaded dataset is serialised with GetXml and
                         // reparsed; a null result leaves the document empty.
                         if (Common.projectSource == Enumerations.ProjectSource.DB)
@@ -170,7 +170,7 @@ namespace GaldaLor.eSOW.Manager
                             wbs wbsDS= eSOW.DataAccessComponent.ResourceLoader.LoadWBSDataManagerBasics();
                             if (wbsDS != null)
                             {
-                                xmlWBS.LoadXml(wbsDS.GetXml());
+                                loadedDoc.LoadXml(wbsDS.GetXml());
                             }
                         }
                         else if (Common.projectSource == Enumerations.ProjectSource.XML)
@@ -182,9 +182,10 @@ namespace GaldaLor.eSOW.Manager
                                 MemoryStream stream = new MemoryStream(byteArray);
                             using (stream)
                             {
-                                     xmlWBS.Load(stream);
+                                     loadedDoc.Load(stream);
                             }
                         }
+                        xmlWBS = loadedDoc;
 
 
 
@@ -234,7 +235,8 @@ namespace GaldaLor.eSOW.Manager
                     }
                     catch (NotSupportedException ex)
                     {
-
+                        Exception newEx = new Exception("File path (" + WBS_FILE_PATH + ") is not supported.", ex);
+                        throw newEx;
                     }
                     catch (System.Security.SecurityException ex)
                     {
@@ -264,8 +266,8 @@ namespace GaldaLor.eSOW.Manager
                 if (this.dtAdhocSubTask == null)
                 {
                     this.dtAdhocSubTask = new wbs.subtaskDataTable();
-                    dtAdhocSubTask.sourceColumn.DefaultValue = Enumerations.ScopeItemSource.AdHocSubTask;
                     dtAdhocSubTask = _manager.User_Data_Manager.AdHocLibrarySubTaskDS;
+                    dtAdhocSubTask.sourceColumn.DefaultValue = Enumerations.ScopeItemSource.AdHocSubTask;
                 }
 
                 return dtAdhocSubTask;
@@ -721,6 +723,8 @@ namespace GaldaLor.eSOW.Manager
                             // file is written, so other subtask rows, including merged library
                             // rows, are not written to the file; nothing is written when no row
                             // matches.
+                            try
+                            {
                             dsWBS.subtask.Rows.Clear();
                             dsWBS.subtask.Merge(dtLBE);
                             dsWBS.subtask.AcceptChanges();
@@ -740,11 +744,16 @@ namespace GaldaLor.eSOW.Manager
                                     System.IO.File.WriteAllText(WBS_FILE_PATH, sXMLToSave);
                                 }
                             }
+                            isWriteSuccess = true;
+                            }
+                            finally
+                            {
                             // Puts back the copied full subtask pool so the in-memory catalogue is
                             // the same after the save as before it.
                             dsWBS.subtask.Rows.Clear();
                             dsWBS.subtask.Merge(dtPoolSubtasks);
                             dsWBS.subtask.AcceptChanges();
+                            }
 
 
                         }
@@ -789,6 +798,7 @@ namespace GaldaLor.eSOW.Manager
                             System.IO.File.WriteAllText(WBS_FILE_PATH, sXMLToSave);
                         }
                     }
+                    isWriteSuccess = true;
                 }
                 return isWriteSuccess;
 
@@ -816,10 +826,9 @@ namespace GaldaLor.eSOW.Manager
                         xDocZeroLevelText = new System.Xml.XmlDocument();
 
                         String decText = EncryptDecrypt.DecryptFile(_manager.User_Data_Manager.ADHOC_SUBTASK_FILE_PATH);
-                        // The decrypted text is encoded as ASCII bytes before parsing;
-                        // Encoding.ASCII replaces any character outside ASCII with a question
-                        // mark.
-                        byte[] byteArray = Encoding.ASCII.GetBytes(decText);
+                        // The decrypted text is turned back into UTF-16 bytes so
+                        // XmlDocument.Load can read it from a stream.
+                        byte[] byteArray = Encoding.Unicode.GetBytes(decText);
 
                         MemoryStream stream = new MemoryStream(byteArray);
                         using (stream)
