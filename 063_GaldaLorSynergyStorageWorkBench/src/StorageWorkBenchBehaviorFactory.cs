@@ -37,7 +37,13 @@ namespace GaldaLor.Synergy.StorageWorkBench
             {
                 mySetting = new StorageWorkbenchSettings();
             }
-            mySetting.SettingChanged += PerserveSetting;
+            StorageWorkbenchSettings wiredSetting = mySetting;
+            wiredSetting.SettingChanged += (s, e) =>
+            {
+                mySetting = wiredSetting;
+                pluginOwner = owner;
+                PerserveSetting(s, e);
+            };
             swbModel = new SWBWorkspaceViewModel(scenarioModel, mySetting);
             mainView.DataContext = swbModel;
             // Reading Instance creates the dialog handler on first use, which registers its
@@ -58,8 +64,8 @@ namespace GaldaLor.Synergy.StorageWorkBench
         }
 
         /// <summary>
-        /// Both fields are static, so each wiring replaces them, and PerserveSetting writes the
-        /// most recently wired settings to the most recently wired owner.
+        /// Both fields are static, so each wiring replaces them; each view's handler points them
+        /// at its own settings and owner before PerserveSetting writes them.
         /// </summary>
         private static StorageWorkbenchSettings mySetting;
         private static IPluginContext pluginOwner;
