@@ -69,12 +69,15 @@ namespace GaldaLor.Synergy.Core.Aspects
         {
             // Fills the cache on first use of a property, so the attribute lookup runs once per
             // PropertyInfo.
-            if (allAffectedPropertyNames.ContainsKey(propertyInfo) == false)
+            lock (allAffectedPropertyNames)
             {
-                allAffectedPropertyNames[propertyInfo] = GetAllAffectedPropertyNamesFromScratch(propertyInfo);
-            }
+                if (allAffectedPropertyNames.ContainsKey(propertyInfo) == false)
+                {
+                    allAffectedPropertyNames[propertyInfo] = GetAllAffectedPropertyNamesFromScratch(propertyInfo);
+                }
 
-            return allAffectedPropertyNames[propertyInfo];
+                return allAffectedPropertyNames[propertyInfo];
+            }
         }
 
         private static IEnumerable<string> GetAllAffectedPropertyNamesFromScratch(PropertyInfo propertyInfo)
@@ -108,11 +111,11 @@ namespace GaldaLor.Synergy.Core.Aspects
         [IntroduceMember(Visibility = Visibility.Family, IsVirtual = true, OverrideAction = MemberOverrideAction.Ignore)]
         public void OnPropertyChanged(string propertyName)
         {
-            // Reading the field into a local first is not done here, so the handler list is read
-            // twice.
-            if (_mPropertyChanged != null)
+            // The field is read into a local first, so the handler list is read once.
+            PropertyChangedEventHandler handler = _mPropertyChanged;
+            if (handler != null)
             {
-                _mPropertyChanged(this.Instance, new PropertyChangedEventArgs(propertyName));
+                handler(this.Instance, new PropertyChangedEventArgs(propertyName));
             }
         }
 
