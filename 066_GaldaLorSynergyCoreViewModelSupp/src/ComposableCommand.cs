@@ -3,7 +3,7 @@
  * that raises PropertyChanged. The watching constructor reads that property once by reflection to
  * seed a cached flag, then subscribes. Later notifications for the property refresh the cache and
  * raise CanExecuteChanged only when the value actually flips. CanExecute returns the cached flag,
- * and Execute picks a delegate by whether a parameter is passed.
+ * and Execute calls whichever delegate the command was built with.
  */
 using System;
 using System.ComponentModel;
@@ -99,9 +99,9 @@ namespace GaldaLor.Synergy.Core.ViewModelSupport
 
         public void Execute(object parameter)
         {
-            // A null parameter goes to the parameterless action, and any other value goes to the
-            // action that takes it.
-            if (null == parameter)
+            // A command built from a parameterless action ignores the parameter, and any other
+            // command passes it to the action that takes it.
+            if (null == this.executeWithParam)
             {
                 this.execute();
             }
@@ -117,8 +117,9 @@ namespace GaldaLor.Synergy.Core.ViewModelSupport
 
         private void ViewModel_PropertyChanged(object sender, PropertyChangedEventArgs args)
         {
-            // Only notifications naming the watched property matter, and all others are ignored.
-            if (args.PropertyName.Equals(canExecutePropertyName))
+            // Only notifications naming the watched property, or all properties, matter, and all
+            // others are ignored.
+            if (string.IsNullOrEmpty(args.PropertyName) || args.PropertyName.Equals(canExecutePropertyName))
             {
                 var currentValueOfWatchedProperty = this.CurrentValueOfWatchedProperty;
                 // Comparing with the cached flag means a flip from true to false fires the event
