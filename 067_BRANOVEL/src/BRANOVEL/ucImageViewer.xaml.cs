@@ -121,8 +121,8 @@ namespace BRANOVEL
             try
             {
 
-                // After this the folder always ends in a backslash.
-                if(!DefaultImageFolder.EndsWith("\\"))
+                // After this a non-blank folder always ends in a backslash.
+                if(DefaultImageFolder.Trim() != "" && !DefaultImageFolder.EndsWith("\\"))
                 {
                     DefaultImageFolder=DefaultImageFolder+"\\";
                 }
@@ -131,6 +131,7 @@ namespace BRANOVEL
                 // index -1, which sets CurrentImageIndex to -1 and the page box to "0"; the page
                 // box handler ignores 0.
                 listBox1.Items.Clear();
+                TotalImages = 0;
                 if (DefaultImageFolder.Trim() != "")
                 {
                     string SearchCriteria="";
@@ -213,13 +214,10 @@ namespace BRANOVEL
             catch (Exception ex)
             {
                 MessageBox.Show("There is some problem in the sectional. Please contact system Admin.\n" + ex.Message.ToString());
-                // The thumbnails are removed; AllImages keeps its length, but Array.Clear sets
-                // every entry to null.
+                // The thumbnails and the pages are dropped, so nothing is left to show or print.
                 listBox1.Items.Clear();
-                if (AllImages != null)
-                {
-                    Array.Clear(AllImages, 0, AllImages.Length);
-                }
+                TotalImages = 0;
+                AllImages = null;
             }
         }
 
@@ -330,7 +328,8 @@ namespace BRANOVEL
                 PrintDialog pd = new PrintDialog();
                 if (pd.ShowDialog() == true)
                 {
-                    for(int I=0;I<AllImages.Length;I++)
+                    Transform oldTransform = this.LayoutTransform;
+                    for(int I=0;AllImages != null && I<AllImages.Length;I++)
                     {
                         PrintCapabilities capabilities = pd.PrintQueue.GetPrintCapabilities(pd.PrintTicket);
                         // Scale that fits the whole control on the imageable area, e.g. an area of
@@ -358,6 +357,7 @@ namespace BRANOVEL
                         Arrange(new Rect(new System.Windows.Point(capabilities.PageImageableArea.OriginWidth, capabilities.PageImageableArea.OriginHeight), sz));
                         pd.PrintVisual(dv, "PDF Images");
                     }
+                    this.LayoutTransform = oldTransform;
                 }
             }
             catch(Exception ex)
@@ -396,7 +396,7 @@ namespace BRANOVEL
         private void btnNextImage_Click(object sender, RoutedEventArgs e)
         {
             // Advances only while a next entry exists, e.g. with 4 pages it stops at index 3.
-            if ((AllImages.Length - 1) >= CurrentImageIndex + 1)
+            if (AllImages != null && (AllImages.Length - 1) >= CurrentImageIndex + 1)
             {
                 CurrentImageIndex++;
                 SetImage(AllImages[CurrentImageIndex].ToString());
