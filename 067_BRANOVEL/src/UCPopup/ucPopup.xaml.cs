@@ -2,6 +2,7 @@ using System;
 using System.CodeDom.Compiler;
 using System.ComponentModel;
 using System.Drawing;
+using System.Globalization;
 using System.Linq;
 using System.Reflection;
 using System.Windows;
@@ -104,12 +105,17 @@ namespace UCPopup
                     string[] subkeyNames = AcrobatVer.GetSubKeyNames();
                     foreach (string version in subkeyNames)
                     {
+                        double ver;
                         if (version.IndexOf("8") != -1)
                             isVersionSupported = true;
                         else if (version.IndexOf("9") != -1)
                             isVersionSupported = true;
+                        else if (!double.TryParse(version, NumberStyles.Float, CultureInfo.InvariantCulture, out ver) || ver >= 8)
+                            isVersionSupported = true;
                     }
+                    AcrobatVer.Close();
                 }
+                baseRegistryKey.Close();
             }
 
             return isVersionSupported;
@@ -127,8 +133,7 @@ namespace UCPopup
             }
             catch (Exception exp)
             {
-                if (!exp.InnerException.Message.Contains("Class not registered"))
-                    lblErrMsg.Content = "Please, verfiy Acrobat Reader installed properly else reinstall it.";
+                lblErrMsg.Content = "Please, verfiy Acrobat Reader installed properly else reinstall it.";
             }
         }
 
