@@ -41,6 +41,7 @@ namespace GaldaLor.Synergy.SEA.Plugin
 			savedlg.InitialDirectory = mydocpath;
 			savedlg.FileName = System.IO.Path.Combine(mydocpath, GetFileName(storageSystems, project, scenarioMetadata) + ".xlsx");
 			workbook.Open(fstream);
+			fstream.Close();
 			// ShowDialog returns a nullable bool, so cancelling or closing the dialog skips the
 			// report entirely.
 			if(savedlg.ShowDialog() == true)
