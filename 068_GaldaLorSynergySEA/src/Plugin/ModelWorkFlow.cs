@@ -245,14 +245,14 @@ namespace GaldaLor.Synergy.SEA.Plugin
 		}
 		
 		/// <summary>
-		/// DataUsedInKB subtracts all snapshot usage from volUsed. For example, data 100 and
+		/// DataUsedInKB subtracts the snapshot usage counted in volUsed. For example, data 100 and
 		/// snapshots 15 within a reserve of 20 give volUsed 115 and DataUsedInKB 100.
 		/// </summary>
 		static void GetVolumeDetailsFromConsumptionInformation(ConsumptionInformation consumptionInformation, double volUsed, Volume volume)
 		{
 			volume.AvailableInKB = (double)consumptionInformation.TotalAvailableIncludingSnapshotReserve;
 			if(consumptionInformation.UsedBySnapshots > 0)
-				volume.DataUsedInKB = volUsed - consumptionInformation.UsedBySnapshots;
+				volume.DataUsedInKB = volUsed - Math.Min(consumptionInformation.UsedBySnapshots, consumptionInformation.SizeOfSnapshotReserve);
 			else
 				volume.DataUsedInKB = volUsed;
 			volume.UsedInKB = volUsed;
@@ -295,7 +295,7 @@ namespace GaldaLor.Synergy.SEA.Plugin
 				var today = DateTime.Today;
 				var monthIndex = Utility.MonthIndexByName(snapShotInfo.Month);
 				
-				var snapDate = new DateTime(today.Year, monthIndex, Convert.ToInt16(snapShotInfo.Day));
+				var snapDate = new DateTime(today.Year, monthIndex, Math.Min(Convert.ToInt16(snapShotInfo.Day), DateTime.DaysInMonth(today.Year, monthIndex)));
 				lastSnapDays = today - snapDate;
 				if(lastSnapDays.Days > 0)
 				{
@@ -306,7 +306,7 @@ namespace GaldaLor.Synergy.SEA.Plugin
 				{
 					// A date later in the year than today, or today itself, is moved back one
 					// year, so a snapshot taken today counts as about a year old.
-					snapDate = new DateTime(today.Year - 1, monthIndex, Convert.ToInt16(snapShotInfo.Day));
+					snapDate = new DateTime(today.Year - 1, monthIndex, Math.Min(Convert.ToInt16(snapShotInfo.Day), DateTime.DaysInMonth(today.Year - 1, monthIndex)));
 					lastSnapDays = today - snapDate;
 					if(snapDays == 0 || snapDays < lastSnapDays.Days)
 						snapDays = lastSnapDays.Days;
