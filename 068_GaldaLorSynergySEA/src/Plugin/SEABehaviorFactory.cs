@@ -1,9 +1,9 @@
 /*
  * Wires a new view to a fresh model and its view models, assigns the add and generate-report
  * commands, then keeps the view and model in static properties. The button callbacks read that
- * static view, so they need WireAndReturnView to have run first. They also act on whichever view
- * was wired most recently. Report generation reads the customer name and cost figures directly
- * from the view's text boxes.
+ * static view, so they need WireAndReturnView to have run first. Each callback first points the
+ * static view at the view it was wired with. Report generation reads the customer name and cost
+ * figures directly from the view's text boxes.
  */
 using GaldaLor.Synergy.Core.ViewModelSupport;
 using GaldaLor.Synergy.MyPortfolio.Model;
@@ -30,15 +30,15 @@ namespace GaldaLor.Synergy.SEA.Plugin
             // report options view model gets one that can set either state.
             StorageSystemGridViewModel storageSystemViewModel =  new StorageSystemGridViewModel( seaModel, project, scenarioMetadata)
             {
-                DisableGenerateReportButton = DisableGenerateReportButton
+                DisableGenerateReportButton = () => { SEAMainView = mainView; DisableGenerateReportButton(); }
             };
 
             mainView.StorageSystemView.DataContext = storageSystemViewModel;
-            ReportOptionsViewModel reportViewModel = new ReportOptionsViewModel( ){ EnableDisableGenerateReportButton = EnableDisableGenerateReportButton };
+            ReportOptionsViewModel reportViewModel = new ReportOptionsViewModel( ){ EnableDisableGenerateReportButton = enable => { SEAMainView = mainView; EnableDisableGenerateReportButton(enable); } };
             mainView.ReportOptionsView.DataContext = reportViewModel;
 
             mainView.StorageSystemView.AddStorageSystemButton.Command = new AddStorageSystemCommand( mainView, seaModel).AddStorageSystem ;
-            mainView.ButtonBarView.GenerateReportButton.Command = new ComposableCommand( GenerateReportCommand );
+            mainView.ButtonBarView.GenerateReportButton.Command = new ComposableCommand( () => { SEAMainView = mainView; GenerateReportCommand(); } );
             
             // The static view is assigned after the commands are attached, and the callbacks only
             // dereference it when they run.

@@ -99,7 +99,7 @@ namespace GaldaLor.Synergy.SEA.Plugin
         {
             SEAView seaView = new SEAView( );
             // WireAndReturnView stores this view in static state that the report button callbacks
-            // read. Calling CreateView again therefore points those callbacks at the newest view.
+            // read; each callback first points it back at the view it was wired with.
             SEABehaviorFactory.WireAndReturnView( seaView, this, scenarioModel, project, scenarioMetadata );
             return seaView;
         }
