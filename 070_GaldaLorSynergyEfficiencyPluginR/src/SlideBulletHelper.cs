@@ -42,7 +42,8 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Reporting
             {
                 // The shape's own text frame is tried before its text-holder placeholder, and only
                 // one of the two is changed.
-                if (SubstituteBulletsInParagraphs(shape.TextFrame.Paragraphs))
+                if (null != shape.TextFrame
+                    && SubstituteBulletsInParagraphs(shape.TextFrame.Paragraphs))
                     return true;
 
                 if (null != shape.Placeholder
