@@ -26,6 +26,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Reporting
 
             var target = new Size(toturn(shape.Width, bmpdummy.HorizontalResolution)
                                     , toturn(shape.Height, bmpdummy.VerticalResolution));
+            bmpdummy.Dispose();
             return target;
         }
     }
