@@ -1826,6 +1826,10 @@ namespace GaldaLor.Synergy.SEA.Model
             {
                 return true;
             }
+            if (CompareStart >= ItemStart && CompareStart <= ItemEnd)
+            {
+                return true;
+            }
             return false;
         }
 
@@ -2990,7 +2994,7 @@ namespace GaldaLor.Synergy.SEA.Model
             // (NodeType.Other). MakeSwitchPortConnection writes -1 as the type instead, so freed
             // ports can carry either value.
             FilerDataSet.FCSwitchPortRow fpdr = filerDS.FCSwitchPort.FindByPortID(portid);
-            if (fpdr.ConnectedItemType == (int)NodeType.FCPort)
+            if (fpdr.ConnectedItemType == (int)NodeType.SwitchPort)
             {
                 FilerDataSet.FCSwitchPortRow switchRow = filerDS.FCSwitchPort.FindByPortID(fpdr.ConnectedItemID);
                 if (switchRow != null)
