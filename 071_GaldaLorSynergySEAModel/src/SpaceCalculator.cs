@@ -20,11 +20,11 @@ namespace GaldaLor.Synergy.SEA.Model
     {
         public const string SNAPDRIVE_VERSION5 = "SnapDrive for Windows 5";
         public const string SNAPDRIVE_VERSION6 = "SnapDrive for Windows 6";
-        public const string VolSpaceGuarantee_Volume = "volume";
         /// <summary>
         /// Compared against the FlexVol Guarantee in GetFlexvolGuaranteedSpace; the match is exact
         /// and case-sensitive.
         /// </summary>
+        public const string VolSpaceGuarantee_Volume = "volume";
         public const string VolSpaceGuarantee_None = "none";
 
         private FilerDataSet filerDS;
@@ -144,14 +144,14 @@ namespace GaldaLor.Synergy.SEA.Model
         }
 
         /// <summary>
-        /// Volumes with a null or "none" guarantee count their full provisioned space. Any other
-        /// guarantee value, "volume" included, yields 0. GetAggrUsedSpace_MB sums these results per
+        /// Volumes with a null or "volume" guarantee count their full provisioned space. Any other
+        /// guarantee value, "none" included, yields 0. GetAggrUsedSpace_MB sums these results per
         /// aggregate.
         /// </summary>
         public double GetFlexvolGuaranteedSpace(FilerDataSet.FlexVolRow fr, string unit = "MB")
         {
             double fSize = 0;
-            if (fr.IsGuaranteeNull() || fr.Guarantee == VolSpaceGuarantee_None) //space guarantee is that of the aggregate
+            if (fr.IsGuaranteeNull() || fr.Guarantee == VolSpaceGuarantee_Volume) //space is reserved in the aggregate
                 fSize = GetFlexvolProvisionedSpace(fr, unit);
             else
                 fSize = 0;
@@ -356,9 +356,9 @@ namespace GaldaLor.Synergy.SEA.Model
             // Returns the aggregate's capacity in MB as a boxed long, with the counting rule
             // chosen by the controller's ONTAP version string.
             FilerDataSet.AggregateRow ar = filerDS.Aggregate.FindByAggregateID(aggrid);
+            if (ar == null) return 0;
             dynamic onTapVer = ar.FilerRow.ONTAPVersion;
             long totalsize = 0;
-            if (ar == null) return 0;
             //get parity disks number
             int parityNumber = 0;
             string smallestsize = string.Empty;
@@ -668,7 +668,7 @@ namespace GaldaLor.Synergy.SEA.Model
         public double GetAggrUsedSpace_MB(int aggrid)
         {
             // Used space is the MB sum of the guaranteed space of the aggregate's volumes, so
-            // volumes whose guarantee is set and is not "none" add nothing.
+            // volumes whose guarantee is set and is not "volume" add nothing.
             FilerDataSet.AggregateRow ar = filerDS.Aggregate.FindByAggregateID(aggrid);
             double usedsize = 0;
             //bug 1455, should return guarantee space only
