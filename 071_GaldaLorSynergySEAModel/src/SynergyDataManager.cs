@@ -224,6 +224,7 @@ namespace GaldaLor.Synergy.SEA.Model
             // Clone copies only the Drive schema, so ImportRow can bring in whole drive rows with
             // all their columns into a table detached from the catalogue.
             driveDataTable = LazyDataManagerLoader.DataManager.Drive.Clone();
+            if (shelfRow != null)
             foreach (BoundShelfDriveRow shelfDriveRow in shelfRow.GetBoundShelfDriveRows())
             {
                 // Only enabled drives are kept. Unlike GetDiskDriveDataView, duplicate drive names
@@ -245,6 +246,10 @@ namespace GaldaLor.Synergy.SEA.Model
 
             // Versions are compared with exact string equality, and the loop below returns the
             // first match in the platform's binding order, or null when none matches.
+            if (platformRow == null)
+            {
+                return null;
+            }
             IEnumerable<BoundPlatformOSRow> boundedOSs = platformRow.GetBoundPlatformOSRows().Where(boundedRow => boundedRow.Version == ontapVersion);
 
             foreach (BoundPlatformOSRow boundedOSRow in boundedOSs)
@@ -296,6 +301,7 @@ namespace GaldaLor.Synergy.SEA.Model
             // column.
             tempTable = LazyDataManagerLoader.DataManager.BoundPlatformOS.Clone();
 
+            if (platformRow != null)
             foreach (BoundPlatformOSRow boundedOSRow in platformRow.GetBoundPlatformOSRows())
             {
                 tempTable.ImportRow((DataRow)boundedOSRow);
