@@ -98,12 +98,11 @@ namespace GaldaLor.Synergy.PerfTools
             // Returns null when the page lacks the title marker, so callers must treat null as an
             // unknown version, and a null documentText throws instead.
             if (!documentText.Contains("<title>GaldaLor Custom Application Sizer")) return null;
-            // The slice begins 41 characters after the marker's start (past the 40-character
-            // marker and one space) and is six characters long, so with the marker at index 100 it
-            // covers indices 141 to 146, and Substring throws if the text ends before that.
-            return
-                documentText.Substring(
-                    documentText.IndexOf("<title>GaldaLor Custom Application Sizer") + 42 - 1, 6);
+            // The version begins 41 characters after the marker's start (past the 40-character
+            // marker and one space) and runs to the next whitespace or '<', or to the end of the text.
+            int start = documentText.IndexOf("<title>GaldaLor Custom Application Sizer") + 42 - 1;
+            int end = documentText.IndexOfAny(new[] { ' ', '<', '\t', '\r', '\n' }, start);
+            return end < 0 ? documentText.Substring(start) : documentText.Substring(start, end - start);
         }
     }
 }
