@@ -129,8 +129,8 @@ namespace GaldaLor.Synergy.PerfTools
         }
 
         /// <summary>
-        /// Returns null when the heading text is absent. Otherwise it cuts six characters at a
-        /// fixed offset from the start of the heading and trims surrounding whitespace.
+        /// Returns null when the heading text is absent. Otherwise it skips whitespace after the
+        /// heading and returns the version up to the next whitespace or '&lt;'.
         /// </summary>
         private static string DetectSizerVersion(string documentText)
         {
@@ -140,7 +140,9 @@ namespace GaldaLor.Synergy.PerfTools
             }
             // IndexOf finds the first occurrence, so if the heading appears more than once, only
             // the first one is read.
-            return documentText.Substring(documentText.IndexOf("<h1>GaldaLor CIFS Home Directory Sizer -- Version") + 49, 6).Trim();
+            string version = documentText.Substring(documentText.IndexOf("<h1>GaldaLor CIFS Home Directory Sizer -- Version") + 49).TrimStart();
+            int end = version.IndexOfAny(new[] { ' ', '<', '\t', '\r', '\n' });
+            return end < 0 ? version : version.Substring(0, end);
         }
     }
 }
