@@ -94,6 +94,36 @@ namespace AsupFetch.Tests
         }
 
         [Fact]
+        public void Cancel_from_a_progress_handler_stops_the_load()
+        {
+            var file = Path.Combine(Device.NewFolder(), "asup.txt");
+            File.WriteAllText(file, "===== SYSCONFIG-A =====\ntext\n===== VOL-STATUS =====\ntext\n");
+            var loader = new LoadsAsupSectionsViaProvidersAndReportsProgress();
+            loader.AddConfiguredProvider(new ProvidesAsupSectionContentFromSingleTextFile(file));
+            loader.ProgressReported += (s, e) => loader.Cancel();
+
+            Assert.Null(loader.Load(null).ToList()[1].Content);
+        }
+
+        [Fact]
+        public void Sibling_folders_are_named_by_their_own_names_and_a_report_open_for_writing_still_loads()
+        {
+            var parent = Device.NewFolder();
+            foreach (var name in new[] { "case1", "case2" })
+            {
+                Directory.CreateDirectory(Path.Combine(parent, name));
+                File.WriteAllText(Path.Combine(parent, name, "SYSCONFIG-A"), SysconfigA);
+            }
+            var file = Path.Combine(parent, "asup.txt");
+            File.WriteAllText(file, "===== SYSCONFIG-A =====\n" + SysconfigA);
+
+            Assert.Equal("case1", new ProvidesAsupSectionContentFromDirectory(Path.Combine(parent, "case1")).AsupMetaData.ShortIdentifier);
+            Assert.Equal("case2", new Pelberia.AsupFetch.ProvidesAsupSectionContentFromFiles(Path.Combine(parent, "case2")).AsupMetaData.ShortIdentifier);
+            using (new FileStream(file, FileMode.Open, FileAccess.Write, FileShare.Read))
+                Assert.Contains("SYSCONFIG-A", new ProvidesAsupSectionContentFromSingleTextFile(file).Keys);
+        }
+
+        [Fact]
         public void A_folder_without_SYSCONFIG_A_and_a_read_only_file_are_refused()
         {
             var folder = Device.NewFolder();
