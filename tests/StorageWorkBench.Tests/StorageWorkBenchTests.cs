@@ -251,6 +251,37 @@ namespace StorageWorkBench.Tests
         }
 
         [Fact]
+        public void Deleting_part_of_a_group_keeps_aggregates_on_kept_shelves_and_auto_building_counts_spares_as_free()
+        {
+            var system = HaPair();
+            var group = StorageSystemShelfGroupFactory.AddExternalShelfAndDrives(system, Sas450InDS4243, 1, ByHand);
+            new AggregateBuilder(system).FillWithAggregates(false);
+            var kept = system.Controllers.SelectMany(c => c.Aggregates).ToList();
+            kept.ForEach(a => a.Name = "mine" + kept.IndexOf(a));
+            // The group's first shelf holds only spares; the aggregates live on its second.
+            group.Shelves.Insert(0, StorageSystemShelfGroupFactory.AddExternalShelfAndDrives(system, Sas450InDS4243, 1, ByHand).Shelves.Single());
+
+            // With auto-building on, the 24 spares may stand in for the hand-built aggregates' shelf.
+            var automatic = new DriveDeleteHelper(system, new AutoAggregateBuildSetting { AutoAggregateBuild = true });
+            Assert.False(automatic.IsAggregateAffectedIfDriveDeleted(system, group.Shelves.Skip(1).ToList(), 24));
+
+            new DriveDeleteHelper(system, ByHand).DeleteDrivesAndReAllocateAggregateIfNeeded(group, 1);
+            Assert.Equal(24, system.AllDrives.Count);
+            Assert.Equal(kept, system.Controllers.SelectMany(c => c.Aggregates));
+        }
+
+        [Fact]
+        public void An_empty_internal_shelf_takes_the_chosen_internal_drives()
+        {
+            var scenario = new ScenarioModel(new SimpleStorageForModels());
+            var builder = new StorageSystemBuilder().CreateSystem(scenario, "FAS2040", "8.1");
+            builder.WithEmbeddedShelf();
+            var storage = Workspace(scenario).SelectedSystems.Single();
+            storage.SelectedInternalDisk = storage.SupportedInternalDisks[0];
+            Assert.Equal(12, ((StorageSystem)builder).AllDrives.Count);
+        }
+
+        [Fact]
         public void PCI_slots_follow_the_platform_and_a_card_fills_its_slot_on_every_controller()
         {
             var system = HaPair("FAS6080HA");
