@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.ComponentModel.DataAnnotations;
+using GaldaLor.Synergy.Core.Interfaces;
 using GaldaLor.Synergy.Core.ViewModelSupport;
 using Xunit;
 
@@ -34,6 +35,21 @@ namespace CoreModel.Tests
 
             Assert.True(command.CanExecute(null));
             Assert.Equal(1, changes);
+            Assert.Equal(1, saves);
+        }
+
+        [Fact]
+        public void Command_runs_its_action_whatever_the_parameter_and_takes_an_all_properties_notice()
+        {
+            object received = "unset";
+            new ComposableCommand(p => received = p).Execute(null);
+            Assert.Null(received);
+
+            var viewModel = new SaveViewModel();
+            var saves = 0;
+            var command = new ComposableCommand(() => saves++, (INotifyPropertyChanged)viewModel, "CanSave");
+            command.Execute("row");
+            ((IHaveOnPropertyChangedMethod)viewModel).OnPropertyChanged(null);
             Assert.Equal(1, saves);
         }
 
