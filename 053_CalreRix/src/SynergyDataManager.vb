@@ -283,10 +283,11 @@ Public Class SynergyDataManager
 
     ''' <summary>
     ''' Returns the first binding whose Version equals ontapVersion exactly, or Nothing. A Nothing
-    ''' model throws, which is what happens when the model-name overload cannot find the model.
+    ''' model, as the model-name overload passes for an unknown model, also gives Nothing.
     ''' </summary>
     Public Function getPlatformOSBindingRow(ByVal model As DM.PlatformModelRow, ByVal ontapVersion As String) As DM.BoundPlatformOSRow
 
+        If model Is Nothing Then Return Nothing
         Dim list As Object = model.GetBoundPlatformOSRows.Where(Function(boundedRow) _
                                                           boundedRow.Version = ontapVersion).Select(Function(boundedRow) boundedRow)
         For Each boundedRow As DM.BoundPlatformOSRow In list
@@ -339,13 +340,15 @@ Public Class SynergyDataManager
         Dim dmPlatFrom As DM.PlatformModelRow = getGaldaLorPlatform(Modelname)
         Dim objectTable As New DataTable
         ' Clone copies only the schema, and ImportRow then adds copies of this model's bindings.
-        ' An unknown model leaves dmPlatFrom as Nothing and the loop throws.
+        ' An unknown model leaves dmPlatFrom as Nothing and the view empty.
         objectTable = myDM.BoundPlatformOS.Clone()
 
-        For Each dmRow As DM.BoundPlatformOSRow In dmPlatFrom.GetBoundPlatformOSRows
+        If dmPlatFrom IsNot Nothing Then
+            For Each dmRow As DM.BoundPlatformOSRow In dmPlatFrom.GetBoundPlatformOSRows
 
-            objectTable.ImportRow(dmRow)
-        Next
+                objectTable.ImportRow(dmRow)
+            Next
+        End If
 
         Dim dv As New DataView(objectTable)
         dv.Sort = "Version Desc"
