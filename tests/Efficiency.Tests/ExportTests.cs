@@ -53,5 +53,13 @@ namespace Efficiency.Tests
             Assert.Empty(written.FindSlidesContainingText("<_"));
             AssertPdf(pdf);
         }
+
+        [Fact]
+        public void Bullets_pass_over_a_picture_on_a_slide()
+        {
+            // The chart slide holds its title and then a picture, which has no text frame.
+            var slide = new SlideExporter("StorEffTemplate.ppt", null).Presentation.FindSlidesContainingText("<_ChartName>").First();
+            Assert.False(slide.SetBullets("<_UseCaseOptions>", new[] { "Option" }));
+        }
     }
 }
