@@ -53,6 +53,22 @@ Public Class PortfolioTests
         Assert.Contains(uploads(), Function(f) File.ReadAllText(f).Contains("<ProjectName>Portfolio project</ProjectName>"))
     End Sub
 
+    <Fact>
+    Public Sub QueuedUploadIsPostedAtTheNextStartUnderItsOwnName()
+        OnUi(Sub()
+                 ' An upload that failed went to the queue (PendingFiles); the next start posts it.
+                 Using data As New MemoryStream(Text.Encoding.UTF8.GetBytes("<plan>R&amp;D</plan>"))
+                     Invoke(New Manager.FilePostingThread(), "AddFileToQueue", data, "C:\Out\R&D plan.v2.xml")
+                 End Using
+                 OpenEsow().Close()
+             End Sub)
+        Dim waited As Stopwatch = Stopwatch.StartNew()
+        While Not uploads().Any(Function(f) Path.GetFileName(f) = "R&D plan.v2.xml") AndAlso waited.ElapsedMilliseconds < 20000
+            Threading.Thread.Sleep(200)
+        End While
+        Assert.Equal("<plan>R&amp;D</plan>", File.ReadAllText(uploads().Single(Function(f) Path.GetFileName(f) = "R&D plan.v2.xml")))
+    End Sub
+
     ''' <summary>
     ''' The files the stand-in upload server has received (stubs/servers/serve.py keeps them in run/uploads).
     ''' </summary>
