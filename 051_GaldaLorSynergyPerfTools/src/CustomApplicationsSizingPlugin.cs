@@ -100,9 +100,7 @@ namespace GaldaLor.Synergy.PerfTools
             if (!documentText.Contains("<title>GaldaLor Custom Application Sizer")) return null;
             // The version begins 41 characters after the marker's start (past the 40-character
             // marker and one space) and runs to the next whitespace or '<', or to the end of the text.
-            int start = documentText.IndexOf("<title>GaldaLor Custom Application Sizer") + 42 - 1;
-            int end = documentText.IndexOfAny(new[] { ' ', '<', '\t', '\r', '\n' }, start);
-            return end < 0 ? documentText.Substring(start) : documentText.Substring(start, end - start);
+            return VersionAt(documentText, documentText.IndexOf("<title>GaldaLor Custom Application Sizer") + 42 - 1);
         }
     }
 }

@@ -185,9 +185,7 @@ namespace GaldaLor.Synergy.PerfTools
             {
                 // Only the first occurrence of the title is used, and the version runs to the next
                 // whitespace or '<', or to the end of the text if neither follows.
-                int start = documentText.IndexOf("<title>Universal Database Sizer") + 33 - 1;
-                int end = documentText.IndexOfAny(new[] { ' ', '<', '\t', '\r', '\n' }, start);
-                return end < 0 ? documentText.Substring(start) : documentText.Substring(start, end - start);
+                return VersionAt(documentText, documentText.IndexOf("<title>Universal Database Sizer") + 33 - 1);
             }
             // Null means no version was found because the title text is absent.
             return null;

@@ -141,8 +141,7 @@ namespace GaldaLor.Synergy.PerfTools
             // IndexOf finds the first occurrence, so if the heading appears more than once, only
             // the first one is read.
             string version = documentText.Substring(documentText.IndexOf("<h1>GaldaLor CIFS Home Directory Sizer -- Version") + 49).TrimStart();
-            int end = version.IndexOfAny(new[] { ' ', '<', '\t', '\r', '\n' });
-            return end < 0 ? version : version.Substring(0, end);
+            return VersionAt(version, 0);
         }
     }
 }

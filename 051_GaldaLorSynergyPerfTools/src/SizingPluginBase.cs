@@ -116,5 +116,15 @@ namespace GaldaLor.Synergy.PerfTools
 
 
         #endregion IPlugin Members
+
+        /// <summary>
+        /// The sizer version that a detector finds at start in a page's text: it runs to the next
+        /// whitespace or '&lt;', or to the end of the text.
+        /// </summary>
+        protected static string VersionAt(string documentText, int start)
+        {
+            int end = documentText.IndexOfAny(new[] { ' ', '<', '\t', '\r', '\n' }, start);
+            return end < 0 ? documentText.Substring(start) : documentText.Substring(start, end - start);
+        }
     }
 }
