@@ -846,21 +846,15 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
                     }
                     catch
                     {
-                        return new AggregateDriveCountAndCapacitySummary()
-                        {
-                            DriveCountSummary = new DriveCountSummary(0, 0),
-                            AggregateSize = (GiB)0m,
-                            SnapReserveSize = (GiB)0m
-                        };
+                        // An estimate that throws gives the same all-zero summary as no drive.
                     }
                 }
-                else
-                    return new AggregateDriveCountAndCapacitySummary()
-                    {
-                        DriveCountSummary = new DriveCountSummary(0, 0),
-                        AggregateSize = (GiB)0m,
-                        SnapReserveSize = (GiB)0m
-                    };
+                return new AggregateDriveCountAndCapacitySummary()
+                {
+                    DriveCountSummary = new DriveCountSummary(0, 0),
+                    AggregateSize = (GiB)0m,
+                    SnapReserveSize = (GiB)0m
+                };
             }
         }
 
