@@ -180,7 +180,8 @@ namespace GaldaLor.eSOW.Manager
                                 // after the last backslash.
                                 string decryptedText = oStream.ReadToEnd();
                                 decryptedText = EncryptDecrypt.Decrypt(decryptedText);
-                                postd = PostData(decryptedText, _fileName.LastIndexOf('.') > _fileName.LastIndexOf('\\') ? _fileName.Substring(0, _fileName.LastIndexOf('.')) : _fileName);
+                                int stampDot = _fileName.LastIndexOf('.');
+                                postd = PostData(decryptedText, stampDot > _fileName.LastIndexOf('\\') ? _fileName.Substring(0, stampDot) : _fileName);
                             }
                             // A file that fails stays in the folder and is logged, so it is
                             // retried at the next start, and the loop goes on to the remaining

@@ -139,8 +139,6 @@ namespace GaldaLor.eSOW.Manager
                 using (sw = new StreamWriter(_filePath))
                 {
                     oTransform.Transform(oDataDoc, oXslArg, sw);
-                    sw.Close();
-                    sw = null;
                 }
                 oTransform = null;
                 oDataDoc = null;
