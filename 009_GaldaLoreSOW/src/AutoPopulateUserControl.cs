@@ -743,7 +743,7 @@ namespace GaldaLor.eSOW
             {
                 // The column is checked again here because the handler sits on the editing control
                 // whatever column it was shown for.
-                if (dgUserInfo.CurrentCell != null && dgUserInfo.CurrentCell.OwningColumn.Name.ToLower().Contains("phone no")) // Bug 74724
+                if (dgUserInfo.CurrentCell != null && dgUserInfo.CurrentCell.OwningColumn.Name.ToLower().Contains("phone no"))
                 {
                     AllowOnlyNumericAndSpecialCharacters(sender, e);
                 }
@@ -900,7 +900,6 @@ namespace GaldaLor.eSOW
 
                 int rowindex = dgUserInfo.CurrentCell.RowIndex;
                 string columnName = dgUserInfo.CurrentCell.OwningColumn.Name;
-                //Bug For 746314
                 string contacttype = dgUserInfo.CurrentRow.Cells["Contact Type"].Value.ToString();
                 // fullname holds the row's Name cell whatever column was edited. fullName and
                 // displayName, declared below, receive the two parts of a picked suggestion.
@@ -912,7 +911,6 @@ namespace GaldaLor.eSOW
                 // skipped and the catch below logs the error.
                 ValidateGridCells();
 
-                //Bug For 764565
                 if (columnName.ToLower().Contains("name"))
                 {
                     #region "Update data in Grid"
@@ -1025,7 +1023,7 @@ namespace GaldaLor.eSOW
                         }
                         else
                         {
-                            if (Common.role == 1) //Bug #986037: In Offline Mode extended Help portal case not working
+                            if (Common.role == 1) // In Offline Mode extended Help portal case not working
                             {
                                 FetchOutlookRecord(fullName, displayName, contacttype, rowindex);
                             }
@@ -1040,7 +1038,7 @@ namespace GaldaLor.eSOW
                         // above.
                         if (contacttype.Equals(ContactTypes.Customer_Contact) || contacttype.Equals(ContactTypes.Sales_Partner))
                         {
-                            // if contact is brought from outlook for CP role _ FIX for 850711.
+                            // if contact is brought from outlook for CP role.
                             FetchContactRecord(fullName, displayName, contacttype, rowindex);
                         }
                     }
@@ -1064,7 +1062,6 @@ namespace GaldaLor.eSOW
                 // Contact Type is locked again at every edit, so it stays read-only after rebinds
                 // that happen outside Load.
                 dgUserInfo.Columns["Contact Type"].ReadOnly = true;
-                // This code is added for bug id : 608770
                 if (dgUserInfo.CurrentRow.Cells[e.ColumnIndex].Value.ToString().ToLower().Contains("lookup"))
                 {
                     dgUserInfo.CurrentRow.Cells[e.ColumnIndex].Value = "";
@@ -1472,7 +1469,6 @@ namespace GaldaLor.eSOW
                 }
                 else
                 {
-                    //Fix for 636147
                     if (dgUserInfo.Columns["imgCol"].Visible)
                     {
                         // In the other modes the warning column is hidden instead, so
@@ -1494,7 +1490,7 @@ namespace GaldaLor.eSOW
         {
             try
             {
-                // Code added to remove the columns based on the ticket 548787
+                // Code added to remove the columns
                 Common.AddRemoveValidationColumn(dgUserInfo, true);
 
                 // Contact Type keeps a fixed width of 130 pixels and the four data columns share

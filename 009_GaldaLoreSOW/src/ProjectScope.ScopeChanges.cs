@@ -711,7 +711,7 @@ namespace GaldaLor.eSOW
                     _managerClass.Wbs_Manager.WBSDS.AcceptChanges();
                 }
 
-                //Issue fix, for other deliverables attached with sub task, update it's subtask
+                //For other deliverables attached with sub task, update it's subtask
                 wbs.deliverableRow[] drDelOldRow = (wbs.deliverableRow[])_managerClass.Wbs_Manager.WBSDS.deliverable.Select("subtask_id='"+ subTaskCombinedId +"'");                        
                 // Any other WBS deliverable row now pointing at the chosen subtask is unlinked, and
                 // library ones are persisted. The assignment that follows then sets the link on
