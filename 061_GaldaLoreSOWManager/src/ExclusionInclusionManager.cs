@@ -102,7 +102,7 @@ namespace GaldaLor.eSOW.Manager
                         _exclusionDataTable = new exclusions.exclusionDataTable();
                         if (Common.projectSource == Library.Enumerations.ProjectSource.Database)
                         {
-                            exclusions oExclusions = GaldaLor.eSOW.DataAccessComponent.ResourceLoader.LoadExclusionDataManagerBasics() as exclusions;
+                            exclusions oExclusions = GaldaLor.eSOW.DataAccessComponent.ResourceLoader.LoadExclusionDataManagerBasics();
                             if (oExclusions != null && oExclusions.Tables.Count > 0)
                             {
                                 // Swaps in the table owned by the loaded dataset, so the returned
@@ -152,7 +152,7 @@ namespace GaldaLor.eSOW.Manager
                         _assumptionDataTable = new assumptions.assumptionDataTable();
                         if (Common.projectSource == Library.Enumerations.ProjectSource.Database)
                         {
-                            assumptions oAssumptions = GaldaLor.eSOW.DataAccessComponent.ResourceLoader.LoadAssumptionDataManagerBasics() as assumptions;
+                            assumptions oAssumptions = GaldaLor.eSOW.DataAccessComponent.ResourceLoader.LoadAssumptionDataManagerBasics();
                             if (oAssumptions != null && oAssumptions.Tables.Count > 0)
                             {
                                 _assumptionDataTable = oAssumptions.assumption;
