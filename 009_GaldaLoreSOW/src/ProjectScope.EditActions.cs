@@ -686,28 +686,28 @@ namespace GaldaLor.eSOW
                 if (_source == Convert.ToInt32(ScopeItemSource.ADHOC_SUBTASK_LIB) || _source == Convert.ToInt32(ScopeItemSource.WBS_SUBTASK_LCL) || _source == Convert.ToInt32(ScopeItemSource.ADHOC_SUBTASK_NEW))
                 {
                     
-                    string _id = ((object)(_currentRecord.GetValue(_managerClass.Project_Scope_Manager.scopeSubTasks.idColumn.ColumnName))).ToString();
+                    string _id = _currentRecord.GetValue(_managerClass.Project_Scope_Manager.scopeSubTasks.idColumn.ColumnName).ToString();
                                         ManageComponenetDisplay((ScopeItemSource)_source);
                     ClearInputFields();
                     BindInformation(_id, (ScopeItemSource)_source);
                 }
                 else if (_source == Convert.ToInt32(ScopeItemSource.ZERO_LEVEL_TEXT) || _source == Convert.ToInt32(ScopeItemSource.ZERO_LEVEL_HEADER))
                 {
-                    string _id = ((object)(_currentRecord.GetValue(_managerClass.Project_Scope_Manager.scopeSubTasks.idColumn.ColumnName))).ToString();
+                    string _id = _currentRecord.GetValue(_managerClass.Project_Scope_Manager.scopeSubTasks.idColumn.ColumnName).ToString();
                     ManageComponenetDisplay((ScopeItemSource)_source);
                     ClearInputFields();
                     BindInformation(_id, (ScopeItemSource)_source);
                 }
                 else if (_source == Convert.ToInt32(ScopeItemSource.WBS_SUBTASK_LVL_TEXT))
                 {
-                    string _id = ((object)(_currentRecord.GetValue(_managerClass.Project_Scope_Manager.scopeSubTasks.idColumn.ColumnName))).ToString();
+                    string _id = _currentRecord.GetValue(_managerClass.Project_Scope_Manager.scopeSubTasks.idColumn.ColumnName).ToString();
                     ManageComponenetDisplay((ScopeItemSource)_source);
                     ClearInputFields();
                     BindInformation(_id, (ScopeItemSource)_source);
                 }
                 else
                 {
-                    string _id = ((object)(_currentRecord.GetValue(_managerClass.Project_Scope_Manager.scopeDeliverables.idColumn.ColumnName))).ToString();
+                    string _id = _currentRecord.GetValue(_managerClass.Project_Scope_Manager.scopeDeliverables.idColumn.ColumnName).ToString();
                     ManageComponenetDisplay((ScopeItemSource)_source);
                     ClearInputFields();
                     BindInformation(_id, (ScopeItemSource)_source);

@@ -442,7 +442,7 @@ namespace GaldaLor.eSOW.UserControls
                 // PopulateExpenseData bound during the refresh.
                 if (_manager.Financial_Manager.FinancialInfo.projectexpense != null)
                 {
-                    grdExpense.DataSource = (DataTable)_manager.Financial_Manager.FinancialInfo.projectexpense;
+                    grdExpense.DataSource = _manager.Financial_Manager.FinancialInfo.projectexpense;
 
                     //This doesnt repainting the colors on grid change
                     SetExpenseGridStyle();
@@ -477,7 +477,7 @@ namespace GaldaLor.eSOW.UserControls
             _manager.Financial_Manager.FinancialInfo = new FinancialInfo();
             // Needs the cast because the grid is bound to the typed table as a plain DataTable,
             // the same way OpenFinancialInfo binds it.
-            grdExpense.DataSource = (DataTable)_manager.Financial_Manager.FinancialInfo.projectexpense;
+            grdExpense.DataSource = _manager.Financial_Manager.FinancialInfo.projectexpense;
             //This doesnt repainting the colors on grid change
             SetExpenseGridStyle();
             _manager.Financial_Manager.PopulateProjectLabourCost();

@@ -162,14 +162,14 @@ namespace GaldaLor.eSOW.UserControls.ErrorIndicator
                     {
                         if (Convert.ToInt16(dgErrorList["error_type", e.RowIndex].Value) == Convert.ToInt16(Enumerations.Errortype.Exception))
                         {
-                            e.Value = (System.Drawing.Image)Properties.Resources.InfoRed.ToBitmap();
+                            e.Value = Properties.Resources.InfoRed.ToBitmap();
                             
                         }
                         else if (Convert.ToInt16(dgErrorList["error_type", e.RowIndex].Value) == Convert.ToInt16(Enumerations.Errortype.Warning))
                         {
                             // Exceptions get the red info icon as a bitmap, and warnings get the
                             // warning image passed through ConvertIntoIconFromImage.
-                            e.Value = Common.ConvertIntoIconFromImage((System.Drawing.Image)Properties.Resources.warning_icon);
+                            e.Value = Common.ConvertIntoIconFromImage(Properties.Resources.warning_icon);
                         }
                     }
                 }
