@@ -2054,8 +2054,8 @@ namespace GaldaLor.eSOW
                         }
                         if (blnFileFound)
                         {
-                            DialogResult ds = eSOWMessageBox.Show("Auto-save has found files which are not saved.\n Do you want to recover the files?", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk);
-                            if (ds == DialogResult.Yes)
+                            DialogResult dialogResult = eSOWMessageBox.Show("Auto-save has found files which are not saved.\n Do you want to recover the files?", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk);
+                            if (dialogResult == DialogResult.Yes)
                             {
                                 // OpenProjectFromAutoSave loads the file and then removes it, so
                                 // the same file is not offered again.
@@ -2235,8 +2235,8 @@ namespace GaldaLor.eSOW
                         }
                         if (AutoSaveFileFound)
                         {
-                            DialogResult ds = eSOWMessageBox.Show("Current file has changes which are not saved.\n Do you want to continue?", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk);
-                            if (ds == DialogResult.Yes)
+                            DialogResult dialogResult = eSOWMessageBox.Show("Current file has changes which are not saved.\n Do you want to continue?", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk);
+                            if (dialogResult == DialogResult.Yes)
                             {
                                 // The user accepted losing the changes, so the autosave copies are
                                 // removed before the form is cleared.
@@ -2303,8 +2303,8 @@ namespace GaldaLor.eSOW
                         }
                         if (AutoSaveFileFound)
                         {
-                            DialogResult ds = eSOWMessageBox.Show("Current file not saved.\n Do you want to continue?", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk);
-                            if (ds == DialogResult.Yes)
+                            DialogResult dialogResult = eSOWMessageBox.Show("Current file not saved.\n Do you want to continue?", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk);
+                            if (dialogResult == DialogResult.Yes)
                             {
                                 Manager.ProjectManager.DeleteTempFile(strFileSearchString);
                                 return false;
@@ -2423,11 +2423,11 @@ namespace GaldaLor.eSOW
                         }
 
                         //Create Invoke dialog box
-                        string msgg = Common.GetApplicationName + " has detected " + tempFileNames.Length + " project file(s) were not saved properly. Do you want to recover the file(s)?";
-                        DialogResult ds = eSOWMessageBox.Show(msgg, MessageBoxButtons.YesNo, MessageBoxIcon.Question);
+                        string message = Common.GetApplicationName + " has detected " + tempFileNames.Length + " project file(s) were not saved properly. Do you want to recover the file(s)?";
+                        DialogResult dialogResult = eSOWMessageBox.Show(message, MessageBoxButtons.YesNo, MessageBoxIcon.Question);
                         // Yes only counts the first time. Any other answer deletes every temp file
                         // through the parameterless DeleteTempFile and empties the queue.
-                        if (ds == DialogResult.Yes && !recoverFile)
+                        if (dialogResult == DialogResult.Yes && !recoverFile)
                         {
                             recoverFile = true;
                         }

@@ -604,7 +604,7 @@ namespace GaldaLor.eSOW
                 if (chkSaveInLib.Checked)
                 {
                     row.source = Convert.ToInt32(GaldaLor.eSOW.Library.Enumerations.ScopeItemSource.ZERO_LEVEL_ADHOC);
-                    int aa = _managerClass.User_Data_Manager.AdHocLibrarySubTaskDS.Rows.Count;
+                    int librarySubTaskCount = _managerClass.User_Data_Manager.AdHocLibrarySubTaskDS.Rows.Count;
                     if (row.ui_ref != string.Empty)
                     {
                         row.ui_ref = row.ui_ref;

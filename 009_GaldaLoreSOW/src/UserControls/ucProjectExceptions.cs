@@ -1035,18 +1035,18 @@ namespace GaldaLor.eSOW.UserControls
         {
             try
             {
-                List<string> r = new List<string>();
+                List<string> ids = new List<string>();
                 foreach (exclusions.exclusionRow row in manager.ExclusionDataTable)
                 {
-                    foreach (DataRow column in dtListOfExclusion.Rows)
+                    foreach (DataRow gridRow in dtListOfExclusion.Rows)
                     {
-                        if (row.id == column["ExclusionId"].ToString())
+                        if (row.id == gridRow["ExclusionId"].ToString())
                         {
-                            r.Add(row.id);
+                            ids.Add(row.id);
                         }
                     }
                 }
-                return r;
+                return ids;
             }
             catch (Exception exe)
             {
@@ -1063,18 +1063,18 @@ namespace GaldaLor.eSOW.UserControls
         {
             try
             {
-                List<string> r = new List<string>();
+                List<string> ids = new List<string>();
                 foreach (adhocexclusions.adhocexclusionRow row in this.manager.GetAdHocExclusionData())
                 {
-                    foreach (DataRow column in dtListOfExclusion.Rows)
+                    foreach (DataRow gridRow in dtListOfExclusion.Rows)
                     {
-                        if (row.category == column["Exclusion"].ToString() && row.text == column["Exclusion Details"].ToString())
+                        if (row.category == gridRow["Exclusion"].ToString() && row.text == gridRow["Exclusion Details"].ToString())
                         {
-                            r.Add(row.id);
+                            ids.Add(row.id);
                         }
                     }
                 }
-                return r;
+                return ids;
             }
             catch (Exception exe)
             {
@@ -1090,18 +1090,18 @@ namespace GaldaLor.eSOW.UserControls
         {
             try
             {
-                List<string> r = new List<string>();
+                List<string> ids = new List<string>();
                 foreach (assumptions.assumptionRow row in manager.AssumptionDataTable)
                 {
-                    foreach (DataRow column in dtListOfAssumptions.Rows)
+                    foreach (DataRow gridRow in dtListOfAssumptions.Rows)
                     {
-                        if (row.id == column["AssumptionId"].ToString())
+                        if (row.id == gridRow["AssumptionId"].ToString())
                         {
-                            r.Add(row.id);
+                            ids.Add(row.id);
                         }
                     }
                 }
-                return r;
+                return ids;
             }
             catch (Exception exe)
             {
@@ -1117,18 +1117,18 @@ namespace GaldaLor.eSOW.UserControls
         {
             try
             {
-                List<string> r = new List<string>();
+                List<string> ids = new List<string>();
                 foreach (adhocassumptions.adhocassumptionRow row in this.manager.GetAdHocAssumptionData())
                 {
-                    foreach (DataRow column in dtListOfAssumptions.Rows)
+                    foreach (DataRow gridRow in dtListOfAssumptions.Rows)
                     {
-                        if (row.category == column["Assumption"].ToString() && row.text == column["Assumption Details"].ToString())
+                        if (row.category == gridRow["Assumption"].ToString() && row.text == gridRow["Assumption Details"].ToString())
                         {
-                            r.Add(row.id);
+                            ids.Add(row.id);
                         }
                     }
                 }
-                return r;
+                return ids;
             }
             catch (Exception exe)
             {
