@@ -205,41 +205,34 @@ namespace GaldaLor.eSOW.Manager
                 // catches them. ArgumentNullException is caught before ArgumentException because
                 // it derives from it, and DirectoryNotFoundException and PathTooLongException come
                 // before their base IOException. An ObjectDisposedException is ignored.
-                Exception message = new Exception("Running low on memory.", ex);
-                throw message;
+                throw new Exception("Running low on memory.", ex);
             }
             catch (ObjectDisposedException)
             {
             }
             catch (UnauthorizedAccessException ex)
             {
-                Exception message = new Exception("No permission to access file/directory.", ex);
-                throw message;
+                throw new Exception("No permission to access file/directory.", ex);
             }
             catch (PathTooLongException ex)
             {
-                Exception message = new Exception("File/Directory path is too long.", ex);
-                throw message;
+                throw new Exception("File/Directory path is too long.", ex);
             }
             catch (ArgumentNullException ex)
             {
-                Exception message = new Exception("File/Directory not found.", ex);
-                throw message;
+                throw new Exception("File/Directory not found.", ex);
             }
             catch (ArgumentException ex)
             {
-                Exception message = new Exception("Invalid file/directory path.", ex);
-                throw message;
+                throw new Exception("Invalid file/directory path.", ex);
             }
             catch (DirectoryNotFoundException ex)
             {
-                Exception message = new Exception("Specified directory not found.", ex);
-                throw message;
+                throw new Exception("Specified directory not found.", ex);
             }
             catch (IOException ex)
             {
-                Exception message = new Exception("Unable to open file/directory.", ex);
-                throw message;
+                throw new Exception("Unable to open file/directory.", ex);
             }
             catch (Exception ex)
             {

@@ -930,8 +930,7 @@ namespace GaldaLor.eSOW.Manager
         /// </summary>
         public string GetTotalCostFormula(string strResourceType)
         {
-            string strHeader = "(LOE " + strResourceType + " + Risk Mitigation) * Labor Cost " + strResourceType;
-            return strHeader;
+            return "(LOE " + strResourceType + " + Risk Mitigation) * Labor Cost " + strResourceType;
         }
 
         /// <summary>

@@ -309,8 +309,7 @@ namespace GaldaLor.eSOW.Manager
             {
                 SeedDataSet.geoRow geoRow;
                 geoRow = geoData.FindByid(intGeoId);              
-                SeedDataSet.areaRow[] areaRows=geoRow.GetareaRows();
-                return areaRows;
+                return geoRow.GetareaRows();
             }
             catch (System.Exception ex)
             {
@@ -334,8 +333,7 @@ namespace GaldaLor.eSOW.Manager
                 SeedDataSet.areaRow areaRow;
                 areaRow = areaData.FindByid(intAreaId);
 
-                SeedDataSet.regionRow[] regionRows = areaRow.GetregionRows();
-                return regionRows;
+                return areaRow.GetregionRows();
             }
             catch (System.Exception ex)
             {
@@ -358,8 +356,7 @@ namespace GaldaLor.eSOW.Manager
                 SeedDataSet.regionRow regionRow;
                 regionRow = regionData.FindByid(intRegionId);
 
-                SeedDataSet.districtRow[] districtRows = regionRow.GetdistrictRows();
-                return districtRows;
+                return regionRow.GetdistrictRows();
             }
             catch (System.Exception ex)
             {

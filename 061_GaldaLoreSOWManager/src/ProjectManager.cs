@@ -323,8 +323,7 @@ namespace GaldaLor.eSOW.Manager
         {
             string newXml = EncryptDecrypt.DecryptFile(filePath);            
             Byte[] newByteArray = System.Text.Encoding.Unicode.GetBytes(newXml);
-            MemoryStream newMemoryStream = new MemoryStream(newByteArray);
-            return newMemoryStream;            
+            return new MemoryStream(newByteArray);
         }
 
         /// <summary>

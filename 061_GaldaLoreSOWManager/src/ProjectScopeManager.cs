@@ -229,18 +229,15 @@ namespace GaldaLor.eSOW.Manager
                     {
                         // The three specific catches wrap the original exception as InnerException
                         // under a message for the user. Any other exception goes up unchanged.
-                        Exception exc = new Exception("Resource type xml not found.Please contact system admin.", ex);
-                        throw exc;
+                        throw new Exception("Resource type xml not found.Please contact system admin.", ex);
                     }
                     catch (SecurityException ex)
                     {
-                        Exception exc = new Exception("Resource type xml is read only.", ex);
-                        throw exc;
+                        throw new Exception("Resource type xml is read only.", ex);
                     }
                     catch (XmlException ex)
                     {
-                        Exception exc = new Exception("Format of Resource type xml is not valid.Please contact system admin.", ex);
-                        throw exc;
+                        throw new Exception("Format of Resource type xml is not valid.Please contact system admin.", ex);
                     }
                     catch (Exception ex)
                     {

@@ -229,8 +229,7 @@ namespace GaldaLor.eSOW.Manager
         public GaldaLor.eSOW.Schema.wbs.subtaskRow FindAdHocLibrarySubTask(string id)
         {
             // Triggers the lazy load on first use and returns null for an unknown id.
-            GaldaLor.eSOW.Schema.wbs.subtaskRow adHocSubTask = AdHocLibrarySubTaskDS.FindByid(id);
-            return adHocSubTask;
+            return AdHocLibrarySubTaskDS.FindByid(id);
         }
 
         public GaldaLor.eSOW.Schema.wbs.subtaskRow[] GetAllAdHocLibrarySubTask()
@@ -282,16 +281,14 @@ namespace GaldaLor.eSOW.Manager
 
         public GaldaLor.eSOW.Schema.wbs.deliverableRow FindLibraryDeliverable(string id)
         {
-            GaldaLor.eSOW.Schema.wbs.deliverableRow adHocDeliverable = AdHocLibraryDeliverableDT.FindByid(id);
-            return adHocDeliverable;
+            return AdHocLibraryDeliverableDT.FindByid(id);
         }
 
         public GaldaLor.eSOW.Schema.wbs.deliverableRow[] GetAllLibraryDeliverables()
         {
             // Returns every current cached deliverable in table order, after the first-load
             // renumbering.
-            GaldaLor.eSOW.Schema.wbs.deliverableRow[] _AdHocDeliverables = (GaldaLor.eSOW.Schema.wbs.deliverableRow[])AdHocLibraryDeliverableDT.Select("");
-            return _AdHocDeliverables;
+            return (GaldaLor.eSOW.Schema.wbs.deliverableRow[])AdHocLibraryDeliverableDT.Select("");
         }
 
         #endregion

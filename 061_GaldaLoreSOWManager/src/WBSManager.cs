@@ -195,53 +195,43 @@ namespace GaldaLor.eSOW.Manager
                         // Each I/O or parsing failure below is rethrown as a plain Exception whose
                         // message names the file path, with the original kept as the inner
                         // exception.
-                        Exception newEx = new Exception("Xml (" +  WBS_FILE_PATH + ") is invalid", ex);
-                        throw newEx;
+                        throw new Exception("Xml (" +  WBS_FILE_PATH + ") is invalid", ex);
                     }
                     catch (ArgumentNullException ex)
                     {
-                        Exception newEx = new Exception("Xml (" +  WBS_FILE_PATH + ") not found.", ex);
-                        throw newEx;
+                        throw new Exception("Xml (" +  WBS_FILE_PATH + ") not found.", ex);
                     }
                     catch (ArgumentException ex)
                     {
-                        Exception newEx = new Exception("Invalid file path (" + WBS_FILE_PATH+ ") ", ex);
-                        throw newEx;
+                        throw new Exception("Invalid file path (" + WBS_FILE_PATH+ ") ", ex);
                     }
                     catch (PathTooLongException ex)
                     {
-                        Exception newEx = new Exception("File path (" +  WBS_FILE_PATH + ") is too long.", ex);
-                        throw newEx;
+                        throw new Exception("File path (" +  WBS_FILE_PATH + ") is too long.", ex);
                     }
                     catch (DirectoryNotFoundException ex)
                     {
-                        Exception newEx = new Exception("Directory path (" +  WBS_FILE_PATH + ") doesnot exits.", ex);
-                        throw newEx;
+                        throw new Exception("Directory path (" +  WBS_FILE_PATH + ") doesnot exits.", ex);
                     }
                     catch (FileNotFoundException ex)
                     {
-                        Exception newEx = new Exception("File (" + WBS_FILE_PATH + ") not found.", ex);
-                        throw newEx;
+                        throw new Exception("File (" + WBS_FILE_PATH + ") not found.", ex);
                     }
                     catch (IOException ex)
                     {
-                        Exception newEx = new Exception("Directory path (" + WBS_FILE_PATH + ") doesnot exits.", ex);
-                        throw newEx;
+                        throw new Exception("Directory path (" + WBS_FILE_PATH + ") doesnot exits.", ex);
                     }
                     catch (UnauthorizedAccessException ex)
                     {
-                        Exception newEx = new Exception("No permission to access file/directory path (" + WBS_FILE_PATH + ").", ex);
-                        throw newEx;
+                        throw new Exception("No permission to access file/directory path (" + WBS_FILE_PATH + ").", ex);
                     }
                     catch (NotSupportedException ex)
                     {
-                        Exception newEx = new Exception("File path (" + WBS_FILE_PATH + ") is not supported.", ex);
-                        throw newEx;
+                        throw new Exception("File path (" + WBS_FILE_PATH + ") is not supported.", ex);
                     }
                     catch (System.Security.SecurityException ex)
                     {
-                        Exception newEx = new Exception("No permission to access file/directory path (" +  WBS_FILE_PATH + ").", ex);
-                        throw newEx;
+                        throw new Exception("No permission to access file/directory path (" +  WBS_FILE_PATH + ").", ex);
                     }
                     catch (Exception ex)
                     {
@@ -653,8 +643,7 @@ namespace GaldaLor.eSOW.Manager
         public wbs.deliverableRow FindWDeliverable(string id)
         {
             // FindByid searches the primary key and returns null when no row has that id.
-            wbs.deliverableRow foundRow = WBSDeliverableDT.FindByid(id);
-            return foundRow;
+            return WBSDeliverableDT.FindByid(id);
         }
 
         public wbs.deliverableRow[] GetAllWBSDeliverables()
