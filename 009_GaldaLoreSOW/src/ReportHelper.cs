@@ -645,8 +645,7 @@ namespace GaldaLor.eSOW
 				str=str.Replace("<![CDATA[", string.Empty);
 				str=str.Replace("]]>", string.Empty);
 				string str1=getXml(str);
-				string str2 = ConvertHTMLToWordMLText(str1);
-				return str2;
+				return ConvertHTMLToWordMLText(str1);
 			}
 			catch
 			{
@@ -683,8 +682,7 @@ namespace GaldaLor.eSOW
 				str=str.Replace("<![CDATA[", string.Empty);
 				str=str.Replace("]]>", string.Empty);
 				string str1=getXml(str);
-				string str2 = ConvertHTMLToWordMLText(str1);
-				return str2;
+				return ConvertHTMLToWordMLText(str1);
 			}
 			catch
 			{
@@ -906,8 +904,7 @@ namespace GaldaLor.eSOW
 				str=str.Replace("<![CDATA[", string.Empty);
 				str=str.Replace("]]>", string.Empty);
 				string str1=getXml(str);
-				string str2 = ConvertHTMLToWordMLText(str1);
-				return str2;
+				return ConvertHTMLToWordMLText(str1);
 			}
 			catch
 			{
@@ -939,8 +936,7 @@ namespace GaldaLor.eSOW
 				str=str.Replace("<![CDATA[", string.Empty);
 				str=str.Replace("]]>", string.Empty);
 				string str1=getXml(str);
-				string str2 = ConvertHTMLToWordMLText(str1);
-				return str2;
+				return ConvertHTMLToWordMLText(str1);
 			}
 			catch
 			{
@@ -1061,8 +1057,7 @@ namespace GaldaLor.eSOW
 				str=str.Replace("]]>", string.Empty);
 				
 				string str1=getXml(str);
-				string str2 = ConvertHTMLToWordMLText(str1);
-				return str2;
+				return ConvertHTMLToWordMLText(str1);
 			}
 			catch
 			{
@@ -1091,8 +1086,7 @@ namespace GaldaLor.eSOW
 				str=str.Replace("<![CDATA[", string.Empty);
 				str=str.Replace("]]>", string.Empty);
 				string str1=getXml(str);
-				string str2 = ConvertHTMLToWordMLText(str1);
-				return str2;
+				return ConvertHTMLToWordMLText(str1);
 			}
 			catch
 			{

@@ -197,8 +197,7 @@ namespace GaldaLor.eSOW.UserControls.ErrorIndicator
         private System.Windows.Forms.Form GetParentForm()
         {
             // A found form that is not a MainForm would throw an InvalidCastException here.
-            MainForm ctrl = (MainForm)Common.GetParentFormByName(this.Parent, "MainForm");
-            return ctrl;
+            return (MainForm)Common.GetParentFormByName(this.Parent, "MainForm");
         }
 
         private void AddCustomColumnOnDataGrid()
