@@ -377,8 +377,7 @@ namespace GaldaLor.eSOW.Library
         /// </summary>
         public static String GetExecutablePath()
         {
-            String strExecPath = AppDomain.CurrentDomain.BaseDirectory;
-            return strExecPath;
+            return AppDomain.CurrentDomain.BaseDirectory;
         }
 
         /// <summary>
