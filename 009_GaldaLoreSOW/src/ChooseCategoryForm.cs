@@ -390,7 +390,7 @@ namespace GaldaLor.eSOW
             {
                 if (_actingFor == 1)
                 {
-                    string actionode="Adhoc Exclusion";
+                    string actioncode="Adhoc Exclusion";
                     if (ddCategories.Text == "Adhoc Exclusion")
                     {
                         List<string> selectedIdList = new List<string>();
@@ -410,7 +410,7 @@ namespace GaldaLor.eSOW
                         }
                         // Runs even with an empty list, for example when nothing is ticked or the
                         // placeholder left the grid without rows.
-                        parent.AddRecords(selectedIdList,1,actionode);
+                        parent.AddRecords(selectedIdList,1,actioncode);
                         CloseForm();
                     }
                     else
@@ -531,55 +531,55 @@ namespace GaldaLor.eSOW
                 switch (_actionItem)
                 {
                     case 1: //exclusion
-                        List<string> selectedId1 = parent.SelectedExclusionRecords();
-                        if (selectedId1 != null && selectedId1.Count > 0)
+                        List<string> exclusionIds = parent.SelectedExclusionRecords();
+                        if (exclusionIds != null && exclusionIds.Count > 0)
                         {
-                            for (int index1 = 0; index1 < grdRecords.Rows.Count; index1++)
+                            for (int rowIndex = 0; rowIndex < grdRecords.Rows.Count; rowIndex++)
                             {
                                 // Ids are compared as strings, so the id cell is converted with
                                 // ToString before the lookup.
-                                if (selectedId1.Contains(grdRecords["id", index1].Value.ToString()))
+                                if (exclusionIds.Contains(grdRecords["id", rowIndex].Value.ToString()))
                                 {
-                                    grdRecords["Select", index1].Value = true;
+                                    grdRecords["Select", rowIndex].Value = true;
                                 }
                             }
                         }
                         break;
                     case 4: //adhoc exclusion
-                        List<string> selectedId4 = parent.SelectedAdHocExclusion();
-                        if (selectedId4 != null && selectedId4.Count > 0)
+                        List<string> adHocExclusionIds = parent.SelectedAdHocExclusion();
+                        if (adHocExclusionIds != null && adHocExclusionIds.Count > 0)
                         {
-                            for (int index1 = 0; index1 < grdRecords.Rows.Count; index1++)
+                            for (int rowIndex = 0; rowIndex < grdRecords.Rows.Count; rowIndex++)
                             {
-                                if (selectedId4.Contains(grdRecords["id", index1].Value.ToString()))
+                                if (adHocExclusionIds.Contains(grdRecords["id", rowIndex].Value.ToString()))
                                 {
-                                    grdRecords["Select", index1].Value = true;
+                                    grdRecords["Select", rowIndex].Value = true;
                                 }
                             }
                         }
                         break;
                     case 2: //assumption
-                        List<string> selectedId2 = parent.SelectedAssumptionRecords();
-                        if (selectedId2 != null && selectedId2.Count > 0)
+                        List<string> assumptionIds = parent.SelectedAssumptionRecords();
+                        if (assumptionIds != null && assumptionIds.Count > 0)
                         {
-                            for (int index1 = 0; index1 < grdRecords.Rows.Count; index1++)
+                            for (int rowIndex = 0; rowIndex < grdRecords.Rows.Count; rowIndex++)
                             {
-                                if (selectedId2.Contains(grdRecords["id", index1].Value.ToString()))
+                                if (assumptionIds.Contains(grdRecords["id", rowIndex].Value.ToString()))
                                 {
-                                    grdRecords["Select", index1].Value = true;
+                                    grdRecords["Select", rowIndex].Value = true;
                                 }
                             }
                         }
                         break;
                     case 3: //adhoc assumption
-                        List<string> selectedId3 = parent.SelectedAdHocAsumption();
-                        if (selectedId3 != null && selectedId3.Count > 0)
+                        List<string> adHocAssumptionIds = parent.SelectedAdHocAsumption();
+                        if (adHocAssumptionIds != null && adHocAssumptionIds.Count > 0)
                         {
-                            for (int index1 = 0; index1 < grdRecords.Rows.Count; index1++)
+                            for (int rowIndex = 0; rowIndex < grdRecords.Rows.Count; rowIndex++)
                             {
-                                if (selectedId3.Contains(grdRecords["id", index1].Value.ToString()))
+                                if (adHocAssumptionIds.Contains(grdRecords["id", rowIndex].Value.ToString()))
                                 {
-                                    grdRecords["Select", index1].Value = true;
+                                    grdRecords["Select", rowIndex].Value = true;
                                 }
                             }
                         }
@@ -653,14 +653,14 @@ namespace GaldaLor.eSOW
                 }
                 if (_actingFor == 1)
                 {
-                    string actionode = "Adhoc Exclusion";
+                    string actioncode = "Adhoc Exclusion";
                     if (ddCategories.Text == "Adhoc Exclusion")
                     {
                         List<string> selectedIdList = new List<string>();
                         // e.RowIndex is the row under the double-click, and its hidden id cell
                         // supplies the value.
                         selectedIdList.Add(grdRecords.Rows[e.RowIndex].Cells["id"].Value.ToString());
-                        parent.AddRecords(selectedIdList, 1, actionode);
+                        parent.AddRecords(selectedIdList, 1, actioncode);
                         Check(selectedIdList);
                     }
                     else

@@ -1385,12 +1385,12 @@ namespace GaldaLor.eSOW
 
             // The factory creates the node under the chosen parent. The return value is only used
             // as the parent of the next XML level.
-            MyPortfolioNode n1 = factory.createDataNode(parent, nodeType, Convert.ToInt32(imgIdx), labelPrefix, labelValue, dataValue);
+            MyPortfolioNode dataNode = factory.createDataNode(parent, nodeType, Convert.ToInt32(imgIdx), labelPrefix, labelValue, dataValue);
             if (hiddenNode.ToLower().Trim() == "true")
             {
-                n1.HideNode = true;
+                dataNode.HideNode = true;
             }
-            return n1;
+            return dataNode;
         }
         /// <summary>
         /// Reuses the node this form is tied to, or creates a fresh root. It then validates and
@@ -2811,13 +2811,13 @@ namespace GaldaLor.eSOW
                 // Must be set before MainForm_Load and cleared after it, because Load reads it
                 // twice.
                 isResolutionChanged = true;
-                TabPage t1 = tbMainForm.SelectedTab;
+                TabPage selectedTab = tbMainForm.SelectedTab;
                 // Load also reruns the Office check.
                 MainForm_Load(sender, e);
                 isResolutionChanged = false;
                 // Load always selects General Information, so the saved tab is reselected
                 // afterwards.
-                tbMainForm.SelectedTab = t1;
+                tbMainForm.SelectedTab = selectedTab;
             }
             catch (Exception ex)
             {

@@ -164,7 +164,7 @@ namespace GaldaLor.eSOW {
                 }
 
                 object oAddrEntry = null, oExchUser = null;
-                AddressList.alRow alRow2;
+                AddressList.alRow alRow;
                 // Count bounds the loop; zero entries or a failed read ends the method with no
                 // rows added.
                 System.Reflection.PropertyInfo propInfo = oAddrEntrys.GetProperty("Count");
@@ -197,7 +197,7 @@ namespace GaldaLor.eSOW {
                             // A property that fails to read drops only this entry, because the row
                             // is added last inside the try.
                             try {
-                                alRow2 = this.dtOutlook.NewalRow();
+                                alRow = this.dtOutlook.NewalRow();
                                 System.Reflection.PropertyInfo pLastName = exchangeUser.GetProperty("LastName");
                                 string lastName = (string)pLastName.GetValue(oExchUser, null);
                                 System.Reflection.PropertyInfo pFirstName = exchangeUser.GetProperty("FirstName");
@@ -205,22 +205,22 @@ namespace GaldaLor.eSOW {
                                 // A column is set only when its value is not empty, and the name
                                 // needs both parts: LastName "Smith" and FirstName "Ann" give
                                 // "Smith, Ann", while an empty first name leaves name unset.
-                                if (firstName != string.Empty && lastName != string.Empty) alRow2.name = lastName + ", " + firstName;
+                                if (firstName != string.Empty && lastName != string.Empty) alRow.name = lastName + ", " + firstName;
                                 System.Reflection.PropertyInfo pJobTitle = exchangeUser.GetProperty("JobTitle");
                                 string jobTitle = (string)pJobTitle.GetValue(oExchUser, null);
-                                if (jobTitle != string.Empty) alRow2.title = jobTitle;
+                                if (jobTitle != string.Empty) alRow.title = jobTitle;
                                 System.Reflection.PropertyInfo pPhone = exchangeUser.GetProperty("BusinessTelephoneNumber");
                                 string phone = (string)pPhone.GetValue(oExchUser, null);
-                                if (phone != string.Empty) alRow2.phone = phone;
+                                if (phone != string.Empty) alRow.phone = phone;
                                 System.Reflection.PropertyInfo pEmail = exchangeUser.GetProperty("PrimarySmtpAddress");
                                 string email = (string)pEmail.GetValue(oExchUser, null);
-                                if (email != string.Empty) alRow2.email = email;
+                                if (email != string.Empty) alRow.email = email;
                                 // The Exchange alias, not the display name, is stored in
                                 // displayName.
                                 System.Reflection.PropertyInfo pDisplayName = exchangeUser.GetProperty("Alias");
                                 string displayName = (string)pDisplayName.GetValue(oExchUser, null);
-                                if (displayName != string.Empty) alRow2.displayName = displayName;
-                                this.dtOutlook.Rows.Add(alRow2);
+                                if (displayName != string.Empty) alRow.displayName = displayName;
+                                this.dtOutlook.Rows.Add(alRow);
                             } catch (Exception) { }
                         }
                     }

@@ -75,13 +75,13 @@ namespace GaldaLor.eSOW
                 Point pt = this.grdWbsTask.TableControl.PointToClient(Control.MousePosition);
                 if (grdWbsTask.TableControl.ClientRectangle.Contains(pt))
                 {
-                    Element e1 = this.grdWbsTask.TableControl.PointToNestedDisplayElement(pt);
-                    if (e1 != null)
+                    Element element = this.grdWbsTask.TableControl.PointToNestedDisplayElement(pt);
+                    if (element != null)
                     {
                         // The category, task id and task index are taken from the record under the
                         // cursor, so an item dropped onto a row joins that row's group and
                         // position.
-                        record = e1.GetRecord();
+                        record = element.GetRecord();
                         if (record != null)
                         {
                             catname = (record.GetValue(_managerClass.Project_Scope_Manager.scopeSubTasks.groupColumn.ColumnName)).ToString();
@@ -1349,11 +1349,11 @@ namespace GaldaLor.eSOW
                 // whose id is "-1" put at index 0. ValidateUserInputs treats that pair as no
                 // choice.
                 Schema.wbs.deliverableDataTable dtCopy = _managerClass.Wbs_Manager.GetDeliverableTable(Library.Enumerations.ScopeItemSource.Standalone);
-                Schema.wbs.deliverableRow newrow1 = dtCopy.NewdeliverableRow();
-                newrow1.name = "--Select--";
-                newrow1.id = "-1";
-                newrow1.subtask_id = "-1";
-                dtCopy.Rows.InsertAt(newrow1, 0);
+                Schema.wbs.deliverableRow selectRow = dtCopy.NewdeliverableRow();
+                selectRow.name = "--Select--";
+                selectRow.id = "-1";
+                selectRow.subtask_id = "-1";
+                dtCopy.Rows.InsertAt(selectRow, 0);
                 // The table is copied, and its copy bound, with AcceptChanges marking every row
                 // unchanged. DisplayMember name and ValueMember id make SelectedValue "-1" for the
                 // placeholder.

@@ -447,10 +447,10 @@ namespace GaldaLor.eSOW
                 subTaskRow.group = TrimGroupText(cmbCategory.Text);
                 if (cmbCategory.Text != string.Empty)
                 {
-                    string[] arr1 = cmbCategory.Text.Split(':');
-                    if (arr1.Length > 1)
+                    string[] categoryParts = cmbCategory.Text.Split(':');
+                    if (categoryParts.Length > 1)
                     {
-                        subTaskRow.task_name = arr1[1].Trim();
+                        subTaskRow.task_name = categoryParts[1].Trim();
                     }
                 }
 
@@ -587,10 +587,10 @@ namespace GaldaLor.eSOW
                     if (taskIndex != string.Empty) row.task_index = Convert.ToInt32(taskIndex);
                     if (cmbCategory.Text != string.Empty)
                     {
-                        string[] arr1 = cmbCategory.Text.Split(':');
-                        if (arr1.Length > 1)
+                        string[] categoryParts = cmbCategory.Text.Split(':');
+                        if (categoryParts.Length > 1)
                         {
-                            row.task_name = arr1[1].Trim();
+                            row.task_name = categoryParts[1].Trim();
                         }
                     }
 

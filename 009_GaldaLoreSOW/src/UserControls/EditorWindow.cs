@@ -80,9 +80,9 @@ namespace GaldaLor.eSOW.UserControls
             // Stopping the timer first makes the tick run only once.
             timer1.Stop();
             HtmlDocument doc = richTextBox1.Document;
-            string doc1 = "<html><head></head><body></body></html>";
+            string emptyPage = "<html><head></head><body></body></html>";
             // An empty page is written before BodyHtml is set, so the editor has a body to fill.
-            doc.Write(doc1);
+            doc.Write(emptyPage);
             richTextBox1.Refresh();
             richTextBox1.BodyHtml = source.BodyHtml;
         }

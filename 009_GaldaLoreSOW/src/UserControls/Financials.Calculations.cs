@@ -626,17 +626,17 @@ namespace GaldaLor.eSOW.UserControls
             if (!grdExpense.GridBoundColumns.Contains("id"))
             {
                 ImageList images = new ImageList();
-                Icon icon1 = Properties.Resources.Removeitem;
-                images.Images.Add(icon1);
+                Icon removeIcon = Properties.Resources.Removeitem;
+                images.Images.Add(removeIcon);
                 GridBoundColumn col1 = new GridBoundColumn();
                 col1.MappingName = "id"; ;
                 col1.HeaderText = "Remove"; ;
                 grdExpense.GridBoundColumns.Add(col1);
 
-                GridStyleInfo cs1 = grdExpense.Binder.InternalColumns["id"].StyleInfo;
-                cs1.CellType = GridCellTypeName.Image;
-                cs1.ImageList = images;
-                cs1.ImageIndex = 0;
+                GridStyleInfo removeColumnStyle = grdExpense.Binder.InternalColumns["id"].StyleInfo;
+                removeColumnStyle.CellType = GridCellTypeName.Image;
+                removeColumnStyle.ImageList = images;
+                removeColumnStyle.ImageIndex = 0;
             }
 
             //Expense Type Combo Bind

@@ -400,24 +400,24 @@ namespace GaldaLor.eSOW.UserControls
                 styleInfo.DataSource = siteInfoArray;
                 styleInfo.DropDownStyle = Syncfusion.Windows.Forms.Grid.GridDropDownStyle.Exclusive;
 
-                ImageList img3 = new ImageList();
+                ImageList removeImages = new ImageList();
                 Icon img = Properties.Resources.Removeitem;
 
-                img3.Images.Add(img);
+                removeImages.Images.Add(img);
                 img.Dispose();
 
                 // Internal column 0 holds no data. It is drawn as an image cell showing the remove
                 // icon, which grdSiteOfProffServicePerformance_CellClick (grid column 1) treats as
                 // the delete button.
-                GridStyleInfo gstyle3 = grdSiteOfProffServicePerformance.Binder.InternalColumns[0].StyleInfo;
-                gstyle3.CellType = GridCellTypeName.Image;
-                gstyle3.ImageList = img3;
-                gstyle3.ImageIndex = 0;
+                GridStyleInfo removeColumnStyle = grdSiteOfProffServicePerformance.Binder.InternalColumns[0].StyleInfo;
+                removeColumnStyle.CellType = GridCellTypeName.Image;
+                removeColumnStyle.ImageList = removeImages;
+                removeColumnStyle.ImageIndex = 0;
                 if (siteImageList != null)
                 {
                     siteImageList.Dispose();
                 }
-                siteImageList = img3;
+                siteImageList = removeImages;
 
                 GridStyleInfo styleInfoHeader0 = grdSiteOfProffServicePerformance.Binder.InternalColumns[0].StyleInfo;
                 // Limits typed input to 500 characters in the remove column's style and to 100 in
