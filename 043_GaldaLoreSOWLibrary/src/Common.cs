@@ -257,7 +257,7 @@ namespace GaldaLor.eSOW.Library
             //Readonly color white is appiled
             if (ccSender.GetType() == typeof(TextBox))
             {
-                TextBox txt = (TextBox)(object)ccSender;
+                TextBox txt = (TextBox)ccSender;
                 if (txt.ReadOnly)
                 {
                     txt.BackColor = Color.White;
@@ -294,7 +294,7 @@ namespace GaldaLor.eSOW.Library
                 // onto the control.
                 if (control.GetType() == typeof(DataGridView))
                 {
-                    DataGridView dgr = (DataGridView)(object)control;
+                    DataGridView dgr = (DataGridView)control;
                     dgr.ColumnHeadersDefaultCellStyle.Font = this.mFntControlFont;
                     dgr.DefaultCellStyle.Font = this.mFntControlFont;
                 }
@@ -342,7 +342,7 @@ namespace GaldaLor.eSOW.Library
                 }
                 else if (control.GetType() == typeof(ComboBox))
                 {
-                    ComboBox cbo = (ComboBox)(object)control;
+                    ComboBox cbo = (ComboBox)control;
                     cbo.SelectedIndex = -1;
 
                     // The second reset runs only when the first assignment did not leave the box
