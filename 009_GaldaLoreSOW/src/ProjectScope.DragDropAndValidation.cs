@@ -68,7 +68,7 @@ namespace GaldaLor.eSOW
                 finally { treeViewWbs.AfterInteractiveChecks += treeViewWbs_AfterInteractiveChecks; }
                 // The node was just set to checked, so this value is true unless the tree refused
                 // the change, and it is what decides whether the item is added below.
-                bool @checked = node.Checked;
+                bool isChecked = node.Checked;
 
                 // Control.MousePosition is in screen coordinates, so it is converted to the table
                 // control's client space to find which row, if any, lies under the drop point.
@@ -100,9 +100,9 @@ namespace GaldaLor.eSOW
 
                 // The id and source come from the tree node's tag, not from the grid record. The
                 // grid record only supplies the category and position.
-                ManageScopeSubTaskGrid(treeViewAttr.id, treeViewAttr.ItemSource, @checked, _managerClass.Project_Scope_Manager.SUBTASK_CALLER, "", false);
+                ManageScopeSubTaskGrid(treeViewAttr.id, treeViewAttr.ItemSource, isChecked, _managerClass.Project_Scope_Manager.SUBTASK_CALLER, "", false);
 
-                if (@checked)
+                if (isChecked)
                 {
                     // The detail panel is switched to the item's source, emptied and then refilled
                     // for this id, so stale values from a previous selection are not left behind.
@@ -169,20 +169,20 @@ namespace GaldaLor.eSOW
                 List<string> lDelId = new List<string>();
                 try { node.Checked = true; }
                 finally { treeViewDeliverables.AfterInteractiveChecks += treeViewDeliverables_AfterInteractiveChecks; }
-                bool @checked = node.Checked;
+                bool isChecked = node.Checked;
 
                 Manager.TreviewAttributes treeViewAttr = (Manager.TreviewAttributes)node.Tag;
 
                 // The manager returns the list of deliverable ids it touched, and
                 // ManageTreeViewSelection uses that list afterwards to bring the tree's check
                 // marks in line with the scope.
-                lDelId = _managerClass.Project_Scope_Manager.ManageScopeDeliverableGrid(treeViewAttr.id, treeViewAttr.ItemSource, @checked, _managerClass.Project_Scope_Manager.DELIVERABLE_CALLER, catname, false, node.Text);
+                lDelId = _managerClass.Project_Scope_Manager.ManageScopeDeliverableGrid(treeViewAttr.id, treeViewAttr.ItemSource, isChecked, _managerClass.Project_Scope_Manager.DELIVERABLE_CALLER, catname, false, node.Text);
 
                 // Both grids are rebound after the manager call, so the task grid also shows any
                 // change that adding the deliverable made to the scope.
                 BindDeliverablesGrid();
                 BindWbsGrid();
-                ManageTreeViewSelection(treeViewAttr, lDelId, @checked);
+                ManageTreeViewSelection(treeViewAttr, lDelId, isChecked);
             }
             catch (Exception ex)
             { gen.WriteExceptionLog(ex); }
@@ -849,15 +849,15 @@ namespace GaldaLor.eSOW
                     if (txtDeliverableID.Text != string.Empty && grdDeliverables.Table.SelectedRecords.Count > 0)
                     {
                         string Id = txtDeliverableID.Text;
-                        const bool @checked = true;
+                        const bool isDeletedFromLibrary = true;
                         Record rec = grdDeliverables.Table.SelectedRecords[0].Record;
                         if (rec != null)
                         {
                             GetRecordIndex(grdDeliverables.Table.SelectedRecords[0], grdDeliverables);
                             int source = Convert.ToInt32(rec.GetValue(_managerClass.Project_Scope_Manager.scopeDeliverables.sourceColumn.ColumnName));
                             // The removal is made by the id in txtDeliverableID, not by the grid
-                            // record, with the constant @checked true passed along.
-                            RemovedeliverableItemFromScope(Id, @checked);
+                            // record, with the constant isDeletedFromLibrary true passed along.
+                            RemovedeliverableItemFromScope(Id, isDeletedFromLibrary);
                         }
                     }
                 }
