@@ -296,7 +296,7 @@ namespace GaldaLor.eSOW
             // using a case-sensitive match. Empty text or an empty search returns false. For
             // example, searching "site survey" against "Survey report" returns false, because
             // "site" is absent and "survey" differs in case.
-            bool flag = false;
+            bool matched = false;
             if (textData != string.Empty && searchText != string.Empty)
             {
                 string[] searchSplit = searchText.Split(' ');
@@ -304,12 +304,12 @@ namespace GaldaLor.eSOW
                 {
                     if (txt != string.Empty && textData.Contains(txt))
                     {
-                        flag = true;
+                        matched = true;
                         break;
                     }
                 }
             }
-            return flag;
+            return matched;
         }
 
         /// <summary>
@@ -676,18 +676,18 @@ namespace GaldaLor.eSOW
 
                     else
                     {
-                        bool flag = false;
+                        bool matched = false;
                         foreach (string searchText in searchArray)
                         {
                             // The same case-insensitive any-word test is applied to the
                             // deliverable's own name when the service name did not match.
                             if (delRow.name.ToLower().Contains(searchText.ToLower()))
                             {
-                                flag = true;
+                                matched = true;
                                 break;
                             }
                         }
-                        if (flag)
+                        if (matched)
                         {
                             var node = new TreeNodeAdv();
 
