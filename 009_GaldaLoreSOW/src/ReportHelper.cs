@@ -644,8 +644,7 @@ namespace GaldaLor.eSOW
 				str=str.Trim();
 				str=str.Replace("<![CDATA[", string.Empty);
 				str=str.Replace("]]>", string.Empty);
-				string str1=getXml(str);
-				return ConvertHTMLToWordMLText(str1);
+				return ConvertHTMLToWordMLText(getXml(str));
 			}
 			catch
 			{
@@ -681,8 +680,7 @@ namespace GaldaLor.eSOW
 				str=str.Trim();
 				str=str.Replace("<![CDATA[", string.Empty);
 				str=str.Replace("]]>", string.Empty);
-				string str1=getXml(str);
-				return ConvertHTMLToWordMLText(str1);
+				return ConvertHTMLToWordMLText(getXml(str));
 			}
 			catch
 			{
@@ -903,8 +901,7 @@ namespace GaldaLor.eSOW
 				str=str.Trim();
 				str=str.Replace("<![CDATA[", string.Empty);
 				str=str.Replace("]]>", string.Empty);
-				string str1=getXml(str);
-				return ConvertHTMLToWordMLText(str1);
+				return ConvertHTMLToWordMLText(getXml(str));
 			}
 			catch
 			{
@@ -935,8 +932,7 @@ namespace GaldaLor.eSOW
 				str=str.Trim();
 				str=str.Replace("<![CDATA[", string.Empty);
 				str=str.Replace("]]>", string.Empty);
-				string str1=getXml(str);
-				return ConvertHTMLToWordMLText(str1);
+				return ConvertHTMLToWordMLText(getXml(str));
 			}
 			catch
 			{
@@ -1056,8 +1052,7 @@ namespace GaldaLor.eSOW
 				str=str.Replace("<![CDATA[", string.Empty);
 				str=str.Replace("]]>", string.Empty);
 				
-				string str1=getXml(str);
-				return ConvertHTMLToWordMLText(str1);
+				return ConvertHTMLToWordMLText(getXml(str));
 			}
 			catch
 			{
@@ -1085,8 +1080,7 @@ namespace GaldaLor.eSOW
                 string str=myDataXMLNodes.InnerText;
 				str=str.Replace("<![CDATA[", string.Empty);
 				str=str.Replace("]]>", string.Empty);
-				string str1=getXml(str);
-				return ConvertHTMLToWordMLText(str1);
+				return ConvertHTMLToWordMLText(getXml(str));
 			}
 			catch
 			{
