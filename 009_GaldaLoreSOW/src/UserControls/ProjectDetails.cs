@@ -624,7 +624,7 @@ namespace GaldaLor.eSOW.UserControls
                 // error entry, kept by control name, is added or removed together with the icon.
                 if (control.GetType() == typeof(System.Windows.Forms.ComboBox) && Library.Common.role == 1)
                 {
-                    if ((((ComboBox)control).SelectedValue == null || ((ComboBox)control).Text == "Select Country") && !isNewClicked)
+                    if ((((ComboBox)control).SelectedValue == null || ((ComboBox)control).Text == COUNTRY) && !isNewClicked)
                     {
                         message = "Value in required field cannot be blank. Please select some value";
                         errorProvider.Icon = errIcon;
