@@ -286,18 +286,18 @@ namespace GaldaLor.eSOW.UserControls
 
                 if (dt != null)
                 {
-                    bool found = true;
+                    bool placeholderMissing = true;
 
                     foreach (SeedDataSet.countryRow row in dt)
                     {
                         if (row.bill_customer_country == COUNTRY)
                         {
-                            found = false;
+                            placeholderMissing = false;
                             break;
                         }
                     }
 
-                    if (found)
+                    if (placeholderMissing)
                     {
                         SeedDataSet.countryRow firstRow = dt.NewcountryRow();
                         firstRow.bill_customer_country = COUNTRY;
@@ -1226,18 +1226,18 @@ namespace GaldaLor.eSOW.UserControls
                 // depend on them.
                 zone.countryDataTable countryDataTable = manager.Project_Details_Manager.DtZone;
 
-                bool found = true;
+                bool placeholderMissing = true;
 
                 foreach (zone.countryRow row in countryDataTable)
                 {
                     if (row.name == "  Select Zone  ")
                     {
-                        found = false;
+                        placeholderMissing = false;
                         break;
                     }
                 }
 
-                if (found)
+                if (placeholderMissing)
                 {
                     zone.countryRow firstRow = countryDataTable.NewcountryRow();
                     firstRow.name = "  Select Zone  ";
