@@ -57,7 +57,7 @@ namespace GaldaLor.eSOW.Manager
         {
             get
             {
-                return Common.GetBasePath + Manager.Properties.FilePath.NOTE_TYPE_FILE_PATH; ;
+                return Common.GetBasePath + Manager.Properties.FilePath.NOTE_TYPE_FILE_PATH;
             }
         }
 
