@@ -704,7 +704,7 @@ namespace GaldaLor.eSOW
         {
             try
             {
-                List<string> selectedId = new List<string>(); ;
+                List<string> selectedId = new List<string>();
                 for (int RowCounter = 0; RowCounter < grdRecords.RowCount; RowCounter++)
                 {
                     if (Convert.ToBoolean(grdRecords["Select", RowCounter].Value))

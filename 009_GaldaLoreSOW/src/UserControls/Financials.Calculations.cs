@@ -629,8 +629,8 @@ namespace GaldaLor.eSOW.UserControls
                 Icon removeIcon = Properties.Resources.Removeitem;
                 images.Images.Add(removeIcon);
                 GridBoundColumn col1 = new GridBoundColumn();
-                col1.MappingName = "id"; ;
-                col1.HeaderText = "Remove"; ;
+                col1.MappingName = "id";
+                col1.HeaderText = "Remove";
                 grdExpense.GridBoundColumns.Add(col1);
 
                 GridStyleInfo removeColumnStyle = grdExpense.Binder.InternalColumns["id"].StyleInfo;
@@ -643,7 +643,7 @@ namespace GaldaLor.eSOW.UserControls
             if (!grdExpense.GridBoundColumns.Contains("expense_name"))
             {
                 GridBoundColumn col2 = new GridBoundColumn();
-                col2.MappingName = "expense_name"; ;
+                col2.MappingName = "expense_name";
                 col2.HeaderText = "Expense Type";
                 grdExpense.GridBoundColumns.Add(col2);
             }
@@ -665,7 +665,7 @@ namespace GaldaLor.eSOW.UserControls
             if (!grdExpense.GridBoundColumns.Contains("description"))
             {
                 GridBoundColumn col3 = new GridBoundColumn();
-                col3.MappingName = "description"; ;
+                col3.MappingName = "description";
                 col3.HeaderText = "Item";
                 grdExpense.GridBoundColumns.Add(col3);
 
@@ -679,7 +679,7 @@ namespace GaldaLor.eSOW.UserControls
             if (!grdExpense.GridBoundColumns.Contains("purchased_from"))
             {
                 GridBoundColumn col4 = new GridBoundColumn();
-                col4.MappingName = "purchased_from"; ;
+                col4.MappingName = "purchased_from";
                 col4.HeaderText = "Purchased From";
                 grdExpense.GridBoundColumns.Add(col4);
 
@@ -693,7 +693,7 @@ namespace GaldaLor.eSOW.UserControls
             if (!grdExpense.GridBoundColumns.Contains("reason"))
             {
                 GridBoundColumn col6 = new GridBoundColumn();
-                col6.MappingName = "reason"; ;
+                col6.MappingName = "reason";
                 col6.HeaderText = "Reason";
                 grdExpense.GridBoundColumns.Add(col6);
 
@@ -707,7 +707,7 @@ namespace GaldaLor.eSOW.UserControls
             if (!grdExpense.GridBoundColumns.Contains("expense_total"))
             {
                 GridBoundColumn col7 = new GridBoundColumn();
-                col7.MappingName = "expense_total"; ;
+                col7.MappingName = "expense_total";
                 col7.HeaderText = "Cost";
                 col7.StyleInfo.RightToLeft = RightToLeft.Yes;
                 col7.StyleInfo.ApplyText("0");

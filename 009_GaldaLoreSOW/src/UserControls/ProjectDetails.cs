@@ -500,7 +500,7 @@ namespace GaldaLor.eSOW.UserControls
                 // Only an exactly empty SOW number fails; a number made of spaces passes.
                 if (txtSowNo.Text == string.Empty)
                 {
-                    return false; ;
+                    return false;
                 }
 
                 // The dates are compared through .Date, so the time of day is ignored. A start
