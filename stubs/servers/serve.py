@@ -107,7 +107,7 @@ class Handler(http.server.SimpleHTTPRequestHandler):
         if host in UPLOAD:
             return self.upload(path, body)
         if host in DIRECTORY:
-            return self.directory_(path)
+            return self.staff_directory(path)
         if host in STATIC and self.command in ("GET", "HEAD"):
             self.directory = os.path.join(HERE, STATIC[host])
             return http.server.SimpleHTTPRequestHandler.do_GET(self) if self.command == "GET" \
@@ -233,7 +233,7 @@ class Handler(http.server.SimpleHTTPRequestHandler):
                 f.write(body)
         self.reply(200, b"1", [("Content-Type", "text/plain")])
 
-    def directory_(self, path):
+    def staff_directory(self, path):
         # The staff directory (port 10080): any page answers the internal-network probe; /empSearch
         # lists STAFF as <CED_PERSON_DATA><PERSON> elements with their fields.
         fields = ("LAST_NAME", "FIRST_NAME", "EMAIL", "JOB_TITLE", "PHONE_NUM", "NICKNAME", "USERNAME")
