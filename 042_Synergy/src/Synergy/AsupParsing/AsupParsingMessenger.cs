@@ -44,13 +44,12 @@ namespace Synergy.AsupParsing
 
         private AsupParsingMessage GetAsupWarningMessage(string asupId, AsupParsingMessage.WarningLevel level, string fmt, object[] args)
         {
-            var message = new AsupParsingMessage()
+            return new AsupParsingMessage()
             {
                 AsupID = asupId,
                 Message = string.Format(fmt, args),
                 Level = level
             };
-            return message;
         }
 
         /// <summary>

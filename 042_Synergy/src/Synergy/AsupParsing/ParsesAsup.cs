@@ -144,8 +144,7 @@ namespace Synergy.AsupParsing
 			var aggregates = from a in PortableModel.Aggregate.Cast<AggregateRow>()
 					where a.ControllerId == SendingController.ControllerId
 					select a;
-			var aggregateRow = (from a in aggregates where a.Name.Equals(aggrName) select a).FirstOrDefault();
-			return aggregateRow;
+			return (from a in aggregates where a.Name.Equals(aggrName) select a).FirstOrDefault();
 		}
 		
 		void ExtractPlexDetail (string line)
@@ -233,8 +232,7 @@ namespace Synergy.AsupParsing
 			var raidGroups = from rg in PortableModel.RaidGroup.Cast<RaidGroupRow>()
 					where rg.AggregateId.Equals(aggregateId) && rg.PlexNumber.Equals(plexNumber)
 					select rg;
-			var raidGroupRow = (from rg in raidGroups where rg.RaidGroupNumber.Equals(raidGroupNumber) select rg).FirstOrDefault();
-			return raidGroupRow;
+			return (from rg in raidGroups where rg.RaidGroupNumber.Equals(raidGroupNumber) select rg).FirstOrDefault();
 		}
 		
 		void SetColumnsValueOfDiskDriveRow ()

@@ -99,13 +99,11 @@ namespace GaldaLor.Synergy.Asup.Parsing
 
         private IGroupRow FindExistingIGroupOwnedByOurController(string igroupName)
         {
-            IGroupRow row = (from grp in PortableModel.IGroup.Cast<IGroupRow>()
+            return (from grp in PortableModel.IGroup.Cast<IGroupRow>()
                              where grp.ControllerId == SendingController.ControllerId
                              select grp)
                             .Where(grp => grp.Name.Equals(igroupName))
                             .FirstOrDefault();
-
-            return row;
         }
     }
 }

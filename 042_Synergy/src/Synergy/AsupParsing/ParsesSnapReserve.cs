@@ -64,12 +64,11 @@ namespace GaldaLor.Synergy.Asup.Parsing
         {
             // Rows with a null ControllerId are excluded first, since reading that column would
             // throw.
-            VolumeRow row = (from vr in PortableModel.Volume.Cast<VolumeRow>()
+            return (from vr in PortableModel.Volume.Cast<VolumeRow>()
                              where !vr.IsControllerIdNull() && vr.ControllerId == SendingController.ControllerId
                              select vr)
                             .Where(vr => vr.Name.Equals(volumeName))
                             .FirstOrDefault();
-            return row;
 		}
 
 		private void InsertVolumeRowIfNotExist()

@@ -61,14 +61,11 @@ namespace GaldaLor.Synergy.Asup.Parsing
         private AggregateRow FindAggregateOnOurController(string aggrName)
         {
             EnumerableRowCollection<AggregateRow> aggrRows = PortableModel.Aggregate.Cast<AggregateRow>();
-            AggregateRow row = (from a in aggrRows
+            return (from a in aggrRows
                                 where a.ControllerId == SendingController.ControllerId
                                 select a)
                           .Where(a => a.Name.Equals(aggrName))
                           .FirstOrDefault();
-
-            return row;
-
         }
 
         /// <summary>

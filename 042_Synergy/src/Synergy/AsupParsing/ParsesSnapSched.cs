@@ -72,12 +72,11 @@ namespace GaldaLor.Synergy.Asup.Parsing
         /// </summary>
         private VolumeRow FindExistingVolumeOwnedByOurController(string volumeName)
         {
-            VolumeRow row = (from vr in PortableModel.Volume.Cast<VolumeRow>()
+            return (from vr in PortableModel.Volume.Cast<VolumeRow>()
                              where !vr.IsControllerIdNull() && vr.ControllerId == SendingController.ControllerId
                              select vr)
                             .Where(vr => vr.Name.Equals(volumeName))
                             .FirstOrDefault();
-            return row;
 		}
 
 		private void InsertVolumeRowIfNotExist()
@@ -106,13 +105,11 @@ namespace GaldaLor.Synergy.Asup.Parsing
 		private AggregateRow FindAggregateOnOurController(string aggrName)
 		{
 			EnumerableRowCollection<AggregateRow> aggrRows = PortableModel.Aggregate.Cast<AggregateRow>();
-			AggregateRow row = (from a in aggrRows
+			return (from a in aggrRows
 								where a.ControllerId == SendingController.ControllerId
 								select a)
 						  .Where(a => a.Name.Equals(aggrName))
 						  .FirstOrDefault();
-
-			return row;
 		}
 
 		private void InsertAggregateRowIfNotExist()

@@ -51,13 +51,12 @@ namespace GaldaLor.Synergy.Asup.Parsing
 
         private AsupParsingMessage GetAsupWarningMessage(string asupId, AsupParsingMessage.WarningLevel level, string fmt, object[] args)
         {
-            var note = new AsupParsingMessage()
+            return new AsupParsingMessage()
             {
                 AsupID = asupId,
                 Message = string.Format(fmt, args),
                 Level = level,
             };
-            return note;
         }
 
         /// <summary>

@@ -226,8 +226,7 @@ namespace GaldaLor.Synergy.Asup.Parsing
         private PortableModel.RaidGroupRow FindRaidGroupOnOurController(int aggregateId, int raidGroupNumber)
         {
             var parsedRaidGroupCollection = PortableModel.RaidGroup.Cast<PortableModel.RaidGroupRow>();
-            var ourRaidGroupRow = parsedRaidGroupCollection.Where(rg => (rg.AggregateId.Equals(aggregateId) && rg.PlexNumber.Equals(plexNumber))).Where(rg => rg.RaidGroupNumber.Equals(raidGroupNumber)).FirstOrDefault();
-            return ourRaidGroupRow;
+            return parsedRaidGroupCollection.Where(rg => (rg.AggregateId.Equals(aggregateId) && rg.PlexNumber.Equals(plexNumber))).Where(rg => rg.RaidGroupNumber.Equals(raidGroupNumber)).FirstOrDefault();
         }
 
         private void SetColumnsValueOfDiskDriveRow()

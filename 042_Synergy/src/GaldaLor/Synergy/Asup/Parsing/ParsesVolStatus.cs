@@ -178,8 +178,7 @@ namespace GaldaLor.Synergy.Asup.Parsing
 			var aggregates = from a in PortableModel.Aggregate.Cast<AggregateRow>()
 					where a.ControllerId == SendingController.ControllerId
 					select a;
-			var aggregateRow = (from a in aggregates where a.Name.Equals(aggrName) select a).FirstOrDefault();
-			return aggregateRow;
+			return (from a in aggregates where a.Name.Equals(aggrName) select a).FirstOrDefault();
 		}
 		
 		AggregateRow CreateAggregateOnOurController(string aggrName)
@@ -286,12 +285,11 @@ namespace GaldaLor.Synergy.Asup.Parsing
 		/// </summary>
 		VolumeRow FindExistingVolumeOwnedByOurController (string volumeName)
 		{
-			var vol = (from vr in PortableModel.Volume.Cast<VolumeRow>()
+			return (from vr in PortableModel.Volume.Cast<VolumeRow>()
 					where !vr.IsControllerIdNull() && vr.ControllerId == SendingController.ControllerId
 					select vr
 				).Where(vr => vr.Name.Equals(volumeName)
 				).FirstOrDefault();
-			return vol;
 		}
 		
 		void SetVolumeAutoDeleteSettings()
