@@ -226,9 +226,7 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
     /// </summary>
     private string MakeRawSearchForSystemsApiRequest(string query, string searchType)
     {
-      string response = RawApiRequestor.GetRawResponse("{0}/{1}", searchType, query);
-
-      return response;
+      return RawApiRequestor.GetRawResponse("{0}/{1}", searchType, query);
     }
   }
 }

@@ -27,8 +27,7 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
     public string GetRawResponse(string requestPath)
     {
       string apiUrl = string.Format("{0}/{1}", AsupRestApiBaseUrl, requestPath);
-      string rawResponse = StringDownloader.DownloadString(apiUrl);
-      return rawResponse;
+      return StringDownloader.DownloadString(apiUrl);
     }
 
     /// <summary>
