@@ -27,11 +27,7 @@ namespace Synergy.AsupFetch
         
         public String DownloadString(string address)
         {
-            try {
-                return webClient.DownloadString(address);
-            } catch (Exception) {
-                throw;
-            }
+            return webClient.DownloadString(address);
         }
     }
 }
