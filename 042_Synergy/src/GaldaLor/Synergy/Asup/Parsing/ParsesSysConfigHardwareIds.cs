@@ -417,8 +417,8 @@ namespace GaldaLor.Synergy.Asup.Parsing
             if (!input.StartsWith("0x") && !input.StartsWith("0X"))
                 return System.Convert.ToInt32(input);
 
-            string ipt = input.Substring(2).ToLower();
-            return Int32.Parse(ipt, System.Globalization.NumberStyles.HexNumber);
+            string hexDigits = input.Substring(2).ToLower();
+            return Int32.Parse(hexDigits, System.Globalization.NumberStyles.HexNumber);
         }
         /// <summary>
         /// A private class to hold card row details for all OSes
