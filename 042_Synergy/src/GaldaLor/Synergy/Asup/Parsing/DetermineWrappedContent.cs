@@ -86,11 +86,11 @@ namespace GaldaLor.Synergy.Asup.Parsing
         bool ReadContentLineByLineAndFindMatch(List<Regex> expressions, string content)
         {
             // Returns true on the first matching line. Without a match it returns
-            // isContentWrapped, which, despite its name, stays true only when every non-empty line
-            // starts with "=". So a section holding just "===== SYSCONFIG-R =====" passes, while
+            // holdsOnlySeparators, which stays true only when every non-empty line starts with
+            // "=". So a section holding just "===== SYSCONFIG-R =====" passes, while
             // one with real text but no match returns false, and its caller reports wrapping.
             bool matchFound = false;
-            bool isContentWrapped = true;
+            bool holdsOnlySeparators = true;
             using (var reader = new StringReader(content))
             {
                 while (true)
@@ -104,7 +104,7 @@ namespace GaldaLor.Synergy.Asup.Parsing
                     line = line.Trim();
                     if (!string.IsNullOrEmpty(line) && !line.StartsWith("="))
                     { 
-                        isContentWrapped = false;
+                        holdsOnlySeparators = false;
                     }
                     if (!string.IsNullOrEmpty(line))
                     {
@@ -125,7 +125,7 @@ namespace GaldaLor.Synergy.Asup.Parsing
                     }
                 }
             }
-            return matchFound ? true : isContentWrapped;
+            return matchFound ? true : holdsOnlySeparators;
         }
 
         static bool CheckIfMatchFound(List<Regex> expressions, string line)
