@@ -642,23 +642,23 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
                 // Builds one usage line: the fetch method name, an identifier in parentheses, then
                 // every parser message followed by a semicolon, e.g. "LoadFromFile(id) :Parsing
                 // complete.;Sanity check: Passed.;".
-                string cuse = this.GetNameofFetchMethod(
+                string logMessageToAppend = this.GetNameofFetchMethod(
                     this.fetchMethodChoiceControl.ChosenFetchMethod);
                 if (this.fetchMethodChoiceControl.ChosenFetchMethod
                         == FetchMethod.SearchRepository)
                 {
                     // Repository fetches log the found system's serial number; the other methods
                     // log the identifier of the ASUP the parser handled last.
-                    cuse = cuse + "(" + this.selectedAsup.FoundSystemRow.SerialNumber + ") :";
+                    logMessageToAppend = logMessageToAppend + "(" + this.selectedAsup.FoundSystemRow.SerialNumber + ") :";
                 }
                 else
                 {
-                    cuse = cuse + "(" + parser.CurrentAsup.AsupIdentifier + ") :";
+                    logMessageToAppend = logMessageToAppend + "(" + parser.CurrentAsup.AsupIdentifier + ") :";
                 }
 
                 foreach (AsupParsingMessage msg in parser.Messenger.Messages)
                 {
-                    cuse = cuse + msg.Message + ";";
+                    logMessageToAppend = logMessageToAppend + msg.Message + ";";
                 }
 
                 // Sent with the fixed arguments shown, on success and failure alike.
@@ -666,7 +666,7 @@ namespace com.galdalor.pelnevan.synergy.AsupWrangler
                         "com.galdalor.sepo.synergy.SynergyApp",
                         401,
                         0,
-                        cuse);
+                        logMessageToAppend);
             }
         }
 
