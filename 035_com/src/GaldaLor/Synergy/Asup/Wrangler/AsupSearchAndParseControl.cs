@@ -500,7 +500,7 @@ namespace GaldaLor.Synergy.Asup.Wrangler
                 {
                     logMessageToAppend += item.Message + ";";                    
                 }
-                SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", 401, 0, logMessageToAppend);
+                SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", (int)MetricCode.AsupParsed, 0, logMessageToAppend);
             }
 
         }
