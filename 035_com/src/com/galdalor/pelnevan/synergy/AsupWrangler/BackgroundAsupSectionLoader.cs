@@ -10,7 +10,7 @@ using com.galdalor.pelnevan.synergy.AsupWrangler;
 
 namespace com.galdalor.pelnevan.synergy.AsupWrangler
 {
-	[Obsolete("Once imp528 is merged in Framework, switch to LoadsAsupSectionsFromIntranetRepositoryInBackground.")]
+	[Obsolete("Switch to LoadsAsupSectionsFromIntranetRepositoryInBackground.")]
 	public class BackgroundAsupSectionLoader : LoadsAsupSectionsFromIntranetRepositoryInBackground
 	{
 		public BackgroundAsupSectionLoader()

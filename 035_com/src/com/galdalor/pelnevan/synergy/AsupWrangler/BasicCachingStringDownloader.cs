@@ -9,7 +9,7 @@ using System.Net.Cache;
 
 namespace com.galdalor.pelnevan.synergy.AsupWrangler
 {
-	[Obsolete("Once imp528 is merged in Framework, switch to Synergy.AsupFetch.BasicCachingStringDownloader.")]
+	[Obsolete("Switch to Synergy.AsupFetch.BasicCachingStringDownloader.")]
 	public class BasicCachingStringDownloader : IDownloadStrings
 	{
 		private WebClient webClient;

@@ -8,7 +8,7 @@ using Synergy.AsupFetch;
 
 namespace com.galdalor.pelnevan.synergy.AsupWrangler
 {
-	[System.Obsolete("Once imp528 is merged in Framework, switch to AsupSectionFilterOptions.")]
+	[System.Obsolete("Switch to AsupSectionFilterOptions.")]
 	public class SectionLoadOptions : AsupSectionFilterOptions
 	{
 		/// <param name="asup"></param>

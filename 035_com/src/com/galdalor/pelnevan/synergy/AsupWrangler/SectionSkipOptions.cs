@@ -6,7 +6,7 @@ using System;
 
 namespace com.galdalor.pelnevan.synergy.AsupWrangler
 {
-	[Obsolete("Once imp528 is merged in Framework, switch to AsupFetch.SectionSkipOptions.")]
+	[Obsolete("Switch to AsupFetch.SectionSkipOptions.")]
 	public enum SectionSkipOptions
 	{
 		SkipNothing,
