@@ -213,7 +213,7 @@ namespace GaldaLor.Synergy.Asup.Parsing
             if (raidGroupRow == null)
             {
                 raidGroupRow = PortableModel.RaidGroup.NewRaidGroupRow();
-                raidGroupRow.AggregateId = aggregateId; ;
+                raidGroupRow.AggregateId = aggregateId;
                 raidGroupRow.PlexNumber = plexNumber;
                 raidGroupRow.RaidGroupNumber = raidGroupNumber;
 
