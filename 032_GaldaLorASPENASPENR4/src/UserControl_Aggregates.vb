@@ -1050,7 +1050,7 @@ Public Class UserControl_Aggregates
     ''' </summary>
     Private Sub ComboBox_RAIDType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_RAIDType.SelectedIndexChanged
         ResetRGSizeControl()
-        'added for change of minimum number of disks - BugR1 Id 20313
+        'added for change of minimum number of disks
         ResetMinimumDiskSize()
         UpdateMe(True)
     End Sub
@@ -2088,10 +2088,9 @@ Public Class UserControl_Aggregates
     End Sub
 
     'implemented function to set minimum number of disks
-    'BugR1 20313
     'Rev. 1.0.26.0
     'added to fix bug for template 2 required 15 aggregates
-    'need tovalidate min disks entered by user is a multiple of parity disks + 1 BugR1 Id 20364/20272
+    'need tovalidate min disks entered by user is a multiple of parity disks + 1
     Private Sub ResetMinimumDiskSize()
         ' The disk count is raised to the RAID type's minimum before that minimum is applied. The
         ' change also runs the disk count handler.

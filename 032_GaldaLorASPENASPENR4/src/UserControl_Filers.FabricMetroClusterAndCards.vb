@@ -61,7 +61,7 @@ Partial Public Class UserControl_Filers
         FilerDS.FCSwitch.AcceptChanges()
     End Sub
 
-#Region "Strech Mcc Added Code for Issues 778"
+#Region "Strech Mcc Added Code"
     ''' <summary>
     ''' Checking the box hides the fabric option, because the two cluster kinds exclude each other
     ''' here. It also enables the partner location input that suits the cabinet kind: the numeric
@@ -91,7 +91,7 @@ Partial Public Class UserControl_Filers
     End Sub
 #End Region
 
-#Region "FCC of Card when sas port added as per given info in issue no 552"
+#Region "FCC of Card when sas port added"
     ''' <summary>
     ''' Clears a card choice that the current model does not allow. One card requires an exact model
     ''' match, and the other requires the model check in ASPEN_Util to pass. Setting SelectedIndex
@@ -339,7 +339,6 @@ Partial Public Class UserControl_Filers
     ''' other case it is also unchecked, so a stale fabric choice cannot survive a model change.
     ''' </summary>
     Private Sub shouldFMCEnable()
-        'Issue 1603
         If Model = "" Then Exit Sub
         CheckBox_FabricMC.Visible = True
         Dim mPlatformModel As GaldaLor.Synergy.Data.DM.PlatformModelRow

@@ -443,7 +443,7 @@ Partial Public Class UserControl_FilersTree
 
     End Sub
 
-    '10555 - This row deleting event catches removal of rows from the aggregate datatable
+    'This row deleting event catches removal of rows from the aggregate datatable
     Private Sub myAggrTable_RowDeleting(ByVal sender As Object, ByVal e As AggregateRowChangeEvent) Handles myAggrTable.AggregateRowDeleting
 
         ' An Aggregate is being deleted.
@@ -498,7 +498,7 @@ Partial Public Class UserControl_FilersTree
 
     End Sub
 
-    ' 10554 - This row changed event catches add, change, delete events from the flexvol datatable
+    ' This row changed event catches add, change, delete events from the flexvol datatable
     ' The flexvol table will notify of a delete after the row has actually been deleted
     Public Sub Table_Flexvol_RowChanged(ByVal sender As Object, ByVal e As FlexVolRowChangeEvent) Handles myFlexvolTable.FlexVolRowChanged
         ' Mirrors volume rows into the storage tree, under the aggregate, and into the multistore
@@ -543,7 +543,7 @@ Partial Public Class UserControl_FilersTree
     End Sub
 
 
-    ' 10554 - This row deleting event catches removal of rows from the flextable
+    ' This row deleting event catches removal of rows from the flextable
     Private Sub myFlexTable_RowDeleting(ByVal sender As Object, ByVal e As FlexVolRowChangeEvent) Handles myFlexvolTable.FlexVolRowDeleting
 
         ' A Flexvol is being deleted.

@@ -749,7 +749,6 @@ Public Class UserControl_iGroups
   Private Sub TreeViewAdv_iGroups_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv_iGroups.MouseMove
     Dim nodeInfo As TreeUtils.NodeInfo
 
-    'BUG 39846
     'implementation for displaying tooltips for filer, cluster nodes and HBA
 
     Dim currNode As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = TreeViewAdv_iGroups.GetNodeAtPoint(e.X, e.Y)
@@ -795,7 +794,7 @@ Public Class UserControl_iGroups
   End Sub
 
   'this needs to be called to prevent a scenario as below
-  'Bug 163691: iGroup ALUA options doesn't get set by default when os type is hpux,aix,xen,linux,vmware
+  'iGroup ALUA options doesn't get set by default when os type is hpux,aix,xen,linux,vmware
   'When the user selects an OSType in the igroup form, ALUA is checked for hpux, aix, linux, xen and vmware;
   'all other OS types reset ALUA to false.
   Public Sub SetDefaultSettingsForALUA()
