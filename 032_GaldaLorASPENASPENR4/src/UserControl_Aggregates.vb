@@ -600,7 +600,7 @@ Public Class UserControl_Aggregates
     ''' </summary>
     Private Sub UserControl_Aggregates_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' force load disk model table
-        Dim TEST As Object = FilerDS.StorageSystem.Rows
+        Dim storageSystemRows As Object = FilerDS.StorageSystem.Rows
         ComboBox_RAIDType.SelectedIndex = ComboBox_RAIDType.FindString("RAID-DP")
         diskType = String.Empty
         ComboBox_DiskSize.Items.Clear()

@@ -194,7 +194,7 @@ Public Class UserControl_DiskAllocation
     ''' </summary>
     Public Sub Populate()
 
-        Dim unassignedDits As New Dictionary(Of String, Long)
+        Dim unassignedDict As New Dictionary(Of String, Long)
         Dim assignedDict As New Dictionary(Of String, Long)
 
         Dim assigned As Long = 0
@@ -303,9 +303,9 @@ Public Class UserControl_DiskAllocation
             ' total minus assigned on both controllers; for example 48 total, 20 on the primary
             ' and 10 on the partner show 18. The result is not clamped and can show a negative
             ' number.
-            unassignedDits = GetUnassignedDict(.ClusterID)
+            unassignedDict = GetUnassignedDict(.ClusterID)
 
-            For Each kvp As KeyValuePair(Of String, Long) In unassignedDits
+            For Each kvp As KeyValuePair(Of String, Long) In unassignedDict
                 Dim tmp As Long = 0
                 assignedDict.TryGetValue(kvp.Key, tmp)
                 Me.DataGridView_Unassigned.Rows.Add(kvp.Key, kvp.Value - tmp)
@@ -479,42 +479,42 @@ Public Class UserControl_DiskAllocation
                 isfas2000 = True
             End If
             'get num of spares
-            Dim Nrg As Integer = 0
+            Dim raidGroupCount As Integer = 0
 
             Dim aggrRows = filer.GetAggregateRows
-            ' Nrg ends up as the total RAID group count of all aggregates in the list, or 0 when the
+            ' raidGroupCount ends up as the total RAID group count of all aggregates in the list, or 0 when the
             ' controller has none.
             For Each aggr As FilerDataSet.AggregateRow In aggrRows
-                Nrg += aggr.GetRaidGroupRows.Length
+                raidGroupCount += aggr.GetRaidGroupRows.Length
             Next
 
-            For Each diskAllloc As FilerDataSet.DiskAllocationRow In filer.GetDiskAllocationRows
+            For Each diskAlloc As FilerDataSet.DiskAllocationRow In filer.GetDiskAllocationRows
                 Dim SpareDisks As Long
-                If diskAllloc.DisksAllocated <> 0 Then
+                If diskAlloc.DisksAllocated <> 0 Then
 
                     If numberOfSpareAssigned = -1 Then
                         ' getTR3838NumberOfBalancedSpareDisks derives the spare count from the
                         ' allocated disks, the RAID group count and the onboard-only flag.
-                        SpareDisks = getTR3838NumberOfBalancedSpareDisks(diskAllloc.DisksAllocated, Nrg, isfas2000)
+                        SpareDisks = getTR3838NumberOfBalancedSpareDisks(diskAlloc.DisksAllocated, raidGroupCount, isfas2000)
                     Else
                         SpareDisks = numberOfSpareAssigned
                     End If
 
-                    If Not unassignedDict.ContainsKey(diskAllloc.DiskType) Then
-                        MsgBox("No enough " & diskAllloc.DiskType & " to assign to " & filer.Hostname)
+                    If Not unassignedDict.ContainsKey(diskAlloc.DiskType) Then
+                        MsgBox("No enough " & diskAlloc.DiskType & " to assign to " & filer.Hostname)
                         Exit Sub
                     Else
                         ' unassignedDict is one running budget shared by both controllers, so the
                         ' partner only gets what the primary left; e.g. 48 disks, primary taking
                         ' 20 + 2 leaves 26 for the partner. The first shortage shows a message and
                         ' stops, keeping updates already made.
-                        If unassignedDict(diskAllloc.DiskType) >= diskAllloc.DisksAllocated + SpareDisks Then
-                            If diskAllloc.DisksAllocated > 0 Then
-                                UpdateDiskAssignments(filer.FilerID, diskAllloc.DiskType, -diskAllloc.Spares + SpareDisks)
+                        If unassignedDict(diskAlloc.DiskType) >= diskAlloc.DisksAllocated + SpareDisks Then
+                            If diskAlloc.DisksAllocated > 0 Then
+                                UpdateDiskAssignments(filer.FilerID, diskAlloc.DiskType, -diskAlloc.Spares + SpareDisks)
                             End If
-                            unassignedDict(diskAllloc.DiskType) -= (diskAllloc.DisksAllocated + SpareDisks)
+                            unassignedDict(diskAlloc.DiskType) -= (diskAlloc.DisksAllocated + SpareDisks)
                         Else
-                            MsgBox("No enough " & diskAllloc.DiskType & " to assign to " & filer.Hostname)
+                            MsgBox("No enough " & diskAlloc.DiskType & " to assign to " & filer.Hostname)
                             Exit Sub
                         End If
                     End If

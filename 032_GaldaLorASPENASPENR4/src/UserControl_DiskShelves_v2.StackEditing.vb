@@ -122,11 +122,11 @@ Partial Public Class UserControl_DiskShelves_v2
             dvDriveSizeType = SynergyDataManager.getInstance.getDiskDriveDataView(FilerDS.StorageSystem.FindByClusterID(ComboBox_Controllers.SelectedValue).Model, FilerDS.StorageSystem.FindByClusterID(ComboBox_Controllers.SelectedValue).ONTAPVersion, False, findFC, findATA)
 
 
-            Dim tabbleboo As DataTable = dvDriveSizeType.ToTable
+            Dim driveTable As DataTable = dvDriveSizeType.ToTable
 
             ' Every drive row is added to all six boxes, so the shelves offer the same list in the
             ' same order.
-            For Each r As DataRow In tabbleboo.Rows
+            For Each r As DataRow In driveTable.Rows
                 For i As Long = 1 To 6
                     DiskTypes(i).Items.Add(r("SDS_DriveName"))
                 Next
@@ -337,7 +337,7 @@ Partial Public Class UserControl_DiskShelves_v2
     Private Sub ListBox_StackList_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ListBox_StackList.MouseDown
         If isFMC Then
             Dim index As Integer = CType(sender, System.Windows.Forms.ListBox).SelectedIndex
-            Dim areWeFoundIt As Boolean = (index >= 0)
+            Dim hasSelection As Boolean = (index >= 0)
 
             Dim thestack As stackItem = CType(ListBox_StackList.SelectedItem, stackItem)
 
@@ -370,26 +370,26 @@ Partial Public Class UserControl_DiskShelves_v2
     Private Sub ListBox_StackList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox_StackList.SelectedIndexChanged
 
         Dim index As Integer = CType(sender, System.Windows.Forms.ListBox).SelectedIndex
-        Dim areWeFoundIt As Boolean = (index >= 0)
+        Dim hasSelection As Boolean = (index >= 0)
 
 
         Dim thestack As stackItem = CType(ListBox_StackList.SelectedItem, stackItem)
         If thestack Is Nothing Then Return
         Dim ssr As FilerDataSet.ShelfStackRow = FilerDS.ShelfStack.FindByStackID(thestack.stackID)
         If ssr Is Nothing Then Return
-        Label_InAPort.Enabled = areWeFoundIt
-        Label_InBPort.Enabled = areWeFoundIt
+        Label_InAPort.Enabled = hasSelection
+        Label_InBPort.Enabled = hasSelection
         ' The Out A label depends on whether In B has a port, and Out B depends on In A. A
         ' negative port ID means no port is assigned.
         If ssr.InBFilerPortID < 0 Then
             Label_OutAPort.Enabled = False
         Else
-            Label_OutAPort.Enabled = areWeFoundIt
+            Label_OutAPort.Enabled = hasSelection
         End If
         If ssr.InAFilerPortID < 0 Then
             Label_OutBPort.Enabled = False
         Else
-            Label_OutBPort.Enabled = areWeFoundIt
+            Label_OutBPort.Enabled = hasSelection
         End If
         ' Tie boxes are only ever set here, never cleared.
         If Label_InAPort.Enabled And Label_InBPort.Enabled Then CheckBox_TieA.Checked = True

@@ -662,15 +662,15 @@ Public Class UserControl_ZoningTree
     End Sub
 
     Public Sub ProjectInitDone()
-        Dim foo As New System.Diagnostics.Stopwatch
-        foo.Start()
+        Dim populateTimer As New System.Diagnostics.Stopwatch
+        populateTimer.Start()
         ' Sorting runs once, after the build. Nodes are added with SortOrder.None, and
         ' SortWithChildNodes makes the root sort apply at every level.
         PopulateZoningViews()
         TreeViewAdv1.Root.SortOrder = SortOrder.Ascending
         TreeViewAdv1.SortWithChildNodes = True
         TreeViewAdv1.Root.Sort()
-        foo.Stop()
+        populateTimer.Stop()
 
     End Sub
 
