@@ -398,7 +398,7 @@ Partial Public Class UserControl_FilersTree
     ''' On delete, the node is removed from the storage tree only.
     ''' </summary>
     Public Sub add_filer_handler(ByVal sender As Object, ByVal e As CalreRix.FilerDataSet.FilerRowChangeEvent) Handles myFilerTable.FilerRowChanged
-        Dim filerImage As Int32 = 1
+        Dim filerImage As Int32 = ImageID.FilerType
         Dim DoMenus As Boolean = True
         If project.initializing Then DoMenus = False
 
@@ -408,7 +408,7 @@ Partial Public Class UserControl_FilersTree
                 Try
                     ' Image index 1 is the default, and 34 is used only when the model string is
                     ' exactly FAS2020.
-                    If e.Row.Model = "FAS2020" Then filerImage = 34
+                    If e.Row.Model = "FAS2020" Then filerImage = ImageID.FAS2020
                     ' During initialization no controller node is added at all, so DoMenus is
                     ' always True inside this block.
                     If Not project.initializing Then
@@ -480,14 +480,14 @@ Partial Public Class UserControl_FilersTree
                     ' The parent is the qtree when QtreeID is 0 or more, and the volume otherwise.
                     ' IIf evaluates both arguments. For example, QtreeID -1 with VolumeID 7 places
                     ' the LUN under FlexVol 7.
-                    TreeUtils.AddNodeToTree(e.Row.Name, CType(e.Row.LUNID, Long), NodeType.LUN, CType(IIf(e.Row.QtreeID < 0, e.Row.VolumeID, e.Row.QtreeID), Long), CType(IIf(e.Row.QtreeID < 0, NodeType.FLEXVOL, NodeType.QTREE), SDS_Globals.NodeType), TreeViewAdv_Storage, 8, True)
+                    TreeUtils.AddNodeToTree(e.Row.Name, CType(e.Row.LUNID, Long), NodeType.LUN, CType(IIf(e.Row.QtreeID < 0, e.Row.VolumeID, e.Row.QtreeID), Long), CType(IIf(e.Row.QtreeID < 0, NodeType.FLEXVOL, NodeType.QTREE), SDS_Globals.NodeType), TreeViewAdv_Storage, ImageID.LUN, True)
                 Catch ex As Exception
                     ' Recovery is offered only when the LUN was meant to sit in a qtree and the
                     ' add failed. Other failures are reported and leave no node.
                     If (e.Row.QtreeID >= 0) Then
                         Dim response As System.Windows.Forms.DialogResult = MsgBox("Found orphaned LUN that was supposed to be in a Qtree.  Do you want to place this LUN (" & e.Row.Name & ") in the volume (" & e.Row.FlexVolRow.Name & ")?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "Orphaned LUN on " & e.Row.FilerRow.Hostname)
                         If response = System.Windows.Forms.DialogResult.Yes Then
-                            TreeUtils.AddNodeToTree(e.Row.Name, CType(e.Row.LUNID, Long), NodeType.LUN, CType(e.Row.VolumeID, Long), NodeType.FLEXVOL, TreeViewAdv_Storage, 8, True)
+                            TreeUtils.AddNodeToTree(e.Row.Name, CType(e.Row.LUNID, Long), NodeType.LUN, CType(e.Row.VolumeID, Long), NodeType.FLEXVOL, TreeViewAdv_Storage, ImageID.LUN, True)
                             ' Yes places the LUN under its volume, records QtreeID -1 so the data
                             ' matches the tree, and commits the row.
                             e.Row.QtreeID = -1

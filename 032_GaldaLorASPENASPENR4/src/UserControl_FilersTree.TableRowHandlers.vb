@@ -70,12 +70,12 @@ Partial Public Class UserControl_FilersTree
 
                 Try
                     'Determine the node color
-                    Dim ColorIndex As Integer = 33
+                    Dim ColorIndex As Integer = ImageID.QTree
                     ' An ID of -1 or less means no link. For example, SnapMirrorId 5 with
                     ' SnapVaultId -1 gives colour 35, while both at -1 keep the default 33.
                     If Not e.Row.IsSnapMirrorIdNull Or Not e.Row.IsSnapVaultIdNull Then
                         If (Not e.Row.IsSnapMirrorIdNull AndAlso e.Row.SnapMirrorId > -1) OrElse (Not e.Row.IsSnapVaultIdNull AndAlso e.Row.SnapVaultId > -1) Then
-                            ColorIndex = 35
+                            ColorIndex = ImageID.snapmirrored_QTree
                         End If
                     End If
 
@@ -210,8 +210,8 @@ Partial Public Class UserControl_FilersTree
         Select Case e.Action
             Case DataRowAction.Add
                 'got a new ipspace, add it
-                TreeUtils.AddNodeToTree(e.Row.Name, e.Row.IPSpaceID, NodeType.IPSpace, e.Row.FilerID, NodeType.Filer, Me.TreeViewAdv_MultiStore, 12, VolContainer)
-                TreeUtils.AddNodeToTree(e.Row.Name, e.Row.IPSpaceID, NodeType.IPSpace, e.Row.FilerID, NodeType.Filer, Me.TreeViewAdv_Network, 12, VolContainer)
+                TreeUtils.AddNodeToTree(e.Row.Name, e.Row.IPSpaceID, NodeType.IPSpace, e.Row.FilerID, NodeType.Filer, Me.TreeViewAdv_MultiStore, ImageID.networkIPSpaceFolder, VolContainer)
+                TreeUtils.AddNodeToTree(e.Row.Name, e.Row.IPSpaceID, NodeType.IPSpace, e.Row.FilerID, NodeType.Filer, Me.TreeViewAdv_Network, ImageID.networkIPSpaceFolder, VolContainer)
 
             Case DataRowAction.Change
                 TreeUtils.ChangeTreeNode(e.Row.IPSpaceID, NodeType.IPSpace, Me.TreeViewAdv_MultiStore, e.Row.Name)
@@ -251,7 +251,7 @@ Partial Public Class UserControl_FilersTree
     ''' </summary>
     Public Sub add_network_handler(ByVal sender As Object, ByVal e As NetworkInterfaceRowChangeEvent) Handles myNetworkTable.NetworkInterfaceRowChanged
 
-        Dim ColorIndex As Long = 9 ' Physical nodes are one color, virtual nodes are a different color
+        Dim ColorIndex As Long = ImageID.NIC ' Physical nodes are one color, virtual nodes are a different color
         ' In addition, the node is determined to get colored on whether it is exportable or not
         Dim VolContainer As Boolean = True ' for network nodes, this determines whether the node needs to exist in the volumes or in the network interface
 
@@ -271,7 +271,7 @@ Partial Public Class UserControl_FilersTree
                 ElseIf e.Row.InterfaceType = NodeType.ClusterFailover Then
                     ColorIndex = 11
                 ElseIf e.Row.InterfaceType = NodeType.IPSpace Then 'IPSpace case: we add a template node here, which will trigger the "Add" of a physical port underneath it
-                    ColorIndex = 12
+                    ColorIndex = ImageID.networkIPSpaceFolder
                 End If
 
                 Try
@@ -399,7 +399,7 @@ Partial Public Class UserControl_FilersTree
                 Try
                     ' Aggregates are added under their filer node with colour 6. Any exception is
                     ' swallowed.
-                    TreeUtils.AddNodeToTree(e.Row.Name, e.Row.AggregateID, NodeType.Aggregate, e.Row.FilerID, NodeType.Filer, Me.TreeViewAdv_Storage, 6)
+                    TreeUtils.AddNodeToTree(e.Row.Name, e.Row.AggregateID, NodeType.Aggregate, e.Row.FilerID, NodeType.Filer, Me.TreeViewAdv_Storage, ImageID.Aggregate)
                 Catch ex As System.Exception
                     'try/catch added to aid debugging
                 End Try
@@ -512,9 +512,9 @@ Partial Public Class UserControl_FilersTree
             Case DataRowAction.Add
                 Try
                     'add a node in the storage tree
-                    TreeUtils.AddNodeToTree(e.Row.Name, e.Row.FlexVolID, NodeType.Volume, e.Row.AggregateID, NodeType.Aggregate, Me.TreeViewAdv_Storage, 7)
+                    TreeUtils.AddNodeToTree(e.Row.Name, e.Row.FlexVolID, NodeType.Volume, e.Row.AggregateID, NodeType.Aggregate, Me.TreeViewAdv_Storage, ImageID.Volume)
                     'add a node in the multistore filer tree
-                    TreeUtils.AddNodeToTree(e.Row.Name, e.Row.FlexVolID, NodeType.Volume, e.Row.vFilerID, NodeType.vFiler, Me.TreeViewAdv_MultiStore, 7)
+                    TreeUtils.AddNodeToTree(e.Row.Name, e.Row.FlexVolID, NodeType.Volume, e.Row.vFilerID, NodeType.vFiler, Me.TreeViewAdv_MultiStore, ImageID.Volume)
                 Catch ex As System.Exception
                     'try/catch added to aid debugging
                 End Try
