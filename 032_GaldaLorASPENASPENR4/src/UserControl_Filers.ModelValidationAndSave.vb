@@ -483,9 +483,8 @@ Partial Public Class UserControl_Filers
             End If
         Next
 
-        ' The literal 8 matches the initial OnboardFCMaxCount. This selects the initiator button
-        ' in every enabled onboard group.
-        For I As Long = 1 To 8 Step 1
+        ' This selects the initiator button in every enabled onboard group.
+        For I As Long = 1 To OnboardFCMaxCount Step 1
             If Me.OnboardFC_Initiator_Radiobutton_Array(I).Enabled Then
                 Me.OnboardFC_Initiator_Radiobutton_Array(I).Select()
             End If

@@ -352,7 +352,7 @@ Partial Public Class UserControl_FilersTree
             Console.WriteLine("Keystate: " + CStr(e.KeyState))
             ' KeyState 4 is the Shift flag, and the test is equality on the whole state, so any
             ' other bit set with it gives Move.
-            If e.KeyState = 4 Then
+            If e.KeyState = KeyPressed.ShiftKey Then
                 e.Effect = DragDropEffects.Copy
             Else
                 e.Effect = DragDropEffects.Move

@@ -74,7 +74,7 @@ Partial Public Class UserControl_FilersTree
 
                     ' An exact comparison, so the mirror path runs only when Shift is the sole key
                     ' or button state reported at drop time.
-                    If e.KeyState = 4 Then
+                    If e.KeyState = KeyPressed.ShiftKey Then
 
                         volume1 = FilerDS.FlexVol.NewFlexVolRow()
                         ' NewFlexVolRow has already given the new row its own FlexVolID. Copying
@@ -120,7 +120,7 @@ Partial Public Class UserControl_FilersTree
                         targetNode.Expand()
                         TreeViewAdv_Storage.SelectedNode = targetNewNode
 
-                    ElseIf e.KeyState = 32 Then
+                    ElseIf e.KeyState = KeyPressed.AltKey Then
                         ' The underscore is added here, so with postfix "sv" the destination qtree
                         ' for "vol1" is named "vol1_sv". An empty postfix leaves "vol1".
                         Dim destsuffix As String = CalreRix.SDS_Globals.ASPEN_Settings("OptionSnapVaultPostfix").ToString
@@ -253,7 +253,7 @@ Partial Public Class UserControl_FilersTree
 
                     ' A Shift-drop of a qtree creates a qtree SnapMirror into the target volume,
                     ' using the suffixed name "name_postfix".
-                    If e.KeyState = 4 Then
+                    If e.KeyState = KeyPressed.ShiftKey Then
 
                         Dim destsuffix As String = CalreRix.SDS_Globals.ASPEN_Settings("OptionSnapMirrorPostfix").ToString
                         If (destsuffix <> "") Then
@@ -286,7 +286,7 @@ Partial Public Class UserControl_FilersTree
                         Else
                             MsgBox("Duplicate QTree name: '" & FilerDS.Qtree.FindByQtreeID(tnId).Name & destsuffix & "'", vbExclamation, "Duplicate name")
                         End If
-                    ElseIf e.KeyState = 32 Then
+                    ElseIf e.KeyState = KeyPressed.AltKey Then
                         Dim destsuffix As String = CalreRix.SDS_Globals.ASPEN_Settings("OptionSnapVaultPostfix").ToString
                         If (destsuffix <> "") Then
                             destsuffix = "_" & destsuffix
