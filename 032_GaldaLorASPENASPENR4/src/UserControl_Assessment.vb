@@ -900,12 +900,12 @@ Public Class UserControl_Assessment
     Private Sub checkApplicationAllocation(ByVal appID As Long)
         Dim appRow As FilerDataSet.ApplicationRow = FilerDS.Application.FindByAppID(appID)
         Dim sc As New CalreRix.SpaceCalculator(FilerDS)
-        Dim ab As Object = sc.getApplicationAllocatedSpace(appRow)
+        Dim allocatedSpace As Object = sc.getApplicationAllocatedSpace(appRow)
         Dim lrs() As ErrorList.ListRow = errDS.List.Select("id=" & appRow.AppID & " and ObjectType='Application'")
         Dim changed As Boolean = False
 
         ' Equal values count as enough, so no warning is raised when allocated equals required.
-        If appRow.StorageReqSize > ab Then
+        If appRow.StorageReqSize > allocatedSpace Then
             If lrs.Length = 0 Then
                 Dim errText As Object = "Application do not have enough space allocated to meet the required space. "
                 errDS.List.AddListRow(appRow.AppID, errText, "", "Application", appRow.AppName, "Warning")

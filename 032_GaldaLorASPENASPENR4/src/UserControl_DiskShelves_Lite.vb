@@ -9,7 +9,7 @@ Public Class UserControl_DiskShelves_Lite
 
   ''' <summary>
   ''' Summary rows shown in DataGridView1, one per controller, disk model and shelf model, rebuilt
-  ''' from FilerDS.DiskShelf by UpdateDataGridView2.
+  ''' from FilerDS.DiskShelf by UpdateDataGridView.
   ''' </summary>
   Dim shelfTable As DataTable
   ''' <summary>
@@ -245,7 +245,7 @@ Public Class UserControl_DiskShelves_Lite
   ''' same controller name, disk type and shelf model are merged: two shelves of 24 disks give one
   ''' line with ShelfCount 2 and ConfiguredDisks 48.
   ''' </summary>
-  Sub UpdateDataGridView2()
+  Sub UpdateDataGridView()
     Dim drv As DataRow
     Dim driveRows() As DataRow
     Dim clusterRow As FilerDataSet.StorageSystemRow
@@ -436,7 +436,7 @@ Public Class UserControl_DiskShelves_Lite
   ''' </summary>
   Private Sub myDiskShelfTable_RowChanged(ByVal sender As Object, ByVal e As CalreRix.FilerDataSet.DiskShelfRowChangeEvent) Handles myDiskShelfTable.DiskShelfRowChanged
     If project.initializing Then Exit Sub
-    UpdateDataGridView2()
+    UpdateDataGridView()
 
   End Sub
 
@@ -539,7 +539,7 @@ Public Class UserControl_DiskShelves_Lite
   ''' the RowChanged handler skipped while loading.
   ''' </summary>
   Sub ProjectInitDone()
-    UpdateDataGridView2()
+    UpdateDataGridView()
   End Sub
 
   ''' <summary>

@@ -551,9 +551,9 @@ Partial Public Class UserControl_FilersTree
         For Each tn As TreeNodeAdv In nodes
             findResult = replaceNode(tn, findString, replaceWith, isIgnoreCase)
             If findResult = False Then
-                Dim messageBoxVB2 As Microsoft.VisualBasic.MsgBoxResult
-                messageBoxVB2 = MsgBox("Do you want to continue replace others?", Microsoft.VisualBasic.MsgBoxStyle.OkCancel + Microsoft.VisualBasic.MsgBoxStyle.Question, "Replace All Continue")
-                If messageBoxVB2 = MsgBoxResult.Cancel Then
+                Dim continueAnswer As Microsoft.VisualBasic.MsgBoxResult
+                continueAnswer = MsgBox("Do you want to continue replace others?", Microsoft.VisualBasic.MsgBoxStyle.OkCancel + Microsoft.VisualBasic.MsgBoxStyle.Question, "Replace All Continue")
+                If continueAnswer = MsgBoxResult.Cancel Then
                     Exit Sub
                 End If
             End If
