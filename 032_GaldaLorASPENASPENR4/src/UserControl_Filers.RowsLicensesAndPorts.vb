@@ -326,7 +326,7 @@ Partial Public Class UserControl_Filers
                     ' Example: if 12 disks of some type were stored before, cab holds that type
                     ' and slot holds "12", and the allocation for those old disks is adjusted
                     ' before new rows are added.
-                    helper.AdjustDiskAllocationForInternalDisk(cab, CInt(StorageSystemRow.ClusterID), slot)
+                    helper.AdjustDiskAllocationForInternalDisk(cab, StorageSystemRow.ClusterID, slot)
                 End If
                 ' One allocation row of the selected onboard type is added per filer, so a
                 ' clustered pair gets two.
@@ -335,10 +335,10 @@ Partial Public Class UserControl_Filers
                     helper.AddDiskAllocationRow(int2000OnBoardDiskTypeSelected, PartnerFilerRow.FilerID)
                 End If
             ElseIf cab <> String.Empty Then
-                helper.AdjustDiskAllocationForInternalDisk(cab, CInt(StorageSystemRow.ClusterID), slot)
+                helper.AdjustDiskAllocationForInternalDisk(cab, StorageSystemRow.ClusterID, slot)
             End If
         ElseIf cab <> String.Empty Then
-            helper.AdjustDiskAllocationForInternalDisk(cab, CInt(StorageSystemRow.ClusterID), slot)
+            helper.AdjustDiskAllocationForInternalDisk(cab, StorageSystemRow.ClusterID, slot)
         End If
 
         ' Refreshes the control from the data that was just saved.

@@ -268,7 +268,7 @@ Partial Public Class UserControl_FilersTree
                             ' qtree.FlexVolRow is the source volume. The wizard receives the
                             ' destination volume and the new qtree name, and if it returns Nothing
                             ' the whole handler exits.
-                            Dim newwindow As FilerDataSet.SnapMirrorRow = helper.CreateQSM(qtree.FlexVolRow, CInt(qtree.QtreeID), vol, qtree.Name & destsuffix)
+                            Dim newwindow As FilerDataSet.SnapMirrorRow = helper.CreateQSM(qtree.FlexVolRow, qtree.QtreeID, vol, qtree.Name & destsuffix)
                             If (newwindow Is Nothing) Then
                                 Exit Sub
                             End If
