@@ -149,18 +149,18 @@ Public MustInherit Class Visio_RearView
         ' The controller must exist in the Filer table; its ClusterID picks which stacks are
         ' drawn.
         ClusterID = CType(filerDS.Filer.FindByFilerID(CType(ControllerID, Integer)), FilerDataSet.FilerRow).ClusterID
-        Dim sheflcount As Integer = 1
-        Dim eachshelf As Integer = 1
+        Dim pageCount As Integer = 1
+        Dim stackNumber As Integer = 1
         Dim shelfrecord As FilerDataSet.DiskShelfRow
         Dim shelfstack As FilerDataSet.ShelfStackRow
         ' Stacks come in the order DataTable.Select returns them for this cluster.
         For Each shelfstack In filerDS.ShelfStack.Select("ClusterID = " & ClusterID)
-            ' A page starts when eachshelf equals 6*sheflcount+1 (10-shelf layout) or
-            ' 12*sheflcount+1 (otherwise). Since sheflcount starts at 1, the 10-shelf layout
+            ' A page starts when stackNumber equals 6*pageCount+1 (10-shelf layout) or
+            ' 12*pageCount+1 (otherwise). Since pageCount starts at 1, the 10-shelf layout
             ' starts pages before stacks 7, 13, 19 and so on, and the other layout before
             ' stacks 13, 25 and so on. Stacks before the first threshold are drawn on the page
             ' that is current when this method is entered.
-            If (Is10Shelves AndAlso (eachshelf - sheflcount * 6) = 1) Or ((Not Is10Shelves) AndAlso (eachshelf - sheflcount * 12) = 1) Then
+            If (Is10Shelves AndAlso (stackNumber - pageCount * 6) = 1) Or ((Not Is10Shelves) AndAlso (stackNumber - pageCount * 12) = 1) Then
                 loop_count = 0
                 ' This passes the LoopCount field, not loop_count, so the scale-helper choice
                 ' inside StartNewPage does not depend on the reset just above.
@@ -174,7 +174,7 @@ Public MustInherit Class Visio_RearView
                 If PartnerFilerRow.Clustered Then
                     visoutput_filers_rear(PartnerFilerRow.PartnerFilerID, True)
                 End If
-                sheflcount += 1
+                pageCount += 1
             End If
 
             ' The row numbering restarts at 1 for each stack, so DrawShelf receives the
@@ -186,7 +186,7 @@ Public MustInherit Class Visio_RearView
             Next shelfrecord
             ' Counted once per stack, not per shelf, so the page threshold above is measured
             ' in stacks.
-            eachshelf += 1
+            stackNumber += 1
         Next shelfstack
     End Sub
 
