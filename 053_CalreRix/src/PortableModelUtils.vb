@@ -1255,15 +1255,15 @@ Public Class PortableModelUtils
     ''' </summary>
     Private Function SaveStackInfoFromPortableModel(ByVal drStorageSystem As FilerDataSet.StorageSystemRow, ByVal StackType As String, ByRef htStackIds As Collections.Hashtable, ByVal PMStackRow As GaldaLor.Synergy.Model.Portability.PortableModel.StackRow, ByVal filerds As FilerDataSet, ByVal helper As DBHelper) As Integer
         If Not htStackIds.ContainsKey(PMStackRow) Then
-            Dim neonix As FilerDataSet.ShelfStackRow = filerds.ShelfStack.NewShelfStackRow
-            neonix.ClusterID = drStorageSystem.ClusterID
-            neonix.StackNumber = helper.getNextStackNumberInCluster(drStorageSystem.ClusterID)
-            neonix.LocationAB = "A"
-            neonix.StackType = StackType
-            neonix.existing = True
-            htStackIds.Add(PMStackRow, neonix.StackID)
-            filerds.ShelfStack.AddShelfStackRow(neonix)
-            Return neonix.StackID
+            Dim newStackRow As FilerDataSet.ShelfStackRow = filerds.ShelfStack.NewShelfStackRow
+            newStackRow.ClusterID = drStorageSystem.ClusterID
+            newStackRow.StackNumber = helper.getNextStackNumberInCluster(drStorageSystem.ClusterID)
+            newStackRow.LocationAB = "A"
+            newStackRow.StackType = StackType
+            newStackRow.existing = True
+            htStackIds.Add(PMStackRow, newStackRow.StackID)
+            filerds.ShelfStack.AddShelfStackRow(newStackRow)
+            Return newStackRow.StackID
         Else
             Return htStackIds(PMStackRow)
         End If
