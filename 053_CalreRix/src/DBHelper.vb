@@ -2108,8 +2108,8 @@ Public Class DBHelper
 
     ''' <summary>
     ''' Copies a storage container and everything beneath it under parent pid. Aggregates copy their
-    ''' volumes, volumes copy their qtrees and direct LUNs, and qtrees copy their LUNs. ntype tells
-    ''' createUniqueContainerName what the parent is: 3 aggregate, 4 volume, 5 qtree. For LUNs it
+    ''' volumes, volumes copy their qtrees and direct LUNs, and qtrees copy their LUNs. ntype is the
+    ''' parent's NodeType (Aggregate, FlexVol or Qtree) for createUniqueContainerName. For LUNs it
     ''' also picks between volume and qtree placement. newTBdict holds the column values that
     ''' cloneStorageContainerRow overrides on the copy.
     ''' </summary>
@@ -2138,7 +2138,7 @@ Public Class DBHelper
                 nc = cloneStorageContainerRow(srow, newName, newTBdict)
                 children = srow.GetChildRows("FK_Aggregate_Flexvol")
                 For Each crow In children
-                    CloneStorageContainer(crow, 3, nc.AggregateID)
+                    CloneStorageContainer(crow, SDS_Globals.NodeType.Aggregate, nc.AggregateID)
                 Next
             Case filerDS.FlexVol.TableName
                 newTBdict.Add("aggregateid", pid)
@@ -2150,14 +2150,14 @@ Public Class DBHelper
                 nv = cloneStorageContainerRow(srow, newName, newTBdict)
                 children = srow.GetChildRows("FK_Flexvol_Qtree")
                 For Each crow In children
-                    CloneStorageContainer(crow, 4, nv.FlexVolID)
+                    CloneStorageContainer(crow, SDS_Globals.NodeType.FlexVol, nv.FlexVolID)
                 Next
                 ' Only LUNs with QtreeID -1 are copied here. LUNs inside qtrees are copied by the
                 ' qtree branch, so copying them here too would create duplicates.
                 children = srow.GetChildRows("FK_Flexvol_LUN")
                 For Each crow In children
                     If crow("QtreeID") = -1 Then
-                        CloneStorageContainer(crow, 4, nv.FlexVolID)
+                        CloneStorageContainer(crow, SDS_Globals.NodeType.FlexVol, nv.FlexVolID)
                     End If
                 Next
             Case filerDS.Qtree.TableName
@@ -2166,19 +2166,19 @@ Public Class DBHelper
                 newQtree = cloneStorageContainerRow(srow, newName, newTBdict)
                 children = srow.GetChildRows("FK_Qtree_LUN")
                 For Each crow In children
-                    CloneStorageContainer(crow, 5, newQtree.QtreeID)
+                    CloneStorageContainer(crow, SDS_Globals.NodeType.Qtree, newQtree.QtreeID)
                 Next
             Case filerDS.LUN.TableName
 
                 Dim lunlist As FilerDataSet.iGroupRow() = Nothing
                 Dim filerID1 As Long = -1
-                If ntype = 4 Then
+                If ntype = SDS_Globals.NodeType.FlexVol Then
 
                     filerID1 = filerDS.FlexVol.FindByFlexVolID(pid).FilerID
                     newTBdict.Add("filerid", filerID1)
                     newTBdict.Add("volumeid", pid)
                     newTBdict.Add("qtreeid", -1)
-                ElseIf ntype = 5 Then
+                ElseIf ntype = SDS_Globals.NodeType.Qtree Then
                     filerID1 = filerDS.Qtree.FindByQtreeID(pid).FilerID
                     newTBdict.Add("filerid", filerID1)
                     newTBdict.Add("qtreeid", pid)
@@ -2225,14 +2225,14 @@ Public Class DBHelper
         newName = oldName
 
         Select Case pntype
-            Case 2 'filer
+            Case SDS_Globals.NodeType.Filer
                 parentIDKey = "FilerID"
-            Case 3 'aggregate
+            Case SDS_Globals.NodeType.Aggregate
                 parentIDKey = "FilerID"
                 parentid = filerDS.Aggregate.FindByAggregateID(parentid).FilerID
-            Case 4 ' volume
+            Case SDS_Globals.NodeType.FlexVol
                 parentIDKey = "VolumeID"
-            Case 5 ' qtree
+            Case SDS_Globals.NodeType.Qtree
                 parentIDKey = "VolumeID"
                 parentid = filerDS.Qtree.FindByQtreeID(parentid).VolumeID
             Case Else

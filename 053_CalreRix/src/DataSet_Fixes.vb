@@ -452,9 +452,9 @@ Public Module DataSet_Fixes
             aggr.BeginEdit()
 
             If aggr.FilerRow.ONTAPVersion.StartsWith("8") Then
-                aggr.AggrType = 2
+                aggr.AggrType = SDS_Globals.AggregateType.Aggr64Bit
             Else
-                aggr.AggrType = 1
+                aggr.AggrType = SDS_Globals.AggregateType.Aggr32Bit
             End If
             aggr.EndEdit()
         Next

@@ -1382,7 +1382,7 @@ Public Class ImportExcel
                 drNewIF.Name = "e0" & ASPEN_Util.NumberTOPortLetter(i)
                 drNewIF.IPSpaceID = dbHelper.GetDefaultIPSpaceID(fdr.FilerID)
                 ' Each on-board interface starts with no VLAN tag and no vif.
-                drNewIF.InterfaceType = 300 '-- 300 for data port.
+                drNewIF.InterfaceType = SDS_Globals.NetworkInterfaceTypes.EthernetPhysical '-- data port.
                 drNewIF.VLANTag = -1
                 drNewIF.vifID = -1
                 drNewIF.FilerID = fdr.FilerID
@@ -1400,7 +1400,7 @@ Public Class ImportExcel
                 Dim drNewIF As FilerDataSet.NetworkInterfaceRow = filerDS.NetworkInterface.NewNetworkInterfaceRow
                 drNewIF.Name = "e0M"
                 drNewIF.IPSpaceID = dbHelper.GetDefaultIPSpaceID(fdr.FilerID)
-                drNewIF.InterfaceType = 300 '-- 300 for data port.
+                drNewIF.InterfaceType = SDS_Globals.NetworkInterfaceTypes.EthernetPhysical '-- data port.
                 drNewIF.VLANTag = -1
                 drNewIF.vifID = -1
                 drNewIF.FilerID = fdr.FilerID
@@ -1427,13 +1427,13 @@ Public Class ImportExcel
 
         '-- add the rlm (remote lan-man) interface.
         If filerDS.NetworkInterface.Select("Name = 'RLM' AND FilerID = " & fdr.FilerID).Length = 0 Then
-            ' Every controller gets one RLM interface, with interface type 304, on the default
+            ' Every controller gets one RLM interface, with interface type NodeType.RLM, on the default
             ' ipspace.
             Dim drNew As FilerDataSet.NetworkInterfaceRow = filerDS.NetworkInterface.NewNetworkInterfaceRow
             drNew.Name = "RLM"
             drNew.vifID = -1
             drNew.FilerID = fdr.FilerID
-            drNew.InterfaceType = 304
+            drNew.InterfaceType = SDS_Globals.NodeType.RLM
             drNew.IPSpaceID = dbHelper.GetDefaultIPSpaceID(drNew.FilerID)
             filerDS.NetworkInterface.AddNetworkInterfaceRow(drNew)
         End If

@@ -91,7 +91,7 @@ Public Class PortableModelUtils
                     drPMAggregate.CommaDelimitedStatus = GetAggrCommaDelimitedStatus(drAggregate)
                     ' AggrType 1 maps to "32-bit", and every other value maps to "64-bit". The
                     ' import side maps "32-bit" back to 1 and anything else to 2.
-                    drPMAggregate.AggregateType = IIf(drAggregate.AggrType = 1, "32-bit", "64-bit")
+                    drPMAggregate.AggregateType = IIf(drAggregate.AggrType = SDS_Globals.AggregateType.Aggr32Bit, "32-bit", "64-bit")
                     pmStorageSystem.Aggregate.AddAggregateRow(drPMAggregate)
                     ' Each volume is tied to both the controller and the aggregate just created,
                     ' and its settings are flattened into the same four comma-delimited strings
