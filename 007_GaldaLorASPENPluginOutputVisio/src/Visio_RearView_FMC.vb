@@ -190,7 +190,7 @@ Public Class Visio_RearView_FMC
 
                 '*********Connected Item Class**********
                 Select Case switchPort.ConnectedItemType
-                    Case 501 'ConnectedItemClass.FCSwitchPort
+                    Case SDS_Globals.NodeType.FCSwitchPort
                         ' Here ConnectedItemID is a switch port ID; both switches are found by
                         ' name, and the line is drawn only when both shapes were dropped earlier.
                         relatedSwitchPort = filerDS.FCSwitchPort.FindByPortID(switchPort.ConnectedItemID)
@@ -202,7 +202,7 @@ Public Class Visio_RearView_FMC
                             Draw_ISL_line_FMC(shpStorageSystem, "Connections.Port" & switchPort.Name, _
                                           shpOutboardFCSwitch, "Connections.Port" & relatedSwitchPort.Name, "RGB(108,108,255)")
                         End If
-                    Case 205 'ConnectedItemClass.FilerPort
+                    Case SDS_Globals.NodeType.FilerPort
                         '*********Switch to Controller Connections***********************
                         Call FCSwitchShapes.TryGetValue(switchPort.FCSwitchRow.Name, shpOutboardFCSwitch)
 
@@ -225,10 +225,10 @@ Public Class Visio_RearView_FMC
                             Call DrawFCLineFMC(shpOutboardFCSwitch, "Connections.Port" & switchPort.Name, _
                                             shpStorageSystem, "Connections.Port_" & relatedFC.PortName, "Blue")
                         End If
-                    ' Types 202 and 203 and unconnected ports (-1) are left undrawn.
-                    Case 202
+                    ' Initiator and target port types and unconnected ports (-1) are left undrawn.
+                    Case SDS_Globals.NodeType.FCPort_Initiator
 
-                    Case 203
+                    Case SDS_Globals.NodeType.FCPort_Target
 
                     Case -1
                         'not connected
