@@ -168,10 +168,10 @@ Module ErrorCheck_Disks
                 MaxNumberOfDisks = CalreRix.ASPEN_Util.getMaxNumberOfDiskOfFMC(FCswitch.GetFCSwitchPortRows().Length, ontapversion)
 
                 For Each FCswitchportrow In FCswitch.GetFCSwitchPortRows()
-                    ' Only ports whose ConnectedItemType is 206 are counted. Their
+                    ' Only ports connected to a shelf stack (NodeType.ShelfStack) are counted. Their
                     ' ConnectedItemID is looked up as a StackID, and an ID with no matching
                     ' stack adds nothing.
-                    If Not FCswitchportrow.IsConnectedItemTypeNull AndAlso FCswitchportrow.ConnectedItemType = 206 Then
+                    If Not FCswitchportrow.IsConnectedItemTypeNull AndAlso FCswitchportrow.ConnectedItemType = SDS_Globals.NodeType.ShelfStack Then
                         shelfstack = FilerDS.ShelfStack.FindByStackID(FCswitchportrow.ConnectedItemID)
                         If Not shelfstack Is Nothing Then
                             For Each shelf As DiskShelfRow In shelfstack.GetDiskShelfRows()
