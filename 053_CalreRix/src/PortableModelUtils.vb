@@ -105,7 +105,7 @@ Public Class PortableModelUtils
                         drPMVolume.SnapReserve_Pct = drVolume.SnapReserve
 
                         'set volume container size
-                        drPMVolume.ProvisionedSize_Bytes = GetSizeInBytes(drVolume.Size, drVolume.Unit)
+                        drPMVolume.ProvisionedSize_Bytes = GetSizeInMB(drVolume.Size, drVolume.Unit)
 
                         drPMVolume.CommaDelimitedOptions = GetVolCommaDelimitedOptions(drVolume)
                         drPMVolume.CommaDelimitedStatus = GetVolCommaDelimitedStatus(drVolume)
@@ -125,7 +125,7 @@ Public Class PortableModelUtils
                                 drPMLUN.SpaceReservationIsEnabled = drLUN.Reserved
 
                                 'set lun container size
-                                drPMLUN.Size_Bytes = GetSizeInBytes(drLUN.Size, drLUN.Unit)
+                                drPMLUN.Size_Bytes = GetSizeInMB(drLUN.Size, drLUN.Unit)
 
                                 pmStorageSystem.Lun.AddLunRow(drPMLUN)
                             End If
@@ -148,7 +148,7 @@ Public Class PortableModelUtils
                                 drPMLUN.SpaceReservationIsEnabled = drLUN.Reserved
 
                                 'set lun container size
-                                drPMLUN.Size_Bytes = GetSizeInBytes(drLUN.Size, drLUN.Unit)
+                                drPMLUN.Size_Bytes = GetSizeInMB(drLUN.Size, drLUN.Unit)
 
                                 pmStorageSystem.Lun.AddLunRow(drPMLUN)
                             Next
@@ -381,7 +381,7 @@ Public Class PortableModelUtils
         Return result
     End Function
 
-    Private Function GetSizeInBytes(ByVal Size As Long, ByVal Unit As String) As Long
+    Private Function GetSizeInMB(ByVal Size As Long, ByVal Unit As String) As Long
         Dim ContainerSize_MB As Long = CLng(WAFL.ConvertSize(Size, Unit, "MB"))
         Return ContainerSize_MB
     End Function
