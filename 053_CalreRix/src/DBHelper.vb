@@ -2144,7 +2144,7 @@ Public Class DBHelper
                 newTBdict.Add("aggregateid", pid)
                 ' A cloned volume moves to the target aggregate's controller and is put in that
                 ' controller's vfiler0. GetVfiler0ID returns 0 when that record is absent.
-                filerPtr = CType(filerDS.Aggregate.FindByAggregateID(pid), FilerDataSet.AggregateRow).FilerID
+                filerPtr = filerDS.Aggregate.FindByAggregateID(pid).FilerID
                 newTBdict.Add("filerid", filerPtr)
                 newTBdict.Add("vfilerID", GetVfiler0ID(filerPtr))
                 nv = cloneStorageContainerRow(srow, newName, newTBdict)
