@@ -148,7 +148,7 @@ Public MustInherit Class Visio_RearView
         Dim ClusterID As Long
         ' The controller must exist in the Filer table; its ClusterID picks which stacks are
         ' drawn.
-        ClusterID = CType(filerDS.Filer.FindByFilerID(CType(ControllerID, Integer)), FilerDataSet.FilerRow).ClusterID
+        ClusterID = filerDS.Filer.FindByFilerID(CType(ControllerID, Integer)).ClusterID
         Dim pageCount As Integer = 1
         Dim stackNumber As Integer = 1
         Dim shelfrecord As FilerDataSet.DiskShelfRow
