@@ -410,8 +410,7 @@ Public Module DataSet_Fixes
         If Not plugin.Version Is Nothing Then
             Dim major As Integer = plugin.Version.Major
             Dim minor As Integer = plugin.Version.Minor
-            Dim myVersion As String = major & "." & minor
-            Return myVersion
+            Return major & "." & minor
         End If
         Return Nothing
     End Function

@@ -382,8 +382,7 @@ Public Class PortableModelUtils
     End Function
 
     Private Function GetSizeInMB(ByVal Size As Long, ByVal Unit As String) As Long
-        Dim ContainerSize_MB As Long = CLng(WAFL.ConvertSize(Size, Unit, "MB"))
-        Return ContainerSize_MB
+        Return CLng(WAFL.ConvertSize(Size, Unit, "MB"))
     End Function
     ''' <summary>
     ''' Fill filerDS with the information of MyPortfolio.Model.PortableModel pmSource
