@@ -439,12 +439,12 @@ Public Module VisioEngine
         End If
         slotct1 = slot * 2 + 4 + cab_offset
         slotct2 = slot * 2 + 5 + cab_offset
-        Dim shp1 As Visio.Cell = myshape.CellsU("BeginX")
-        Dim shp2 As Visio.Cell = cab.CellsSRC(visSectionConnectionPts, slotct1, visCnnctX)
-        shp1.GlueTo(shp2)
-        shp1 = myshape.CellsU("EndX")
-        shp2 = cab.CellsSRC(visSectionConnectionPts, slotct2, visCnnctX)
-        shp1.GlueTo(shp2)
+        Dim shapeEndCell As Visio.Cell = myshape.CellsU("BeginX")
+        Dim cabinetPointCell As Visio.Cell = cab.CellsSRC(visSectionConnectionPts, slotct1, visCnnctX)
+        shapeEndCell.GlueTo(cabinetPointCell)
+        shapeEndCell = myshape.CellsU("EndX")
+        cabinetPointCell = cab.CellsSRC(visSectionConnectionPts, slotct2, visCnnctX)
+        shapeEndCell.GlueTo(cabinetPointCell)
         vizApp.EndUndoScope(undoScopeID, True)
     End Sub
 
