@@ -133,13 +133,13 @@ Public Class frmChooseDocModules
     ''' </summary>
     Public Sub getAvailableLanguages()
         Dim tempArray() As String
-        Dim pp As String
+        Dim languageFolder As String
         Dim dirs As String() = System.IO.Directory.GetDirectories(DocModuleDir)
-        For Each pp In dirs
-            tempArray = pp.Split("\"c, "/"c)
-            pp = tempArray(tempArray.Length - 1)
-            If Not pp.StartsWith(".") Then
-                Me.ComboBox_Language.Items.Add(pp)
+        For Each languageFolder In dirs
+            tempArray = languageFolder.Split("\"c, "/"c)
+            languageFolder = tempArray(tempArray.Length - 1)
+            If Not languageFolder.StartsWith(".") Then
+                Me.ComboBox_Language.Items.Add(languageFolder)
             End If
         Next
     End Sub
