@@ -333,27 +333,27 @@ Public Module TreeUtils
         sWatch.Start()
 
         ' Type and ID of the source node choose which dataset table and row are cloned.
-        Dim sgrParentType As String = GetNodeType(srcNode)
-        Dim sgrParentID As Long = GetNodeID(srcNode)
+        Dim srcNodeType As String = GetNodeType(srcNode)
+        Dim srcNodeID As Long = GetNodeID(srcNode)
 
-        Dim sgrDbInfo As DataRow = Nothing
+        Dim srcRow As DataRow = Nothing
 
         ' Only aggregates, FlexVols, qtrees and LUNs have a row looked up; for any other type
-        ' sgrDbInfo stays Nothing and nothing is cloned.
-        Select Case sgrParentType
-            Case NodeType.Aggregate : sgrDbInfo = filerDS.Aggregate.FindByAggregateID(sgrParentID)
-            Case NodeType.FlexVol : sgrDbInfo = filerDS.FlexVol.FindByFlexVolID(sgrParentID)
-            Case NodeType.Qtree : sgrDbInfo = filerDS.Qtree.FindByQtreeID(sgrParentID)
-            Case NodeType.LUN : sgrDbInfo = filerDS.LUN.FindByLUNID(sgrParentID)
+        ' srcRow stays Nothing and nothing is cloned.
+        Select Case srcNodeType
+            Case NodeType.Aggregate : srcRow = filerDS.Aggregate.FindByAggregateID(srcNodeID)
+            Case NodeType.FlexVol : srcRow = filerDS.FlexVol.FindByFlexVolID(srcNodeID)
+            Case NodeType.Qtree : srcRow = filerDS.Qtree.FindByQtreeID(srcNodeID)
+            Case NodeType.LUN : srcRow = filerDS.LUN.FindByLUNID(srcNodeID)
         End Select
 
         ' A source ID with no matching row is also skipped without a message.
-        If Not sgrDbInfo Is Nothing Then
-            Dim sgrDBHelperClone As New DBHelper(filerDS)
+        If Not srcRow Is Nothing Then
+            Dim cloneHelper As New DBHelper(filerDS)
 
             ' The clone is made in the dataset under the destination node's type and ID; this
             ' method adds no nodes to the tree.
-            sgrDBHelperClone.CloneStorageContainer(sgrDbInfo, GetNodeType(destParentNode), GetNodeID(destParentNode))
+            cloneHelper.CloneStorageContainer(srcRow, GetNodeType(destParentNode), GetNodeID(destParentNode))
         End If
         sWatch.Stop()
     End Sub
