@@ -315,7 +315,7 @@ Partial Public Class frmCUA
         ' before it are copied unchanged. After it, blank lines are dropped, and any line with a
         ' marker string or a trailing comma is joined to the next line. For example, "a," followed
         ' by "b" becomes "a, b".
-        Dim ln As Boolean = False
+        Dim pastBlankLine As Boolean = False
         If iFound > -1 Then
             fromAsupSearch = True
 
@@ -335,10 +335,10 @@ Partial Public Class frmCUA
                 Do
                     instring = infile.ReadLine().ToString.Trim
                     If Len(instring) = 0 Then
-                        ln = True
+                        pastBlankLine = True
                     End If
 
-                    If ln = True Then
+                    If pastBlankLine = True Then
                         If InStr(instring, "GALDALOR") > 0 Or InStr(instring, "System ID") > 0 Or Strings.Right(instring, 1) = "," Then
                             ' Only one following line is joined. Reading carries on after it.
                             instring = instring + " " + Trim(infile.ReadLine())
