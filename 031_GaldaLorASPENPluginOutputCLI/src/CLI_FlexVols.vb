@@ -54,7 +54,7 @@ Module CLI_FlexVols
     Private Sub Output_FlexvolCreate(ByVal FilerDS As FilerDataSet, helper As DBHelper)   'Create the Flexvol
         
         Dim FilerName As String
-        Dim myDatabaseName As String
+        Dim cmdsFileName As String
         Dim myFlexvolStr As String
 
         Dim flexvolDV As DataView = New DataView(FilerDS.FlexVol)
@@ -79,7 +79,7 @@ Module CLI_FlexVols
             FilerName = helper.GetHostnamebyFilerID(myFlexvolRow.FilerID)
             ' Every command for volumes on the same controller goes to the same file, named from
             ' the host name plus _cmds.txt.
-            myDatabaseName = FilerName.ToString & "_cmds.txt"
+            cmdsFileName = FilerName.ToString & "_cmds.txt"
 
             ' A Size of zero means no size command at all for this volume.
             If myFlexvolRow.Size <> 0 Then
@@ -108,7 +108,7 @@ Module CLI_FlexVols
                     End If
                 End If
 
-                print_to_file(myDatabaseName, myFlexvolStr)
+                print_to_file(cmdsFileName, myFlexvolStr)
 
             End If
         Next
@@ -120,7 +120,7 @@ Module CLI_FlexVols
     Private Sub Output_VolumeSnapReserve(ByVal FilerDS As FilerDataSet, helper As DBHelper)     'Set Volume Snap Reserve
 
         Dim FilerName As String
-        Dim myDatabaseName As String
+        Dim cmdsFileName As String
         Dim myFlexvolStr As String
 
         Dim flexvolDV As DataView = New DataView(FilerDS.FlexVol)
@@ -139,13 +139,13 @@ Module CLI_FlexVols
             myFlexvolRow = CType(FlexVolDatatable.NewRow, FilerDataSet.FlexVolRow)
             myFlexvolRow.ItemArray = drowView.ItemArray
             FilerName = helper.GetHostnamebyFilerID(myFlexvolRow.FilerID)
-            myDatabaseName = FilerName.ToString & "_cmds.txt"
+            cmdsFileName = FilerName.ToString & "_cmds.txt"
 
             If myFlexvolRow.Size <> 0 Then
                 ' SnapReserve is held as a fraction and multiplied by 100, so a stored 0.2 is
                 ' written as 'snap reserve vol1 20'.
                 myFlexvolStr = "snap reserve " + myFlexVolRow.Name + " " + (myFlexVolRow.SnapReserve * 100).ToString
-                print_to_file(myDatabaseName, myFlexvolStr)
+                print_to_file(cmdsFileName, myFlexvolStr)
 
             End If
         Next
@@ -160,7 +160,7 @@ Module CLI_FlexVols
     Private Sub Output_VolumeSnapAutoDelete(ByVal FilerDS As FilerDataSet, helper As DBHelper)    'Set Volume Snapshot auto delete
 
         Dim FilerName As String
-        Dim myDatabaseName As String
+        Dim cmdsFileName As String
         Dim myFlexvolStr As String
 
         Dim flexvolDV As DataView = New DataView(FilerDS.FlexVol)
@@ -178,19 +178,19 @@ Module CLI_FlexVols
             myFlexvolRow = CType(FlexVolDatatable.NewRow, FilerDataSet.FlexVolRow)
             myFlexvolRow.ItemArray = drowView.ItemArray
             FilerName = helper.GetHostnamebyFilerID(myFlexvolRow.FilerID)
-            myDatabaseName = FilerName.ToString & "_cmds.txt"
+            cmdsFileName = FilerName.ToString & "_cmds.txt"
 
             If myFlexvolRow.Size <> 0 Then
                 If myFlexVolRow.SnapshotAutoDelete = True Then
                     ' myFlexvolStr holds only the prefix 'snap autodelete name'. Each parameter
                     ' line below appends its own keyword and value to this prefix.
                     myFlexvolStr = "snap autodelete " + myFlexVolRow.Name
-                    print_to_file(myDatabaseName, myFlexvolStr + " on ")
+                    print_to_file(cmdsFileName, myFlexvolStr + " on ")
 
 
                     ' A null Commitment and an empty Commitment both mean no commitment line.
                     If Not myFlexVolRow.IsCommitmentNull AndAlso myFlexVolRow.Commitment <> "" Then
-                        print_to_file(myDatabaseName, myFlexvolStr + " commitment " + myFlexVolRow.Commitment)
+                        print_to_file(cmdsFileName, myFlexvolStr + " commitment " + myFlexVolRow.Commitment)
                     End If
 
                     ' The destroy_list line is written only for a commitment of 'destroy'. In that
@@ -198,44 +198,44 @@ Module CLI_FlexVols
                     ' being left out.
                     If Not myFlexVolRow.IsCommitmentNull AndAlso myFlexVolRow.Commitment <> "" AndAlso myFlexVolRow.Commitment = "destroy" Then
                         If Not myFlexVolRow.IsDestroyListNull AndAlso myFlexVolRow.DestroyList <> "" Then
-                            print_to_file(myDatabaseName, myFlexvolStr + " destroy_list " + myFlexVolRow.DestroyList)
+                            print_to_file(cmdsFileName, myFlexvolStr + " destroy_list " + myFlexVolRow.DestroyList)
                         Else
-                            print_to_file(myDatabaseName, myFlexvolStr + " destroy_list none")
+                            print_to_file(cmdsFileName, myFlexvolStr + " destroy_list none")
                         End If
 
                     End If
 
 
                     If Not myFlexVolRow.IsTriggerNull AndAlso myFlexVolRow.Trigger <> "" Then
-                        print_to_file(myDatabaseName, myFlexvolStr + " trigger " + myFlexVolRow.Trigger)
+                        print_to_file(cmdsFileName, myFlexvolStr + " trigger " + myFlexVolRow.Trigger)
                     End If
 
                     If Not myFlexVolRow.IsTargetFreeSpaceNull AndAlso myFlexVolRow.TargetFreeSpace > 0 Then
                         ' TargetFreeSpace is written only when it is above zero. It goes through
                         ' CInt, so a fractional value is rounded to a whole number.
-                        print_to_file(myDatabaseName, myFlexvolStr + " target_free_space " + CInt(myFlexVolRow.TargetFreeSpace).ToString)
+                        print_to_file(cmdsFileName, myFlexvolStr + " target_free_space " + CInt(myFlexVolRow.TargetFreeSpace).ToString)
                     End If
 
                     If Not myFlexVolRow.IsDeleteOrderNull AndAlso myFlexVolRow.DeleteOrder <> "" Then
-                        print_to_file(myDatabaseName, myFlexvolStr + " delete_order " + myFlexVolRow.DeleteOrder)
+                        print_to_file(cmdsFileName, myFlexvolStr + " delete_order " + myFlexVolRow.DeleteOrder)
                     End If
 
                     ' Unlike the other parameters, a null or empty DeferDelete still writes a
                     ' line, 'defer_delete scheduled'.
                     If Not myFlexVolRow.IsDeferDeleteNull AndAlso myFlexVolRow.DeferDelete <> "" Then
-                        print_to_file(myDatabaseName, myFlexvolStr + " defer_delete " + myFlexVolRow.DeferDelete)
+                        print_to_file(cmdsFileName, myFlexvolStr + " defer_delete " + myFlexVolRow.DeferDelete)
                         ' The prefix line follows only when defer_delete is 'prefix' and a
                         ' non-empty Prefix is given.
                         If myFlexVolRow.DeferDelete = "prefix" AndAlso myFlexVolRow.Prefix <> "" Then
-                            print_to_file(myDatabaseName, myFlexvolStr + " prefix " + myFlexVolRow.Prefix)
+                            print_to_file(cmdsFileName, myFlexvolStr + " prefix " + myFlexVolRow.Prefix)
                         End If
                     Else
-                        print_to_file(myDatabaseName, myFlexvolStr + " defer_delete scheduled")
+                        print_to_file(cmdsFileName, myFlexvolStr + " defer_delete scheduled")
                     End If
 
                 Else     ' turn off snapshot autodelete parameter
                     myFlexvolStr = "snap autodelete " + myFlexVolRow.Name + " off"
-                    print_to_file(myDatabaseName, myFlexvolStr)
+                    print_to_file(cmdsFileName, myFlexvolStr)
                 End If
 
             End If
@@ -252,7 +252,7 @@ Module CLI_FlexVols
     Private Sub Output_VolumeAutoGrow(ByVal FilerDS As FilerDataSet, helper As DBHelper)      'Set Volume autogrow policy
 
         Dim FilerName As String
-        Dim myDatabaseName As String
+        Dim cmdsFileName As String
         Dim growIncrementStr As String = ""
         Dim growMaxStr As String = ""
 
@@ -273,7 +273,7 @@ Module CLI_FlexVols
             myFlexvolRow = CType(FlexVolDatatable.NewRow, FilerDataSet.FlexVolRow)
             myFlexvolRow.ItemArray = drowView.ItemArray
             FilerName = helper.GetHostnamebyFilerID(myFlexvolRow.FilerID)
-            myDatabaseName = FilerName.ToString & "_cmds.txt"
+            cmdsFileName = FilerName.ToString & "_cmds.txt"
 
             If myFlexvolRow.Size <> 0 Then
                 If myFlexVolRow.VolumeAutoGrow = True Then
@@ -296,7 +296,7 @@ Module CLI_FlexVols
                     outString = "vol autosize " + myFlexVolRow.Name + " off"
                 End If
 
-                print_to_file(myDatabaseName, outString)
+                print_to_file(cmdsFileName, outString)
             End If
         Next
 
@@ -309,7 +309,7 @@ Module CLI_FlexVols
     Private Sub Output_SnapshotSchedule(ByVal FilerDS As FilerDataSet, helper As DBHelper)   'Set Volume snapshot schedule
 
         Dim FilerName As String
-        Dim myDatabaseName As String
+        Dim cmdsFileName As String
         Dim mySnapschedtr As String
 
         Dim flexvolDV As DataView = New DataView(FilerDS.FlexVol)
@@ -327,7 +327,7 @@ Module CLI_FlexVols
             myFlexvolRow = CType(FlexVolDatatable.NewRow, FilerDataSet.FlexVolRow)
             myFlexvolRow.ItemArray = drowView.ItemArray
             FilerName = helper.GetHostnamebyFilerID(myFlexvolRow.FilerID)
-            myDatabaseName = FilerName.ToString & "_cmds.txt"
+            cmdsFileName = FilerName.ToString & "_cmds.txt"
 
             If myFlexvolRow.Size <> 0 Then
                 ' Example: counts 0, 2 and 6 with HourlySchedule '8,12,16,20' give 'snap sched
@@ -338,7 +338,7 @@ Module CLI_FlexVols
                 ' produces in the file is decided there.
                 mySnapschedtr = Nothing
             End If
-            print_to_file(myDatabaseName, mySnapschedtr)
+            print_to_file(cmdsFileName, mySnapschedtr)
 
         Next
 
@@ -351,7 +351,7 @@ Module CLI_FlexVols
     Private Sub Output_SIS(ByVal FilerDS As FilerDataSet, helper As DBHelper)   'Turn on/off Volume SIS
 
         Dim FilerName As String
-        Dim myDatabaseName As String
+        Dim cmdsFileName As String
         Dim SISStr As String = ""
 
         Dim flexvolDV As DataView = New DataView(FilerDS.FlexVol)
@@ -369,7 +369,7 @@ Module CLI_FlexVols
             myFlexvolRow = CType(FlexVolDatatable.NewRow, FilerDataSet.FlexVolRow)
             myFlexvolRow.ItemArray = drowView.ItemArray
             FilerName = helper.GetHostnamebyFilerID(myFlexvolRow.FilerID)
-            myDatabaseName = FilerName.ToString & "_cmds.txt"
+            cmdsFileName = FilerName.ToString & "_cmds.txt"
 
             ' The SIS column is tested with IsNull before it is read. A null flag and a false flag
             ' both pass Nothing to print_to_file.
@@ -383,7 +383,7 @@ Module CLI_FlexVols
                 SISStr = Nothing
             End If
 
-            print_to_file(myDatabaseName, SISStr)
+            print_to_file(cmdsFileName, SISStr)
         Next
     End Sub
 
@@ -395,7 +395,7 @@ Module CLI_FlexVols
     Private Sub Output_SIS_Schedule(ByVal FilerDS As FilerDataSet, helper As DBHelper)  'Set Volume SIS schedule
 
         Dim FilerName As String
-        Dim myDatabaseName As String
+        Dim cmdsFileName As String
         Dim SISSchedStr As String = ""
 
         Dim flexvolDV As DataView = New DataView(FilerDS.FlexVol)
@@ -413,7 +413,7 @@ Module CLI_FlexVols
             myFlexvolRow = CType(FlexVolDatatable.NewRow, FilerDataSet.FlexVolRow)
             myFlexvolRow.ItemArray = drowView.ItemArray
             FilerName = helper.GetHostnamebyFilerID(myFlexvolRow.FilerID)
-            myDatabaseName = FilerName.ToString & "_cmds.txt"
+            cmdsFileName = FilerName.ToString & "_cmds.txt"
 
             If Not myFlexvolRow.IsNull("SIS") Then
                 If myFlexVolRow.SIS Then
@@ -427,7 +427,7 @@ Module CLI_FlexVols
                 SISSchedStr = Nothing
             End If
 
-            print_to_file(myDatabaseName, SISSchedStr)
+            print_to_file(cmdsFileName, SISSchedStr)
         Next
     End Sub
 
@@ -438,7 +438,7 @@ Module CLI_FlexVols
     Private Sub Output_VolumeSecurityStyle(ByVal FilerDS As FilerDataSet, helper As DBHelper)    'Set Filer Security style
 
         Dim FilerName As String
-        Dim myDatabaseName As String
+        Dim cmdsFileName As String
         Dim mySecstyletr As String
 
         Dim flexvolDV As DataView = New DataView(FilerDS.FlexVol)
@@ -457,7 +457,7 @@ Module CLI_FlexVols
             myFlexvolRow.ItemArray = drowView.ItemArray
 
             FilerName = helper.GetHostnamebyFilerID(myFlexvolRow.FilerID)
-            myDatabaseName = FilerName.ToString & "_cmds.txt"
+            cmdsFileName = FilerName.ToString & "_cmds.txt"
 
             If myFlexvolRow.Size <> 0 Then
                 If myFlexVolRow.SecurityStyle <> "" Then
@@ -468,7 +468,7 @@ Module CLI_FlexVols
             Else
                 mySecstyletr = Nothing
             End If
-            print_to_file(myDatabaseName, mySecstyletr)
+            print_to_file(cmdsFileName, mySecstyletr)
 
         Next
 
@@ -480,7 +480,7 @@ Module CLI_FlexVols
     ''' </summary>
     Private Sub Output_VolumeOptions(ByVal FilerDS As FilerDataSet, helper As DBHelper)  'Set filer option
         Dim FilerName As String
-        Dim myDatabaseName As String
+        Dim cmdsFileName As String
         Dim CreateUcodeEnabled As Boolean  'Flag which indicates wether create_ucode parameter should be turned on.
         'If one LUN is resident on a volume then create_ucode is enabled.
         Dim StrOpt As String
@@ -508,11 +508,11 @@ Module CLI_FlexVols
             lunFlexvolRow = CType(flexvolDV(rowIndex).Row, FilerDataSet.FlexVolRow)
             rowIndex += 1
             FilerName = helper.GetHostnamebyFilerID(myFlexvolRow.FilerID)
-            myDatabaseName = FilerName.ToString & "_cmds.txt"
+            cmdsFileName = FilerName.ToString & "_cmds.txt"
             ' try_first is written only when both SnapshotAutoDelete and VolumeAutoGrow are on.
             If myFlexvolRow.Size <> 0 AndAlso myFlexVolRow.SnapshotAutoDelete = True AndAlso myFlexVolRow.VolumeAutoGrow = True Then
                 StrOpt = "vol options " + myFlexVolRow.Name + " " + "try_first " + myFlexVolRow.TryFirst
-                print_to_file(myDatabaseName, StrOpt)
+                print_to_file(cmdsFileName, StrOpt)
             End If
 
 
@@ -520,19 +520,19 @@ Module CLI_FlexVols
             ' or any other value leaves it out.
             If myFlexvolRow.Size <> 0 And (myFlexVolRow.IsGuaranteeNull OrElse myFlexVolRow.Guarantee = "volume") Then
                 StrOpt = "vol options " + myFlexVolRow.Name + " " + "fractional_reserve " + CStr(myFlexVolRow.FractionalReserve)
-                print_to_file(myDatabaseName, StrOpt)
+                print_to_file(cmdsFileName, StrOpt)
             End If
 
             ' For no_atime_update, convert_ucode, nosnap, nosnapdir and nvfail, a null flag counts
             ' as off, and only 'on' lines are ever written.
             If myFlexvolRow.Size <> 0 AndAlso Not myFlexVolRow.IsNoATimeUpdateNull AndAlso myFlexvolRow.NoATimeUpdate = True Then
                 StrOpt = "vol options " + myFlexVolRow.Name + " " + "no_atime_update on"
-                print_to_file(myDatabaseName, StrOpt)
+                print_to_file(cmdsFileName, StrOpt)
             End If
 
             If myFlexvolRow.Size <> 0 AndAlso Not myFlexVolRow.IsConvertUcodeNull AndAlso myFlexvolRow.ConvertUcode = True Then
                 StrOpt = "vol options " + myFlexVolRow.Name + " " + "convert_ucode on"
-                print_to_file(myDatabaseName, StrOpt)
+                print_to_file(cmdsFileName, StrOpt)
             End If
 
             ' create_ucode is turned on either by the CreateUcode flag or by the volume having any
@@ -549,22 +549,22 @@ Module CLI_FlexVols
             End If
             If CreateUcodeEnabled = True Then
                 StrOpt = "vol options " + myFlexVolRow.Name + " " + "create_ucode on"
-                print_to_file(myDatabaseName, StrOpt)
+                print_to_file(cmdsFileName, StrOpt)
             End If
 
             If myFlexvolRow.Size <> 0 AndAlso Not myFlexVolRow.IsNoSnapNull AndAlso myFlexvolRow.NoSnap = True Then
                 StrOpt = "vol options " + myFlexVolRow.Name + " " + "nosnap on"
-                print_to_file(myDatabaseName, StrOpt)
+                print_to_file(cmdsFileName, StrOpt)
             End If
 
             If myFlexvolRow.Size <> 0 AndAlso Not myFlexVolRow.IsNoSnapDirNull AndAlso myFlexvolRow.NoSnapDir = True Then
                 StrOpt = "vol options " + myFlexVolRow.Name + " " + "nosnapdir on"
-                print_to_file(myDatabaseName, StrOpt)
+                print_to_file(cmdsFileName, StrOpt)
             End If
 
             If myFlexvolRow.Size <> 0 AndAlso Not myFlexVolRow.IsNVFailNull AndAlso myFlexvolRow.NVFail = True Then
                 StrOpt = "vol options " + myFlexVolRow.Name + " " + "nvfail on"
-                print_to_file(myDatabaseName, StrOpt)
+                print_to_file(cmdsFileName, StrOpt)
             End If
         Next
 

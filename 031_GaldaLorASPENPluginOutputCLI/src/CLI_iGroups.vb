@@ -35,7 +35,7 @@ Module CLI_iGroups
     Private Sub iGroup_Create(ByVal FilerDS As FilerDataSet, helper As DBHelper)    'Create the iGroup
 
         Dim FilerName As String
-        Dim myDatabaseName As String = ""
+        Dim cmdsFileName As String = ""
         Dim iGrouptr As String = ""
 
         Dim iGroupDV As DataView = New DataView(FilerDS.iGroup)
@@ -53,13 +53,13 @@ Module CLI_iGroups
             myiGroupRow.ItemArray = drowView.ItemArray
 
             FilerName = helper.GetHostnamebyFilerID(myiGroupRow.FilerID)
-            myDatabaseName = FilerName.ToString & "_cmds.txt"
+            cmdsFileName = FilerName.ToString & "_cmds.txt"
 
             If myiGroupRow.Existing = False Then
                 ' Type 'fcp' selects -f and any other type selects -i. Example: an fcp group ig1
                 ' with OSType windows gives 'igroup create -f -t windows ig1'.
                 iGrouptr = "igroup create " & IIf(myiGroupRow.Type = "fcp", "-f ", "-i ") & "-t " & myiGroupRow.OSType & " " & myiGroupRow.Name
-                print_to_file(myDatabaseName, iGrouptr)
+                print_to_file(cmdsFileName, iGrouptr)
             End If
         Next
 
@@ -73,7 +73,7 @@ Module CLI_iGroups
     Private Sub iGroup_Add(ByVal FilerDS As FilerDataSet, helper As DBHelper) 'Populate iGroup members
 
         Dim FilerName As String
-        Dim myDatabaseName As String = ""
+        Dim cmdsFileName As String = ""
         Dim iGrouptr As String = ""
 
         Dim iGroupDV As DataView = New DataView(FilerDS.iGroupMember)
@@ -97,10 +97,10 @@ Module CLI_iGroups
             myHBARow = FilerDS.HBA.FindByHBA_ID(myiGroupMemberRow.HBA_ID)
 
             FilerName = helper.GetHostnamebyFilerID(myiGroupRow.FilerID)
-            myDatabaseName = FilerName.ToString & "_cmds.txt"
+            cmdsFileName = FilerName.ToString & "_cmds.txt"
 
             iGrouptr = "igroup add " + myiGroupRow.Name + " " + myHBARow.Address
-            print_to_file(myDatabaseName, iGrouptr)
+            print_to_file(cmdsFileName, iGrouptr)
         Next
 
     End Sub
@@ -112,7 +112,7 @@ Module CLI_iGroups
     Private Sub iGroup_setALUA(ByVal FilerDS As FilerDataSet, helper As DBHelper)    'Set iGroup ALUA mode
 
         Dim FilerName As String
-        Dim myDatabaseName As String = ""
+        Dim cmdsFileName As String = ""
         Dim iGrouptr As String = ""
 
         Dim iGroupDV As DataView = New DataView(FilerDS.iGroup)
@@ -131,11 +131,11 @@ Module CLI_iGroups
             myiGroupRow.ItemArray = drowView.ItemArray
 
             FilerName = helper.GetHostnamebyFilerID(myiGroupRow.FilerID)
-            myDatabaseName = FilerName.ToString & "_cmds.txt"
+            cmdsFileName = FilerName.ToString & "_cmds.txt"
 
             If myiGroupRow.ALUA = True AndAlso myiGroupRow.Type = "fcp" Then    'iGroup set alua if explicitly set
                 iGrouptr = "igroup set " + myiGroupRow.Name + " alua yes"
-                print_to_file(myDatabaseName, iGrouptr)
+                print_to_file(cmdsFileName, iGrouptr)
             End If
         Next
     End Sub
