@@ -27,7 +27,7 @@ Public Class PortableModelUtils
     ''' </summary>
     Public Function CreatePortableModelNode(ByVal FilerDS As FilerDataSet) As GaldaLor.Synergy.Model.Portability.PortableModel
 
-        Dim pmStorageSystem As GaldaLor.Synergy.Model.Portability.PortableModel = GaldaLor.Synergy.Model.Portability.PortableModelFactory.MakePortableModel
+        Dim pmModel As GaldaLor.Synergy.Model.Portability.PortableModel = GaldaLor.Synergy.Model.Portability.PortableModelFactory.MakePortableModel
         Dim ims As String = String.Empty
         Dim conDM As DM = SynergyDataManager.getInstance.getDM()
         Dim helpDB As DBHelper = New DBHelper(FilerDS)
@@ -36,7 +36,7 @@ Public Class PortableModelUtils
         ' another, so the order of FilerDS.StorageSystem only decides the order of rows in the
         ' model.
         For Each drStorageSystem As FilerDataSet.StorageSystemRow In FilerDS.StorageSystem
-            Dim drPMStorageSystem As GaldaLor.Synergy.Model.Portability.PortableModel.StorageSystemRow = pmStorageSystem.StorageSystem.NewStorageSystemRow
+            Dim drPMStorageSystem As GaldaLor.Synergy.Model.Portability.PortableModel.StorageSystemRow = pmModel.StorageSystem.NewStorageSystemRow
             Dim plf As PlatformModelRow = SynergyDataManager.getInstance.getGaldaLorPlatform(drStorageSystem.Model)
             ' When no DM release matches, DM_OSId becomes -1 and the raw version string is kept.
             ' ClonePortableModel relies on this: it treats any DM_OSId of zero or less as
@@ -51,35 +51,35 @@ Public Class PortableModelUtils
             End If
             drPMStorageSystem.DM_PlatformModelId = plf.PlatformModelId
             drPMStorageSystem.ImportedModel = ims
-            pmStorageSystem.StorageSystem.AddStorageSystemRow(drPMStorageSystem)
+            pmModel.StorageSystem.AddStorageSystemRow(drPMStorageSystem)
             ' Every disk shelf becomes a portable shelf with one spare drive per disk. This gives
             ' the RAID-group step below drives of this storage system to claim.
             For Each drDiskShelf As FilerDataSet.DiskShelfRow In drStorageSystem.GetDiskShelfRows
-                CreatePMShelfDriveRow(drDiskShelf, pmStorageSystem, drPMStorageSystem)
+                CreatePMShelfDriveRow(drDiskShelf, pmModel, drPMStorageSystem)
             Next
             ' Onboard disks are kept as a count on the storage system rather than as a shelf row.
             ' A positive count is expanded here into an embedded shelf with that many drives; a
             ' null or zero count adds nothing.
             If Not drStorageSystem.IsFAS2000DiskCountNull AndAlso drStorageSystem.FAS2000DiskCount > 0 Then
-                CreateEmbeddedPMShelfDriveRow(plf, drStorageSystem, pmStorageSystem, drPMStorageSystem)
+                CreateEmbeddedPMShelfDriveRow(plf, drStorageSystem, pmModel, drPMStorageSystem)
             End If
 
             ' Each filer of the storage system becomes one controller. Its hostname becomes the
             ' controller name, and the serial number is copied only when present.
             For Each drFiler As FilerDataSet.FilerRow In drStorageSystem.GetFilerRows
 
-                Dim drPMController As GaldaLor.Synergy.Model.Portability.PortableModel.ControllerRow = pmStorageSystem.Controller.NewControllerRow
+                Dim drPMController As GaldaLor.Synergy.Model.Portability.PortableModel.ControllerRow = pmModel.Controller.NewControllerRow
                 drPMController.Name = drFiler.Hostname
                 drPMController.StorageSystemId = drPMStorageSystem.StorageSystemId
                 If Not drFiler.IsSerialNumberNull Then
                     drPMController.ImportedSerialNumber = drFiler.SerialNumber
                 End If
-                pmStorageSystem.Controller.AddControllerRow(drPMController)
+                pmModel.Controller.AddControllerRow(drPMController)
                 ' This is assigned once per controller, so the storage system ends up with the
                 ' ExistingObject value of the last filer returned by GetFilerRows.
                 drPMStorageSystem.IsImported = drFiler.ExistingObject
                 For Each drAggregate As FilerDataSet.AggregateRow In drFiler.GetAggregateRows
-                    Dim drPMAggregate As GaldaLor.Synergy.Model.Portability.PortableModel.AggregateRow = pmStorageSystem.Aggregate.NewAggregateRow
+                    Dim drPMAggregate As GaldaLor.Synergy.Model.Portability.PortableModel.AggregateRow = pmModel.Aggregate.NewAggregateRow
                     drPMAggregate.ControllerId = drPMController.ControllerId
                     drPMAggregate.Name = drAggregate.Name
                     drPMAggregate.SnapReserve = drAggregate.SnapReserve
@@ -92,12 +92,12 @@ Public Class PortableModelUtils
                     ' AggrType 1 maps to "32-bit", and every other value maps to "64-bit". The
                     ' import side maps "32-bit" back to 1 and anything else to 2.
                     drPMAggregate.AggregateType = IIf(drAggregate.AggrType = SDS_Globals.AggregateType.Aggr32Bit, "32-bit", "64-bit")
-                    pmStorageSystem.Aggregate.AddAggregateRow(drPMAggregate)
+                    pmModel.Aggregate.AddAggregateRow(drPMAggregate)
                     ' Each volume is tied to both the controller and the aggregate just created,
                     ' and its settings are flattened into the same four comma-delimited strings
                     ' the import side reads.
                     For Each drVolume As FilerDataSet.FlexVolRow In drAggregate.GetFlexVolRows
-                        Dim drPMVolume As GaldaLor.Synergy.Model.Portability.PortableModel.VolumeRow = pmStorageSystem.Volume.NewVolumeRow
+                        Dim drPMVolume As GaldaLor.Synergy.Model.Portability.PortableModel.VolumeRow = pmModel.Volume.NewVolumeRow
                         drPMVolume.ControllerId = drPMController.ControllerId
                         drPMVolume.AggregateId = drPMAggregate.AggregateId
                         drPMVolume.Name = drVolume.Name
@@ -111,7 +111,7 @@ Public Class PortableModelUtils
                         drPMVolume.CommaDelimitedStatus = GetVolCommaDelimitedStatus(drVolume)
                         drPMVolume.CommaDelimitedSnapshotAutoDeleteSettings = GetVolCommaDelimitedSnapshotAutoDeleteSettings(drVolume)
                         drPMVolume.CommaDelimitedVolAutoSizeSettings = GetVolCommaDelimitedVolAutoSizeSettings(drVolume)
-                        pmStorageSystem.Volume.AddVolumeRow(drPMVolume)
+                        pmModel.Volume.AddVolumeRow(drPMVolume)
 
                         'put LUN under volume
                         For Each drLUN As FilerDataSet.LUNRow In drVolume.GetLUNRows
@@ -119,7 +119,7 @@ Public Class PortableModelUtils
                             ' writes them with both VolumeId and QtreeId, so no LUN is written
                             ' twice.
                             If drLUN.IsexpQTreeNull Then
-                                Dim drPMLUN As GaldaLor.Synergy.Model.Portability.PortableModel.LunRow = pmStorageSystem.Lun.NewLunRow
+                                Dim drPMLUN As GaldaLor.Synergy.Model.Portability.PortableModel.LunRow = pmModel.Lun.NewLunRow
                                 drPMLUN.VolumeId = drPMVolume.VolumeId
                                 drPMLUN.FullPath = drLUN.expFullPath
                                 drPMLUN.SpaceReservationIsEnabled = drLUN.Reserved
@@ -127,7 +127,7 @@ Public Class PortableModelUtils
                                 'set lun container size
                                 drPMLUN.Size_Bytes = GetSizeInMB(drLUN.Size, drLUN.Unit)
 
-                                pmStorageSystem.Lun.AddLunRow(drPMLUN)
+                                pmModel.Lun.AddLunRow(drPMLUN)
                             End If
                         Next
 
@@ -135,13 +135,13 @@ Public Class PortableModelUtils
                         For Each drQtree As FilerDataSet.QtreeRow In drVolume.GetQtreeRows
                             ' Qtrees keep only their name and security style. Their LUNs follow
                             ' immediately so each one can carry the QtreeId of the row just added.
-                            Dim drPMQtree As GaldaLor.Synergy.Model.Portability.PortableModel.QtreeRow = pmStorageSystem.Qtree.NewQtreeRow
+                            Dim drPMQtree As GaldaLor.Synergy.Model.Portability.PortableModel.QtreeRow = pmModel.Qtree.NewQtreeRow
                             drPMQtree.VolumeId = drPMVolume.VolumeId
                             drPMQtree.Name = drQtree.Name
                             drPMQtree.SecurityStyle = drQtree.SecurityStyle
-                            pmStorageSystem.Qtree.AddQtreeRow(drPMQtree)
+                            pmModel.Qtree.AddQtreeRow(drPMQtree)
                             For Each drLUN As FilerDataSet.LUNRow In drQtree.GetLUNRows
-                                Dim drPMLUN As GaldaLor.Synergy.Model.Portability.PortableModel.LunRow = pmStorageSystem.Lun.NewLunRow
+                                Dim drPMLUN As GaldaLor.Synergy.Model.Portability.PortableModel.LunRow = pmModel.Lun.NewLunRow
                                 drPMLUN.QtreeId = drPMQtree.QtreeId
                                 drPMLUN.VolumeId = drPMVolume.VolumeId
                                 drPMLUN.FullPath = drLUN.expFullPath
@@ -150,7 +150,7 @@ Public Class PortableModelUtils
                                 'set lun container size
                                 drPMLUN.Size_Bytes = GetSizeInMB(drLUN.Size, drLUN.Unit)
 
-                                pmStorageSystem.Lun.AddLunRow(drPMLUN)
+                                pmModel.Lun.AddLunRow(drPMLUN)
                             Next
                         Next
                     Next
@@ -169,10 +169,10 @@ Public Class PortableModelUtils
                     ' not created here; existing spare drives from the shelves are reassigned to
                     ' it.
                     For Each drRaidGroup As FilerDataSet.RaidGroupRow In drAggregate.GetRaidGroupRows
-                        Dim drPMRaidGroup As GaldaLor.Synergy.Model.Portability.PortableModel.RaidGroupRow = pmStorageSystem.RaidGroup.NewRaidGroupRow
+                        Dim drPMRaidGroup As GaldaLor.Synergy.Model.Portability.PortableModel.RaidGroupRow = pmModel.RaidGroup.NewRaidGroupRow
                         drPMRaidGroup.AggregateId = drPMAggregate.AggregateId
                         drPMRaidGroup.RaidGroupNumber = i
-                        pmStorageSystem.RaidGroup.AddRaidGroupRow(drPMRaidGroup)
+                        pmModel.RaidGroup.AddRaidGroupRow(drPMRaidGroup)
 
                         For Each drRaidGroupDisks As FilerDataSet.RaidGroupDisksRow In drRaidGroup.GetRaidGroupDisksRows
                             ' A RaidGroupDisks row whose size WAFL classifies as "LUN" ends the
@@ -216,7 +216,7 @@ Public Class PortableModelUtils
                 Next
             Next
         Next
-        Return pmStorageSystem
+        Return pmModel
     End Function
 
 
