@@ -223,10 +223,10 @@ Public Class SDSProject
         Dim result As Boolean
 
         'Clone portable model into SDS FilerDataSet
-        Dim pdcu As New PortableModelUtils
+        Dim pmUtils As New PortableModelUtils
 
         ' The third argument is False here, while loadASUPData calls the same clone with True.
-        result = pdcu.ClonePortableModel(pmSource, FilerDS, False)
+        result = pmUtils.ClonePortableModel(pmSource, FilerDS, False)
 
         ' Constraint checking and AcceptChanges run only on success. After a failed clone,
         ' constraints stay off and the rows keep their change state, but initializing is still
@@ -455,13 +455,13 @@ Public Class SDSProject
             End If
         Next
 
-        Dim pcu As New PortableModelUtils
+        Dim pmUtils As New PortableModelUtils
 
         ' Any earlier model on the root is cleared before a new one is built from the same
         ' dataset, so the portable model matches the serialized XML added above.
         If mpRoot.Model IsNot Nothing Then mpRoot.Model.Clear()
 
-        mpRoot.Model = pcu.CreatePortableModelNode(FilerDS)
+        mpRoot.Model = pmUtils.CreatePortableModelNode(FilerDS)
 
         Return mpRoot
 
@@ -592,9 +592,9 @@ Public Class SDSProject
         Me.initializing = True
 
         'Clone portable model into SDS FilerDataSet
-        Dim pdcu As New PortableModelUtils
+        Dim pmUtils As New PortableModelUtils
 
-        Dim result = pdcu.ClonePortableModel(pModel, FilerDS, True)
+        Dim result = pmUtils.ClonePortableModel(pModel, FilerDS, True)
         Me.initializing = False         ' must be here as write-back logic in ToolStripPanelTop will not kick in unless this flag is cleared
 
         RaiseEvent InitializationComplete(Nothing, Nothing)
