@@ -569,7 +569,6 @@ Partial Public Class frmAdHocCapacityVisualizer
 
     Private Sub clDefaultSnapshotReserve_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clDefaultSnapshotReserve.Click
         'Date: 5/31/2013
-        'Bug # 18024
         'Default value of 20% for snapshot drive space reservation specified by Galdalor is given as percentage (20).
         'Whereas, other internal programming code working with it treats it as decimal (0.2).
         gcKnobPctSnapShotReserve.CircularGauges("Default").Knobs("Default").Value = PublicDefaultPctSnapShotReserve
