@@ -25,7 +25,6 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
         private int userCount = 1000;
         private int mailQuota_MiB = 256;
 
-        // Added for #10012 (MTW3)
         private decimal crudeGrowthPerYear_Percent = 20M;
 
         /// <summary>
@@ -91,7 +90,6 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             }
         }
 
-        // Added for #10012 (MTW3).
         /// <summary>
         /// The crude growth per year (percent).
         /// </summary>

@@ -53,13 +53,11 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
         /// </summary>
         public decimal BlockTurnOverPerActiveDay_Percent { get { return this.MyUseCase.BlockTurnOverPerActiveDay_Percent; } }
 
-        // Added for #10061 and #10074 (MTW3.1)
         /// <summary>
         /// The block turn over daily overlap.
         /// </summary>
         public decimal BlockTurnOverDailyOverlap_Percent { get { return this.MyUseCase.BlockTurnOverDailyOverlap_Percent; } }
 
-        // Added for #10061 and #10074 (MTW3.1)
         /// <summary>
         /// The number of Active Days per week.
         /// </summary>

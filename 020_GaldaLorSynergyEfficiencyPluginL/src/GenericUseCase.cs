@@ -43,32 +43,22 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             SetDefaultGenericUseCaseProperties();
         }
 
-        // Addded for #10034 and #10074 (MTW3.1)
         private int activeDaysPerWeek = 5;
 
-        // Added for #10061 and #10074 (MTW3.1).
         private decimal blockTurnOverPerActiveDay_Percent;
 
-        // Addded for #10034 and #10074 (MTW3.1)
         private decimal blockTurnOverDailyOverlap_Percent;
 
-        // Completed as part of #10024 (MTW3.1)
-        // Added newly for #10012 (MTW3).
         private decimal dataGrowthPerYear_Percent;
 
-        // Added for #10012 (MTW3).
         private decimal internalDuplication_Percent;
 
-        // Added for #10012 (MTW3).
         private decimal compression_Percent;
 
-        // Added for #10012 (MTW3).
         private decimal deduplicationPlusCompression_Percent;
 
-        // Added for #10012 (MTW3).
         private decimal dataSize_TiB;
 
-        // Added for #10034 and MTW3.1
         /// <summary>
         /// The data size of the use case in TiB.
         /// </summary>
@@ -95,7 +85,6 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             }
         }
 
-        // Added for #10034 and MTW3.1
         /// <summary>
         /// The percent block turn over per active day.
         /// </summary>
@@ -119,7 +108,6 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             }
         }
 
-        // Added for #10034 and MTW3.1
         /// <summary>
         /// The percent block turn over daily overlap.
         /// </summary>
@@ -141,7 +129,6 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             }
         }
 
-        // Added for #10034 and MTW3.1
         /// <summary>
         /// The number of active days per week.
         /// </summary>
@@ -164,8 +151,6 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             }
         }
 
-        // Completed as part of #10024 (MTW3.1)
-        // Added newly for #10012 (MTW3).
         /// <summary>
         /// The percentage of data growth per year.
         /// </summary>
@@ -189,7 +174,6 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             }
         }
 
-        // Added newly for #10012 (MTW3).
         /// <summary>
         /// The percentage of internal duplication.
         /// </summary>
@@ -213,7 +197,6 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             }
         }
 
-        // Added newly for #10012 (MTW3).
         /// <summary>
         /// The percentage of compression.
         /// </summary>
@@ -238,7 +221,6 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             }
         }
 
-        // Added newly for #10012 (MTW3).
         /// <summary>
         /// The percentage of deduplication plus compression.
         /// </summary>
@@ -263,7 +245,6 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             }
         }
 
-        // Added for #10012 (MTW3)
         /// <summary>
         /// The default name (if user creates use case without name).
         /// </summary>
@@ -279,7 +260,6 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             }
         }
 
-        // Added for #10012 (MTW3)
         /// <summary>
         /// Sets default values for the generic use case.
         /// </summary>
