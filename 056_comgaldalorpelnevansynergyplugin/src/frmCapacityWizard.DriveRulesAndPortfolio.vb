@@ -99,8 +99,8 @@ Partial Public Class frmCapacityWizard
     End Sub
 
     Private Sub clPrintResults_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles clPrintResults.Click
-        n.tbNumbers.Text = StringToPrint
-        n.ShowDialog()
+        printForm.tbNumbers.Text = StringToPrint
+        printForm.ShowDialog()
     End Sub
 
     Private Sub chartDriveAllocations_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chartDriveAllocations.Click

@@ -16,7 +16,7 @@ Partial Public Class frmCapacityWizard
 
     Private lastPortfolioItemName As String
     Private lastBase2Checked As Boolean
-    Private n As New frmCapacityWizardPrint
+    Private printForm As New frmCapacityWizardPrint
 
 
 #End Region
