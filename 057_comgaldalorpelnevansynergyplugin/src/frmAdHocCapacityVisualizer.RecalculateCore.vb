@@ -34,50 +34,50 @@ Partial Public Class frmAdHocCapacityVisualizer
         End If
         rcResult.TotalHotSpares = gcTotalHotSpares.NumericIndicators.Item("Indicator1").Value
 
-        ' The vendor text must be exactly "EMC" or "GaldaLor". Any other value leaves X and Y
-        ' untouched, so TotalParityDrives becomes whatever Y held on construction.
+        ' The vendor text must be exactly "EMC" or "GaldaLor". Any other value leaves RaidGroups and ParityDrives
+        ' untouched, so TotalParityDrives becomes whatever ParityDrives held on construction.
         Select Case cbVendor.Text
             Case "EMC"
                 Select Case cbRAIDType.Text
                     Case EMC_RAID_0
-                        rcResult.Y = 0
+                        rcResult.ParityDrives = 0
                         'Striping with no parity
                     Case EMC_RAID_1
                         ' Half of the non-spare drives are counted as parity, rounded up. For
                         ' example, 11 drives with 1 spare give 10 / 2 = 5 parity drives.
-                        rcResult.Y = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / 2)
+                        rcResult.ParityDrives = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / 2)
                         'basically like raid 0, but striped and mirrored effectively doubling your parity
                     Case EMC_RAID_10
-                        rcResult.Y = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / 2)
+                        rcResult.ParityDrives = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / 2)
                         'raid1 then raid 0: each raid 1 pair mirrors itself then puts its blocks onto all the raid 1's
                     Case EMC_RAID_3
-                        ' X is the number of RAID groups: the non-spare drives divided by the
+                        ' RaidGroups is the number of RAID groups: the non-spare drives divided by the
                         ' group size, rounded up. For example, 14 drives, 2 spares and a group
                         ' size of 6 give 12 / 6 = 2 groups, so 2 parity drives.
-                        rcResult.X = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
-                        rcResult.Y = rcResult.X
+                        rcResult.RaidGroups = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
+                        rcResult.ParityDrives = rcResult.RaidGroups
                         'parity in a single additional drive, RAID 0 across multiple RAID 3 groups.
                     Case EMC_RAID_5
-                        rcResult.X = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
-                        rcResult.Y = rcResult.X
+                        rcResult.RaidGroups = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
+                        rcResult.ParityDrives = rcResult.RaidGroups
                         'no read/write to seperate drives, RAID 0 across multiple RAID 5 groups. 
                     Case EMC_RAID_6
-                        rcResult.X = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
+                        rcResult.RaidGroups = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
                         ' There are two parity drives per group, so the 2-group example above
                         ' gives 4.
-                        rcResult.Y = rcResult.X * 2
+                        rcResult.ParityDrives = rcResult.RaidGroups * 2
 
                 End Select
             Case "GaldaLor"
                 Select Case cbRAIDType.Text
                     Case GALDALOR_RAID_4, GALDALOR_RAID_4_MIRROR
-                        rcResult.X = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
+                        rcResult.RaidGroups = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
                         'we want one parrity drive per RAID group
-                        rcResult.Y = rcResult.X
+                        rcResult.ParityDrives = rcResult.RaidGroups
                     Case GALDALOR_RAID_DP, GALDALOR_RAID_DP_MIRROR
                         '   Raid-DP
-                        rcResult.X = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
-                        rcResult.Y = rcResult.X * 2
+                        rcResult.RaidGroups = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
+                        rcResult.ParityDrives = rcResult.RaidGroups * 2
                         'two parity drives for every group of drives, everything else data.
                 End Select
 
@@ -86,14 +86,14 @@ Partial Public Class frmAdHocCapacityVisualizer
                 ' drives. IsClustered must equal "yes" exactly, including case.
                 Dim GaldalorPlatform As BoundPlatformOSRow = getSelectedPlatform()
                 If Not GaldalorPlatform Is Nothing Then
-                    If GaldalorPlatform.PlatformModelRow.IsClustered.Equals("yes") And rcResult.X = 1 Then
-                        rcResult.X = rcResult.X * 2
-                        rcResult.Y = rcResult.Y * 2
+                    If GaldalorPlatform.PlatformModelRow.IsClustered.Equals("yes") And rcResult.RaidGroups = 1 Then
+                        rcResult.RaidGroups = rcResult.RaidGroups * 2
+                        rcResult.ParityDrives = rcResult.ParityDrives * 2
                     End If
                 End If
         End Select
         'notice that these are all doubles, this avoids casting when we calculate rsa
-        rcResult.TotalParityDrives = rcResult.Y
+        rcResult.TotalParityDrives = rcResult.ParityDrives
 
         ' As in the internal/external variant, this difference is floored at zero.
         rcResult.TotalDataDrives = Math.Max(rcResult.TotalDrives - (rcResult.TotalParityDrives + rcResult.TotalHotSpares), 0)
@@ -197,51 +197,51 @@ Partial Public Class frmAdHocCapacityVisualizer
             Case "EMC"
                 Select Case cbRAIDType.Text
                     Case EMC_RAID_0
-                        rcResult.Y = 0
+                        rcResult.ParityDrives = 0
                         'Striping with no parity
                     Case EMC_RAID_1
-                        rcResult.Y = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / 2)
+                        rcResult.ParityDrives = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / 2)
                         'basically like raid 0, but striped and mirrored effectively doubling your parity
                     Case EMC_RAID_10
-                        rcResult.Y = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / 2)
+                        rcResult.ParityDrives = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / 2)
                         'raid1 then raid 0: each raid 1 pair mirrors itself then puts its blocks onto all the raid 1's
                     Case EMC_RAID_3
-                        rcResult.X = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
-                        rcResult.Y = rcResult.X
+                        rcResult.RaidGroups = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
+                        rcResult.ParityDrives = rcResult.RaidGroups
                         'parity in a single additional drive, RAID 0 across multiple RAID 3 groups.
                     Case EMC_RAID_5
-                        rcResult.X = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
-                        rcResult.Y = rcResult.X
+                        rcResult.RaidGroups = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
+                        rcResult.ParityDrives = rcResult.RaidGroups
                         'no read/write to seperate drives, RAID 0 across multiple RAID 5 groups.
                     Case EMC_RAID_6
-                        rcResult.X = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
-                        rcResult.Y = rcResult.X * 2
+                        rcResult.RaidGroups = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
+                        rcResult.ParityDrives = rcResult.RaidGroups * 2
                         'same as raid 5 except there are two parity drives per raid group instead of one.
                 End Select
             Case "GaldaLor"
                 Select Case cbRAIDType.Text
                     Case GALDALOR_RAID_4, GALDALOR_RAID_4_MIRROR
                         ' RAID-4
-                        rcResult.X = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
+                        rcResult.RaidGroups = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
                         'we want one parrity drive per RAID group
-                        rcResult.Y = rcResult.X
+                        rcResult.ParityDrives = rcResult.RaidGroups
                     Case GALDALOR_RAID_DP, GALDALOR_RAID_DP_MIRROR
                         '   Raid-DP
-                        rcResult.X = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
-                        rcResult.Y = rcResult.X * 2
+                        rcResult.RaidGroups = RoundUp((rcResult.TotalDrives - rcResult.TotalHotSpares) / nUpDnDrivesPerRAIDGroup.Value)
+                        rcResult.ParityDrives = rcResult.RaidGroups * 2
                 End Select
 
                 Dim GaldalorPlatform As BoundPlatformOSRow = getSelectedPlatform()
                 If Not GaldalorPlatform Is Nothing Then
-                    If GaldalorPlatform.PlatformModelRow.IsClustered.Equals("yes") And rcResult.X = 1 Then
-                        rcResult.X = rcResult.X * 2
-                        rcResult.Y = rcResult.Y * 2
+                    If GaldalorPlatform.PlatformModelRow.IsClustered.Equals("yes") And rcResult.RaidGroups = 1 Then
+                        rcResult.RaidGroups = rcResult.RaidGroups * 2
+                        rcResult.ParityDrives = rcResult.ParityDrives * 2
                     End If
                 End If
         End Select
 
         'notice that these are all doubles, this avoids casting when we calculate rsa
-        rcResult.TotalParityDrives = rcResult.Y
+        rcResult.TotalParityDrives = rcResult.ParityDrives
         ' The result is floored at zero so that parity plus spares larger than the drive count
         ' cannot give a negative data count.
         rcResult.TotalDataDrives = Math.Max(rcResult.TotalDrives - (rcResult.TotalParityDrives + rcResult.TotalHotSpares), 0)

@@ -119,7 +119,7 @@ Partial Public Class frmAdHocCapacityVisualizer
                 ' base-dependent unit.
                 ToolTip1.SetToolTip(gcSnapshot, String.Format("(Smart) Copy TB = BCV = Marketing" & newLine & "{0:#,##0.000} TB = {0:#,##0.000} = {0:#,##0.000}", biz.tempMarketing))
 
-                biz.tDouble = gcOSFSReserve.NumericIndicators("Indicator1").Value
+                biz.OSFSReserveShown = gcOSFSReserve.NumericIndicators("Indicator1").Value
                 ' Net usable is usable minus system only. For example, 30.000 usable minus
                 ' 2.500 system gives 27.500.
                 biz.tempNetUsable = biz.tempUsable - biz.tempOSFSReserve
@@ -194,10 +194,10 @@ Partial Public Class frmAdHocCapacityVisualizer
                 ' 12.5 becomes 12. With 13%, usable 30 and system 2.5, the reserve is 27.5 *
                 ' 0.13 = 3.575.
                 If gcKnobPctSnapShotReserve.CircularGauges("Default").Knobs("Default").Value > 0 Then
-                    biz.xDouble = Math.Round(gcKnobPctSnapShotReserve.CircularGauges("Default").Knobs("Default").Value)
-                    biz.tempSnapshotReserve = (biz.tempUsable - biz.tempOSFSReserve) * (biz.xDouble / 100)
+                    biz.SnapshotReservePct = Math.Round(gcKnobPctSnapShotReserve.CircularGauges("Default").Knobs("Default").Value)
+                    biz.tempSnapshotReserve = (biz.tempUsable - biz.tempOSFSReserve) * (biz.SnapshotReservePct / 100)
                 Else
-                    ' When the knob is at zero, biz.xDouble is not assigned in this method.
+                    ' When the knob is at zero, biz.SnapshotReservePct is not assigned in this method.
                     ' The percent printed in the tooltip below is whatever that field already
                     ' held.
                     biz.tempSnapshotReserve = 0
@@ -205,9 +205,9 @@ Partial Public Class frmAdHocCapacityVisualizer
                 gcSnapshot.NumericIndicators("Indicator1").Value = biz.tempSnapshotReserve
                 ' {0} is printed twice, once as copy and once as snapshot reserve, because
                 ' here they are the same value.
-                ToolTip1.SetToolTip(gcSnapshot, String.Format("(Smart) Copy = Snapshot Reserve = (Usable - System) * (Snapshot Reserve % / 100)" & newLine & "{0:#,##0.000} {1} = {0:#,##0.000} = ({2:#,##0.000} - {3:#,##0.000}) * ({4:0.0} / 100)", biz.tempSnapshotReserve, tbUnits, biz.tempUsable, biz.tempOSFSReserve, biz.xDouble))
+                ToolTip1.SetToolTip(gcSnapshot, String.Format("(Smart) Copy = Snapshot Reserve = (Usable - System) * (Snapshot Reserve % / 100)" & newLine & "{0:#,##0.000} {1} = {0:#,##0.000} = ({2:#,##0.000} - {3:#,##0.000}) * ({4:0.0} / 100)", biz.tempSnapshotReserve, tbUnits, biz.tempUsable, biz.tempOSFSReserve, biz.SnapshotReservePct))
 
-                biz.tDouble = gcOSFSReserve.NumericIndicators("Indicator1").Value
+                biz.OSFSReserveShown = gcOSFSReserve.NumericIndicators("Indicator1").Value
                 ' Continuing the example: 30 - 2.5 - 3.575 gives a net usable of 23.925.
                 biz.tempNetUsable = biz.tempUsable - biz.tempOSFSReserve - biz.tempSnapshotReserve
                 gcNetUsable.NumericIndicators("Indicator1").Value = biz.tempNetUsable

@@ -129,10 +129,10 @@ Partial Public Class frmAdHocCapacityVisualizer
     Public ReserveMBPerDisk As Double = 20.5
     Public MarketingDriveCapacity As Double = 0
 
-    Public X As Integer
-    Public Y As Integer
-    Public TDouble As Double
-    Public XDouble As Double
+    Public RaidGroups As Integer
+    Public ParityDrives As Integer
+    Public OSFSReserveShown As Double
+    Public SnapshotReservePct As Double
 
 
     Public TempMarketing As Double
