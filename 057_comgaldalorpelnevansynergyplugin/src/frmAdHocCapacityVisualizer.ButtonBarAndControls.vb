@@ -200,7 +200,7 @@ Partial Public Class frmAdHocCapacityVisualizer
         Dim oldWid As Integer = tree.Width
         Dim style As BorderStyle = tree.BorderStyle
         Dim scroll As Boolean = tree.Scrollable
-        Dim select_Renamed As TreeNode = tree.SelectedNode
+        Dim selectedNode As TreeNode = tree.SelectedNode
         ' Clearing the selection keeps the highlight out of the image; the previous selection is
         ' restored afterwards.
         tree.SelectedNode = Nothing
@@ -217,7 +217,7 @@ Partial Public Class frmAdHocCapacityVisualizer
         tree.Height = oldHt
         tree.Dock = dock
         tree.Scrollable = scroll
-        tree.SelectedNode = select_Renamed
+        tree.SelectedNode = selectedNode
         ' Lets queued messages from the restore, such as repaints, run before returning.
         Application.DoEvents()
         Return bm
@@ -556,14 +556,14 @@ Partial Public Class frmAdHocCapacityVisualizer
         Dim frmEnterNumber As New frmEnterNumber(CInt(gcLinearHotSpares.LinearGauges.Item("Default").Scales.Item("Default").Minimum), CInt(gcLinearHotSpares.LinearGauges.Item("Default").Scales.Item("Default").Maximum))
         frmEnterNumber.ShowDialog()
         If frmEnterNumber.getValue <> Nothing Then
-            Dim der As Integer = frmEnterNumber.getValue
-            gcLinearHotSpares.LinearGauges.Item("Default").Pointers("Default").Value = der
+            Dim hotSpares As Integer = frmEnterNumber.getValue
+            gcLinearHotSpares.LinearGauges.Item("Default").Pointers("Default").Value = hotSpares
             ' Setting the numeric box also runs nUpDnHotSpares_ValueChanged, which syncs the gauge
             ' and the indicator and then recalculates.
-            nUpDnHotSpares.Value = der
+            nUpDnHotSpares.Value = hotSpares
 
             If getTotalDrives() > 0 Then
-                lastHotSparesIntention = der
+                lastHotSparesIntention = hotSpares
             End If
         End If
 

@@ -95,25 +95,25 @@ Partial Public Class frmAdHocCapacityVisualizer
     ''' of 0 yields the single entry 0 and the combo is disabled.
     ''' </summary>
     Private Sub PopulateShelfQuantities()
-        Dim intMaxNoOfShelves As Integer = 0
-        Dim intMaxdisjk As Integer = GetMaximumShelves()
-        Dim intDefndx As Integer = 1
+        Dim intMinNoOfShelves As Integer = 0
+        Dim intMaxNoOfShelves As Integer = GetMaximumShelves()
+        Dim intShelfStep As Integer = 1
         Dim strIniQty As String = cbQtyShelves.Text
 
-        If intMaxdisjk > 0 Then
+        If intMaxNoOfShelves > 0 Then
             ' Even steps starting at 2 keep the shelves split equally between the two mirrored
             ' halves.
-            If (IsMirroringSelected() And intMaxdisjk > 1) Then
-                intMaxNoOfShelves = 2
-                intDefndx = 2
+            If (IsMirroringSelected() And intMaxNoOfShelves > 1) Then
+                intMinNoOfShelves = 2
+                intShelfStep = 2
             ElseIf GetPlatformInternalDisks(getSelectedPlatform()) <= 0 Then
-                intMaxNoOfShelves = 1
+                intMinNoOfShelves = 1
             End If
         End If
 
         cbQtyShelves.Items.Clear()
 
-        For ndx As Integer = intMaxNoOfShelves To intMaxdisjk Step intDefndx
+        For ndx As Integer = intMinNoOfShelves To intMaxNoOfShelves Step intShelfStep
             cbQtyShelves.Items.Add(ndx)
         Next
 
@@ -139,7 +139,7 @@ Partial Public Class frmAdHocCapacityVisualizer
             cbQtyShelves_SelectedIndexChanged(cbQtyShelves, Nothing)
         End If
 
-        cbQtyShelves.Enabled = (intMaxdisjk > 0)
+        cbQtyShelves.Enabled = (intMaxNoOfShelves > 0)
     End Sub
 
     ''' <summary>
@@ -543,9 +543,9 @@ Partial Public Class frmAdHocCapacityVisualizer
             End If
             Dim theTotalNumberOfDrivesA As Integer = theTotalDrives - gcTotalParityDrives.NumericIndicators("Indicator1").Value
 
-            Dim lammm As LinearGauge = gcLinearHotSpares.LinearGauges("Default")
-            Dim scalemm As ScaleBase = lammm.Scales("Default")
-            scalemm.Maximum = Math.Max(theTotalNumberOfDrivesA, 2)
+            Dim hotSparesGauge As LinearGauge = gcLinearHotSpares.LinearGauges("Default")
+            Dim hotSparesScale As ScaleBase = hotSparesGauge.Scales("Default")
+            hotSparesScale.Maximum = Math.Max(theTotalNumberOfDrivesA, 2)
 
             SyncNumericUpDownControlLimits()
         End If

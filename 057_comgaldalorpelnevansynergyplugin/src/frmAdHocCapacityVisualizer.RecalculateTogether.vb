@@ -147,16 +147,16 @@ Partial Public Class frmAdHocCapacityVisualizer
 
                 ' GaldaLor Clusters have 2 array heads.  In the case of a cluster with only a single RAID group,
                 ' we need to multiply the parity drives by 2
-                Dim V6080 As BoundPlatformOSRow
+                Dim selectedPlatform As BoundPlatformOSRow
                 ' Applied after the RAID switch and only in this vendor branch. When the platform
                 ' is clustered and the division gave exactly one group, parity doubles. Example:
                 ' 14 drives, 1 spare, 16 per group and RAID-DP give 1 group and 2 parity drives;
                 ' clustered, that becomes 4 parity and 14 - 4 - 1 = 9 data drives. With no
                 ' platform selected the check is skipped, and the string comparison counts only
                 ' the exact value "yes".
-                V6080 = getSelectedPlatform()
-                If Not V6080 Is Nothing Then
-                    If V6080.PlatformModelRow.IsClustered.Equals("yes") And intParityDrivesSubRAIDGroup = 1 Then
+                selectedPlatform = getSelectedPlatform()
+                If Not selectedPlatform Is Nothing Then
+                    If selectedPlatform.PlatformModelRow.IsClustered.Equals("yes") And intParityDrivesSubRAIDGroup = 1 Then
                         intParityDrivesSubRAIDGroup = intParityDrivesSubRAIDGroup * 2
                         intTotalParityDrives = intTotalParityDrives * 2
                     End If

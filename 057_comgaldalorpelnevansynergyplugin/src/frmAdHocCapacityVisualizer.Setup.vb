@@ -92,8 +92,8 @@ Partial Public Class frmAdHocCapacityVisualizer
 
         'Change the form icon
         Dim hIcon As IntPtr = My.Resources.resAdHocCapacityVisualizer.AdHoc16x16.GetHicon()
-        Using tmpIcon As Icon = Icon.FromHandle(hIcon)
-            Me.Icon = CType(tmpIcon.Clone(), Icon)
+        Using iconFromHandle As Icon = Icon.FromHandle(hIcon)
+            Me.Icon = CType(iconFromHandle.Clone(), Icon)
         End Using
         ' The form keeps a copy; the Windows handle is destroyed (user32 exists on Windows only).
         If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
