@@ -121,23 +121,23 @@ Partial Public Class frmCapacityWizard
             'get the drive information needed to calculate the number of drives
             Dim vendor As Object = drive.DriveRow.VendorRow.Name
             '1. Dependent on use requested by the user, determine net capacity required from each disk.
-            Dim capacity_GB As Double = gcCapacity.NumericIndicators("Indicator1").Value
+            Dim capacityTB As Double = gcCapacity.NumericIndicators("Indicator1").Value
             ' In base-2 mode the entered value is first scaled by TiB2TB, so the division
             ' below works on the converted figure.
-            If rbBase2.Checked Then capacity_GB *= TiB2TB
+            If rbBase2.Checked Then capacityTB *= TiB2TB
             '2. Divide net required by net usable capacity (including right sizing) of HDD to determine which drive to use and the number of drives required
-            Dim kib As Double = Convert.ToDouble(drive.DriveRow.RightSizedCapacity_KiB) * KiB2KB
-            ' kb is RightSizedCapacity_KiB scaled by KiB2KB and divided by 10^9; the margin c
+            Dim driveKB As Double = Convert.ToDouble(drive.DriveRow.RightSizedCapacity_KiB) * KiB2KB
+            ' driveTB is RightSizedCapacity_KiB scaled by KiB2KB and divided by 10^9; the margin c
             ' is subtracted from it before the capacity is divided.
-            Dim kb As Double = kib / 1000 / 1000 / 1000
+            Dim driveTB As Double = driveKB / 1000 / 1000 / 1000
             Dim c As Double = 0.0000205
             ' Worked example, taking RoundUp as rounding up to the next whole number: capacity
-            ' 10 with kb = 2 gives 10 / 1.9999795 ≈ 5.00005, so raw_GB is 6, not 5, because
+            ' 10 with driveTB = 2 gives 10 / 1.9999795 ≈ 5.00005, so dataDisks is 6, not 5, because
             ' the margin pushes an exact fit onto one more disk; n1 is then RoundUp(6.6) = 7.
-            Dim raw_GB As Double = RoundUp(capacity_GB / (kb - c))
+            Dim dataDisks As Double = RoundUp(capacityTB / (driveTB - c))
 
             '3. Multiple # of disks by a 10% filesystem overhead.
-            Dim n1 As Integer = RoundUp(1.1 * raw_GB)
+            Dim n1 As Integer = RoundUp(1.1 * dataDisks)
             '4. Add disks to be consistent with RAID group size/RAID type:  Require 2 additional parity disk for every RAID6 SATA.
             Dim n2 As Integer = 0
             Dim n3 As Integer = 0

@@ -278,7 +278,7 @@ Partial Public Class frmCapacityWizard
     ''' <summary>
     ''' Sizes the disks and fills every result gauge, tooltip and chart point, then builds the
     ''' report text. Each tooltip repeats its formula with the actual numbers put in. Throughout,
-    ''' parityDisksRaw holds the figure shown as Data Disks.
+    ''' dataDisksWithOverhead holds the figure shown as Data Disks.
     ''' </summary>
     Private Sub RecalculateCommon(ByVal localVendor As String, ByVal localPlatform As String, ByVal bClusteredPlatform As Boolean, ByVal RightSizedDriveCapacityGB As Double, ByVal MarketingDriveCapacityGB As Double)
 
@@ -295,7 +295,7 @@ Partial Public Class frmCapacityWizard
         Dim dataDisks As Double = If(AdjustedDriveSizeTB > 0, RoundUp(dDesiredCapacityTB / AdjustedDriveSizeTB), 0)
         ' This rounded 110 percent of the quotient is what is shown as Data Disks. For example, 20
         ' becomes 22.
-        Dim parityDisksRaw As Double = RoundUp(1.1 * dataDisks)
+        Dim dataDisksWithOverhead As Double = RoundUp(1.1 * dataDisks)
         Dim parityDisks As Double
 
         ' These defaults apply unless the vendor name matches a case below. There are 12 data
@@ -327,7 +327,7 @@ Partial Public Class frmCapacityWizard
 
         ' The group count comes from the shown data disks, not the unrounded quotient. For 22 data
         ' disks in groups of 12, the ratio is 1.83 before rounding up.
-        Dim RaidGroupCount As Double = RoundUp(parityDisksRaw / nRAIDGroupSize)
+        Dim RaidGroupCount As Double = RoundUp(dataDisksWithOverhead / nRAIDGroupSize)
 
         parityDisks = nParityDisksPerRAIDGroup * RaidGroupCount
 
@@ -339,9 +339,9 @@ Partial Public Class frmCapacityWizard
 
         ' One spare is counted per nRAIDGroupMax disks of data plus parity. For example, 24 data
         ' and 4 parity over 28 gives 1.0 before rounding up.
-        Dim sparesRaw As Double = RoundUp((parityDisksRaw + parityDisks) / nRAIDGroupMax)
+        Dim sparesRaw As Double = RoundUp((dataDisksWithOverhead + parityDisks) / nRAIDGroupMax)
 
-        Dim totalDisks As Double = parityDisksRaw + parityDisks + sparesRaw
+        Dim totalDisks As Double = dataDisksWithOverhead + parityDisks + sparesRaw
         ' Multiplies the total disks by the marketing capacity and divides by 1000. With 30 disks
         ' of 450 GB, that is 13.5. The base 2 figure divides this by TiB2TB.
         Dim MarketingRawGB As Double = totalDisks * (MarketingDriveCapacityGB / 1000)
@@ -351,19 +351,19 @@ Partial Public Class frmCapacityWizard
         ' parity disk.
         Dim csPerGroup As String = IIf(Not nParityDisksPerRAIDGroup = 1, CStr(nParityDisksPerRAIDGroup) & " * ", "")
 
-        gcStep5DataDisks.NumericIndicators("Indicator1").Value = parityDisksRaw
-        ToolTip1.SetToolTip(gcStep5DataDisks, "Data Disks = Round Up(1.1 * (Round Up (Requested Capacity / ((Right Sized Disk Drive Capacity - (" & ReserveMBPerDisk & " / 1000)) / 1000))))" & vbCrLf & vbCrLf & parityDisksRaw & " = Round Up(1.1 * (Round Up (" & dDesiredCapacityTB & "TB / ((" & RightSizedDriveCapacityGB & " - (" & ReserveMBPerDisk & " / 1000)) / " & 1000 & "))))")
+        gcStep5DataDisks.NumericIndicators("Indicator1").Value = dataDisksWithOverhead
+        ToolTip1.SetToolTip(gcStep5DataDisks, "Data Disks = Round Up(1.1 * (Round Up (Requested Capacity / ((Right Sized Disk Drive Capacity - (" & ReserveMBPerDisk & " / 1000)) / 1000))))" & vbCrLf & vbCrLf & dataDisksWithOverhead & " = Round Up(1.1 * (Round Up (" & dDesiredCapacityTB & "TB / ((" & RightSizedDriveCapacityGB & " - (" & ReserveMBPerDisk & " / 1000)) / " & 1000 & "))))")
 
         gcStep5ParityDisks.NumericIndicators("Indicator1").Value = parityDisks
         ' The note reports the full group size as data plus parity. For the defaults that is 12 +
         ' 2 = 14 disks.
-        ToolTip1.SetToolTip(gcStep5ParityDisks, "Parity Disks = " & csPerGroup & "(Round Up (Data Disks /" & nRAIDGroupSize & "))" & vbCrLf & vbCrLf & parityDisks & " = " & csPerGroup & "(Round Up (" & parityDisksRaw & " / " & nRAIDGroupSize & "))" & vbCrLf & vbCrLf & "Note: Using default " & sRAIDType & " RAID Group size of " & nRAIDGroupSize + nParityDisksPerRAIDGroup & " disks per (" & sDiskChannel & ") RAID group")
+        ToolTip1.SetToolTip(gcStep5ParityDisks, "Parity Disks = " & csPerGroup & "(Round Up (Data Disks /" & nRAIDGroupSize & "))" & vbCrLf & vbCrLf & parityDisks & " = " & csPerGroup & "(Round Up (" & dataDisksWithOverhead & " / " & nRAIDGroupSize & "))" & vbCrLf & vbCrLf & "Note: Using default " & sRAIDType & " RAID Group size of " & nRAIDGroupSize + nParityDisksPerRAIDGroup & " disks per (" & sDiskChannel & ") RAID group")
 
         gcStep5SpareDisks.NumericIndicators("Indicator1").Value = sparesRaw
-        ToolTip1.SetToolTip(gcStep5SpareDisks, "Spare Disks = Round Up ((Data Disks + Parity Disks) / " & nRAIDGroupMax & ")" & vbCrLf & vbCrLf & sparesRaw & " = Round Up ((" & parityDisksRaw & " + " & parityDisks & ") / " & nRAIDGroupMax & ")")
+        ToolTip1.SetToolTip(gcStep5SpareDisks, "Spare Disks = Round Up ((Data Disks + Parity Disks) / " & nRAIDGroupMax & ")" & vbCrLf & vbCrLf & sparesRaw & " = Round Up ((" & dataDisksWithOverhead & " + " & parityDisks & ") / " & nRAIDGroupMax & ")")
 
         gcStep5TotalDisks.NumericIndicators("Indicator1").Value = totalDisks
-        ToolTip1.SetToolTip(gcStep5TotalDisks, "Total Disks = Data Disks + Parity Disks + Spare Disks" & vbCrLf & vbCrLf & totalDisks & " = " & parityDisksRaw & " + " & parityDisks & " + " & sparesRaw)
+        ToolTip1.SetToolTip(gcStep5TotalDisks, "Total Disks = Data Disks + Parity Disks + Spare Disks" & vbCrLf & vbCrLf & totalDisks & " = " & dataDisksWithOverhead & " + " & parityDisks & " + " & sparesRaw)
 
         ' Point 0 is spares, point 1 is parity and point 2 is data, and point 3 is blanked. So the
         ' "Default" series must already hold at least four points.
@@ -373,8 +373,8 @@ Partial Public Class frmCapacityWizard
         chartDriveAllocations.Series("Default").Points(1).XValue = parityDisks
         chartDriveAllocations.Series("Default").Points(1).YValues(0) = parityDisks
 
-        chartDriveAllocations.Series("Default").Points(2).XValue = parityDisksRaw
-        chartDriveAllocations.Series("Default").Points(2).YValues(0) = parityDisksRaw
+        chartDriveAllocations.Series("Default").Points(2).XValue = dataDisksWithOverhead
+        chartDriveAllocations.Series("Default").Points(2).YValues(0) = dataDisksWithOverhead
 
         chartDriveAllocations.Series("Default").Points(3).Empty = True
 
@@ -385,13 +385,13 @@ Partial Public Class frmCapacityWizard
         ToolTip1.SetToolTip(gcStep5Raw2, "Base 2" & vbCrLf & vbCrLf & "Marketing Raw = (Total Disks * ((Marketing Disk Drive Capacity * 1000000000) / 1073741824)) / 1024" & vbCrLf & vbCrLf & MarketingRawTB & " = (" & totalDisks & " * ((" & MarketingDriveCapacityGB & " * 1000000000) / 1073741824)) / 1024")
 
         'Informational:
-        Dim UsableGB As Double = parityDisksRaw * RightSizedDriveCapacityGB / 1000
+        Dim UsableGB As Double = dataDisksWithOverhead * RightSizedDriveCapacityGB / 1000
         ' Usable counts only the disks shown as Data Disks, multiplied by the right-sized GB over
         ' 1000. For example, 22 times 1000 over 1000 gives 22.
-        Dim sUsableGB As String = "Usable = (Data Disks * Right Sized Disk Drive Capacity) / 1000" & vbCrLf & UsableGB & " = (" & parityDisksRaw & " * " & RightSizedDriveCapacityGB & ") / 1000"
+        Dim sUsableGB As String = "Usable = (Data Disks * Right Sized Disk Drive Capacity) / 1000" & vbCrLf & UsableGB & " = (" & dataDisksWithOverhead & " * " & RightSizedDriveCapacityGB & ") / 1000"
 
         Dim UsableTB As Double = UsableGB / TiB2TB
-        Dim sUsableTB As String = "Usable = (Data Disks * ((Right Sized Disk Drive Capacity * 1000000000) / 1073741824)) / 1024" & vbCrLf & UsableTB & " = (" & parityDisksRaw & " * ((" & RightSizedDriveCapacityGB & " * 1000000000) / 1073741824)) / 1024"
+        Dim sUsableTB As String = "Usable = (Data Disks * ((Right Sized Disk Drive Capacity * 1000000000) / 1073741824)) / 1024" & vbCrLf & UsableTB & " = (" & dataDisksWithOverhead & " * ((" & RightSizedDriveCapacityGB & " * 1000000000) / 1073741824)) / 1024"
 
         ' Reserved counts ReserveMBPerDisk on every disk, including parity and spares, converted
         ' from MB by dividing by 1000 twice.
@@ -439,7 +439,7 @@ Partial Public Class frmCapacityWizard
         vbCrLf & "Disk Drive Type - Right Size (GB): " & RightSizedDriveCapacityGB &
         vbCrLf & "Spare Disks: " & gcStep5SpareDisks.NumericIndicators("Indicator1").Value &
         vbCrLf & "Parity Disks: " & gcStep5ParityDisks.NumericIndicators("Indicator1").Value &
-        vbCrLf & "Data Disks: " & parityDisksRaw &
+        vbCrLf & "Data Disks: " & dataDisksWithOverhead &
         vbCrLf & "----------------------" &
         vbCrLf & "Total Disks: " & gcStep5TotalDisks.NumericIndicators("Indicator1").Value & vbCrLf & vbCrLf & vbCrLf &
         ToolTip1.GetToolTip(gcStep5Raw) & vbCrLf & vbCrLf & vbCrLf &
