@@ -255,7 +255,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             // Gathers each distinct release row that has a supported bound platform, keeps those
             // that fit the selected shelf class and platform model, and lists them in descending
             // Version order (an ascending sort followed by Reverse).
-            IEnumerable<OperatingSystemReleaseRow> ensemble =
+            IEnumerable<OperatingSystemReleaseRow> matchingReleases =
                 (from boundPlatform in StorEffCompatibilityTracker.SupportedBoundPlatforms
                  select boundPlatform.OperatingSystemReleaseRow)
                 .Distinct()
@@ -268,7 +268,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             // The leading null is the no-release entry; selecting it removes the release filter
             // from the other lists.
             releases.Add(null);
-            releases.AddRange(ensemble);
+            releases.AddRange(matchingReleases);
             availableOperatingSystemReleases = releases;
             OnPropertyChanged("AvailableOperatingSystemReleases");
         }
@@ -343,21 +343,21 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             // Starts from every supported platform/OS pairing and narrows it step by step; each
             // Where wraps the previous sequence, and nothing runs until the query is enumerated
             // below.
-            IEnumerable<BoundPlatformOSRow> ptforms = StorEffCompatibilityTracker.SupportedBoundPlatforms;
+            IEnumerable<BoundPlatformOSRow> boundPlatforms = StorEffCompatibilityTracker.SupportedBoundPlatforms;
             
             // A null release means no release filter; otherwise only pairings with the chosen
             // release's OSId remain.
             if (selectedOperatingSystemRelease != null)
-                ptforms = ptforms.Where(boundPlatform => boundPlatform.OSId == selectedOperatingSystemRelease.OSId);
+                boundPlatforms = boundPlatforms.Where(boundPlatform => boundPlatform.OSId == selectedOperatingSystemRelease.OSId);
 
             // ShelfClass.None means no shelf filter here.
             if (selectedShelfClass != ShelfClass.None)
-                ptforms = ptforms.Where(boundPlatform => StorEffCompatibilityTracker.SupportsShelfClass(boundPlatform, selectedShelfClass));
+                boundPlatforms = boundPlatforms.Where(boundPlatform => StorEffCompatibilityTracker.SupportsShelfClass(boundPlatform, selectedShelfClass));
 
             // Several pairings can share one model, for example one model bound to two releases,
             // so Distinct collapses them to a single row before the sort by Name.
-            IOrderedEnumerable<PlatformModelRow> ensemble = 
-                (from boundPlatform in ptforms select boundPlatform.PlatformModelRow)
+            IOrderedEnumerable<PlatformModelRow> matchingModels = 
+                (from boundPlatform in boundPlatforms select boundPlatform.PlatformModelRow)
                 .Distinct()
                 .OrderBy(platform => platform.Name);
 
@@ -365,7 +365,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             // the result stays fixed until the next rebuild.
             List<PlatformModelRow> ModelsWithNullFirst = new List<PlatformModelRow>();
             ModelsWithNullFirst.Add(null);
-            ModelsWithNullFirst.AddRange(ensemble);
+            ModelsWithNullFirst.AddRange(matchingModels);
             availablePlatformModels = ModelsWithNullFirst;
             
             OnPropertyChanged("AvailablePlatformModels");
@@ -464,7 +464,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
         public string[] ListOfSupportedONTAPVersions()
         {
             string[] autoVersion = new string[] { "Auto" };
-            IEnumerable<string> ensemble =
+            IEnumerable<string> matchingVersions =
                 (from boundPlatform in StorEffCompatibilityTracker.SupportedBoundPlatforms
                  select boundPlatform.OperatingSystemReleaseRow)
                 .Distinct()
@@ -475,7 +475,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
 
             // Concat puts Auto first, and ToArray runs the query now, so the array reflects the
             // selections at the time of the call.
-            return autoVersion.Concat(ensemble).ToArray();
+            return autoVersion.Concat(matchingVersions).ToArray();
         }
 
         /// <summary>

@@ -109,12 +109,12 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
                 // A leftover of at least ActiveDaysPerWeek days is rounded up to a whole week:
                 // daily 12 with 5 active days leaves 5 and becomes 14, while daily 10 leaves 3 and
                 // stays 10.
-                var undequeuable = retentionCountOfDailySnapshots % 7;
-                if (undequeuable == 0) {
+                var leftoverDays = retentionCountOfDailySnapshots % 7;
+                if (leftoverDays == 0) {
                     return retentionCountOfDailySnapshots;
                 }
-                else if (undequeuable >= ActiveDaysPerWeek) {
-                    return retentionCountOfDailySnapshots - undequeuable + 7;
+                else if (leftoverDays >= ActiveDaysPerWeek) {
+                    return retentionCountOfDailySnapshots - leftoverDays + 7;
                 }
                 return retentionCountOfDailySnapshots;
             }

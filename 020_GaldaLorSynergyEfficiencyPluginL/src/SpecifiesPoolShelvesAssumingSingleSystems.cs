@@ -273,11 +273,11 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
             /// </summary>
             int GetNextDedicatedDriveCount()
             {
-                var hotbed = this.orderedPools.Count == 2;
+                var exactlyTwoPools = this.orderedPools.Count == 2;
                 poolsSeenByDedicatedDriveDeterminator++;
                 if (poolsSeenByDedicatedDriveDeterminator < 3)
                 {
-                    return hotbed ? 3 : 6;
+                    return exactlyTwoPools ? 3 : 6;
                 }
                 return 0;
             }

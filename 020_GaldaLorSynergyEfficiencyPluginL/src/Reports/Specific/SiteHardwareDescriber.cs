@@ -105,13 +105,13 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
 
         public static string DescribeSystemInformationAndPoolShelvesAndDrives(string prefix, StorageSystemInformation sysInfo, IPoolHardware poolHardware)
         {
-            var victim = DescribeStorageSystemAndShelvesAndDisks(sysInfo, poolHardware.ShelfInformation, poolHardware.DriveInformation);
-            return AddNamePrefix(prefix, victim);
+            var description = DescribeStorageSystemAndShelvesAndDisks(sysInfo, poolHardware.ShelfInformation, poolHardware.DriveInformation);
+            return AddNamePrefix(prefix, description);
         }
 
-        public static string AddNamePrefix(string name, string victim)
+        public static string AddNamePrefix(string name, string description)
         {
-            return string.Format("{0}: {1}", name, victim);
+            return string.Format("{0}: {1}", name, description);
         }
         
         public static AbstractBullet MakeBulletForPoolHardware(IPoolHardware poolHardware)
