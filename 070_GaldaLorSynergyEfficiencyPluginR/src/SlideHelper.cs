@@ -15,17 +15,17 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Reporting
             // Treat wonky resolution issues.
             var bmpdummy = new Bitmap(10, 10);
 
-            var toturn = new Func<int, float, int>((pptsize, resolution) =>
+            var toPixels = new Func<int, float, int>((pptsize, resolution) =>
             {
                 // Rounding happens before scaling, so results are whole multiples of the
                 // resolution: at resolution 96, a width of 5720 gives Round(10) × 96 = 960.
-                double mystery = Math.Round(pptsize / 572.0);
-                int retval = (int)(mystery * (resolution > 0 ? resolution : 96)); // Mono's new bitmaps have no resolution
+                double inches = Math.Round(pptsize / 572.0);
+                int retval = (int)(inches * (resolution > 0 ? resolution : 96)); // Mono's new bitmaps have no resolution
                 return retval;
             });
 
-            var target = new Size(toturn(shape.Width, bmpdummy.HorizontalResolution)
-                                    , toturn(shape.Height, bmpdummy.VerticalResolution));
+            var target = new Size(toPixels(shape.Width, bmpdummy.HorizontalResolution)
+                                    , toPixels(shape.Height, bmpdummy.VerticalResolution));
             bmpdummy.Dispose();
             return target;
         }
