@@ -31,9 +31,9 @@ namespace com.galdalor.pelnevan.synergy.plugin.util.dundas {
             Bitmap bitmap = null;
             if (chart != null) {
                 bitmap      = new Bitmap(pixWidth, pixHeight);
-                Graphics hg = Graphics.FromImage(bitmap);
-                chart.Printing.PrintPaint(hg, new Rectangle(0, 0, bitmap.Width, bitmap.Height));
-                hg.Dispose();
+                Graphics graphics = Graphics.FromImage(bitmap);
+                chart.Printing.PrintPaint(graphics, new Rectangle(0, 0, bitmap.Width, bitmap.Height));
+                graphics.Dispose();
             }
             return bitmap;
         }

@@ -79,10 +79,10 @@ namespace com.galdalor.pelnevan.synergy.plugin.util.print {
         }
 
         private void Handle_Shown(object sender, EventArgs e) {
-            Rectangle wa = Screen.FromControl(this).WorkingArea;
+            Rectangle workingArea = Screen.FromControl(this).WorkingArea;
             // Takes 23% / 54% of the width and 4% / 92% of the height, which centers the window; a
             // 1920 by 1040 working area gives x 441, y 41, width 1036 and height 956.
-            SetDesktopBounds((int)((float)wa.Width * 0.23), (int)((float)wa.Height * 0.04), (int)((float)wa.Width * 0.54), (int)((float)wa.Height * 0.92));
+            SetDesktopBounds((int)((float)workingArea.Width * 0.23), (int)((float)workingArea.Height * 0.04), (int)((float)workingArea.Width * 0.54), (int)((float)workingArea.Height * 0.92));
             PrintPreviewControl.InvalidatePreview();
         }
 
