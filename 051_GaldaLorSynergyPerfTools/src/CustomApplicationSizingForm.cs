@@ -719,8 +719,8 @@ namespace GaldaLor.Synergy.PerfTools
             MyPortfolioNode node = (MyPortfolioNode)HeaderTable["1"];
             if (node != null)
             {
-                bool cas = SizingUrlPair.IsContextInternal();
-                if (!cas)
+                bool isInternal = SizingUrlPair.IsContextInternal();
+                if (!isInternal)
                 {
                     // Both branches assign HideNode, so each call sets the header's visibility
                     // from the current context. A header hidden earlier becomes visible again once
