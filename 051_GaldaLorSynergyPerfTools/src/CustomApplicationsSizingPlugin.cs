@@ -31,8 +31,7 @@ namespace GaldaLor.Synergy.PerfTools
              CustomApplicationSizingForm customAppForm = new CustomApplicationSizingForm(this, scenarioModel, owner);
             customAppForm.LoadForm();
 
-            LegacyPluginView hostView = new LegacyPluginView(customAppForm);
-            return hostView;
+            return new LegacyPluginView(customAppForm);
         }
 
         public override int Order

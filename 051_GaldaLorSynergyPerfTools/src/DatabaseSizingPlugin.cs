@@ -40,11 +40,9 @@ namespace GaldaLor.Synergy.PerfTools
             // before wrapping so the form is already loaded when the host displays it.
             DatabaseSizingForm dbform = new DatabaseSizingForm(this, scenarioModel, owner);
             dbform.LoadForm();
-            System.Windows.Forms.Control control = dbform;
             // LegacyPluginView takes the Windows Forms control and is returned as the UserControl
             // the host needs.
-            LegacyPluginView view = new LegacyPluginView(control);
-            return view;
+            return new LegacyPluginView(dbform);
         }
 
         public override int Order

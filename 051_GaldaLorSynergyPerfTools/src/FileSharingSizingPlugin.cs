@@ -44,8 +44,7 @@ namespace GaldaLor.Synergy.PerfTools
             // LoadForm runs before the form is wrapped, so the control handed back already holds a
             // loaded form.
             view.LoadForm();
-            LegacyPluginView cview = new LegacyPluginView(view);
-            return cview;
+            return new LegacyPluginView(view);
         }
 
         public override int Order
