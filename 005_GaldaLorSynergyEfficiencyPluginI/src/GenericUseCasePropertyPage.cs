@@ -97,8 +97,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
 
         protected override String GetToolTipText()
         {
-            String toolTip = Resources.GenericUseCase_ToolTip;
-            return toolTip;
+            return Resources.GenericUseCase_ToolTip;
         }
 
         private void Panel_Resize(Object sender, EventArgs e)
