@@ -20,8 +20,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Reporting
                 // Rounding happens before scaling, so results are whole multiples of the
                 // resolution: at resolution 96, a width of 5720 gives Round(10) × 96 = 960.
                 double inches = Math.Round(pptsize / 572.0);
-                int retval = (int)(inches * (resolution > 0 ? resolution : 96)); // Mono's new bitmaps have no resolution
-                return retval;
+                return (int)(inches * (resolution > 0 ? resolution : 96)); // Mono's new bitmaps have no resolution
             });
 
             var target = new Size(toPixels(shape.Width, bmpdummy.HorizontalResolution)
