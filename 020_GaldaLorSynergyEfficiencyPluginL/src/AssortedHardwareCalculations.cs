@@ -26,8 +26,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
                         
 
             // Only the data and parity counts are set here; spares are not included.
-            DriveInformation driveInformation = new DriveInformation(driveInfoForPool, driveCounts.DataCount, driveCounts.ParityCount);
-            return driveInformation;
+            return new DriveInformation(driveInfoForPool, driveCounts.DataCount, driveCounts.ParityCount);
         }
         public static int DetermineSpareDriveCount(int liveDrives) {
             return Util.CeilInt(liveDrives, 84);
