@@ -177,7 +177,7 @@ namespace com.galdalor.pelnevan.synergy.plugin.util.aspose {
         public void SetSlideBitmap(Presentation ppt, Slide slide, Bitmap bmp) {
             PictureFrame pictFrame = FindSlidePictureFrame(slide);
             if (pictFrame != null) {
-                int          picID   = ppt.Pictures.Add(new Picture(ppt, (Bitmap)bmp));
+                int          picID   = ppt.Pictures.Add(new Picture(ppt, bmp));
                 pictFrame.PictureId  = picID;
             }
         }

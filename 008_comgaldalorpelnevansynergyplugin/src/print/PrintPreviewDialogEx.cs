@@ -82,7 +82,7 @@ namespace com.galdalor.pelnevan.synergy.plugin.util.print {
             Rectangle workingArea = Screen.FromControl(this).WorkingArea;
             // Takes 23% / 54% of the width and 4% / 92% of the height, which centers the window; a
             // 1920 by 1040 working area gives x 441, y 41, width 1036 and height 956.
-            SetDesktopBounds((int)((float)workingArea.Width * 0.23), (int)((float)workingArea.Height * 0.04), (int)((float)workingArea.Width * 0.54), (int)((float)workingArea.Height * 0.92));
+            SetDesktopBounds((int)(workingArea.Width * 0.23), (int)(workingArea.Height * 0.04), (int)(workingArea.Width * 0.54), (int)(workingArea.Height * 0.92));
             PrintPreviewControl.InvalidatePreview();
         }
 
