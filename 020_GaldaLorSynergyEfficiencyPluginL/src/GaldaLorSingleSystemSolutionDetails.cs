@@ -38,7 +38,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
         /// GaldaLorSingleSystemSolutionDetails.DeterminePlatformModelMatchingSiteRequirements() failed to identify an appropriate PlatformModel
         /// </para>
         /// </exception>
-        public GaldaLorSingleSystemSolutionDetails(Site site) : this(site, (GetsModelHint)null)
+        public GaldaLorSingleSystemSolutionDetails(Site site) : this(site, null)
         {
         }
         

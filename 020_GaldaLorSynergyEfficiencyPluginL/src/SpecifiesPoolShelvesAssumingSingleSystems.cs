@@ -216,7 +216,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic
                 // Each pool contributes its drive count times its per-drive raw marketing
                 // capacity, and the sum is compared with MaxRawCapacity_GB. Example: 10 drives of
                 // 500 give 5000.
-                var maximumDataCapacity = pools.Sum(ph => ((decimal)ph.DriveInformation.DriveCountSummary.TotalCount * (decimal)(GaldaLor.Synergy.CommonMath.Units.WrappedDecimal)ph.DriveInformation.DriveCapacitySummary.RawMarketingCapacity));
+                var maximumDataCapacity = pools.Sum(ph => ((decimal)ph.DriveInformation.DriveCountSummary.TotalCount * (decimal)ph.DriveInformation.DriveCapacitySummary.RawMarketingCapacity));
                 if (maximumDataCapacity > this.versionedModel.MaxRawCapacity_GB)
                 {
                     return false;

@@ -10,7 +10,6 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using GaldaLor.Synergy.CommonMath;
-using Units = GaldaLor.Synergy.CommonMath.Units;
 using GaldaLor.Synergy.EfficiencyPlugin.Logic.Properties;
 using GaldaLor.Synergy.EfficiencyPlugin.Reporting;
 
@@ -141,7 +140,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
             return string.Format(Resources.SolutionVendorHardware_ShelvesAndDrives,
                                     shelfInfo.ShelfInformation.InternalShelfCount + shelfInfo.ShelfInformation.ExternalShelfCount,
                                     driveInfo.DriveCountSummary.TotalCount,
-                                    ConvertMarketingCapacityFromGBToTB((decimal)(Units.WrappedDecimal)driveInfo.DriveCapacitySummary.RawMarketingCapacity),
+                                    ConvertMarketingCapacityFromGBToTB((decimal)driveInfo.DriveCapacitySummary.RawMarketingCapacity),
                                     GaldaLorModelBuilder.NameDriveType(driveInfo.DriveCapacitySummary.DriveType));
         }
 
