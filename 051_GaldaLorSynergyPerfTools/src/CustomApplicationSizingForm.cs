@@ -184,7 +184,7 @@ namespace GaldaLor.Synergy.PerfTools
 
             // GetElementById returns null when no element carries the id. The guard below relies
             // on that rather than on an exception.
-            HtmlElement body = (HtmlElement)doc.GetElementById("synergy_xml");
+            HtmlElement body = doc.GetElementById("synergy_xml");
             if (body == null)
             {
                 return;
