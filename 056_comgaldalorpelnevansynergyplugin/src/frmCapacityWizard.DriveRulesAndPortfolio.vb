@@ -589,7 +589,7 @@ Partial Public Class frmCapacityWizard
 
 
             'Check if there is a dot in string
-            Dim strArray1() As Char = {"0"c, "1"c, "2"c, "3"c, "4"c, "5"c, "6"c, "7"c, "8"c, "9"c}
+            Dim digitChars() As Char = {"0"c, "1"c, "2"c, "3"c, "4"c, "5"c, "6"c, "7"c, "8"c, "9"c}
 
             ' IndexOfAny treats the string "." as a set of characters, so this finds the first
             ' dot; 0 or -1 sends the pair to the plain comparison.
@@ -606,11 +606,11 @@ Partial Public Class frmCapacityWizard
                     Return Compare1
                 End If
 
-                Dim secondpart1 As String = str1.Substring(dotIndex1, (If(str1.IndexOfAny(strArray1, dotIndex1) < 0, str1.Length, str1.IndexOfAny(strArray1, dotIndex1)) - dotIndex1))
-                secondpart1 = secondpart1.Substring(0, secondpart1.LastIndexOfAny(strArray1) + 1)
+                Dim secondpart1 As String = str1.Substring(dotIndex1, (If(str1.IndexOfAny(digitChars, dotIndex1) < 0, str1.Length, str1.IndexOfAny(digitChars, dotIndex1)) - dotIndex1))
+                secondpart1 = secondpart1.Substring(0, secondpart1.LastIndexOfAny(digitChars) + 1)
 
-                Dim secondpart2 As String = str2.Substring(dotIndex2, (If(str2.IndexOfAny(strArray1, dotIndex2) < 0, str2.Length, str2.IndexOfAny(strArray1, dotIndex2)) - dotIndex2))
-                secondpart2 = secondpart2.Substring(0, secondpart2.LastIndexOfAny(strArray1) + 1)
+                Dim secondpart2 As String = str2.Substring(dotIndex2, (If(str2.IndexOfAny(digitChars, dotIndex2) < 0, str2.Length, str2.IndexOfAny(digitChars, dotIndex2)) - dotIndex2))
+                secondpart2 = secondpart2.Substring(0, secondpart2.LastIndexOfAny(digitChars) + 1)
 
                 Dim Compare2 As Object = String.Compare(secondpart1, secondpart2)
                 If Compare2 <> 0 Then
@@ -643,7 +643,7 @@ Partial Public Class frmCapacityWizard
 
                     ' The last tie-break compares each name from its final digit onward,
                     ' ascending, so a trailing letter after the last digit decides the order.
-                    Return String.Compare(str1.Substring(str1.LastIndexOfAny(strArray1)), str2.Substring(str2.LastIndexOfAny(strArray1)))
+                    Return String.Compare(str1.Substring(str1.LastIndexOfAny(digitChars)), str2.Substring(str2.LastIndexOfAny(digitChars)))
 
                 Catch ex As FormatException
 
