@@ -155,10 +155,10 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
 
         void WizardPanel_Finished(object sender, EventArgs e)
         {
-            UseCaseWizard uew = currentPanel as UseCaseWizard;
-            if (uew.CurrentUseCase != null)
+            UseCaseWizard wizard = currentPanel as UseCaseWizard;
+            if (wizard.CurrentUseCase != null)
             {
-                EfficiencyEngine.AddUseCase(uew.CurrentUseCase);
+                EfficiencyEngine.AddUseCase(wizard.CurrentUseCase);
             }
 
             // Show the results workbench

@@ -234,8 +234,8 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
         private void InitializeUseCasePages(IUseCase useCase, bool isEditingExistingUseCase)
         {
             // Initialize the use case property page
-            var wtPage = UseCasePageMapper.CreateUseCasePropertyPageForUseCase(useCase);
-            wtPage.EfficiencyEngine = EfficiencyEngine;
+            var propertyPage = UseCasePageMapper.CreateUseCasePropertyPageForUseCase(useCase);
+            propertyPage.EfficiencyEngine = EfficiencyEngine;
 
             // Title-cases the type's name for display, so that "file share" becomes "File Share".
             var displayName = CultureInfo.CurrentCulture.TextInfo.ToTitleCase(useCase.Name);
@@ -252,12 +252,12 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
             var statusFieldStatusText=Resources.UseCasePage_StatusText;
             // Status text and title are formatted with the un-numbered display name, not the
             // instance name.
-            wtPage.StatusText = string.Format(statusFieldStatusText, displayName);
+            propertyPage.StatusText = string.Format(statusFieldStatusText, displayName);
 
             statusFieldStatusText=Resources.UseCasePage_Title;
-            wtPage.Title = string.Format(statusFieldStatusText, displayName);
-            useCasePage = wtPage;
-            AddPage(wtPage);
+            propertyPage.Title = string.Format(statusFieldStatusText, displayName);
+            useCasePage = propertyPage;
+            AddPage(propertyPage);
 
             // Initialize the use case-specific pages
             foreach (var p in YieldStorageTechPropertyPages(useCase))

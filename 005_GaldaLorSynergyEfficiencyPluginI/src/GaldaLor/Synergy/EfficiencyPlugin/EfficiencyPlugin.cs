@@ -60,10 +60,10 @@ namespace GaldaLor.Synergy.EfficiencyPlugin
         {
             Context = context;
             ScenarioModel = scenarioModel;
-            EfficiencyMainForm miEditor = new EfficiencyMainForm(this, CheckIfPluginDataExistsAndLoad());
+            EfficiencyMainForm mainForm = new EfficiencyMainForm(this, CheckIfPluginDataExistsAndLoad());
 
 
-            return new LegacyPluginView(miEditor) { Background = System.Windows.SystemColors.WindowBrush };
+            return new LegacyPluginView(mainForm) { Background = System.Windows.SystemColors.WindowBrush };
         }
 
         private MyPortfolioDataRootNode CheckIfPluginDataExistsAndLoad()
