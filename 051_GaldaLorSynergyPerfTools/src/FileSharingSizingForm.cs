@@ -765,15 +765,15 @@ namespace GaldaLor.Synergy.PerfTools
             string[] serverCount = (string[])SizerInputTable["basicServerCount"];
             // Compared against string.Empty exactly below, so only the empty string takes the
             // hiding branch.
-            string temp = serverCount[2];
+            string serverCountText = serverCount[2];
             int noOfServers = 0;
             // An empty count hides both the Measured Data header and its Servers child, and the
             // count is treated as zero, so no server nodes are added.
-            if (temp == string.Empty)
+            if (serverCountText == string.Empty)
             {
                 node.HideNode = true;
                 serversNode.HideNode = true;
-                temp = "0";
+                serverCountText = "0";
             }
             else
             {
@@ -784,7 +784,7 @@ namespace GaldaLor.Synergy.PerfTools
 
             // Non-numeric text makes Convert.ToInt32 throw FormatException here, after the
             // visibility flags have already been set.
-            noOfServers = Convert.ToInt32(temp);
+            noOfServers = Convert.ToInt32(serverCountText);
 
             // Individual Servers
             for (int x = 1; x <= noOfServers; x++)
