@@ -28,7 +28,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Reporting
         {
             if (null != table)
             {
-                int x = -1;
+                int placeholderRow = -1;
 
                 for (int i = 0; i < table.RowsNumber; i++)
                 {
@@ -38,23 +38,23 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Reporting
 
                     if (null != cell && null != cell.TextFrame && cell.TextFrame.Text.IndexOf(strPlaceholder) >= 0)
                     {
-                        x = i;
+                        placeholderRow = i;
                         break;
                     }
                 }
 
-                if (x >= 0)
+                if (placeholderRow >= 0)
                 {
                     // The first data row overwrites the placeholder row, and each later row first
-                    // calls AddRow and then writes row x+i. With the placeholder at row 2 and
+                    // calls AddRow and then writes row placeholderRow+i. With the placeholder at row 2 and
                     // three data rows, rows 2, 3 and 4 are written after two AddRow calls. An
                     // empty list still returns true and leaves the placeholder text in place.
                     for (int i = 0; i < lstRows.Count; i++)
                     {
-                        var ss = lstRows[i];
+                        var rowValues = lstRows[i];
                         // Values beyond the table's column count are dropped. Shorter arrays leave
                         // the remaining cells untouched.
-                        int iColLimit = Math.Min(table.ColumnsNumber, ss.Length);
+                        int iColLimit = Math.Min(table.ColumnsNumber, rowValues.Length);
 
                         if (i > 0)
                         {
@@ -63,11 +63,11 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Reporting
 
                         for (int j = 0; j < iColLimit; j++)
                         {
-                            var cell = table.GetCell(j, i + x);
+                            var cell = table.GetCell(j, i + placeholderRow);
 
                             if (null != cell)
                             {
-                                cell.SetInnerText(ss[j]);
+                                cell.SetInnerText(rowValues[j]);
                             }
                         }
                     }
