@@ -69,12 +69,12 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic.Reports.Specific
             // reach this loop, and the first such attribute supplies the display name. Each value
             // is read from the Object the property was mapped with.
             foreach (var row in rows ) {
-                var o1 = row.Property.Property.GetValue(row.Property.Object, null);
+                var cellValue = row.Property.Property.GetValue(row.Property.Object, null);
                 // A null value becomes an empty cell, so ToString is never called on null.
-                if (o1 == null) {
-                    o1 = string.Empty;
+                if (cellValue == null) {
+                    cellValue = string.Empty;
                 }
-                table.Add(row.DisplayName, o1.ToString());
+                table.Add(row.DisplayName, cellValue.ToString());
             }
             return table;
         }
