@@ -153,7 +153,7 @@ namespace com.galdalor.pelnevan.synergy.plugins.importer
 
         private void AddNodesForDataModel()
         {
-            MyPortfolioNode DiskModelNodeColletion = nodeFactory.createDataNode(rootNode.Results, "asupDataSet", rootNode.UserSelections.ImageIndex, "Disk Model", string.Empty);           
+            MyPortfolioNode diskModelNodeCollection = nodeFactory.createDataNode(rootNode.Results, "asupDataSet", rootNode.UserSelections.ImageIndex, "Disk Model", string.Empty);           
             // Only drives with a positive DM_DriveId, a named physical model and an owning
             // controller decide which model names appear, and each name appears once.
             var diskModels = storageSystem.AllDrives.Where(diskDrive => diskDrive.DM_DriveId > 0 && diskDrive.PhysicalModelIfKnown != null && !diskDrive.PhysicalModelIfKnown.IsSDS_DriveNameNull() && diskDrive.OwningController != null).Select(diskDrive => diskDrive.PhysicalModelIfKnown.SDS_DriveName).Distinct().ToArray();
@@ -163,9 +163,9 @@ namespace com.galdalor.pelnevan.synergy.plugins.importer
                 // The count matches on model name alone, so it includes every drive of that name,
                 // whatever its DM_DriveId or owner.
                 int count = storageSystem.AllDrives.Where(dd => dd.PhysicalModelIfKnown != null && !dd.PhysicalModelIfKnown.IsSDS_DriveNameNull() && dd.PhysicalModelIfKnown.SDS_DriveName == diskModels[i].ToString()).Count();
-                MyPortfolioNode diseModelNode = nodeFactory.createDataNode(DiskModelNodeColletion, "asupDataSet", rootNode.UserSelections.ImageIndex, diskModels[i].ToString(), string.Empty);
+                MyPortfolioNode diskModelNode = nodeFactory.createDataNode(diskModelNodeCollection, "asupDataSet", rootNode.UserSelections.ImageIndex, diskModels[i].ToString(), string.Empty);
                 
-                nodeFactory.createDataNode(diseModelNode, "asupDataSet", rootNode.ImageIndex, "Number of Disks", count.ToString());
+                nodeFactory.createDataNode(diskModelNode, "asupDataSet", rootNode.ImageIndex, "Number of Disks", count.ToString());
 
                 // The capacity comes from the first drive with this name, so all drives of one
                 // name are taken to share it.
@@ -173,8 +173,8 @@ namespace com.galdalor.pelnevan.synergy.plugins.importer
                 // Both values are floored after dividing by 1048576; with 1500000 per drive and 2
                 // drives, the per-drive value is floor(1.43)=1 and Size is floor(3000000/1048576)=2, not
                 // 2×1.
-                nodeFactory.createDataNode(diseModelNode, "asupDataSet", rootNode.ImageIndex, "Right Sized Capacity", Decimal.Floor(RightSizedCapacity_KiB / 1048576) + " GiB");
-                nodeFactory.createDataNode(diseModelNode, "asupDataSet", rootNode.ImageIndex, "Size", Decimal.Floor(count * RightSizedCapacity_KiB / 1048576) + " GiB");
+                nodeFactory.createDataNode(diskModelNode, "asupDataSet", rootNode.ImageIndex, "Right Sized Capacity", Decimal.Floor(RightSizedCapacity_KiB / 1048576) + " GiB");
+                nodeFactory.createDataNode(diskModelNode, "asupDataSet", rootNode.ImageIndex, "Size", Decimal.Floor(count * RightSizedCapacity_KiB / 1048576) + " GiB");
             }            
         }
 
