@@ -83,8 +83,8 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
                         // All i systems get the same dedicated site, since the same requirements
                         // are sliced the same way for each.
                         Site dedicatedSite = MakeDedicatedSiteForPool(pool, i);
-                        IGaldaLorSiteSolutionDetails singleSiteSoluiton = SingleSiteSolutionFactory(dedicatedSite, modelHinter);
-                        results.Add(singleSiteSoluiton);
+                        IGaldaLorSiteSolutionDetails singleSiteSolution = SingleSiteSolutionFactory(dedicatedSite, modelHinter);
+                        results.Add(singleSiteSolution);
                     }
                     success = true;
                 } catch (SiteHardwareDeterminationException) {
