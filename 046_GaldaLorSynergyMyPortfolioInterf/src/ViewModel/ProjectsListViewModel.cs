@@ -216,7 +216,6 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             // list the value stays null.
             set
             {
-                //Fix for the defect id#250607
                 if (value == null && Projects.Count() > 0)
                 {
                     selectedProjectView = Projects.FirstOrDefault();
