@@ -671,7 +671,7 @@ namespace GaldaLor.Synergy.SEA.Model
             // volumes whose guarantee is set and is not "volume" add nothing.
             FilerDataSet.AggregateRow ar = filerDS.Aggregate.FindByAggregateID(aggrid);
             double usedsize = 0;
-            //bug 1455, should return guarantee space only
+            //should return guarantee space only
             foreach (FilerDataSet.FlexVolRow vr in ar.GetFlexVolRows())
             {
                 usedsize = usedsize + GetFlexvolGuaranteedSpace(vr, "MB");
