@@ -246,7 +246,7 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.DatabaseApplication.ViewModel
         /// <param name="propertyName">Name of property.</param>
         void IHaveOnPropertyChangedMethod.OnPropertyChanged(string propertyName)
         {
-            ((IHaveOnPropertyChangedMethod)this.aspect1).OnPropertyChanged(propertyName);
+            this.aspect1.OnPropertyChanged(propertyName);
         }
 
         // Explicitly implement interface events so they don't pollute the class' visible part.
