@@ -237,7 +237,7 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.Plugin.Reports
             // and ends once the source is empty.
             while(srcDoc.Sections.Count > 0)
             {
-                Section section = (Section) srcDoc.Sections[0];
+                Section section = srcDoc.Sections[0];
                 // A node from one document cannot be added to another directly; ImportNode with
                 // true makes a deep copy, children included, that belongs to destDoc.
                 Section newSect = (Section)destDoc.ImportNode(section, true);
