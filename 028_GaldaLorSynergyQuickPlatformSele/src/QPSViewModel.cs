@@ -114,8 +114,8 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.ViewModel
         private static TiB DataAfterDeduplication(StorageRequirementSelections selections)
         {
             TiB data = selections.UserPreferredUnits == "TB"
-                ? (TiB)(TB)(decimal)selections.TotalDataSize
-                : (TiB)(decimal)selections.TotalDataSize;
+                ? (TiB)(TB)selections.TotalDataSize
+                : (TiB)selections.TotalDataSize;
             return data * (1 - selections.DeduplicationSavingsPercent);
         }
 

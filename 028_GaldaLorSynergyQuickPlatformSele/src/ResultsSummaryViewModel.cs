@@ -163,11 +163,11 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.ViewModel
         /// Each requested figure is computed in TiB and converted by the unit cast. The TB totals
         /// are therefore sums of the separately converted NAS and SAN parts.
         /// </summary>
-        public decimal RequestedNASTiB => ((TiB) CalculateNASRequirement()).Value;
+        public decimal RequestedNASTiB => CalculateNASRequirement().Value;
 
         public decimal RequestedNASTB => ((TB) CalculateNASRequirement()).Value;
 
-        public decimal RequestedSANTiB => ((TiB) CalculateSANRequirement()).Value;
+        public decimal RequestedSANTiB => CalculateSANRequirement().Value;
 
         public decimal RequestedSANTB => ((TB) CalculateSANRequirement()).Value;
 
@@ -206,17 +206,17 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.ViewModel
             }
         }
 
-        public decimal SANYieldNeededTiB => ((TiB) Results.SANPoolRequirement).Value;
+        public decimal SANYieldNeededTiB => Results.SANPoolRequirement.Value;
 
         /// <summary>
         /// TB is reached through TiB, so the pool requirement is treated as a TiB amount before it
         /// is converted.
         /// </summary>
-        public decimal SANYieldNeededTB => ((TB) ((TiB) Results.SANPoolRequirement)).Value;
+        public decimal SANYieldNeededTB => ((TB) Results.SANPoolRequirement).Value;
 
-        public decimal NASYieldNeededTiB => ((TiB) Results.NASPoolRequirement).Value;
+        public decimal NASYieldNeededTiB => Results.NASPoolRequirement.Value;
 
-        public decimal NASYieldNeededTB => ((TB) ((TiB) Results.NASPoolRequirement)).Value;
+        public decimal NASYieldNeededTB => ((TB) Results.NASPoolRequirement).Value;
 
         public decimal YieldNeededTiB => SANYieldNeededTiB + NASYieldNeededTiB;
 
