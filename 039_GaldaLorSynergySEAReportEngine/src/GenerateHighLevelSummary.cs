@@ -197,7 +197,7 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
                     curLine++;
                     // TotalReservedSpace is divided by 1073741824 before being printed as TB,
                     // unlike the figures above, which are printed as stored.
-                    txt = "Currently " + Math.Round((summaryInformation.TotalReservedSpace / (double)1073741824), 2) + "TB of space is allocated for LUN space reservation. That capacity could be reclaimed by disabling space reservation and enabling volume autogrow and/or snapshots autodelete";
+                    txt = "Currently " + Math.Round((summaryInformation.TotalReservedSpace / 1073741824), 2) + "TB of space is allocated for LUN space reservation. That capacity could be reclaimed by disabling space reservation and enabling volume autogrow and/or snapshots autodelete";
                     worksheet.Cells["B" + Convert.ToInt32(curLine)].PutValue("*");
                     worksheet.Cells["C" + Convert.ToInt32(curLine)].PutValue(txt);
                 }
@@ -206,7 +206,7 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
                 if (summaryInformation.WhatIfThin > 0)
                 {
                     curLine++;
-                    txt = "It is estimated that AT LEAST " + Math.Round((summaryInformation.WhatIfThin / (double)1073741824), 2) +
+                    txt = "It is estimated that AT LEAST " + Math.Round((summaryInformation.WhatIfThin / 1073741824), 2) +
                         "TB of space can be reclaimed by enabling thin provisioning on volumes that are currently not thin provisioned";
                     worksheet.Cells["B" + Convert.ToInt32(curLine)].PutValue("*");
                     worksheet.Cells["C" + Convert.ToInt32(curLine)].PutValue(txt);

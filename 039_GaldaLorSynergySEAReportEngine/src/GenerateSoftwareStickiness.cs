@@ -249,22 +249,22 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
 
                 // These calls rely on the enclosing NumberOfVolumes > 0 check to keep the divisor
                 // above zero.
-                sheet.Cells["F17"].PutValue(SetSoftwareStickinessLic((float)summaryInformation.NumberOfDedupeVolumes, (float)summaryInformation.NumberOfVolumes));
+                sheet.Cells["F17"].PutValue(SetSoftwareStickinessLic(summaryInformation.NumberOfDedupeVolumes, summaryInformation.NumberOfVolumes));
 
-                sheet.Cells["F19"].PutValue(SetSoftwareStickinessLic((float)summaryInformation.NumberOfThinVolumes, (float)summaryInformation.NumberOfVolumes));
+                sheet.Cells["F19"].PutValue(SetSoftwareStickinessLic(summaryInformation.NumberOfThinVolumes, summaryInformation.NumberOfVolumes));
 
-                sheet.Cells["F22"].PutValue(SetSoftwareStickinessLic((float)summaryInformation.NumberOfCloneVolumes, (float)summaryInformation.NumberOfVolumes));
+                sheet.Cells["F22"].PutValue(SetSoftwareStickinessLic(summaryInformation.NumberOfCloneVolumes, summaryInformation.NumberOfVolumes));
 
-                sheet.Cells["F24"].PutValue(SetSoftwareStickinessLic((float)summaryInformation.NumberOfSnapVolumes, (float)summaryInformation.NumberOfVolumes));
+                sheet.Cells["F24"].PutValue(SetSoftwareStickinessLic(summaryInformation.NumberOfSnapVolumes, summaryInformation.NumberOfVolumes));
 
-                sheet.Cells["F25"].PutValue(SetSoftwareStickinessLic((float)summaryInformation.NumberOfSnapMirror, (float)summaryInformation.NumberOfVolumes));
+                sheet.Cells["F25"].PutValue(SetSoftwareStickinessLic(summaryInformation.NumberOfSnapMirror, summaryInformation.NumberOfVolumes));
 
-                sheet.Cells["F26"].PutValue(SetSoftwareStickinessLic((float)summaryInformation.NumberOfSnapVaultVolumes, (float)summaryInformation.NumberOfVolumes));
+                sheet.Cells["F26"].PutValue(SetSoftwareStickinessLic(summaryInformation.NumberOfSnapVaultVolumes, summaryInformation.NumberOfVolumes));
 
-                sheet.Cells["F29"].PutValue(SetSoftwareStickinessLic((float)summaryInformation.NumberOfFlexCacheVolumes, (float)summaryInformation.NumberOfVolumes));
+                sheet.Cells["F29"].PutValue(SetSoftwareStickinessLic(summaryInformation.NumberOfFlexCacheVolumes, summaryInformation.NumberOfVolumes));
 
                 // Written in column L, beside the snaplock controller count in K30.
-                sheet.Cells["L30"].PutValue(SetSoftwareStickinessLic((float)summaryInformation.NumberOfSnapLockVolumes, (float)summaryInformation.NumberOfVolumes));
+                sheet.Cells["L30"].PutValue(SetSoftwareStickinessLic(summaryInformation.NumberOfSnapLockVolumes, summaryInformation.NumberOfVolumes));
 
                 // These are plain volume counts, with no ratio.
                 string overallResult = summaryInformation.NumberOfSMSQL.ToString() + " Volumes";
