@@ -19,7 +19,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
     //This enables animation, styling, binding, etc...
     public static readonly DependencyProperty HandleDoubleClickProperty =
         DependencyProperty.RegisterAttached("HandleDoubleClick", typeof(bool),
-        typeof(DoubleClickCommandBehavior), new FrameworkPropertyMetadata((bool)false, OnHandleDoubleClickChanged));
+        typeof(DoubleClickCommandBehavior), new FrameworkPropertyMetadata(false, OnHandleDoubleClickChanged));
 
 
     // Using a DependencyProperty as the backing store for CommandToRunOnMouseDoubleClick.  

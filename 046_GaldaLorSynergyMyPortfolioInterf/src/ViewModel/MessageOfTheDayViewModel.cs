@@ -174,10 +174,10 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
 
         void AttachCommands()
         {
-            AcknowledgeButtonCommand = new ComposableCommand((Action)this.AcknowledgeButtonPressed);
-            PreviousButtonCommand = new ComposableCommand((Action)this.PreviousButtonPressed);
-            NextButtonCommand = new ComposableCommand((Action)this.NextButtonPressed);
-            CloseButtonCommand = new ComposableCommand((Action)this.CloseButtonPressed);
+            AcknowledgeButtonCommand = new ComposableCommand(this.AcknowledgeButtonPressed);
+            PreviousButtonCommand = new ComposableCommand(this.PreviousButtonPressed);
+            NextButtonCommand = new ComposableCommand(this.NextButtonPressed);
+            CloseButtonCommand = new ComposableCommand(this.CloseButtonPressed);
         }
 
         void InitializeMessages()

@@ -282,7 +282,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         /// </summary>
         private void OpenAddProjectDialogCommand()
         {
-            if (this.SelectedProjectView != null && (bool)this.SelectedProjectView.DoesExistUnsavedProjects(true))
+            if (this.SelectedProjectView != null && this.SelectedProjectView.DoesExistUnsavedProjects(true))
             {
                 return;
             }
@@ -440,7 +440,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
          
             // A cancelled file dialog gives null or an empty string; both end the command without
             // change.
-            if (attachmentPath == null || ((string)attachmentPath) == string.Empty)
+            if (attachmentPath == null || attachmentPath == string.Empty)
             {
                 return;
             }
