@@ -79,7 +79,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
             SummaryReporter = new DetermineReportSummary(scenarioModel);
             ResultSummary = new ResultSummaryViewModel();
             SelectedSystems = new ObservableCollection<StorageViewModel>();
-            ((INotifyCollectionChanged)ScenarioModel.StorageSystems).CollectionChanged += new NotifyCollectionChangedEventHandler(OnStorageSystemRepositoryChanged);
+            ScenarioModel.StorageSystems.CollectionChanged += new NotifyCollectionChangedEventHandler(OnStorageSystemRepositoryChanged);
 
             LoadAllStorageSystemsFromScenarioModel();
             // The default system is added only when the scenario had no storage systems to load.

@@ -179,7 +179,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
                 // With two controllers the value must contain at least one backslash, otherwise
                 // ElementAt(1) throws; it is split and the first two parts name the first and
                 // second controller, so a\b renames them to a and b.
-                string hostName = (string)value;
+                string hostName = value;
                 if (this.SelectedSystem.Controllers.ElementAtOrDefault(1) != null)
                 {
                     string[] names = hostName.Split('\\');
@@ -500,7 +500,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
                         // MaxInternalDisks of 12, twelve drives of the chosen model are requested.
                         // On a system that is not embedded MaxInternalDisks is 0, so the embedded
                         // shelves are removed instead.
-                        this.numberOfInternalDisks = (int)this.MaxInternalDisks;
+                        this.numberOfInternalDisks = this.MaxInternalDisks;
                     }
 
                     this.UpdateInternalDrives(this.selectedInternalDisk, this.numberOfInternalDisks);
@@ -667,7 +667,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.ViewModel
             {
                 // The current release row is captured before the list changes, so its version can
                 // be matched against the new platform's releases below.
-                OperatingSystemReleaseRow myONTAPReleaseRow = (OperatingSystemReleaseRow)this.SelectedBoundPlatform.OperatingSystemReleaseRow;
+                OperatingSystemReleaseRow myONTAPReleaseRow = this.SelectedBoundPlatform.OperatingSystemReleaseRow;
 
                 // After a platform change the list is cleared completely. Otherwise the current
                 // release is kept in place and everything else is removed, as for
