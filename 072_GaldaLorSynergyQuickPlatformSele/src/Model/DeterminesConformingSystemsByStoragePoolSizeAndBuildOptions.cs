@@ -142,7 +142,7 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.Model
                 var consumptionInformation = new DriveConsumptionInformation()
                 {
                     ConsumedDisks = driveCounts,
-                    ConsumedRawTB = (int)size / 1000,
+                    ConsumedRawTB = size / 1000,
                     ConsumedShelvesAndPorts = driveShelfAndPortCounts.ShelfAndPortCountSummary
                 };
 
