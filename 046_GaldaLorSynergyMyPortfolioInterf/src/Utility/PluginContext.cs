@@ -130,7 +130,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
         {
             // The data is URL-encoded before logging, so "a b&c" is logged as "a+b%26c".
             string theUrl=HttpUtility.UrlEncode(data);
-            SynergyMetricsLog.Instance.Log(plugin.Id, 7, pluginMetricSubCode, theUrl);
+            SynergyMetricsLog.Instance.Log(plugin.Id, (int)MetricCode.CustomPluginMetric, pluginMetricSubCode, theUrl);
         }
 
         bool IControlPlugins.WarnClosingAndGetCancellation(bool forced)

@@ -202,7 +202,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
       string invokeData = HttpUtility.UrlEncode(data);
       // Every plugin passes the same fixed code; only the id, sub-code and data change between
       // calls.
-      SynergyMetricsLog.Instance.Log(plugin.Id, 7, pluginMetricSubCode, invokeData);
+      SynergyMetricsLog.Instance.Log(plugin.Id, (int)MetricCode.CustomPluginMetric, pluginMetricSubCode, invokeData);
     }
   }
 }

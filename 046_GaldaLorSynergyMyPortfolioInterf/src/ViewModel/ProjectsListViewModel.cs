@@ -769,7 +769,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 ProjectViewModel selectedProject = Projects.Where(p => p.IsSelected).FirstOrDefault();
                 ZipUnzip zip = new ZipUnzip(lastSelectedZipPath, password);
                 zip.Zip(selectedProject.Project, storage);
-                SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", 205, 0, selectedProject.GUID + "," + lastSelectedZipPath);
+                SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", (int)MetricCode.SolutionExport, 0, selectedProject.GUID + "," + lastSelectedZipPath);
             }
         }
 
@@ -962,7 +962,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             });
             // Logs the import with the project GUID, then tells listeners the project count
             // changed.
-            SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", 204, 0, project.GUID);
+            SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", (int)MetricCode.SolutionImport, 0, project.GUID);
             Mediator.Instance.NotifyColleagues(ViewModelMessages.ProjectCountChanged, null);
         }
 
