@@ -351,8 +351,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
         {
             // Passes this factory so the ribbon can reach window management, and passes the window
             // view model for two parameters.
-            ScenarioRibbonBarViewModel viewModel = new ScenarioRibbonBarViewModel(scenarioViewModel, this.pluginCollector, this, scenarioWindowViewModel, scenarioWindowViewModel);
-            return viewModel;
+            return new ScenarioRibbonBarViewModel(scenarioViewModel, this.pluginCollector, this, scenarioWindowViewModel, scenarioWindowViewModel);
         }
 
         /// <summary>
