@@ -78,8 +78,7 @@ namespace GaldaLor.Synergy.SEA.Plugin
 			}
 			if(storageSystems.Count > 0)
 				filename.Append(storageSystems.FirstOrDefault().HostName);
-		    var createdName = CreateNewFileName(filename.ToString(), 1);
-			return createdName;
+			return CreateNewFileName(filename.ToString(), 1);
 		}
 		/// <summary>
 		/// While a file with this name exists in the documents folder, the name is passed through
