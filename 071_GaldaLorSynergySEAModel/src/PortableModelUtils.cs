@@ -402,8 +402,7 @@ namespace GaldaLor.Synergy.SEA.Model
         /// </summary>
         private long GetSizeInBytes(long size, string unit)
         {
-            long returnValue = Convert.ToInt64(DBHelper.ConvertSize(size, unit, "MB"));
-            return returnValue;
+            return Convert.ToInt64(DBHelper.ConvertSize(size, unit, "MB"));
         }
         #endregion
 
