@@ -200,13 +200,13 @@ namespace UCPopup
                                     switch (ActionType)
                                     {
                                         case "Zoom":
-                                            MethodInfo mi = t.GetMethod("setZoom");
-                                            mi.Invoke(plugin[0], new object[] { size });
+                                            MethodInfo setZoomMethod = t.GetMethod("setZoom");
+                                            setZoomMethod.Invoke(plugin[0], new object[] { size });
                                             break;
 
                                         case "Print":
-                                            MethodInfo mi3 = t.GetMethod("Print");
-                                            mi3.Invoke(plugin[0], null);
+                                            MethodInfo printMethod = t.GetMethod("Print");
+                                            printMethod.Invoke(plugin[0], null);
                                             break;
 
                                         case "Resize":
@@ -222,8 +222,8 @@ namespace UCPopup
                                                 fitOpt = "FitH";
                                             else if (size == 3)
                                                 fitOpt = "FitV";
-                                            MethodInfo mi1 = t.GetMethod("setView");
-                                            mi1.Invoke(plugin[0], new object[] { fitOpt });
+                                            MethodInfo setViewMethod = t.GetMethod("setView");
+                                            setViewMethod.Invoke(plugin[0], new object[] { fitOpt });
                                             break;
 
                                         default:
