@@ -96,10 +96,10 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
             // applied by reading the cell's style, changing it and writing it back with SetStyle.
             sheet.Cells["C" + 3].PutValue(StorageSystem.SerialNumber.ToString());
             sheet.Hyperlinks.Add("C" + 3, 1, 1, "http://products.example/installed_product_details.php?serial=" + StorageSystem.SerialNumber);
-            Style style3 = sheet.Cells["C" + 3].GetStyle();
-            style3.Font.Color = Color.Blue;
-            style3.Font.Underline = FontUnderlineType.Single;
-            sheet.Cells["C" + 3].SetStyle(style3);
+            Style serialCellStyle = sheet.Cells["C" + 3].GetStyle();
+            serialCellStyle.Font.Color = Color.Blue;
+            serialCellStyle.Font.Underline = FontUnderlineType.Single;
+            sheet.Cells["C" + 3].SetStyle(serialCellStyle);
 
             sheet.Cells["C" + 4].PutValue(StorageSystem.Version);
             // Only the date part of GenerationDate is written, formatted by the current culture's

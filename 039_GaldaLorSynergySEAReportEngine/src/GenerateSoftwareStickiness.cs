@@ -353,10 +353,10 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
             bool include = false;
             foreach (string licenseString in licensesString)
             {
-                foreach (License license1 in storageSystem.Licenses)
+                foreach (License systemLicense in storageSystem.Licenses)
                 {
-                    if (license1.Name.Equals(licenseString) && license1.IsLicensed
-                        && (!(license1.IsTemporary)))
+                    if (systemLicense.Name.Equals(licenseString) && systemLicense.IsLicensed
+                        && (!(systemLicense.IsTemporary)))
                     {
                         include = true;
                     }

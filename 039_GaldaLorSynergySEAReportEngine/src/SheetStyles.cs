@@ -40,9 +40,9 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
               style.ShrinkToFit = true;
               Cells borderCells = sheet.Cells;
               Range borderRange = borderCells.CreateRange(start, last);
-              StyleFlag flag1 = new StyleFlag();
-              flag1.Borders = true;
-              borderRange.ApplyStyle(style, flag1);
+              StyleFlag borderFlag = new StyleFlag();
+              borderFlag.Borders = true;
+              borderRange.ApplyStyle(style, borderFlag);
                   style.Update(); 
         }
 
@@ -104,10 +104,10 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
             // Add returns the index of the new comment, which is then used to fetch it and set its
             // text and an 8-point bold font.
             int commentIndex = sheet.Comments.Add(cell);
-            Comment comment1 = sheet.Comments[commentIndex];
-            comment1.Note = comment;
-            comment1.Font.Size = 8;
-            comment1.Font.IsBold = true; 
+            Comment addedComment = sheet.Comments[commentIndex];
+            addedComment.Note = comment;
+            addedComment.Font.Size = 8;
+            addedComment.Font.IsBold = true; 
         }
     }
 }
