@@ -75,14 +75,14 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                     // Takes the first customer address whose type matches this one. If there is no
                     // project view model or no match, the saved value is taken as empty, so any
                     // non-empty entry then counts as a change.
-                    string value1 = this.AddProjectViewModel.ProjectViewModel != null && this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
+                    string savedValue = this.AddProjectViewModel.ProjectViewModel != null && this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
                                    (address) => address.Type == this.address.Type).FirstOrDefault() != null ?
                         this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
                                    (address) => address.Type == this.address.Type).FirstOrDefault().Street1 : string.Empty;
                     // The key is the enum name joined to the field name, for example
                     // "BillingStreet1" or "ShippingStreet1", so billing and shipping edits of the
                     // same field are tracked separately.
-                    this.HideShowApplyRevertButton(this.address.Type + "Street1", this.address.Street1, value1);
+                    this.HideShowApplyRevertButton(this.address.Type + "Street1", this.address.Street1, savedValue);
                 }
             }
         }
@@ -132,12 +132,12 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 {
                     // Same lookup and comparison as the first street line, here reading the saved
                     // second street line.
-                    string value1 = this.AddProjectViewModel.ProjectViewModel != null && this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
+                    string savedValue = this.AddProjectViewModel.ProjectViewModel != null && this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
                         (address) => address.Type == this.address.Type).FirstOrDefault() != null ?
                         this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
                         (address) => address.Type == this.address.Type).FirstOrDefault().Street2 :
                         string.Empty;
-                    this.HideShowApplyRevertButton(this.address.Type + "Street2", this.address.Street2, value1);
+                    this.HideShowApplyRevertButton(this.address.Type + "Street2", this.address.Street2, savedValue);
                 }
             }
         }
@@ -158,12 +158,12 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 if (this.address.Type == Address.AddressType.Billing || this.address.Type == Address.AddressType.Shipping)
                 {
                     // Same lookup as the street lines, here comparing against the saved city.
-                    string value1 = this.AddProjectViewModel.ProjectViewModel != null && this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
+                    string savedValue = this.AddProjectViewModel.ProjectViewModel != null && this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
                                    (address) => address.Type == this.address.Type).FirstOrDefault() != null ?
                         this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
                                    (address) => address.Type == this.address.Type).FirstOrDefault().City
                                    : string.Empty;
-                    this.HideShowApplyRevertButton(this.address.Type + "City", this.address.City, value1);
+                    this.HideShowApplyRevertButton(this.address.Type + "City", this.address.City, savedValue);
                 }
             }
         }
@@ -184,12 +184,12 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 if (this.address.Type == Address.AddressType.Billing || this.address.Type == Address.AddressType.Shipping)
                 {
                     // Same lookup, here comparing against the saved state.
-                    string value1 = this.AddProjectViewModel.ProjectViewModel != null && this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
+                    string savedValue = this.AddProjectViewModel.ProjectViewModel != null && this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
                                  (address) => address.Type == this.address.Type).FirstOrDefault() != null ?
                         this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
                                  (address) => address.Type == this.address.Type).FirstOrDefault().State
                                  : string.Empty;
-                    this.HideShowApplyRevertButton(this.address.Type + "State", this.address.State, value1);
+                    this.HideShowApplyRevertButton(this.address.Type + "State", this.address.State, savedValue);
                 }
             }
         }
@@ -210,12 +210,12 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 if (this.address.Type == Address.AddressType.Billing || this.address.Type == Address.AddressType.Shipping)
                 {
                     // Same lookup, here comparing against the saved country.
-                    string value1 = this.AddProjectViewModel.ProjectViewModel != null && this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
+                    string savedValue = this.AddProjectViewModel.ProjectViewModel != null && this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
                                (address) => address.Type == this.address.Type).FirstOrDefault() != null ?
                         this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
                                (address) => address.Type == this.address.Type).FirstOrDefault().Country
                                : string.Empty;
-                    this.HideShowApplyRevertButton(this.address.Type + "Country", this.address.Country, value1);
+                    this.HideShowApplyRevertButton(this.address.Type + "Country", this.address.Country, savedValue);
                 }
             }
         }
@@ -237,12 +237,12 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 {
                     // Same lookup, here comparing against the saved postal code; the comparison is
                     // textual, so "01234" and "1234" differ.
-                    string value1 = this.AddProjectViewModel.ProjectViewModel != null && this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
+                    string savedValue = this.AddProjectViewModel.ProjectViewModel != null && this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
                         (address) => address.Type == this.address.Type).FirstOrDefault() != null ?
                         this.AddProjectViewModel.ProjectViewModel.Project.Customer.Addresses.Where(
                         (address) => address.Type == this.address.Type).FirstOrDefault().PostalCode
                         : string.Empty;
-                    this.HideShowApplyRevertButton(this.address.Type + "PostalCode", this.address.PostalCode, value1);
+                    this.HideShowApplyRevertButton(this.address.Type + "PostalCode", this.address.PostalCode, savedValue);
                 }
             }
         }
