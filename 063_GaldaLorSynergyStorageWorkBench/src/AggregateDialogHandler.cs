@@ -109,7 +109,7 @@ namespace GaldaLor.Synergy.StorageWorkBench
                 dialogDict.Add(addAggrViewModel, containerWindow);
 
                 containerWindow.Show(
-                    addAggregateView as UserControl,
+                    addAggregateView,
                     "Add/Edit Aggregate",
                     GaldaLor.Synergy.Resources.Icons.GaldaLorIcon as ImageSource,
                     (addAggregateView.Parent as Window),
@@ -127,7 +127,7 @@ namespace GaldaLor.Synergy.StorageWorkBench
                 editStorageSystemView.DataContext = editStorageSystemNameViewModel;
                 dialogDict.Add(editStorageSystemNameViewModel, containerWindow);
 
-                containerWindow.Show(editStorageSystemView as UserControl,
+                containerWindow.Show(editStorageSystemView,
                     "Edit Storage System Name",
                     GaldaLor.Synergy.Resources.Icons.GaldaLorIcon as ImageSource,
                     (editStorageSystemView.Parent as Window),
@@ -146,7 +146,7 @@ namespace GaldaLor.Synergy.StorageWorkBench
 
                 dialogDict.Add(addDriveViewModel, containerWindow);
 
-                containerWindow.Show(addDriveConfirmDialogView as UserControl,
+                containerWindow.Show(addDriveConfirmDialogView,
                     "Add Required Drives",
                     GaldaLor.Synergy.Resources.Icons.GaldaLorIcon as ImageSource,
                     (addDriveConfirmDialogView.Parent as Window),
