@@ -206,12 +206,12 @@ namespace GaldaLor.Synergy.QuickPlatformSelector
             this.aggrBuilder = new AggregateBuilder(storageSystem);
 
             var controllers = storageSystem.Controllers.ToList();
-            var cac = gatherer.Results.CreationInformation;
+            var creationInformation = gatherer.Results.CreationInformation;
 
             for (int index = 0; index < controllers.Count; index++)
             {
                 var controller = controllers[index];
-                var controllerInfo = cac.ControllerAggregateCreationInformation[index];
+                var controllerInfo = creationInformation.ControllerAggregateCreationInformation[index];
 
                 CreateAggregatesForController(controller, controllerInfo);
                 AllocatePolicySparesForController(controller, controllerInfo);
