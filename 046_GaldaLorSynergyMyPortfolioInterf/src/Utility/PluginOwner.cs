@@ -55,16 +55,16 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
     {
       // The query is deferred, so Count and Single below each run it over the preserved states
       // again.
-      var tsp =
+      var pluginStates =
         from p in modelAndSaver.Model.PreservedToolStates
         where p.PluginId == plugin.Id
         select p;
 
       // Single needs exactly one match, so this relies on SavePluginData never leaving two states
       // with the same id.
-      if (tsp.Count() > 0)
+      if (pluginStates.Count() > 0)
       {
-        return tsp.Single().SerializedState;
+        return pluginStates.Single().SerializedState;
       }
 
       // Null tells the plugin that nothing has been saved for it in this scenario.
@@ -78,16 +78,16 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.Utility
     /// <param name="data">the preserved tool data</param>
     public void SavePluginData(IPlugin plugin, string data)
     {
-      var tsp =
+      var pluginStates =
         from p in modelAndSaver.Model.PreservedToolStates
         where p.PluginId == plugin.Id
         select p;
 
       // Removing the old record before adding keeps at most one state per plugin id, which
       // GetPluginData's Single depends on.
-      if (tsp.Count() > 0)
+      if (pluginStates.Count() > 0)
       {
-        modelAndSaver.Model.Remove(tsp.Single());
+        modelAndSaver.Model.Remove(pluginStates.Single());
       }
 
       // The record also stores the plugin's current Version with the data, so saved state carries
