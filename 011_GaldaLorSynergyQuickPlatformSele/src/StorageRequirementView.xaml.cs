@@ -22,15 +22,15 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.View
 		private void TxtCapacity_KeyUp(object sender, KeyEventArgs e)
 		{
 			var tb = (System.Windows.Controls.TextBox)sender;
-			var iValue = 0.0;
+			var enteredCapacity = 0.0;
 			try
 			{
-				iValue = Convert.ToDouble(tb.Text);
-				if (iValue < 1)
+				enteredCapacity = Convert.ToDouble(tb.Text);
+				if (enteredCapacity < 1)
 				{
 					tb.Text = "1";
 				}
-                else if (iValue > 2000)
+                else if (enteredCapacity > 2000)
                 {
                     tb.Text = "2000";
                 }
@@ -41,8 +41,8 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.View
 			}
 			// Re-reads the text, which may have been rewritten, so the slider gets the clamped
 			// value; for example, typing 2500 sets both to 2000.
-			iValue = Convert.ToDouble(tb.Text);
-			this.sldRequestedCapacity.Value = iValue;			
+			enteredCapacity = Convert.ToDouble(tb.Text);
+			this.sldRequestedCapacity.Value = enteredCapacity;			
 		}
 
 		/// <summary>
