@@ -191,9 +191,9 @@ namespace UCPopup
                         try
                         {
                             string dllPath = PathManager.getfilePath("dllPath", false);
-                            Assembly ass = Assembly.LoadFrom(dllPath);
-                            Type[] _types = ass.GetTypes();
-                            foreach (Type t in _types)
+                            Assembly acrobatAssembly = Assembly.LoadFrom(dllPath);
+                            Type[] types = acrobatAssembly.GetTypes();
+                            foreach (Type t in types)
                             {
                                 if (t.FullName == "AxAcroPDFLib.AxAcroPDF" & t.IsClass)
                                 {
