@@ -135,7 +135,6 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.Plugin.Reports
             // simply add nothing.
             foreach (var c in cifsReq)
             {
-                var app = c.ApplicationSpecificRequirements;
                 srcDoc = new Aspose.Words.Document(Path.Combine(TemplateDirPath, CIFS));
                 this.CopyCIFSRequirements(util, srcDoc, c);
                 this.AppendDocument(destDoc, srcDoc);
@@ -170,7 +169,6 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.Plugin.Reports
             
             foreach (var c in customRequirement)
             {
-                var app = c.ApplicationSpecificRequirements;
                 srcDoc = new Aspose.Words.Document(Path.Combine(TemplateDirPath, CUSTOMAPPS));
                 this.CopyCustomAppsRequirements(util, srcDoc, c);
                
@@ -203,7 +201,6 @@ namespace GaldaLor.Synergy.RequirementsWorkbench.Plugin.Reports
             var virtReq = Requirements.Where(req => "Virtual Desktop".Equals(req.RequirementTypeIdentifier));
             foreach (var v in virtReq)
             {
-                var app = v.ApplicationSpecificRequirements;
                 srcDoc = new Aspose.Words.Document(Path.Combine(TemplateDirPath, VDI));
                 this.CopyVirtualDesktopRequirements(util, srcDoc, v);
 
