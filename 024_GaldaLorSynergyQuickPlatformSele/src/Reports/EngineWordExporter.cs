@@ -152,7 +152,6 @@ namespace GaldaLor.Synergy.QuickPlatformSelector.Reports
 			// Shelf quantity counts internal and external shelves together.
 			int shelves = GatheredResults.Consumption.ConsumedShelvesAndPorts.InternalShelfCount + GatheredResults.Consumption.ConsumedShelvesAndPorts.ExternalShelfCount;
 			int stacks = GatheredResults.Consumption.ConsumedShelvesAndPorts.ExternalStackCount;
-			Dictionary<ShelfConnectionType, int> ports = GatheredResults.Consumption.ConsumedShelvesAndPorts.PortsConsumed;
 
 			// Port types missing from the consumption dictionary count as zero through
 			// GetPortCount.
