@@ -110,8 +110,6 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             // at least one leading letter. LastName and Title are checked only by the indexer.
             get
             {
-                var validationContext = new ValidationContext(this, null, null);
-
                 if (this.FirstName != null)
                 {
                     if (Regex.IsMatch(this.FirstName, "^[a-z].*", RegexOptions.IgnoreCase))

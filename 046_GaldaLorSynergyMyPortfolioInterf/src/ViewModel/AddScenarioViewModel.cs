@@ -89,7 +89,6 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             {
                 // Valid only when Name begins with an ASCII letter in either case: "Plan A"
                 // returns null, while "2 Plans" or a null Name returns "Error".
-                var context = new ValidationContext(this, null, null);
                 if (this.Name != null)
                 {
                     if (Regex.IsMatch(this.Name, "^[a-z].*", RegexOptions.IgnoreCase))

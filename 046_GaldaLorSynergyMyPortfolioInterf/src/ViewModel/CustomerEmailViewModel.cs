@@ -92,7 +92,6 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
 		{
 			get
 			{
-				ValidationContext context = new ValidationContext(this, null, null);
 				if (EmailAdress == null)
 				{
 					// This goes through the setter, so reading Error can write an empty string
