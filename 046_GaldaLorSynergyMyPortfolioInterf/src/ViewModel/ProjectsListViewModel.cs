@@ -63,7 +63,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         /// <summary>
         /// File-dialog filter shared by export and import, so both offer .spz archives.
         /// </summary>
-        private const string ZipfileFiler = "Synergy Project Zip (*.spz)|*.spz";
+        private const string ZipFileFilter = "Synergy Project Zip (*.spz)|*.spz";
         /// <summary>
         /// Built on the first read of Projects, not in the constructor; assigning Projects replaces
         /// it without rebuilding from the repository.
@@ -763,7 +763,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         /// </summary>
         private void ShowExportFileSaveDialogBox(string password)
         {
-            string lastSelectedZipPath = DialogBox.ShowSaveDialog("Export Project", ZipfileFiler);
+            string lastSelectedZipPath = DialogBox.ShowSaveDialog("Export Project", ZipFileFilter);
             if (!string.IsNullOrEmpty(lastSelectedZipPath))
             {
                 ProjectViewModel selectedProject = Projects.Where(p => p.IsSelected).FirstOrDefault();
@@ -800,7 +800,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         /// </summary>
         private void ImportProject()
         {
-            string importFileName = DialogBox.OpenFileDialog("Import Project", ZipfileFiler);
+            string importFileName = DialogBox.OpenFileDialog("Import Project", ZipFileFilter);
 
             if (!string.IsNullOrEmpty(importFileName))
             {
