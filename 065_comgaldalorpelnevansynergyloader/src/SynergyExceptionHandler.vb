@@ -82,9 +82,9 @@ Friend Class SynergyExceptionHandler
                     Dim strAssemblyInfo As String = e.TargetSite.Module.Assembly.FullName
                     ' URL-encoding turns tabs and line breaks in the message and stack trace
                     ' into percent codes, so the tab separators below stay unambiguous.
-                    Dim strMethodName As String = System.Web.HttpUtility.UrlEncode(e.Message)
+                    Dim strMessage As String = System.Web.HttpUtility.UrlEncode(e.Message)
                     Dim strStackTrace As String = System.Web.HttpUtility.UrlEncode(bootstrap.SupportUtil.Instance.EnhancedStackTrace(e))
-                    Dim parts As Object() = New Object(3) {ControlChars.Tab, strAssemblyInfo, strMethodName, strStackTrace}
+                    Dim parts As Object() = New Object(3) {ControlChars.Tab, strAssemblyInfo, strMessage, strStackTrace}
                     ' New Object(3) holds four items, with the tab first, so placeholder 0 is
                     ' the separator. For example, assembly A, message M and trace T give A,
                     ' tab, M, tab, T.

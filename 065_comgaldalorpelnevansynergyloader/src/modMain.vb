@@ -52,7 +52,7 @@ Friend Module modMain
             Dim sSysFiles() As String = New String() {"mscorrc.dll", "System.Design.dll", "System.Web.dll"}
             Dim file As String
             Dim cPass As Integer = 0
-            Using rkCes As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(String.Format("Software\Microsoft\.NETFramework\{0}", sRuntimeVersion))
+            Using rkRuntimeVersion As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(String.Format("Software\Microsoft\.NETFramework\{0}", sRuntimeVersion))
             ' If this key is missing, rkFw is Nothing and the next line throws, so the catch
             ' leaves fSuccess False.
             Using rkFw As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\.NETFramework")
