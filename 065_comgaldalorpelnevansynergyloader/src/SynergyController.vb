@@ -85,7 +85,7 @@ Friend Class SynergyController
                 ' Records the launch with the framework version under this metric name and the
                 ' value 1. SynergyExceptionHandler uses the same name with 8 and tab-separated
                 ' error details.
-                sfFramework.logMetricData("com.galdalor.sepo.synergy.SynergyApp", 1, 0, strVersion)
+                sfFramework.logMetricData(bootstrap.BootStrapIds.ID_SYNERGY_APP, bootstrap.BootStrapIds.ID_METRIC_SYNERGY_START, 0, strVersion)
 
                 'What we thought was not going to update actually do update, let's bubble the call to initialize up
                 sfFramework.onInitialize(commandLineArgs)

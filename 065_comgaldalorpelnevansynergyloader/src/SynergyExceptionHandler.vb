@@ -89,7 +89,7 @@ Friend Class SynergyExceptionHandler
                     ' the separator. For example, assembly A, message M and trace T give A,
                     ' tab, M, tab, T.
                     Dim strCycleData As String = String.Format("{1}{0}{2}{0}{3}", parts)
-                    sfFramework.logMetricData("com.galdalor.sepo.synergy.SynergyApp", 8, 0, strCycleData)
+                    sfFramework.logMetricData(bootstrap.BootStrapIds.ID_SYNERGY_APP, bootstrap.BootStrapIds.ID_UNHANDLED_EXCEPTION, 0, strCycleData)
                 End If
             End If
         Catch ex As Exception
