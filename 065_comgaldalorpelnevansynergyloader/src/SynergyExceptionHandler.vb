@@ -49,7 +49,6 @@ Friend Class SynergyExceptionHandler
     End Sub
 
     Public Sub GlobalExceptionHandler(ByVal sender As Object, ByVal e As Exception)
-        Dim args1 As New Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs(True, e)
         ' In development mode, any sender other than this handler gets e wrapped in a new
         ' ApplicationException, and nothing is logged or shown. A call that passes the handler
         ' itself as sender, as Main does, always logs and reports.
