@@ -126,25 +126,25 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
 
             // Create an instance of the symmetric algorithm used to perform the
             // bulk data encryption.
-            SymmetricAlgorithm symPhonic =
+            SymmetricAlgorithm symAlgorithm =
                 RijndaelManaged.Create();
 
             // Generate new Key and IV.
-            symPhonic.GenerateIV();
-            symPhonic.GenerateKey();
+            symAlgorithm.GenerateIV();
+            symAlgorithm.GenerateKey();
 
             // Encrypt the IV and Key.
-            byte[] encIV = enChoice.Encrypt(symPhonic.IV, false);
+            byte[] encIV = enChoice.Encrypt(symAlgorithm.IV, false);
             // fOAEP false selects PKCS#1 v1.5 padding, so the receiver must unwrap the IV and key
             // with the matching private key and the same padding, as decryptBytes does.
-            byte[] encKey = enChoice.Encrypt(symPhonic.Key, false);
+            byte[] encKey = enChoice.Encrypt(symAlgorithm.Key, false);
 
             // B64 encode and save the IV and Key.
             strEncrypt += Convert.ToBase64String(encIV) + "\r\n";
             strEncrypt += Convert.ToBase64String(encKey) + "\r\n";
 
             // Create a symmetric encryptor object.
-            ICryptoTransform aesEncryptor = symPhonic.CreateEncryptor();
+            ICryptoTransform aesEncryptor = symAlgorithm.CreateEncryptor();
 
             // Create a memory stream and a crypto stream.
             MemoryStream msEncrypt = new MemoryStream();

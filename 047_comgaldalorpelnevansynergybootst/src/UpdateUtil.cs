@@ -79,24 +79,24 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
                 String strMsg = String.Format(Resources.MSG_CHECKING, strDescription);
                 bgwWorker.ReportProgress((int)UpdateStatus.CHECKING, strMsg);
             }
-            XmlNode famlSynergyUpdate = GetUpdateInfoXml(strURL);
-            if (famlSynergyUpdate != null)
+            XmlNode xmlSynergyUpdate = GetUpdateInfoXml(strURL);
+            if (xmlSynergyUpdate != null)
             {
                 bool bProcessPatches = true;
                 bool bProcessPlugins = bCheckPlugins;
                 if (bCheckInstallers)
                 {
-                    bContinue = processInstallers(bgwWorker, famlSynergyUpdate, ref bProcessPatches, ref bProcessPlugins);
+                    bContinue = processInstallers(bgwWorker, xmlSynergyUpdate, ref bProcessPatches, ref bProcessPlugins);
                 }
                 if (bContinue && bProcessPatches)
                 {
-                    bContinue = processPatches(bgwWorker, famlSynergyUpdate, bDeveloperMode, bCheckOnly);
+                    bContinue = processPatches(bgwWorker, xmlSynergyUpdate, bDeveloperMode, bCheckOnly);
                 }
                 if (bContinue && bProcessPlugins)
                 {
                     if (bCheckPlugins)
                     {
-                        bContinue = processPluginUpdates(bgwWorker, famlSynergyUpdate, bCheckInstallers, bDeveloperMode, bCheckOnly);
+                        bContinue = processPluginUpdates(bgwWorker, xmlSynergyUpdate, bCheckInstallers, bDeveloperMode, bCheckOnly);
                     }
                 }
             }
