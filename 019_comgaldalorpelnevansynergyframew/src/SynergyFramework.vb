@@ -77,7 +77,7 @@ Public Class SynergyFramework
         End If
 
         ' Usage is logged under the application's id, whichever branch built the text.
-        logMetricData("com.galdalor.pelnevan.synergy.SynergyApp", 2, 0, strUsageStats)
+        logMetricData("com.galdalor.pelnevan.synergy.SynergyApp", MetricCode.SynergyExit, MetricSubCode.None, strUsageStats)
 
         ' Metrics are always logged locally above, but they are posted to the metrics service
         ' only for an authenticated user.

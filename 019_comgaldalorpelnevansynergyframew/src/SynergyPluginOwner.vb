@@ -145,8 +145,8 @@ Public Class SynergyPluginOwner
             ' from a plugin object.
             If frmProjects.Instance.receivePluginData(data, parent, behavior) Then
                 com.galdalor.pelnevan.synergy.metrics.SynergyMetricsLog.logData(data.Specifications.PluginID,
-                                                                          202,
-                                                                          0,
+                                                                          MetricCode.PluginDataSaved,
+                                                                          MetricSubCode.None,
                                                                           data.Specifications.PluginVersion)
             End If
         Else
@@ -338,7 +338,7 @@ Public Class SynergyPluginOwner
         ' plugin's id becomes the metric id, the caller's sub-code is passed through, and the
         ' metrics log's result is returned as is.
         Dim strEncodedData = HttpUtility.UrlEncode(strData)
-        Return SynergyMetricsLog.logData(plugin.getPluginId(), 7, nPluginMetricSubCode, strEncodedData)
+        Return SynergyMetricsLog.logData(plugin.getPluginId(), MetricCode.CustomPluginMetric, nPluginMetricSubCode, strEncodedData)
     End Function
 
     Public Function getFrameworkVersion() As System.Version Implements pluginAPI.ISynergyPluginOwner.getFrameworkVersion

@@ -133,7 +133,7 @@ Public Class frmMessageOfTheDay
 
         If Not msg.Acknowledge AndAlso msg.Id > nLastOptionalId Then
             nLastOptionalId = msg.Id
-            SynergyMetricsLog.logData("com.galdalor.pelnevan.synergy.SynergyApp", MetricCode.MessageOfTheDayRead, 0, CStr(nLastOptionalId))
+            SynergyMetricsLog.logData("com.galdalor.pelnevan.synergy.SynergyApp", MetricCode.MessageOfTheDayRead, MetricSubCode.None, CStr(nLastOptionalId))
         End If
 
         enableButtons()
@@ -175,7 +175,7 @@ Public Class frmMessageOfTheDay
         Dim msg As MOTD = lstMessages(nCurrentPage)
         If msg.Acknowledge AndAlso msg.Id > nLastAcknowledgedId Then
             nLastAcknowledgedId = msg.Id
-            SynergyMetricsLog.logData("com.galdalor.pelnevan.synergy.SynergyApp", MetricCode.MessageOfTheDayRead, 0, CStr(nLastAcknowledgedId))
+            SynergyMetricsLog.logData("com.galdalor.pelnevan.synergy.SynergyApp", MetricCode.MessageOfTheDayRead, MetricSubCode.None, CStr(nLastAcknowledgedId))
         End If
 
         ' Stored only once every required message has been acknowledged.
