@@ -610,7 +610,7 @@ Public Class LoginUtil
                     ' comma.
                     strLogMessage = String.Format("{0},{1}", BadLoginName, SystemInfo.Instance.ComputerIdForSSO)
 
-                    FrameworkUtil.Instance.Framework.logMetricData("com.galdalor.sepo.synergy.SynergyApp", 121, 0, strLogMessage)
+                    FrameworkUtil.Instance.Framework.logMetricData(BootStrapIds.ID_SYNERGY_APP, BootStrapIds.ID_SSOLoginFailure, 0, strLogMessage)
                 Else
                     Me.bInvalidPassword = False
 
@@ -623,7 +623,7 @@ Public Class LoginUtil
 
                         strLogMessage = String.Format("{0},{1}", LoginName, SystemInfo.Instance.ComputerIdForSSO)
 
-                        FrameworkUtil.Instance.Framework.logMetricData("com.galdalor.sepo.synergy.SynergyApp", 120, 0, strLogMessage)
+                        FrameworkUtil.Instance.Framework.logMetricData(BootStrapIds.ID_SYNERGY_APP, BootStrapIds.ID_SSOLoginSuccessful, 0, strLogMessage)
 
                         ' A second call now carries the real session cookie into the browser,
                         ' replacing the logged-out cookie written at the start.
