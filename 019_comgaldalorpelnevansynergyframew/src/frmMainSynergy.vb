@@ -60,12 +60,12 @@ Public Class frmMainSynergy
     ''' One-shot flag for the startup News window. Shown clears it after opening News once, so a
     ''' second Shown cannot open it again.
     ''' </summary>
-    Dim frmNewsOnce As Boolean = True
+    Dim bNewsOnce As Boolean = True
     ''' <summary>
     ''' One-shot flag for the startup Tips window. Opening Tips from the Help menu also clears it,
     ''' so Shown will not open a second Tips window after that.
     ''' </summary>
-    Dim frmTipsOnce As Boolean = True
+    Dim bTipsOnce As Boolean = True
     ''' <summary>
     ''' Set on the first Shown. It keeps Shown from running twice, and it keeps FormClosing from
     ''' saving a layout when the form closed before it was ever displayed, such as on a failed
@@ -598,7 +598,7 @@ Public Class frmMainSynergy
 
     Private Sub TipsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TipsToolStripMenuItem.Click
         ' Clearing the one-shot flag keeps Shown from opening a second Tips window.
-        frmTipsOnce = False
+        bTipsOnce = False
         ShowForm(New frmTips)
     End Sub
 
@@ -850,13 +850,13 @@ Public Class frmMainSynergy
 
             ' News and Tips open only when both the setting allows them and the one-shot flag is
             ' still set.
-            If frmNewsOnce And bShowNews Then
-                frmNewsOnce = False
+            If bNewsOnce And bShowNews Then
+                bNewsOnce = False
                 ShowForm(New frmNews)
             End If
 
-            If frmTipsOnce And bShowTips Then
-                frmTipsOnce = False
+            If bTipsOnce And bShowTips Then
+                bTipsOnce = False
                 ShowForm(New frmTips)
             End If
 
@@ -1072,14 +1072,14 @@ Public Class frmMainSynergy
     End Function
 
     ' This function checks are directory mentioned in back and default file is same ,return true if same
-    Private Function isDefaultAndBackupDirSame(ByVal defualtFile As String) As Boolean
+    Private Function isDefaultAndBackupDirSame(ByVal defaultFile As String) As Boolean
         Dim backUpFile As String
         Dim defaultDir As String
         Dim backUpDir As String
         Dim bSameDir As Boolean = False
         backUpFile = settings.getValue("MyPortfolio", "MyPortfolioBackupFile", Nothing)
 
-        defaultDir = IO.Path.GetDirectoryName(defualtFile)
+        defaultDir = IO.Path.GetDirectoryName(defaultFile)
 
         backUpDir = Nothing
         ' With no backup file configured, backUpDir stays Nothing.

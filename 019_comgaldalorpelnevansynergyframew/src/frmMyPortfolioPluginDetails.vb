@@ -87,8 +87,8 @@ Public Class frmMyPortfolioPluginDetails
         For Each mpItem As MyPortfolioNode In mpNode.Children
             Dim sLabel As String = mpItem.Label
             Dim iPos As Integer = sLabel.IndexOf( ":" )
-            Dim s1 As String = If( iPos >= 0, sLabel.Substring( 0, iPos ), sLabel ).Trim
-            Dim s2 As String = If( iPos >= 0, sLabel.Substring( iPos + 1 ), String.Empty ).Trim
+            Dim sKey As String = If( iPos >= 0, sLabel.Substring( 0, iPos ), sLabel ).Trim
+            Dim sValue As String = If( iPos >= 0, sLabel.Substring( iPos + 1 ), String.Empty ).Trim
             Dim iIns As Integer = -1
             Dim i As Integer
             ' Insertion sort on the key: the new pair goes before the first key that compares
@@ -97,7 +97,7 @@ Public Class frmMyPortfolioPluginDetails
             For i = 0 To lstLabels.Count - 1
                 Dim sArray() As String = lstLabels( i )
                 Dim sCheck As String = sArray( 0 )
-                If s1.CompareTo( sCheck ) < 0 Then
+                If sKey.CompareTo( sCheck ) < 0 Then
                     iIns = i
                     Exit For
                 End If
@@ -105,9 +105,9 @@ Public Class frmMyPortfolioPluginDetails
 
             ' An iIns of -1 means no greater key was found, so the pair is appended.
             If iIns >= 0 Then
-                lstLabels.Insert( iIns, New String() {s1, s2} )
+                lstLabels.Insert( iIns, New String() {sKey, sValue} )
             Else
-                lstLabels.Add( New String() {s1, s2} )
+                lstLabels.Add( New String() {sKey, sValue} )
             End If
         Next
         For Each s As String() In lstLabels

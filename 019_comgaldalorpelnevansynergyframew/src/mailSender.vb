@@ -8,18 +8,18 @@ Public Class MailSender
     ''' </summary>
     Public Sub sendEmail(ByVal emailTo As String, ByVal subject As String, ByVal emailBody As String)
 
-        Dim sb1 As StringBuilder = New StringBuilder()
+        Dim sbMailto As StringBuilder = New StringBuilder()
 
         ' Start to construct the horrid mailto: paramater
-        sb1.Append("mailto:")
-        sb1.Append(emailTo)
-        sb1.Append("?subject=")
-        sb1.Append(Uri.EscapeDataString(If(subject, String.Empty)))
-        sb1.Append("&body=")
-        sb1.Append(Uri.EscapeDataString(If(emailBody, String.Empty)))
+        sbMailto.Append("mailto:")
+        sbMailto.Append(emailTo)
+        sbMailto.Append("?subject=")
+        sbMailto.Append(Uri.EscapeDataString(If(subject, String.Empty)))
+        sbMailto.Append("&body=")
+        sbMailto.Append(Uri.EscapeDataString(If(emailBody, String.Empty)))
 
         Dim theProcess As New Process()
-        theProcess.StartInfo.FileName = sb1.ToString()
+        theProcess.StartInfo.FileName = sbMailto.ToString()
         ' UseShellExecute must be True so the mailto: URI goes to its registered protocol
         ' handler instead of being started as an executable.
         theProcess.StartInfo.UseShellExecute = True
