@@ -36,7 +36,7 @@ Public Class TabControlEx
         End Set
     End Property
     ' this control declaions sets the screen
-    Private FlagControl As Boolean = False
+    Private bAltPressed As Boolean = False
 
     Sub New()
         MyBase.New()
@@ -104,16 +104,16 @@ Public Class TabControlEx
         ' The pane is drawn over DisplayRectangle moved down 1, widened by 1 and grown by the
         ' 3D border on every side. With (4,24,192,172) and a border of 2, it becomes
         ' (2,23,197,176).
-        Dim rest As Rectangle = Me.DisplayRectangle
+        Dim rectPane As Rectangle = Me.DisplayRectangle
 
-        rest.Y += 1
-        rest.Width += 1
+        rectPane.Y += 1
+        rectPane.Width += 1
 
         Dim sysborder As Integer = SystemInformation.Border3DSize.Width
 
-        rest.Inflate(sysborder, sysborder)
+        rectPane.Inflate(sysborder, sysborder)
 
-        visualTheme.DrawBackground(g, rest)
+        visualTheme.DrawBackground(g, rectPane)
         End If
 
 
@@ -156,11 +156,11 @@ Public Class TabControlEx
         ' title keeps the full tab width.
         If tabPage.ImageIndex >= 0 AndAlso ImageList IsNot Nothing AndAlso tabPage.ImageIndex < ImageList.Images.Count AndAlso ImageList.Images(tabPage.ImageIndex) IsNot Nothing Then
             Dim imagemargin As Integer = 8
-            Dim imagewidth As Integer = 2
+            Dim imagegap As Integer = 2
             Dim icon As Image = ImageList.Images(tabPage.ImageIndex)
 
             imagebounds = New Rectangle(tabBounds.X + imagemargin, tabBounds.Y + 1, icon.Width, icon.Height)
-            Dim imageoffset As Single = imagemargin + icon.Width + imagewidth
+            Dim imageoffset As Single = imagemargin + icon.Width + imagegap
             ' Centers the icon vertically and moves the title right by margin, icon width and
             ' gap. A 16-pixel icon in a 20-pixel tab has its top 1 + (20-16)/2 = 3 pixels
             ' below the tab's top, and the text starts 8+16+2 = 26 pixels in.
@@ -174,9 +174,9 @@ Public Class TabControlEx
         stringFlags.Alignment = StringAlignment.Center
         stringFlags.LineAlignment = StringAlignment.Center
 
-        ' Mnemonic underlines are shown only while FlagControl is set, which means Alt was the
+        ' Mnemonic underlines are shown only while bAltPressed is set, which means Alt was the
         ' last key pressed.
-        If FlagControl Then
+        If bAltPressed Then
             stringFlags.HotkeyPrefix = Drawing.Text.HotkeyPrefix.Show
         Else
             stringFlags.HotkeyPrefix = Drawing.Text.HotkeyPrefix.Hide
@@ -204,12 +204,12 @@ Public Class TabControlEx
     Private Sub handle_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
         ' put in check to see if ownerdraw else the event re-draw will not work.
         If DrawMode = TabDrawMode.OwnerDrawFixed Then
-            ' FlagControl is set only by an Alt press, which arrives as Keys.Menu, and is
+            ' bAltPressed is set only by an Alt press, which arrives as Keys.Menu, and is
             ' cleared by any other key; DrawTab reads the new state at the next paint.
             If e.KeyCode = Keys.Menu Then
-                FlagControl = True
+                bAltPressed = True
             Else
-                FlagControl = False
+                bAltPressed = False
             End If
             UpdateStyles()
         End If
