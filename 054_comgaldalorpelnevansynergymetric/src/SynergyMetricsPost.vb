@@ -110,7 +110,7 @@ Public Class SynergyMetricsPost
         If metricsLog IsNot Nothing Then
             If bReturn Then
                 metricsLog.clearLog()
-                metricsLog.log("com.galdalor.sepo.synergy.SynergyApp", 5)
+                metricsLog.log(BootStrapIds.ID_SYNERGY_APP, MetricCode.MetricsPostSucceeded)
                 If Me.smrResponse IsNot Nothing Then
                     ' saveToDefaultFile sits outside the Try above, so a file error while
                     ' saving propagates out of postData.
@@ -123,7 +123,7 @@ Public Class SynergyMetricsPost
                 If Me.smrResponse IsNot Nothing Then
                     strData = String.Format("{0} | {1}", Me.smrResponse.StatusCode, Me.smrResponse.StatusMessage)
                 End If
-                metricsLog.log("com.galdalor.sepo.synergy.SynergyApp", 6, , strData)
+                metricsLog.log(BootStrapIds.ID_SYNERGY_APP, MetricCode.MetricsPostFailed, , strData)
             End If
         End If
 
