@@ -61,12 +61,12 @@ Public Class SynergyMetricsLog
         Me.strFileName = String.Format("{0}{1}{2}", ss.DataDirectory, System.IO.Path.DirectorySeparatorChar, MetricsFileName)
 
         If Not File.Exists(Me.FileName) Then
-            Dim strOldFileName As Object = String.Format("{0}{1}{2}", ss.OldDataDirectory, System.IO.Path.DirectorySeparatorChar, MetricsFileName)
-            If File.Exists(CType(strOldFileName, String)) Then
+            Dim strOldFileName As String = String.Format("{0}{1}{2}", ss.OldDataDirectory, System.IO.Path.DirectorySeparatorChar, MetricsFileName)
+            If File.Exists(strOldFileName) Then
                 Try
-                    File.Copy(CType(strOldFileName, String), Me.FileName)
+                    File.Copy(strOldFileName, Me.FileName)
                     If (File.Exists(Me.FileName)) Then
-                        File.Delete(CType(strOldFileName, String))
+                        File.Delete(strOldFileName)
                     End If
                 Catch
                 End Try
