@@ -97,7 +97,7 @@ Public Class frmAddHardware
 
   Private Sub cbVendor_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cbVendor.KeyPress, cbPlatform.KeyPress
     ' Enter in the vendor or platform box commits the dialog as OK.
-    If e.KeyChar = Chr(13) Then
+    If e.KeyChar = ControlChars.Cr Then
       doCloseForm(False)
     End If
   End Sub
