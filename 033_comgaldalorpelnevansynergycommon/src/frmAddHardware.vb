@@ -51,7 +51,6 @@ Public Class frmAddHardware
     Me.AcceptButton = bbOK
     Me.CancelButton = bbCancel
 
-    Dim iLoc As Integer = -1
     ' Vendors named "EMC" and "Custom" are never offered.
     For Each v In SynergyDataManager.getInstance.getVendor()
       If v.Name <> "EMC" And v.Name <> "Custom" Then
