@@ -835,8 +835,7 @@ Public Class frmMainSynergy
 
                 ' When associations cannot be set from this process, the separate registration
                 ' tool is launched with administrator rights.
-                Dim b As Boolean = RegistryUtil.setFileAssociations()
-                If Not b Then
+                If Not RegistryUtil.setFileAssociations() Then
                     ' need to request admin permissions and then run the tool again
                     Dim registerExtensionsTool As String = AssemblyUtil.Instance.getApplicationDirectory() + "\" + "SynergyRegisterExtensions.exe"
                     BootCommon.Instance.runAsAdmin(registerExtensionsTool)
@@ -989,8 +988,7 @@ Public Class frmMainSynergy
         End If
 
         If nWinHeight <= 0 Then
-            Dim defform As Size = Me.Size
-            nWinHeight = Math.Max(defform.Height, (recDesktop.Height - (nInset * 2)))
+            nWinHeight = Math.Max(Me.Size.Height, (recDesktop.Height - (nInset * 2)))
         ElseIf nWinHeight > recDesktop.Height Then
             nWinHeight = recDesktop.Height
         End If
