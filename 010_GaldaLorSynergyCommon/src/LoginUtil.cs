@@ -455,7 +455,6 @@ namespace GaldaLor.Synergy.Common
                 SetWebBrowserLoginCookie();
 
                 // Construct HTTP POST Body
-                // Bug # 296850 - Password with Special Character(s) fails to Logon to Synergy using #
                 string data = String.Format("{0}={1}&{2}={3}&{4}", strFieldUserName, System.Web.HttpUtility.UrlEncode(username),
                                                strFieldPassword, System.Web.HttpUtility.UrlEncode(password), strExtraData);
                 // UrlEncode on each value keeps characters such as '&', '=' or '#' in a password
