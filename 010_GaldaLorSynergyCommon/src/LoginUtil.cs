@@ -472,10 +472,10 @@ namespace GaldaLor.Synergy.Common
 
                 // Get Login Response
                 String responseBody = string.Empty;
-                HttpWebResponse result1 = util.PostHttpData(request, requestPostData, ref responseBody);
+                HttpWebResponse loginResponse = util.PostHttpData(request, requestPostData, ref responseBody);
                 // Only 302 Found counts as reaching the portal; a null response or any other
                 // status leaves bConnected false and ends in CantConnect.
-                if (result1 != null && result1.StatusCode == HttpStatusCode.Found)
+                if (loginResponse != null && loginResponse.StatusCode == HttpStatusCode.Found)
                 {
                     bConnected = true;
                     // W/ Valid Account
@@ -486,7 +486,7 @@ namespace GaldaLor.Synergy.Common
                     bool gotLoginFormCookieSucceeded = false;
                     bool gotValidCookie = false;
                     bool bLoginError = false;
-                    foreach (Cookie cookie in result1.Cookies)
+                    foreach (Cookie cookie in loginResponse.Cookies)
                     {
                         // Names and values are compared case-insensitively. A logout value stops
                         // the scan at once, so cookies after it are not read.

@@ -20,7 +20,7 @@ namespace GaldaLor.Synergy.Common.ViewModel
     [AutoNotifyPropertyChanged]
     public class NowLoginViewModel
     {
-        private const string ForgotPassowrdUrl = "https://support.example/eservice/public/webreg/RemindMePassword.jsp";
+        private const string ForgotPasswordUrl = "https://support.example/eservice/public/webreg/RemindMePassword.jsp";
 
         private string userName = string.Empty;
         private string password = string.Empty;
@@ -148,7 +148,7 @@ namespace GaldaLor.Synergy.Common.ViewModel
         }
         private void HperlinkClicked()
         {
-            Process.Start(ForgotPassowrdUrl);
+            Process.Start(ForgotPasswordUrl);
         }
     }
 }
