@@ -55,7 +55,7 @@ namespace GaldaLor.Synergy.Program
 
                                 // Submit metrics
                                 SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp",
-                                                               8,
+                                                               (int)MetricCode.UnhandledException,
                                                                0,
                                                                dataToSend);
                             }

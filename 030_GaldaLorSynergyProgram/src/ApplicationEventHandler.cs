@@ -92,7 +92,7 @@ namespace GaldaLor.Synergy.Program
         {
             // Post metrics for usage timer
             SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp",
-                                           2,
+                                           (int)MetricCode.SynergyExit,
                                            0,
                                            usageTimer.GetMetricsValue());
 

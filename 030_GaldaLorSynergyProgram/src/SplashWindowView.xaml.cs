@@ -57,7 +57,7 @@ namespace GaldaLor.Synergy.Program
             // Post to metrics that the product is starting up.
             SynergyMetricsLog.Instance.Log (
                 "com.galdalor.sepo.synergy.SynergyApp",
-                1,
+                (int)MetricCode.SynergyStart,
                 0,
                 AssemblyUtil.Instance.GetSynergyFrameworkVersion().ToString());
 
