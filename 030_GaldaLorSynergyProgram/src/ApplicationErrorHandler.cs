@@ -43,15 +43,15 @@ namespace GaldaLor.Synergy.Program
                             if (e.TargetSite.Module.Assembly != null)
                             {
                                 string dataToSend;
-                                string u = e.TargetSite.Module.Assembly.FullName;
-                                string m = System.Web.HttpUtility.UrlEncode(e.Message);
-                                string s = System.Web.HttpUtility.UrlEncode(SupportUtil.Instance.EnhancedStackTrace(e));
+                                string assemblyName = e.TargetSite.Module.Assembly.FullName;
+                                string message = System.Web.HttpUtility.UrlEncode(e.Message);
+                                string stackTrace = System.Web.HttpUtility.UrlEncode(SupportUtil.Instance.EnhancedStackTrace(e));
 
                                 // Fields are tab-separated: assembly name, encoded message,
                                 // encoded stack trace. URL-encoding turns any tab or newline
                                 // inside the text into escapes such as %09, so the three fields
                                 // stay apart.
-                                dataToSend = string.Format("{1}{0}{2}{0}{3}", '\t', u, m, s);
+                                dataToSend = string.Format("{1}{0}{2}{0}{3}", '\t', assemblyName, message, stackTrace);
 
                                 // Submit metrics
                                 SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp",
