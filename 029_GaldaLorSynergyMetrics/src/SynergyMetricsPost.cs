@@ -36,30 +36,30 @@ namespace GaldaLor.Synergy.Metrics
         {
             String activationKey = String.Empty;
 
-            String encryptedMetricsFilePath= Crypto.Instance.EncryptFileForMCL(SynergyMetricsLog.Instance.FileName);
+            String encryptedMetrics= Crypto.Instance.EncryptFileForMCL(SynergyMetricsLog.Instance.FileName);
 
             LoginUtil loginUtil = LoginUtil.Instance;
             Cookie loginCookie = loginUtil.User.SessionCookie;
-            StringBuilder sbUser = new StringBuilder();
-            sbUser.AppendLine("<SynergyMetricsPost>");
-            sbUser.AppendFormat("<ApplicationVersion>{0}</ApplicationVersion>{1}", AssemblyUtil.Instance.GetSynergyFrameworkVersion().ToString(), "\r\n");
-            sbUser.AppendFormat("<UserName>{0}</UserName>{1}", SecurityElement.Escape(loginUtil.User.LoginName), "\r\n");
-            sbUser.AppendFormat("<DeveloperMode>{0}</DeveloperMode>{1}", ModCommon.DeveloperFlag.ToString(), "\r\n");
-            sbUser.AppendFormat("<ActivationKey>{0}</ActivationKey>{1}", activationKey, "\r\n");
-            sbUser.AppendFormat("<Metrics>{0}</Metrics>{1}", HttpUtility.UrlEncode(encryptedMetricsFilePath), "\r\n");
-            sbUser.AppendFormat("<LoginName>{0}</LoginName>{1}", SecurityElement.Escape(loginUtil.User.LoginName), "\r\n");
+            StringBuilder sbPost = new StringBuilder();
+            sbPost.AppendLine("<SynergyMetricsPost>");
+            sbPost.AppendFormat("<ApplicationVersion>{0}</ApplicationVersion>{1}", AssemblyUtil.Instance.GetSynergyFrameworkVersion().ToString(), "\r\n");
+            sbPost.AppendFormat("<UserName>{0}</UserName>{1}", SecurityElement.Escape(loginUtil.User.LoginName), "\r\n");
+            sbPost.AppendFormat("<DeveloperMode>{0}</DeveloperMode>{1}", ModCommon.DeveloperFlag.ToString(), "\r\n");
+            sbPost.AppendFormat("<ActivationKey>{0}</ActivationKey>{1}", activationKey, "\r\n");
+            sbPost.AppendFormat("<Metrics>{0}</Metrics>{1}", HttpUtility.UrlEncode(encryptedMetrics), "\r\n");
+            sbPost.AppendFormat("<LoginName>{0}</LoginName>{1}", SecurityElement.Escape(loginUtil.User.LoginName), "\r\n");
             if (loginUtil.User.SessionCookie != null)
             {
-                sbUser.AppendLine("<LoginCookie>");
-                sbUser.AppendFormat("<Name>{0}</Name>{1}", SecurityElement.Escape(loginCookie.Name), "\r\n");
-                sbUser.AppendFormat("<Value>{0}</Value>{1}", SecurityElement.Escape(loginCookie.Value), "\r\n");
-                sbUser.AppendFormat("<Path>{0}</Path>{1}", SecurityElement.Escape(loginCookie.Path), "\r\n");
-                sbUser.AppendFormat("<Domain>{0}</Domain>{1}", SecurityElement.Escape(loginCookie.Domain), "\r\n");
-                sbUser.AppendLine("</LoginCookie>");
+                sbPost.AppendLine("<LoginCookie>");
+                sbPost.AppendFormat("<Name>{0}</Name>{1}", SecurityElement.Escape(loginCookie.Name), "\r\n");
+                sbPost.AppendFormat("<Value>{0}</Value>{1}", SecurityElement.Escape(loginCookie.Value), "\r\n");
+                sbPost.AppendFormat("<Path>{0}</Path>{1}", SecurityElement.Escape(loginCookie.Path), "\r\n");
+                sbPost.AppendFormat("<Domain>{0}</Domain>{1}", SecurityElement.Escape(loginCookie.Domain), "\r\n");
+                sbPost.AppendLine("</LoginCookie>");
             }
-            sbUser.AppendFormat("<{0}>{1}</{0}>{2}", "TargetServerMode", SynergySettings.Instance.GetAuthenticationServerMode(), "\r\n");
-            sbUser.AppendLine("</SynergyMetricsPost>");
-            data = sbUser.ToString();
+            sbPost.AppendFormat("<{0}>{1}</{0}>{2}", "TargetServerMode", SynergySettings.Instance.GetAuthenticationServerMode(), "\r\n");
+            sbPost.AppendLine("</SynergyMetricsPost>");
+            data = sbPost.ToString();
         }
 
         public bool PostData(SynergyMetricsLog metricsLog = null)
@@ -83,8 +83,8 @@ namespace GaldaLor.Synergy.Metrics
             {
                 InternetUtil internetUtil = InternetUtil.Instance;
                 byte[] dataBytes = Encoding.UTF8.GetBytes(data);
-                int number = dataBytes.Length;
-                HttpWebRequest httpPostRequest = internetUtil.CreateHttpPostRequest(url, number);
+                int dataLength = dataBytes.Length;
+                HttpWebRequest httpPostRequest = internetUtil.CreateHttpPostRequest(url, dataLength);
                 httpPostRequest.Credentials = CredentialCache.DefaultCredentials;
                 httpPostRequest.ContentType = "text/xml; charset=utf-8";
                 if (LoginUtil.Instance.User.SessionCookie != null)
