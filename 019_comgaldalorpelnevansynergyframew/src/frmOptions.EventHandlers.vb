@@ -145,17 +145,17 @@ Partial Public Class frmOptions
         ' The root of the system directory names its drive. For example, C:\Windows gives "C:\",
         ' whose drive is then queried for size and free space (Mono has no system directory: "/").
         Dim diskInfo As DriveInfo = My.Computer.FileSystem.GetDriveInfo(Path.GetPathRoot(System.Environment.SystemDirectory & Path.DirectorySeparatorChar))
-        Dim CoreEng As LoginUtil = LoginUtil.Instance
+        Dim luLogin As LoginUtil = LoginUtil.Instance
         ' Memory byte counts are divided by 1024 twice to give binary megabytes, and CInt rounds
-        ' the result. For example, 8589934592 bytes becomes 8192. The variables named used hold
-        ' the totals, so the labels read total / available.
-        Dim usedPhysicalMemory As Integer = CInt(computerInfo.TotalPhysicalMemory / 1024 / 1024)
+        ' the result. For example, 8589934592 bytes becomes 8192. The labels read total /
+        ' available.
+        Dim totalPhysicalMemory As Integer = CInt(computerInfo.TotalPhysicalMemory / 1024 / 1024)
         Dim availablePhysicalMemory As Integer = CInt(computerInfo.AvailablePhysicalMemory / 1024 / 1024)
-        Dim usedVirtualMemory As Integer = CInt(computerInfo.TotalVirtualMemory / 1024 / 1024)
+        Dim totalVirtualMemory As Integer = CInt(computerInfo.TotalVirtualMemory / 1024 / 1024)
         Dim availableVirtualMemory As Integer = CInt(computerInfo.AvailableVirtualMemory / 1024 / 1024)
         ' Disk sizes are divided by 1000 three times, giving decimal gigabytes rather than the
         ' binary units used for memory. For example, 500107862016 bytes becomes 500.
-        Dim usedDiskSpace As Integer = CInt(diskInfo.TotalSize / 1000 / 1000 / 1000)
+        Dim totalDiskSpace As Integer = CInt(diskInfo.TotalSize / 1000 / 1000 / 1000)
         Dim availableDiskSpace As Integer = CInt(diskInfo.TotalFreeSpace / 1000 / 1000 / 1000)
 
         lblSynergyVersionValue.Text = AssemblyUtil.Instance.getSynergyVersion.ToString
@@ -166,9 +166,9 @@ Partial Public Class frmOptions
         lblScreenResolutionValue.Text = String.Format("{0} x {1}", workingArea.Width, workingArea.Height)
         ' The N0 format adds group separators and no decimals, so 16384 shows as "16,384" under an
         ' English culture.
-        lblPhysicalMemoryValue.Text = String.Format("{0:N0} MB / {1:N0} MB", usedPhysicalMemory, availablePhysicalMemory)
-        lblVirtualMemoryValue.Text = String.Format("{0:N0} MB / {1:N0} MB", usedVirtualMemory, availableVirtualMemory)
-        lblDiskSpaceValue.Text = String.Format("{0:N0} GB / {1:N0} GB", usedDiskSpace, availableDiskSpace)
+        lblPhysicalMemoryValue.Text = String.Format("{0:N0} MB / {1:N0} MB", totalPhysicalMemory, availablePhysicalMemory)
+        lblVirtualMemoryValue.Text = String.Format("{0:N0} MB / {1:N0} MB", totalVirtualMemory, availableVirtualMemory)
+        lblDiskSpaceValue.Text = String.Format("{0:N0} GB / {1:N0} GB", totalDiskSpace, availableDiskSpace)
 
         ' When no metrics response can be built from the default file, the environment box is left
         ' empty. Otherwise each ampersand in EnvDump becomes a line break, so "a=1&b=2" shows as
@@ -181,9 +181,9 @@ Partial Public Class frmOptions
 
         ' The login name, detected context and entitlements all come from the LoginUtil singleton
         ' and are displayed as text only.
-        lblLoginNameValue.Text = CoreEng.LoginName
-        lblContextDetectedValue.Text = CoreEng.ContextString
-        lblEntitlementsValue.Text = CoreEng.getEntitlements
+        lblLoginNameValue.Text = luLogin.LoginName
+        lblContextDetectedValue.Text = luLogin.ContextString
+        lblEntitlementsValue.Text = luLogin.getEntitlements
         txtEnvironmentDataValue.Text = environmentDumpData
 
     End Sub
