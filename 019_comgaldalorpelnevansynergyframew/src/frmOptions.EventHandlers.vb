@@ -339,11 +339,11 @@ Partial Public Class frmOptions
     ''' </summary>
     Private Sub tbAutoCompleteNumericalSuffix_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbAutoCompleteNumericalSuffix.KeyPress
         'ENTER
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             GoTo NOERROR
         End If
         'BACKSPACE
-        If e.KeyChar = Chr(8) Then
+        If e.KeyChar = ControlChars.Back Then
             GoTo NOERROR
         End If
         'DELETE
@@ -367,7 +367,7 @@ Partial Public Class frmOptions
             End If
         End If
 
-        e.KeyChar = Chr(0)       'skip the character, ie don't enter it
+        e.KeyChar = ControlChars.NullChar       'skip the character, ie don't enter it
         Exit Sub
 
 ' NOERROR is the shared exit that lets the key through unchanged. Every accepted case jumps here
@@ -408,11 +408,11 @@ NOERROR: Exit Sub
     ''' </summary>
     Private Sub tbAutoCompleteBaseNameTradVol_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbAutoCompleteBaseNameTradVol.KeyPress
         'ENTER
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             GoTo NOERROR
         End If
         'BACKSPACE
-        If e.KeyChar = Chr(8) Then
+        If e.KeyChar = ControlChars.Back Then
             GoTo NOERROR
         End If
         'DELETE
@@ -437,7 +437,7 @@ NOERROR: Exit Sub
             End If
         End If
 
-        e.KeyChar = Chr(0)       'skip the character, ie don't enter it
+        e.KeyChar = ControlChars.NullChar       'skip the character, ie don't enter it
         Exit Sub
 
 NOERROR: Exit Sub
@@ -453,11 +453,11 @@ NOERROR: Exit Sub
     ''' </summary>
     Private Sub tbAutoCompleteBaseNameAggregate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbAutoCompleteBaseNameAggregate.KeyPress
         'ENTER
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             GoTo NOERROR
         End If
         'BACKSPACE
-        If e.KeyChar = Chr(8) Then
+        If e.KeyChar = ControlChars.Back Then
             GoTo NOERROR
         End If
         'DELETE
@@ -482,7 +482,7 @@ NOERROR: Exit Sub
             End If
         End If
 
-        e.KeyChar = Chr(0)       'skip the character, ie don't enter it
+        e.KeyChar = ControlChars.NullChar       'skip the character, ie don't enter it
         Exit Sub
 
 NOERROR: Exit Sub
@@ -497,11 +497,11 @@ NOERROR: Exit Sub
     ''' </summary>
     Private Sub tbAutoCompleteBaseNameFlexVol_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbAutoCompleteBaseNameFlexVol.KeyPress
         'ENTER
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             GoTo NOERROR
         End If
         'BACKSPACE
-        If e.KeyChar = Chr(8) Then
+        If e.KeyChar = ControlChars.Back Then
             GoTo NOERROR
         End If
         'DELETE
@@ -524,7 +524,7 @@ NOERROR: Exit Sub
             End If
         End If
 
-        e.KeyChar = Chr(0)       'skip the character, ie don't enter it
+        e.KeyChar = ControlChars.NullChar       'skip the character, ie don't enter it
         Exit Sub
 
 NOERROR: Exit Sub
@@ -539,11 +539,11 @@ NOERROR: Exit Sub
     ''' </summary>
     Private Sub tbAutoCompleteBaseNameLUN_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbAutoCompleteBaseNameLUN.KeyPress
         'ENTER
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             GoTo NOERROR
         End If
         'BACKSPACE
-        If e.KeyChar = Chr(8) Then
+        If e.KeyChar = ControlChars.Back Then
             GoTo NOERROR
         End If
         'DELETE
@@ -566,7 +566,7 @@ NOERROR: Exit Sub
             End If
         End If
 
-        e.KeyChar = Chr(0)       'skip the character, ie don't enter it
+        e.KeyChar = ControlChars.NullChar       'skip the character, ie don't enter it
         Exit Sub
 
 NOERROR: Exit Sub
@@ -581,11 +581,11 @@ NOERROR: Exit Sub
     ''' </summary>
     Private Sub tbAutoCompleteBaseNameMetaLUN_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbAutoCompleteBaseNameMetaLUN.KeyPress
         'ENTER
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             GoTo NOERROR
         End If
         'BACKSPACE
-        If e.KeyChar = Chr(8) Then
+        If e.KeyChar = ControlChars.Back Then
             GoTo NOERROR
         End If
         'DELETE
@@ -608,7 +608,7 @@ NOERROR: Exit Sub
             End If
         End If
 
-        e.KeyChar = Chr(0)       'skip the character, ie don't enter it
+        e.KeyChar = ControlChars.NullChar       'skip the character, ie don't enter it
         Exit Sub
 
 NOERROR: Exit Sub
