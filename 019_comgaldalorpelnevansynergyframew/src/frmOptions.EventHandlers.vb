@@ -687,18 +687,18 @@ NOERROR: Exit Sub
     ''' </summary>
     Private Sub enableButtons()
 
-        Dim beginEnabled As Boolean = False
+        Dim saveEnabled As Boolean = False
         Dim checked As Boolean = cbSaveCredentials.Checked
 
         If checked Then
             If txtUsername.Text.Trim.Length > 0 And txtPassword.Text.Trim.Length > 0 Then
-                beginEnabled = True
+                saveEnabled = True
             End If
         Else
-            beginEnabled = True
+            saveEnabled = True
         End If
 
-        bbSave.Enabled = beginEnabled
+        bbSave.Enabled = saveEnabled
 
     End Sub
 
