@@ -1,6 +1,7 @@
 /*
  * What the WPF program offers to the libraries that start before or beside it: metrics logging and
- * two portfolio actions. 047's ISynergyFramework is the Windows Forms host's counterpart.
+ * two portfolio actions. The Windows Forms host's counterpart is ISynergyFramework in
+ * com.galdalor.pelnevan.synergy.bootstrap.
  */
 namespace GaldaLor.Synergy.BootStrap
 {
