@@ -29,7 +29,7 @@ Public Module modCommon
     Public CounterProject As Integer = 0
 
     ' Default drives per RAID group of each RAID level, and the default snapshot reserve in percent,
-    ' as the WPF host's ModCommon (010) holds them. RAID-5 has no default there: it takes RAID-3's,
+    ' as the WPF host's ModCommon holds them. RAID-5 has no default there: it takes RAID-3's,
     ' the other single-parity level.
     Public PublicDefaultDrivesPerRAID_DP_RAIDGroup As Integer = 16
     Public PublicDefaultDrivesPerRAID_4_RAIDGroup As Integer = 8
