@@ -1,5 +1,5 @@
 /*
- * The settings store that a tool's context hands on (041's PluginSettings, keyed by the tool).
+ * The settings store that a tool's context hands on (PluginSettings, keyed by the tool).
  */
 namespace GaldaLor.Synergy.Plugin.Interfaces
 {
