@@ -1,6 +1,6 @@
 /*
- * The child-element text helper under the name the sizing plug-ins (051) call: 062's
- * modXmlUtil.Get_Child_Element_Text.
+ * The child-element text helper under the name the sizing plug-ins call: the Windows Forms
+ * common library's modXmlUtil.Get_Child_Element_Text.
  */
 using System.Xml;
 using com.galdalor.pelnevan.synergy.common;
