@@ -525,7 +525,7 @@ namespace GaldaLor.Synergy.Common
                         User.BadLoginName = username;
                         User.LoginName = string.Empty;
                         string metricData = String.Format("{0},{1}", User.BadLoginName, SystemInfo.Instance.ComputerIdForSSO);
-                        FrameworkUtil.Instance.Framework.LogMetrics("com.galdalor.sepo.synergy.SynergyApp", (int)SepoMetric.CredentialsInvalid, 0, metricData);
+                        FrameworkUtil.Instance.Framework.LogMetrics(ModCommon.IdSynergyApp, (int)SepoMetric.CredentialsInvalid, 0, metricData);
                     }
                     else
                     {
@@ -541,7 +541,7 @@ namespace GaldaLor.Synergy.Common
                             User.LoginName = username;
                             User.BadLoginName = string.Empty;
                             string metricData = String.Format("{0},{1}", User.LoginName, SystemInfo.Instance.ComputerIdForSSO);
-                            FrameworkUtil.Instance.Framework.LogMetrics("com.galdalor.sepo.synergy.SynergyApp", (int)SepoMetric.SuccessfulLogin, 0, metricData);
+                            FrameworkUtil.Instance.Framework.LogMetrics(ModCommon.IdSynergyApp, (int)SepoMetric.SuccessfulLogin, 0, metricData);
                             // Writes the new session into the browser control only after the login
                             // name has been recorded.
                             SetWebBrowserLoginCookie();
