@@ -109,7 +109,7 @@ namespace GaldaLor.Synergy.Metrics
                 {
                     metricsLog.ClearLog();
 
-                    metricsLog.Log("com.galdalor.sepo.synergy.SynergyApp", (int)MetricCode.MetricsPostSucceeded);
+                    metricsLog.Log(ModCommon.IdSynergyApp, (int)MetricCode.MetricsPostSucceeded);
 
                     if (smrResponse != null)
                     {
@@ -124,7 +124,7 @@ namespace GaldaLor.Synergy.Metrics
                          sStatusValue = String.Format("{0} | {1}", smrResponse.StatusCode, smrResponse.StatusMessage);
                      }
 
-                     metricsLog.Log("com.galdalor.sepo.synergy.SynergyApp", (int)MetricCode.MetricsPostFailed, 0, sStatusValue);
+                     metricsLog.Log(ModCommon.IdSynergyApp, (int)MetricCode.MetricsPostFailed, 0, sStatusValue);
                 }
             }
             return isPosted;
