@@ -54,7 +54,7 @@ namespace GaldaLor.Synergy.Program
                                 dataToSend = string.Format("{1}{0}{2}{0}{3}", '\t', assemblyName, message, stackTrace);
 
                                 // Submit metrics
-                                SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp",
+                                SynergyMetricsLog.Instance.Log(GaldaLor.Synergy.Common.ModCommon.IdSynergyApp,
                                                                (int)MetricCode.UnhandledException,
                                                                0,
                                                                dataToSend);

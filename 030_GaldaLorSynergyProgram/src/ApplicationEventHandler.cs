@@ -91,7 +91,7 @@ namespace GaldaLor.Synergy.Program
         private void Exit(object sender, ExitEventArgs e)
         {
             // Post metrics for usage timer
-            SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp",
+            SynergyMetricsLog.Instance.Log(ModCommon.IdSynergyApp,
                                            (int)MetricCode.SynergyExit,
                                            0,
                                            usageTimer.GetMetricsValue());

@@ -56,7 +56,7 @@ namespace GaldaLor.Synergy.Program
         {
             // Post to metrics that the product is starting up.
             SynergyMetricsLog.Instance.Log (
-                "com.galdalor.sepo.synergy.SynergyApp",
+                ModCommon.IdSynergyApp,
                 (int)MetricCode.SynergyStart,
                 0,
                 AssemblyUtil.Instance.GetSynergyFrameworkVersion().ToString());
