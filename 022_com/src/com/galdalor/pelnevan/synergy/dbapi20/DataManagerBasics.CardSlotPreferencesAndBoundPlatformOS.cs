@@ -25,66 +25,66 @@ namespace com.galdalor.pelnevan.synergy.dbapi20 {
             ///</summary>
             public event CardSlotPreferencesRowChangeEventHandler CardSlotPreferencesRowChanging {
                 // Synchronized locks the table instance for the add and remove, so two threads
-                // subscribing at once cannot both read the old bs value and lose one handler;
-                // OnRowChanging invokes whatever delegate bs holds.
+                // subscribing at once cannot both read the old cardSlotPreferencesRowChanging value and lose one handler;
+                // OnRowChanging invokes whatever delegate cardSlotPreferencesRowChanging holds.
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 add {
                     // Delegate.Combine builds a new invocation list rather than changing the old
-                    // one, so the result must be stored back; combining with a null bs just yields
+                    // one, so the result must be stored back; combining with a null cardSlotPreferencesRowChanging just yields
                     // value.
-                    this.bs = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Combine(this.bs, value);
+                    this.cardSlotPreferencesRowChanging = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Combine(this.cardSlotPreferencesRowChanging, value);
                 }
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 remove {
-                    // Removing a handler that was never added leaves bs as it was; removing the
-                    // last one sets bs to null, which is what the null check in OnRowChanging
+                    // Removing a handler that was never added leaves cardSlotPreferencesRowChanging as it was; removing the
+                    // last one sets cardSlotPreferencesRowChanging to null, which is what the null check in OnRowChanging
                     // relies on.
-                    this.bs = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Remove(this.bs, value);
+                    this.cardSlotPreferencesRowChanging = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Remove(this.cardSlotPreferencesRowChanging, value);
                 }
             }
 
             /// <summary>
-            /// Handlers are kept in bt and raised by OnRowChanged, after the change has been
+            /// Handlers are kept in cardSlotPreferencesRowChanged and raised by OnRowChanged, after the change has been
             /// applied and the base DataTable event has run.
             /// </summary>
             public event CardSlotPreferencesRowChangeEventHandler CardSlotPreferencesRowChanged {
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 add {
-                    this.bt = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Combine(this.bt, value);
+                    this.cardSlotPreferencesRowChanged = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Combine(this.cardSlotPreferencesRowChanged, value);
                 }
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 remove {
-                    this.bt = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Remove(this.bt, value);
+                    this.cardSlotPreferencesRowChanged = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Remove(this.cardSlotPreferencesRowChanged, value);
                 }
             }
 
             /// <summary>
-            /// Handlers are kept in bu and raised by OnRowDeleting before the row is marked
+            /// Handlers are kept in cardSlotPreferencesRowDeleting and raised by OnRowDeleting before the row is marked
             /// deleted, while its values can still be read.
             /// </summary>
             public event CardSlotPreferencesRowChangeEventHandler CardSlotPreferencesRowDeleting {
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 add {
-                    this.bu = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Combine(this.bu, value);
+                    this.cardSlotPreferencesRowDeleting = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Combine(this.cardSlotPreferencesRowDeleting, value);
                 }
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 remove {
-                    this.bu = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Remove(this.bu, value);
+                    this.cardSlotPreferencesRowDeleting = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Remove(this.cardSlotPreferencesRowDeleting, value);
                 }
             }
 
             /// <summary>
-            /// Handlers are kept in bv and raised by OnRowDeleted after the row's state has become
+            /// Handlers are kept in cardSlotPreferencesRowDeleted and raised by OnRowDeleted after the row's state has become
             /// Deleted.
             /// </summary>
             public event CardSlotPreferencesRowChangeEventHandler CardSlotPreferencesRowDeleted {
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 add {
-                    this.bv = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Combine(this.bv, value);
+                    this.cardSlotPreferencesRowDeleted = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Combine(this.cardSlotPreferencesRowDeleted, value);
                 }
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 remove {
-                    this.bv = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Remove(this.bv, value);
+                    this.cardSlotPreferencesRowDeleted = (CardSlotPreferencesRowChangeEventHandler)global::System.Delegate.Remove(this.cardSlotPreferencesRowDeleted, value);
                 }
             }
 
@@ -257,40 +257,40 @@ namespace com.galdalor.pelnevan.synergy.dbapi20 {
             [global::System.Diagnostics.DebuggerNonUserCode()]
             protected override void OnRowChanged(global::System.Data.DataRowChangeEventArgs e) {
                 // The base call runs first, so subscribers to the untyped DataTable.RowChanged
-                // event see the change before the typed handlers in bt do.
+                // event see the change before the typed handlers in cardSlotPreferencesRowChanged do.
                 base.OnRowChanged(e);
-                // A null bt means no typed handler is attached, and the typed event is skipped.
-                if ((this.bt != null)) {
-                    this.bt(this, new CardSlotPreferencesRowChangeEvent(((CardSlotPreferencesRow)(e.Row)), e.Action));
+                // A null cardSlotPreferencesRowChanged means no typed handler is attached, and the typed event is skipped.
+                if ((this.cardSlotPreferencesRowChanged != null)) {
+                    this.cardSlotPreferencesRowChanged(this, new CardSlotPreferencesRowChangeEvent(((CardSlotPreferencesRow)(e.Row)), e.Action));
                 }
             }
             
             [global::System.Diagnostics.DebuggerNonUserCode()]
             protected override void OnRowChanging(global::System.Data.DataRowChangeEventArgs e) {
                 // Raising the base event first lets an untyped handler throw and cancel the change
-                // before any typed handler in bs runs.
+                // before any typed handler in cardSlotPreferencesRowChanging runs.
                 base.OnRowChanging(e);
-                if ((this.bs != null)) {
-                    this.bs(this, new CardSlotPreferencesRowChangeEvent(((CardSlotPreferencesRow)(e.Row)), e.Action));
+                if ((this.cardSlotPreferencesRowChanging != null)) {
+                    this.cardSlotPreferencesRowChanging(this, new CardSlotPreferencesRowChangeEvent(((CardSlotPreferencesRow)(e.Row)), e.Action));
                 }
             }
             
             [global::System.Diagnostics.DebuggerNonUserCode()]
             protected override void OnRowDeleted(global::System.Data.DataRowChangeEventArgs e) {
-                // Runs once the row is marked Deleted; a typed handler in bv cannot read the row's
+                // Runs once the row is marked Deleted; a typed handler in cardSlotPreferencesRowDeleted cannot read the row's
                 // current values any more.
                 base.OnRowDeleted(e);
-                if ((this.bv != null)) {
-                    this.bv(this, new CardSlotPreferencesRowChangeEvent(((CardSlotPreferencesRow)(e.Row)), e.Action));
+                if ((this.cardSlotPreferencesRowDeleted != null)) {
+                    this.cardSlotPreferencesRowDeleted(this, new CardSlotPreferencesRowChangeEvent(((CardSlotPreferencesRow)(e.Row)), e.Action));
                 }
             }
             
             [global::System.Diagnostics.DebuggerNonUserCode()]
             protected override void OnRowDeleting(global::System.Data.DataRowChangeEventArgs e) {
-                // Runs before the delete takes effect, so handlers in bu can still read the row.
+                // Runs before the delete takes effect, so handlers in cardSlotPreferencesRowDeleting can still read the row.
                 base.OnRowDeleting(e);
-                if ((this.bu != null)) {
-                    this.bu(this, new CardSlotPreferencesRowChangeEvent(((CardSlotPreferencesRow)(e.Row)), e.Action));
+                if ((this.cardSlotPreferencesRowDeleting != null)) {
+                    this.cardSlotPreferencesRowDeleting(this, new CardSlotPreferencesRowChangeEvent(((CardSlotPreferencesRow)(e.Row)), e.Action));
                 }
             }
             
