@@ -43,9 +43,7 @@ namespace GaldaLor.Synergy.Core.ViewModelSupport
             {
                 // Reading Error reruns validation of the whole object on every call, so IsValid
                 // reflects the current property values.
-                var info = Error;
-
-                return string.IsNullOrEmpty(info);
+                return string.IsNullOrEmpty(Error);
             }
         }
 
@@ -69,8 +67,7 @@ namespace GaldaLor.Synergy.Core.ViewModelSupport
                 }
                 var list = results.Select(x => x.ErrorMessage);
                 // For example, two failing rules with messages A and B yield A, a newline, then B.
-                var join = string.Join(Environment.NewLine, list);
-                return join;                
+                return string.Join(Environment.NewLine, list);
             }
         }
 
@@ -87,16 +84,15 @@ namespace GaldaLor.Synergy.Core.ViewModelSupport
                 var context = new ValidationContext(this, serviceProvider: null, items: null) { MemberName = propertyName };
                 // Reflection looks up a public property of the runtime type by its exact name.
                 var info = GetType().GetProperty(propertyName);
-                var d = info.GetValue(this, null) as string;
+                var value = info.GetValue(this, null) as string;
                 var results = new List<ValidationResult>();
-                var isValid = Validator.TryValidateProperty(d, context, results);
+                var isValid = Validator.TryValidateProperty(value, context, results);
                 if (isValid)
                 {
                     return null;
                 }
                 var list = results.Select(x => x.ErrorMessage);
-                var join = string.Join(Environment.NewLine, list);
-                return join;
+                return string.Join(Environment.NewLine, list);
             }
         }
     }

@@ -94,8 +94,7 @@ namespace GaldaLor.Synergy.Core.ViewModelSupport
             // With no subscribers, no argument object is created.
             if (DirtyStateChanged != null)
             {
-                DirtyStateChangedEventArgs eventArgs = new DirtyStateChangedEventArgs(isDirty);
-                DirtyStateChanged(this, eventArgs);
+                DirtyStateChanged(this, new DirtyStateChangedEventArgs(isDirty));
             }
         }
     }
