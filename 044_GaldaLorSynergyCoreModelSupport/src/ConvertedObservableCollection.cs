@@ -131,7 +131,6 @@ namespace GaldaLor.Synergy.Core.ModelSupport
             else
                 foreach (var oldItem in conversionResults)
                 {
-                    var removedItem = target[e.OldStartingIndex];
                     target.RemoveAt(e.OldStartingIndex);
                 }
         }

@@ -178,8 +178,7 @@ namespace GaldaLor.Synergy.Core.ModelSupport
         private void RecordIndexAgainstArgumentType<T>(Predicate<T> predicate, IndexOf<T> index)
         {
             var type = predicate.GetType().GetGenericArguments()[0];
-            var reference = GetIndexesSharingArgumentType(type);
-            reference.Add(index);
+            GetIndexesSharingArgumentType(type).Add(index);
         }
 
         private HashSet<IMaintainIndex> GetIndexesDeclaredByObject(object item)

@@ -32,8 +32,7 @@ namespace GaldaLor.Synergy.Core.ModelSupport {
 		
 		protected void OnIndexedCollectionChanged (object sender, EventArgs eventArgs) {
 			if (IndexedCollectionChanged != null) {
-				IndexedCollectionChangedEventArgs args = new IndexedCollectionChangedEventArgs (sender, eventArgs);
-				IndexedCollectionChanged (this, args);
+				IndexedCollectionChanged (this, new IndexedCollectionChangedEventArgs (sender, eventArgs));
 			}
 		}
 		#endregion

@@ -63,8 +63,7 @@ namespace GaldaLor.Synergy.Core.ModelSupport {
 		
 		protected void OnCollectionChanged (NotifyCollectionChangedAction action, object domainObject) {
 			if (CollectionChanged != null) {
-				NotifyCollectionChangedEventArgs args = new NotifyCollectionChangedEventArgs (action, domainObject);
-				CollectionChanged (this, args);
+				CollectionChanged (this, new NotifyCollectionChangedEventArgs (action, domainObject));
 			}
 		}
 		
