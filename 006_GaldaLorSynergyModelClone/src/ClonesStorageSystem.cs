@@ -36,9 +36,9 @@ namespace GaldaLor.Synergy.Model.Clone
       Destination.Model = model;
       // Controllers go first, so drives owned through aggregates and RAID groups are registered
       // before the shelves and the AllDrives list reach them.
-      foreach (Controller controlN in Source.Controllers)
+      foreach (Controller controllerN in Source.Controllers)
       {
-        controlN.Clone(this.CloneContext);
+        controllerN.Clone(this.CloneContext);
       }
 
       foreach (Shelf shelfN in Source.Shelves)
@@ -46,11 +46,11 @@ namespace GaldaLor.Synergy.Model.Clone
         shelfN.Clone(this.CloneContext);
       }
 
-      foreach (Drive drive1In in Source.AllDrives)
+      foreach (Drive driveN in Source.AllDrives)
       {
         // Catches any drive not reached through a controller or shelf; drives already copied are
         // returned from the context.
-        drive1In.Clone(this.CloneContext);
+        driveN.Clone(this.CloneContext);
       }
 
       return Destination;

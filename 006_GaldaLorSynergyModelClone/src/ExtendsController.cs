@@ -17,11 +17,11 @@ namespace GaldaLor.Synergy.Model.Clone
     public static Controller Clone(this Controller source)
     {
       CloneContext context = new CloneContext();
-      Controller sourceController = source.Clone(context);
+      Controller controllerCopy = source.Clone(context);
       // Wiring waits until the whole controller tree is registered, so that every child's
       // container link finds its copy.
       context.Wire();
-      return sourceController;
+      return controllerCopy;
     }
 
     /// <summary>

@@ -16,10 +16,10 @@ namespace GaldaLor.Synergy.Model.Clone
     public static Qtree Clone(this Qtree source)
     {
       CloneContext context = new CloneContext();
-      Qtree sourceQtree = source.Clone(context);
+      Qtree qtreeCopy = source.Clone(context);
       // This wiring pass relinks the copied LUNs to the new qtree.
       context.Wire();
-      return sourceQtree;
+      return qtreeCopy;
     }
 
     /// <summary>

@@ -17,11 +17,11 @@ namespace GaldaLor.Synergy.Model.Clone
     public static RaidGroup Clone(this RaidGroup source)
     {
       CloneContext context = new CloneContext();
-      RaidGroup sourceRaidGroup = source.Clone(context);
+      RaidGroup raidGroupCopy = source.Clone(context);
       // After wiring, the copied drives point at the new RAID group but keep their original
       // shelves and controllers.
       context.Wire();
-      return sourceRaidGroup;
+      return raidGroupCopy;
     }
 
     /// <summary>

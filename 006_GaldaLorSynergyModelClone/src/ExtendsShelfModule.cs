@@ -17,11 +17,11 @@ namespace GaldaLor.Synergy.Model.Clone
     public static ShelfModule Clone(this ShelfModule source)
     {
       CloneContext context = new CloneContext();
-      ShelfModule sourceShelfModule = source.Clone(context);
+      ShelfModule shelfModuleCopy = source.Clone(context);
       // For a module cloned alone, wiring leaves its shelf link on the original shelf, which was
       // not copied.
       context.Wire();
-      return sourceShelfModule;
+      return shelfModuleCopy;
     }
 
     /// <summary>

@@ -17,11 +17,11 @@ namespace GaldaLor.Synergy.Model.Clone
     public static StorageSystem Clone(this StorageSystem source)
     {
       CloneContext context = new CloneContext();
-      StorageSystem sourceStorageSystem = source.Clone(context);
+      StorageSystem storageSystemCopy = source.Clone(context);
       // Until this runs, the copied controllers, shelves and drives still point at the original
       // storage system and containers.
       context.Wire();
-      return sourceStorageSystem;
+      return storageSystemCopy;
     }
 
     /// <summary>

@@ -16,11 +16,11 @@ namespace GaldaLor.Synergy.Model.Clone
     public static Volume Clone(this Volume source)
     {
       CloneContext context = new CloneContext();
-      Volume sourceVolume = source.Clone(context);
+      Volume volumeCopy = source.Clone(context);
       // The wiring pass sets the qtrees' and LUNs' volume links to the new volume, while the
       // aggregate and controller links stay on the originals.
       context.Wire();
-      return sourceVolume;
+      return volumeCopy;
     }
 
     /// <summary>
