@@ -162,9 +162,8 @@ namespace GaldaLor.Synergy.Model.Clone
       {
         // Without a physical model the copy is built from the capacity summary, which carries the
         // drive type into the clone.
-        CommonMath.DriveSummary driveSummary = drive.CapacitySummary;
-        Drive driveResult =
-          new Drive(driveSummary)  // < -- Use this version of the constructor to include drivetype in clone
+        return
+          new Drive(drive.CapacitySummary)  // < -- Use this version of the constructor to include drivetype in clone
           {
             // Model reference is intentionally not set
             Role                     =  drive.Role                       ,
@@ -180,7 +179,6 @@ namespace GaldaLor.Synergy.Model.Clone
             ImportedVendor           =  drive.ImportedVendor             ,
             ImportedDriveSpeed       =  drive.ImportedDriveSpeed         ,
           };
-        return driveResult;
       }
     }
   }

@@ -31,7 +31,7 @@ namespace GaldaLor.Synergy.Model.Clone
     private Lun CopyOneLun(Lun lun)
     {
       // Only settings are copied here; container links are left for Wire.
-      Lun lunResult =
+      return
         new Lun()
         {
           Model = lun.Model,
@@ -41,8 +41,6 @@ namespace GaldaLor.Synergy.Model.Clone
           Size_Bytes = lun.Size_Bytes,
           SpaceReservationIsEnabled = lun.SpaceReservationIsEnabled,
         };
-
-      return lunResult;
     }
 
     internal override void Wire()

@@ -36,14 +36,13 @@ namespace GaldaLor.Synergy.Model.Clone
 
     private Qtree CopyOneQtree(Qtree qtree)
     {
-      Qtree qtreeResult =
+      return
         new Qtree()
         {
           Model = qtree.Model,
           Name = qtree.Name,
           SecurityStyle = qtree.SecurityStyle,
         };
-      return qtreeResult;
     }
   }
 }

@@ -44,7 +44,7 @@ namespace GaldaLor.Synergy.Model.Clone
 
     private Shelf CopyOneShelf(Shelf shelf)
     {
-      Shelf shelfResult =
+      return
         new Shelf()
         {
           Model                    =  shelf.Model                  ,
@@ -59,8 +59,6 @@ namespace GaldaLor.Synergy.Model.Clone
           ImportedChannel          =  shelf.ImportedChannel        ,
           IsEmbedded               =  shelf.IsEmbedded             ,
         };
-
-      return shelfResult;
     }
   }
 }

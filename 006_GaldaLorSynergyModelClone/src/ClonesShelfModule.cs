@@ -30,14 +30,12 @@ namespace GaldaLor.Synergy.Model.Clone
 
     private ShelfModule CopyOneShelfModule(ShelfModule shelfModule)
     {
-      ShelfModule shelfModuleResult =
+      return
         new ShelfModule()
         {
           Model = shelfModule.Model,
           ImportedSerialNumber = shelfModule.ImportedSerialNumber,
         };
-
-      return shelfModuleResult;
     }
   }
 }

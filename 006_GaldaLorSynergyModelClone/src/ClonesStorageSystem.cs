@@ -59,7 +59,7 @@ namespace GaldaLor.Synergy.Model.Clone
     private StorageSystem CopyOneStorageSystem(StorageSystem sourceStorageSystem)
     {
       // Create the clone with references to everything except subsidiary things.  Nothing needs to be set since the entire storage-system is copied.
-      StorageSystem storageSystemResult =
+      return
         new StorageSystem( )
         {
           Model = model,
@@ -70,8 +70,6 @@ namespace GaldaLor.Synergy.Model.Clone
           BoundPlatformIfKnown      = sourceStorageSystem.BoundPlatformIfKnown, 
           IsImported                = sourceStorageSystem.IsImported, 
         };
-
-      return storageSystemResult;
     }
   }
 }
