@@ -74,8 +74,7 @@ namespace GaldaLor.Synergy.CommonMath
                     return HighPhysCapacity;
                 case AggregateLimitType.ByDataDrives:
                     // Has a smaller WAFL capacity
-                    MiB preYieldWaflCapacity = (MiB)20.5M;
-                    return RightSizedCapacity - (GiB)preYieldWaflCapacity;
+                    return RightSizedCapacity - (GiB)ImportantConstants.PerDiskOperatingSystemReservation;
                 default:
                     throw new ArgumentOutOfRangeException("version.GetAggregateLimitType()");
             }

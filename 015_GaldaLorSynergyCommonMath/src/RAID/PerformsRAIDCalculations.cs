@@ -264,8 +264,7 @@ namespace GaldaLor.Synergy.CommonMath.RAID
 		{
 			// Example: 100 GiB right-sized is 102400 MiB; less 20.5 MiB leaves 102379.5 MiB, about
 			// 99.98 GiB.
-			MiB calculatedFixedOverheadsPerDisk = (MiB)20.5M;
-			return (GiB)((MiB)rightSizedCapacity - calculatedFixedOverheadsPerDisk);
+			return (GiB)((MiB)rightSizedCapacity - ImportantConstants.PerDiskOperatingSystemReservation);
 		}
 
 		public static GiB PerDiskYieldAfterOverheads( GiB rightSizedCapacity )
