@@ -114,10 +114,9 @@ namespace GaldaLor.Synergy.CommonMath
       // capacity is then planned, and one aggregate is enough.
       if (BuildOptions.DedicatedRootAggregate)
       {
-        bool useLocalSyncMirror = BuildOptions.LocalSyncMirror;
         var perAggrInformation = DriveSummary.GetDetailsOfAggregatesRequiredToSatisfyCapacityRequirement(
           rootVolumeRequired, BoundModel, RaidType.RAID_DP,
-          useLocalSyncMirror).Single();
+          BuildOptions.LocalSyncMirror).Single();
 
         for(int ctlrNdx = 0; ctlrNdx < ControllerCount; ctlrNdx++)
         {
@@ -135,20 +134,18 @@ namespace GaldaLor.Synergy.CommonMath
         aggregateMultiplier = ControllerCount;
       }
 
-      bool useLocalSyncMirror2 = BuildOptions.LocalSyncMirror;
       var result = DriveSummary.GetDetailsOfAggregatesRequiredToSatisfyCapacityRequirement(
         capacityRequired, BoundModel, RaidType.RAID_DP,
-        useLocalSyncMirror2).ToList();
+        BuildOptions.LocalSyncMirror).ToList();
 
       // Too few aggregates to share among controllers: half the capacity is planned again and the
       // list is doubled. For example, one aggregate for 10 TiB becomes [A, A], each sized for 5
       // TiB.
       if (result.Count < aggregateMultiplier)
       {
-        bool useLocalSyncMirror3 = BuildOptions.LocalSyncMirror;
         result = DriveSummary.GetDetailsOfAggregatesRequiredToSatisfyCapacityRequirement(
           capacityRequired / 2, BoundModel, RaidType.RAID_DP,
-          useLocalSyncMirror3).ToList();
+          BuildOptions.LocalSyncMirror).ToList();
         result.AddRange(result);
       }
 
