@@ -103,8 +103,7 @@ namespace GaldaLor.Synergy.Model.Things
         {
             // Only plain spares qualify, ordered by the filter's preference and capped at count.
             var spares = OwnedDrives.Where(d => d.Role.Equals("spare"));
-            var result = matching.FilterAndOrderByPreference(spares).Take(count);
-            return result;
+            return matching.FilterAndOrderByPreference(spares).Take(count);
         }
              
         public bool MoreDrivesAreAvailable (IFilterDrives filter, int count) 
