@@ -61,8 +61,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
         {
             // Takes the distinct shelf rows of the platform's embedded drive-shelf bindings,
             // without any availability or allowed-shelf screening.
-            var filteredShelfRows = boundPlatform.GetEmbeddedDriveShelfBindings().Select(bpshelf => bpshelf.ShelfRow).Distinct();
-            return filteredShelfRows;
+            return boundPlatform.GetEmbeddedDriveShelfBindings().Select(bpshelf => bpshelf.ShelfRow).Distinct();
         }
 
         public static Dictionary<ShelfRow, IEnumerable<BoundedShelfDrive>>

@@ -20,9 +20,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
 
         private static DriveTypeByRPM GetDriveTypeByRPM(DriveRow drive)
         {
-            DriveTypeByRPM driveTypeByRPM = new DriveTypeByRPM(drive.DriveType, drive.DriveSpeed);
-
-            return driveTypeByRPM;
+            return new DriveTypeByRPM(drive.DriveType, drive.DriveSpeed);
         }
 
         /// <summary>
@@ -35,8 +33,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
         {
             // Reads the policy in effect for the system, then asks it for the custom raid size
             // limit of the drive row's class.
-            var raidSize = system.GetEffectivePolicy<RaidPolicy>().GetCustomLimitOnRaidSizeByDriveType(driveRow.GetDriveClass());
-            return raidSize;
+            return system.GetEffectivePolicy<RaidPolicy>().GetCustomLimitOnRaidSizeByDriveType(driveRow.GetDriveClass());
         }
 
     }
