@@ -457,8 +457,7 @@ namespace GaldaLor.Synergy.Model.Translation
         {
             CopyShelvesAndBuildMap(stack);
 
-            var result = new Stack();
-            return result;
+            return new Stack();
         }
 
         /// <summary>
