@@ -75,12 +75,11 @@ namespace GaldaLor.Synergy.Model.Things
         [OnDeserializing]
         public void OnDeserializing(StreamingContext streamingContext)
         {
-            BelongsToScenario mySelf = this;
-            mySelf._autoNotifyPropertyChangedAttribute = new AutoNotifyPropertyChangedAttribute
+            _autoNotifyPropertyChangedAttribute = new AutoNotifyPropertyChangedAttribute
             {
                 BaseOnPropertyChanged = OnPropertyChanged
             };
-            mySelf._autoNotifyPropertyChangedAttribute.RuntimeInitializeInstance();
+            _autoNotifyPropertyChangedAttribute.RuntimeInitializeInstance();
         }
 
         #endregion
