@@ -47,7 +47,7 @@ namespace GaldaLor.Synergy.Model.Things
          // Usable capacity is the yield times (1 - SnapReserve), so 500 GiB with a 0.2 reserve
          // gives 400 GiB. DetermineSnapReserveCapacityFromDataDrives returns the other 100 GiB, so
          // the two always add up to the yield.
-         return aggr.SumYieldFromDataDrives() * ((decimal)1.0m - (decimal)aggr.SnapReserve);
+         return aggr.SumYieldFromDataDrives() * (1.0m - (decimal)aggr.SnapReserve);
       }
 
       /// <summary>

@@ -288,7 +288,7 @@ namespace GaldaLor.Synergy.Model.Things
 
          // A size above the platform maximum falls back to the default setting, and Math.Min
          // clamps again in case that default is also above the maximum.
-         if( raidSize > limitFinder.RaidSizeMaximum ) { raidSize = (Int32)limitFinder.RAIDBounds.DefaultSetting; }
+         if( raidSize > limitFinder.RaidSizeMaximum ) { raidSize = limitFinder.RAIDBounds.DefaultSetting; }
          raidSize = Math.Min( raidSize, limitFinder.RaidSizeMaximum );
 
          // Example: 40 disks with raidSize 16 give 2 groups and 8 extra disks. Since 8 is more
@@ -338,7 +338,7 @@ namespace GaldaLor.Synergy.Model.Things
          }
          // Example: a 500 GiB per-disk yield, 10 data drives and a 0.2 snap reserve give 500 × 10
          // × 0.8 = 4000 GiB.
-         return driveSummary.RightSizedCapacity.PerDiskYieldAfterOverheads() * ((decimal)dataCount) * ((decimal)1.0m - (decimal)snapReserve);
+         return driveSummary.RightSizedCapacity.PerDiskYieldAfterOverheads() * ((decimal)dataCount) * (1.0m - (decimal)snapReserve);
       }
 
       /// <summary>
