@@ -232,20 +232,18 @@ namespace GaldaLor.Synergy.Model.Things
       /// <returns></returns>
       private static DriveCountSummary DetermineSummaryFollowBestPractice(this StorageSystem system, DriveSummary driveSummary, Int32 driveCount)
       {
-         AggregateLimitFinder limitFinder = new AggregateLimitFinder( system.BoundPlatformIfKnown, driveSummary );
-
          Int32 dataDrvCnt = 0;
          Int32 parityCount = 0;
 
          // manage as much as possible using the number of drives contained in the largest possible RAID group.
 
-         AggregateLimitFinder limfinder = new AggregateLimitFinder( system.BoundPlatformIfKnown, driveSummary );
+         AggregateLimitFinder limitFinder = new AggregateLimitFinder( system.BoundPlatformIfKnown, driveSummary );
          // Each full pass takes LargestPossibleDriveCount drives away and adds the data/parity
          // split that the finder gives for its current selection.
-         while( driveCount > limfinder.LargestPossibleDriveCount )
+         while( driveCount > limitFinder.LargestPossibleDriveCount )
          {
-            DriveCountSummary driveCntSummary = GetFakedAggrDriveCountSummary( limfinder );
-            driveCount -= limfinder.LargestPossibleDriveCount;
+            DriveCountSummary driveCntSummary = GetFakedAggrDriveCountSummary( limitFinder );
+            driveCount -= limitFinder.LargestPossibleDriveCount;
 
             dataDrvCnt += driveCntSummary.DataCount;
             parityCount += driveCntSummary.ParityCount;
@@ -253,13 +251,13 @@ namespace GaldaLor.Synergy.Model.Things
 
          // A remainder below SmallestPossibleDriveCount is neither data nor parity, so the caller
          // counts it as shelf-rounding spares.
-         if( driveCount >= limfinder.SmallestPossibleDriveCount )
+         if( driveCount >= limitFinder.SmallestPossibleDriveCount )
          {
             // Only the remainder's layout uses a chosen drive count; the full passes use the
             // finder's own selection.
-            limfinder.SelectedDriveCount = driveCount;
+            limitFinder.SelectedDriveCount = driveCount;
 
-            DriveCountSummary driverCntSummary = GetFakedAggrDriveCountSummary( limfinder );
+            DriveCountSummary driverCntSummary = GetFakedAggrDriveCountSummary( limitFinder );
             dataDrvCnt += driverCntSummary.DataCount;
             parityCount += driverCntSummary.ParityCount;
          }
