@@ -231,24 +231,24 @@ namespace GaldaLor.Synergy.Model.Things
 		public TPolicy GetSystemSpecificPolicy<TPolicy>()
 				where TPolicy : Policy
 		{
-			var policyCount = GetEffectivePolicy<TPolicy>();
+			var effectivePolicy = GetEffectivePolicy<TPolicy>();
 			//Model will be null if GetEffectivePolicy returned a constructed instance (so that the returned instance never is null)
-			if (policyCount.Model == null)
+			if (effectivePolicy.Model == null)
 			{
-				policyCount.StorageSystem = this;
-				return policyCount;
+				effectivePolicy.StorageSystem = this;
+				return effectivePolicy;
 			}
 			// A global policy is cloned and bound to this system, so later edits to the result do
 			// not change the shared one.
-			if (policyCount.StorageSystem == null)
+			if (effectivePolicy.StorageSystem == null)
 			{
-				var nodeSpecificPolicy = (TPolicy) policyCount.Clone();
+				var nodeSpecificPolicy = (TPolicy) effectivePolicy.Clone();
 				nodeSpecificPolicy.Model = Model;
 				nodeSpecificPolicy.StorageSystem = this;
 				return nodeSpecificPolicy;
 			}
 			// Already bound to this system, so it is returned as is.
-			return policyCount;
+			return effectivePolicy;
 		}
 
 		[Obsolete("Use SummarizeDriveCounts extension method on system.AllDrives")]
