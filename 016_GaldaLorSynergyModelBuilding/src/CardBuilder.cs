@@ -20,7 +20,7 @@ namespace GaldaLor.Synergy.Model.Building {
         /// Keyed by part-number mask; ToDictionary throws if the platform and OS have two slot rows
         /// with the same mask.
         /// </summary>
-        private Dictionary<string, SysConfigCardSlotRow> CompatibleCardSlotPerfsMap;
+        private Dictionary<string, SysConfigCardSlotRow> CompatibleCardSlotPrefsMap;
         /// <summary>
         /// Indexed by a stack's Type in GetPCICardRequired, so a connection type missing from this
         /// map throws KeyNotFoundException there.
@@ -34,7 +34,7 @@ namespace GaldaLor.Synergy.Model.Building {
             // Both maps must be filled before GetPCICardRequired runs, which is why the
             // constructor does this.
             GetShelfPortCountsByType();
-            InitializeCompatibleCardSlotPerfsMapIfNull();
+            InitializeCompatibleCardSlotPrefsMapIfNull();
         }
 
         public void BuildCards() {
@@ -51,9 +51,9 @@ namespace GaldaLor.Synergy.Model.Building {
             var initiatorNumberByType = new Dictionary<SysConfigCardRow, int>();
             foreach (var shelfTypeGroup in shelfTypeGroups) {
                 var portsNeededToCoverAllLoops = shelfTypeGroup.Count() * NumSidewallCables;
-                var portSAvailableOnControllersForThisShelfType = ShelfPortCounter[shelfTypeGroup.Key].PortsOnBoard;
+                var portsAvailableOnControllersForThisShelfType = ShelfPortCounter[shelfTypeGroup.Key].PortsOnBoard;
                 //Remaining/required portCount
-                var remainingLoopPortCount = portsNeededToCoverAllLoops - portSAvailableOnControllersForThisShelfType / system.Controllers.Count;
+                var remainingLoopPortCount = portsNeededToCoverAllLoops - portsAvailableOnControllersForThisShelfType / system.Controllers.Count;
                 if (remainingLoopPortCount > 0) {
                     var matchingCardRows = GetMatchingCardRows(shelfTypeGroup.Key);
                     if (matchingCardRows.Count() > 0) {
@@ -80,10 +80,10 @@ namespace GaldaLor.Synergy.Model.Building {
         private void AddCards(SysConfigCardRow cardRow, int numberOfCardRowsToAdd) {
             // The card came from GetMatchingCardRows, which only yields masks present in this map,
             // and the keys are unique, so exactly one entry matches.
-            var compatibleCardSlotPerf = CompatibleCardSlotPerfsMap.Where(row => row.Value.PartNumberMask == cardRow.PartNumberMask).Single();
+            var compatibleCardSlotPref = CompatibleCardSlotPrefsMap.Where(row => row.Value.PartNumberMask == cardRow.PartNumberMask).Single();
             // The nth card goes in the nth listed slot; Convert.ToInt32 throws if an entry is not
             // a number.
-            var slots = compatibleCardSlotPerf.Value.OrderedSlotPreferences.Split(",".ToCharArray());
+            var slots = compatibleCardSlotPref.Value.OrderedSlotPreferences.Split(",".ToCharArray());
             for (int count = 1; count <= numberOfCardRowsToAdd; count++) {
                 // Counts past the end of the slot list add nothing: with slots "1,2" and 3 cards,
                 // each controller gets cards in slots 1 and 2 only.
@@ -99,11 +99,11 @@ namespace GaldaLor.Synergy.Model.Building {
             return new Card() { Description = cardRow.Description, PartNumberMask = cardRow.PartNumberMask, Slot = slot, StorageSystem = system, Controller = controller };
         }
 
-        private void InitializeCompatibleCardSlotPerfsMapIfNull() {
-            if (CompatibleCardSlotPerfsMap == null) {
+        private void InitializeCompatibleCardSlotPrefsMapIfNull() {
+            if (CompatibleCardSlotPrefsMap == null) {
                 // Filters slot rows by the bound platform's model and OS, so this throws if
                 // BoundPlatformIfKnown is null.
-                CompatibleCardSlotPerfsMap = LazyDataManagerLoader.DataManager.SysConfigCardSlot.Rows.Cast<SysConfigCardSlotRow>().Where(csp => csp.PlatformModelId == system.BoundPlatformIfKnown.PlatformModelId && csp.OSId == system.BoundPlatformIfKnown.OSId).ToDictionary(csp => csp.PartNumberMask, csp => csp);
+                CompatibleCardSlotPrefsMap = LazyDataManagerLoader.DataManager.SysConfigCardSlot.Rows.Cast<SysConfigCardSlotRow>().Where(csp => csp.PlatformModelId == system.BoundPlatformIfKnown.PlatformModelId && csp.OSId == system.BoundPlatformIfKnown.OSId).ToDictionary(csp => csp.PartNumberMask, csp => csp);
             }
         }
 
@@ -111,7 +111,7 @@ namespace GaldaLor.Synergy.Model.Building {
             // The query is deferred, so Count() and OrderByDescending in GetPCICardRequired each
             // run it again over the card table.
             return (from cardRow in LazyDataManagerLoader.DataManager.SysConfigCard.Rows.Cast<SysConfigCardRow>()
-                    where CompatibleCardSlotPerfsMap.ContainsKey(cardRow.PartNumberMask)
+                    where CompatibleCardSlotPrefsMap.ContainsKey(cardRow.PartNumberMask)
                     where cardRow.GetInitiatorDetails() != null && cardRow.GetInitiatorDetails().ShelfConnectionType.Equals(connectionType)
                     select cardRow);
         }

@@ -46,7 +46,7 @@ namespace GaldaLor.Synergy.Model.Building {
             // Need to use "All" because the pools need to include even assigned drives
             this.system.AllDrives.CollectionChanged += StorageSystem_AllDrives_CollectionChanged;
         }
-        private void DetatchFromStorageSystem() {
+        private void DetachFromStorageSystem() {
             // Dynamic drive allocation makes use of the unassigned, but the pools include all drives
             this.system.AllDrives.CollectionChanged -= StorageSystem_AllDrives_CollectionChanged;
         }
@@ -61,7 +61,7 @@ namespace GaldaLor.Synergy.Model.Building {
         public void Dispose() {
             // The cached pools are kept, so enumeration still works after Dispose but no longer
             // follows changes to the collection.
-            DetatchFromStorageSystem();
+            DetachFromStorageSystem();
         }
         #endregion IDisposable Support
 

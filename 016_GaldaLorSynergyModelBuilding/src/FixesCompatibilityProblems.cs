@@ -65,10 +65,10 @@ namespace GaldaLor.Synergy.Model.Building
             {
                 return model.VersionedSelves[osVersion];
             }
-            return GeDMBoundPlatformOSByOtherVersion(osVersion, model.VersionedSelves);
+            return GetDMBoundPlatformOSByOtherVersion(osVersion, model.VersionedSelves);
         }
 
-        private DM.BoundPlatformOSRow GeDMBoundPlatformOSByOtherVersion(string wantedVersion, Dictionary<string, DM.BoundPlatformOSRow> versionSelves)
+        private DM.BoundPlatformOSRow GetDMBoundPlatformOSByOtherVersion(string wantedVersion, Dictionary<string, DM.BoundPlatformOSRow> versionSelves)
         {
             OntapVersion ontapVersion = OntapVersion.FromVersionString(wantedVersion);
             int major = ontapVersion.Epic;
