@@ -153,12 +153,11 @@ namespace GaldaLor.Synergy.Model.Building {
         public override int GetHashCode() {
             // Multiplying by 7 and 3 before the XOR keeps equal values in different fields from
             // cancelling each other out.
-            var hashCode =
+            return
                 this.DriveType.GetHashCode() * 7
                 ^ this.RotationSpeed.GetHashCode() * 3
                 ^ this.RightSizedCapacity.GetHashCode()
                 ;
-            return hashCode;
         }
         #endregion Overrides
     }

@@ -84,8 +84,7 @@ namespace GaldaLor.Synergy.Model.Building
                 return null;
             }
 
-            DM.BoundPlatformOSRow selectedSelf = FindDMBoundPlatformOSByLowerVersion(versionSelves, major, minor, build, revision);
-            return selectedSelf;
+            return FindDMBoundPlatformOSByLowerVersion(versionSelves, major, minor, build, revision);
         }
 
         private DM.BoundPlatformOSRow FindDMBoundPlatformOSByLowerVersion(Dictionary<string, DM.BoundPlatformOSRow> versionSelves, int major, int minor, int build, int revision)

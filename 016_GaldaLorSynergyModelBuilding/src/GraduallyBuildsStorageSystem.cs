@@ -265,10 +265,9 @@ namespace GaldaLor.Synergy.Model.Building
         [Obsolete]
         private void StartRootAggregatesForAllControllers()
         {
-            bool areDedicated = BuildOptions.DedicatedRootAggregate;
             // Delegates to the extension method, which names each root aggregate aggr0 and gives
             // it one data disk.
-            system.StartRootAggregates(areDedicated);
+            system.StartRootAggregates(BuildOptions.DedicatedRootAggregate);
         }
 
         [Obsolete]
