@@ -135,7 +135,7 @@ namespace GaldaLor.Synergy.Model.Building
 
 			// Copied into a new list, so aggregates created in the loop do not change this count.
 			var preExistingAggregates = new List<Aggregate>(StorageSystem.Controllers.SelectMany(c => c.Aggregates));
-			var firstFourAggregates = new List<Aggregate>();
+			var newAggregates = new List<Aggregate>();
 			var halfSizeRetryDone = false;
 
 			while (true)
@@ -149,13 +149,13 @@ namespace GaldaLor.Synergy.Model.Building
 					// one built here, it is deleted and rebuilt from half the drives, or at full size
 					// when half the drives are too few. A flag records the retry, so the next null
 					// result breaks the loop and the retry happens at most once.
-					if (!halfSizeRetryDone && firstFourAggregates.Count == 1 && preExistingAggregates.Count == 0)
+					if (!halfSizeRetryDone && newAggregates.Count == 1 && preExistingAggregates.Count == 0)
 					{
 						halfSizeRetryDone = true;
-						firstFourAggregates.DeleteAll();
-						firstFourAggregates.Clear();
+						newAggregates.DeleteAll();
+						newAggregates.Clear();
 
-						newAssignments = MakeNewPlanWithHalfTheOriginalDrives(firstFourAggregates)
+						newAssignments = MakeNewPlanWithHalfTheOriginalDrives(newAggregates)
 							?? BuildNewBiggestAggregatePlanOnControllerWithLeastDrives();
 						if (newAssignments == null)
 							break;
@@ -168,7 +168,7 @@ namespace GaldaLor.Synergy.Model.Building
 				// helper further down.
 				var aggrName = currentController.GetNextUncontestedAggregateName("auto_aggr");
 				var aggr = newAssignments.CreatePlannedAggregateAndPolicySpares(aggrName);
-				firstFourAggregates.Add(aggr);
+				newAggregates.Add(aggr);
 			}
 		}
 
@@ -253,18 +253,18 @@ namespace GaldaLor.Synergy.Model.Building
 
 			// Sizing follows the smallest pool, even when there is only one plex, so every pool
 			// can supply the per-plex count.
-			var smallestNumberOfMatchedDrivesAvailableToAnyPool =
+			var drivesInSmallestPool =
 				drivesByPool
 				.Values
 				.OrderBy(drives => drives.Count)
 				.First();
 
-			if (limitFinder.SmallestPossibleDriveCount > smallestNumberOfMatchedDrivesAvailableToAnyPool.Count)
+			if (limitFinder.SmallestPossibleDriveCount > drivesInSmallestPool.Count)
 				return null; // not enough matching drives
 
 			// For example, pools of 20 and 14 drives with a platform maximum of 28 give a count of
 			// 14 per plex, before the spare adjustment.
-			var driveCount = Math.Min(limitFinder.LargestPossibleDriveCount, smallestNumberOfMatchedDrivesAvailableToAnyPool.Count);
+			var driveCount = Math.Min(limitFinder.LargestPossibleDriveCount, drivesInSmallestPool.Count);
 
 			// This can lower driveCount, so the minimum is checked again below.
 			var newPolicySpareCount = GetNewPolicySpareCountAndAdjustRequestedDriveCountDownIfNecessary(group, ref driveCount);
