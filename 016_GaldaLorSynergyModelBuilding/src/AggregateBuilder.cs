@@ -422,12 +422,11 @@ namespace GaldaLor.Synergy.Model.Building
 			// Lower root preference values come first. OrderBy is stable, so on a tie the larger
 			// group, listed first by GroupDrivesBySpec, wins. The result is null when no group has
 			// enough drives.
-			var chosenGroup =
+			return
 				GetDriveGroupsForController(controller)
 				.Where(HasEnoughDrivesForRootAggregate)
 				.OrderBy(p => p.DriveSpec.DriveType.GetRootPreference())
 				.FirstOrDefault();
-			return chosenGroup;
 		}
 
 		private bool HasEnoughDrivesForRootAggregate(MatchedDriveGroup group)
@@ -543,8 +542,7 @@ namespace GaldaLor.Synergy.Model.Building
 		{
 			// Unassigned and spare drives from the whole system are both treated as available for
 			// any controller.
-			var all = StorageSystem.UnassignedDrives.Concat(StorageSystem.AllSpareDrives);
-			return GroupDrivesBySpec(controller, all);
+			return GroupDrivesBySpec(controller, StorageSystem.UnassignedDrives.Concat(StorageSystem.AllSpareDrives));
 		}
 
 		private void InitializeDriveSpecCache()
@@ -571,12 +569,11 @@ namespace GaldaLor.Synergy.Model.Building
 		private IEnumerable<MatchedDriveGroup> GroupDrivesBySpec(Controller controller, IEnumerable<Drive> drives)
 		{
 			// Sort the drive groups so that the biggest one comes first.
-			var result =
+			return
 				drives
 					.GroupBy(GetDriveSpec)
 					.OrderByDescending(g => g.Count())
 					.Select(g => new MatchedDriveGroup(controller, g));
-			return result;
 		}
 	}
 }
