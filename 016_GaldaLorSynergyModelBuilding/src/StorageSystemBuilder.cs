@@ -66,7 +66,7 @@ namespace GaldaLor.Synergy.Model.Building {
             CompatibilityInformation = compatibilityInfo;
 
             var system = new StorageSystem();
-            system.Model = (IModel)model;
+            system.Model = model;
             system.BoundPlatformIfKnown = compatibilityInfo.BoundPlatform;
             StorageSystem = system;
 
