@@ -37,13 +37,13 @@ namespace GaldaLor.Synergy.Model.Building {
         public Drive Pop() {
             // First throws InvalidOperationException on an empty pool, and which drive comes out
             // follows HashSet enumeration order.
-            var res = remainingDrives.First();
-            remainingDrives.Remove(res);
+            var drive = remainingDrives.First();
+            remainingDrives.Remove(drive);
             // Clearing the cache makes the next GetOverallDriveSummary recompute from the drives
             // that remain.
             driveSummary = null;
             
-            return res;
+            return drive;
         }
 
         public void RemoveIfPresent(Drive drive) {
