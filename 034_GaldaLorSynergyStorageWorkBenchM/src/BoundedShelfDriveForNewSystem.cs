@@ -57,7 +57,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
             return filteredShelfRows;
         }
 
-        public static IEnumerable<ShelfRow> GetCompatiblEmbeddedShelves(BoundPlatformOSRow boundPlatform)
+        public static IEnumerable<ShelfRow> GetCompatibleEmbeddedShelves(BoundPlatformOSRow boundPlatform)
         {
             // Takes the distinct shelf rows of the platform's embedded drive-shelf bindings,
             // without any availability or allowed-shelf screening.
@@ -101,7 +101,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
         /// </summary>
         public static ObservableCollection<BoundedShelfDrive> GetInternalDisks(this BoundPlatformOSRow boundPlatform)
         {
-            IEnumerable<ShelfRow> supportedShelves = GetCompatiblEmbeddedShelves(boundPlatform);
+            IEnumerable<ShelfRow> supportedShelves = GetCompatibleEmbeddedShelves(boundPlatform);
 
             IEnumerable<BoundedShelfDrive> boundedShelfDrives = boundPlatform.GetEmbeddedDriveShelfBindings()
                                                                              .Where(bsd => !bsd.DriveRow.IsPastKnownEndOfAvailability())

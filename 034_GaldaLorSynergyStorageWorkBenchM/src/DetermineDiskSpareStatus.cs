@@ -15,7 +15,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
         /// <summary>
         /// Starts at Maximum_Spares, so a model with no storage systems rates Maximum_Spares.
         /// </summary>
-        public static DiskSpareStatus DetermineDiskSpareStatusForScenairoModel(ScenarioModel model)
+        public static DiskSpareStatus DetermineDiskSpareStatusForScenarioModel(ScenarioModel model)
         {
             var diskSpareStatus = DiskSpareStatus.Maximum_Spares;
             model.StorageSystems.ToList().ForEach(s =>

@@ -19,7 +19,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
         public static EstimatedDriveCountAndCapacity CalculateEstimatedUsableCapacity(DriveRow drive, int numberOfDisks, StorageSystem system)
         {
             // ReSharper disable once InconsistentNaming
-            FuzzyDriveSizingDetails rsCapacity = FuzzyDriveShelfAndSystemSelectionForNewSystems
+            FuzzyDriveSizingDetails driveSizingDetails = FuzzyDriveShelfAndSystemSelectionForNewSystems
                 .GetFuzzyDriveSizingDetails(new FuzzyDrive
                                                 {
                                                     RawMarketingCapacity_GB =
@@ -68,7 +68,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
                 {
                     DriveCountSummary = new DriveCountSummary(dataDriveCount,systemDriveSlotCount) { ShelfRoundingSpareCount = sparesCount },
                     EstimatedUsableCapacity_GiB = dataDriveCount > 0 
-                                                    ? (rsCapacity.RightSizedCapacity.PerDiskYieldAfterOverheads() * dataDriveCount * (1 - (decimal)snapshotReserve)) 
+                                                    ? (driveSizingDetails.RightSizedCapacity.PerDiskYieldAfterOverheads() * dataDriveCount * (1 - (decimal)snapshotReserve)) 
                                                     : 0
                 };
         }

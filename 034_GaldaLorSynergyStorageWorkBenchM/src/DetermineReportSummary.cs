@@ -75,7 +75,7 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
             }
             // Both statuses cover every system in the model, not just the cached ones.
             summary.DiskAssignmentStatus = DetermineReportSummary.GetDiskAssignmentStatus(model);
-            summary.SpareDiskStatus = DetermineDiskSpareStatus.DetermineDiskSpareStatusForScenairoModel(model).ToString();
+            summary.SpareDiskStatus = DetermineDiskSpareStatus.DetermineDiskSpareStatusForScenarioModel(model).ToString();
 
             return summary;
         }

@@ -143,7 +143,7 @@ namespace StorageWorkBenchModel.Tests
 
             spares.ForEach(d => d.Delete());
             Assert.Equal(DiskSpareStatus.Insufficient, DetermineDiskSpareStatus.DetermineDiskSpareStatusForSystem(system));
-            Assert.Equal(DiskSpareStatus.Insufficient, DetermineDiskSpareStatus.DetermineDiskSpareStatusForScenairoModel(model));
+            Assert.Equal(DiskSpareStatus.Insufficient, DetermineDiskSpareStatus.DetermineDiskSpareStatusForScenarioModel(model));
         }
 
         [Fact]
