@@ -304,7 +304,6 @@ namespace GaldaLor.Synergy.Model.Translation
                 string importedOperatingSystemVersion = storageSystem.ImportedOperatingSystemVersion.Equals(string.Empty) ? null : storageSystem.ImportedOperatingSystemVersion;
                 int DM_PlatformModelId = (storageSystem.DM_PlatformModelId == -1) ? -1 : storageSystem.DM_PlatformModelId;
                 int DM_OSId = (storageSystem.DM_OSId == -1) ? -1 : storageSystem.DM_OSId;
-                var platformNameIfKnown = storageSystem.BoundPlatformIfKnown;
 
                 PortableModel.StorageSystemRow row = null;
 
