@@ -33,8 +33,8 @@ namespace GaldaLor.Synergy.Model.Portability
         /// <summary>
         /// Constructor
         /// </summary>
-        /// <param name="somethingString">Serialized dictionary content</param>
-        public SerializableDictionary(string somethingString)
+        /// <param name="serializedText">Serialized dictionary content</param>
+        public SerializableDictionary(string serializedText)
         {
 
             MemoryStream ms;
@@ -43,14 +43,14 @@ namespace GaldaLor.Synergy.Model.Portability
             {
                 // If the text is not valid Base64, FromBase64String throws and the catch falls
                 // back to the raw bytes of the string.
-                ms = new MemoryStream(Convert.FromBase64String(somethingString));
+                ms = new MemoryStream(Convert.FromBase64String(serializedText));
             }
             catch
             {
                 // In this fallback the string is taken to be the serialized bytes themselves, in
                 // the machine's default code page; text from ToString never reaches here because
                 // it is always Base64.
-                byte[] dictionarybytes = Encoding.Default.GetBytes(somethingString);
+                byte[] dictionarybytes = Encoding.Default.GetBytes(serializedText);
                 ms = new MemoryStream(dictionarybytes);
             }
 
@@ -89,13 +89,13 @@ namespace GaldaLor.Synergy.Model.Portability
             byte[] bytearray = new byte[memStream.Length];
             memStream.Read(bytearray, 0, (int)memStream.Length);
 
-            string somethingString;
+            string serializedText;
 
             // ToArray returns the whole buffer whatever the stream position, so the Base64 text
             // covers every serialized byte.
-            somethingString = Convert.ToBase64String(memStream.ToArray());
+            serializedText = Convert.ToBase64String(memStream.ToArray());
 
-            return somethingString;
+            return serializedText;
         }
         #endregion
 
@@ -128,11 +128,11 @@ namespace GaldaLor.Synergy.Model.Portability
             // With the binder set before Deserialize, every type named in the payload is resolved
             // through DictionaryBinder.
             bf.Binder = new DictionaryBinder();
-            Dictionary<string, string> de_dict = (Dictionary<string, string>)bf.Deserialize(memStream);
+            Dictionary<string, string> deserializedDictionary = (Dictionary<string, string>)bf.Deserialize(memStream);
             // Closes the caller's stream, which cannot be read again afterwards.
             memStream.Close();
 
-            return de_dict;
+            return deserializedDictionary;
         }
         #endregion
 
