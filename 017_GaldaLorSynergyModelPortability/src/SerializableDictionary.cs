@@ -50,8 +50,7 @@ namespace GaldaLor.Synergy.Model.Portability
                 // In this fallback the string is taken to be the serialized bytes themselves, in
                 // the machine's default code page; text from ToString never reaches here because
                 // it is always Base64.
-                byte[] dictionarybytes = Encoding.Default.GetBytes(serializedText);
-                ms = new MemoryStream(dictionarybytes);
+                ms = new MemoryStream(Encoding.Default.GetBytes(serializedText));
             }
 
             // A payload that is not a serialized string dictionary throws here or at the cast, so
@@ -89,13 +88,9 @@ namespace GaldaLor.Synergy.Model.Portability
             byte[] bytearray = new byte[memStream.Length];
             memStream.Read(bytearray, 0, (int)memStream.Length);
 
-            string serializedText;
-
             // ToArray returns the whole buffer whatever the stream position, so the Base64 text
             // covers every serialized byte.
-            serializedText = Convert.ToBase64String(memStream.ToArray());
-
-            return serializedText;
+            return Convert.ToBase64String(memStream.ToArray());
         }
         #endregion
 
