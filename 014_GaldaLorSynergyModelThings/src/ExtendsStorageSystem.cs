@@ -54,9 +54,9 @@ namespace GaldaLor.Synergy.Model.Things
             }
             // Controllers whose Aggregates is null or empty are skipped, so a system that has
             // controllers but no aggregates returns false.
-            var aggrList = system.Controllers.ToList().Where(c => null != c.Aggregates && c.Aggregates.Count > 0);
+            var controllersWithAggregates = system.Controllers.ToList().Where(c => null != c.Aggregates && c.Aggregates.Count > 0);
             
-            if (aggrList.ToList().Count != 0)
+            if (controllersWithAggregates.ToList().Count != 0)
             {
                 return true;
             }
