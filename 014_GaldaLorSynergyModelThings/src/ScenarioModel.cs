@@ -120,8 +120,7 @@ namespace GaldaLor.Synergy.Model.Things
                 }
                 root.ToolUsageInformation.Model = this;
 
-                var fixerAfterDeSerialization = new FixesModelAfterDeSerialization(this);
-                fixerAfterDeSerialization.Fix();
+                new FixesModelAfterDeSerialization(this).Fix();
             }
             // Sets the baseline equal to the current count. For a loaded root with a count of 5,
             // LastChangeCount becomes 5, and one later collection change event raises ChangeCount
