@@ -557,12 +557,11 @@ namespace GaldaLor.Synergy.CommonMath
         {
             // Keeps the binding's shelf rows whose FuzzyShelf equals the chosen one and that
             // accept at least one matching drive.
-            IEnumerable<ShelfRow> externalShelves =
+            return
                             boundPlatform.GetBoundPlatformOSShelfRows().Cast<BoundPlatformOSShelfRow>()
                                 .Select(bpos => bpos.ShelfRow)
                                 .Where(s => shelfRowToFuzzyShelfMap[s].Equals(shelf))
                                 .Where(s => ThisShelfSupportsOneOfTheseDrives(s, matchingDrives));
-            return externalShelves;
         }
 
         private static bool ThisShelfSupportsOneOfTheseDrives(ShelfRow shelfRow, IEnumerable<DriveRow> drives)
