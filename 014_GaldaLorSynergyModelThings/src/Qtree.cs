@@ -49,7 +49,7 @@ namespace GaldaLor.Synergy.Model.Things
 
         void IWantToRegisterIndexes.DeclareIndexes(IHandleIndexRegistrations registry)
         {
-            this.luns = registry.DeclareIndex<Lun>(this, luns => luns.Qtree == this);
+            this.luns = registry.DeclareIndex<Lun>(this, lun => lun.Qtree == this);
         }
     }
 }
