@@ -68,8 +68,8 @@ namespace GaldaLor.Synergy.Model.Portability
             });
             foreach (var relation in relations)
             {
-                var p = relation.Split(' ', '.');
-                Relations.Add(p[0], Tables[p[1]].Columns[p[2]], Tables[p[3]].Columns[p[4]]);
+                var parts = relation.Split(' ', '.');
+                Relations.Add(parts[0], Tables[parts[1]].Columns[parts[2]], Tables[parts[3]].Columns[parts[4]]);
             }
         }
 
