@@ -1335,7 +1335,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             {
                 // Logged with code 601 and a text made of the project GUID, an underscore and the
                 // opportunity ID.
-                SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", (int)MetricCode.OpportunityCreated, 0, project.GUID + "_" + project.OpportunityID);
+                SynergyMetricsLog.Instance.Log(ModCommon.IdSynergyApp, (int)MetricCode.OpportunityCreated, 0, project.GUID + "_" + project.OpportunityID);
             }             
         }
 
@@ -1402,7 +1402,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 this.projectsListViewModel.ProjectsRepository.Add(project);
                 this.projectsListViewModel.SelectedProjectView = projectViewModel;
                 // Logged with code 201 and the new project's GUID once the project is in the list.
-                SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", (int)MetricCode.SolutionCreated, 0, project.GUID);
+                SynergyMetricsLog.Instance.Log(ModCommon.IdSynergyApp, (int)MetricCode.SolutionCreated, 0, project.GUID);
                 
                 ////To close the Add Project Dialog.
                 this.CloseAddProjectDialogBox();

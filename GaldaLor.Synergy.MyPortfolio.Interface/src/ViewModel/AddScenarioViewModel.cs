@@ -15,6 +15,7 @@ using GaldaLor.Synergy.MyPortfolio.Model;
 using GaldaLor.Synergy.MyPortfolio.Model.Saver;
 using GaldaLor.Synergy.Core.ModelSupport;
 using GaldaLor.Synergy.Metrics;
+using GaldaLor.Synergy.Common;
 using System.ComponentModel.DataAnnotations;
 using System.Windows.Input;
 using GaldaLor.Synergy.Plugin;
@@ -248,7 +249,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             // The metric id joins the project GUID, scenario GUID and optional opportunity id with
             // underscores, e.g. "P1_S1_OPP9", or "P1_S1" when OpportunityID is empty.
             var id = ProjectViewModel.Project.GUID + "_" + scenario.GUID + (!string.IsNullOrEmpty(ProjectViewModel.Project.OpportunityID) ? "_" + ProjectViewModel.Project.OpportunityID : string.Empty);
-            SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", (int)MetricCode.ScenarioCreated, 0, id);
+            SynergyMetricsLog.Instance.Log(ModCommon.IdSynergyApp, (int)MetricCode.ScenarioCreated, 0, id);
         }
 
         private void EditScenarioButtonPressed(ScenarioMetadata scenario)

@@ -273,7 +273,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             {
                 // a non required message was displayed and the Id is larger than a previous one displayed
                 lastOptionalId = message.Id;
-                SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", (int)MetricCode.MessageOfTheDayRead, 0, lastOptionalId.ToString());
+                SynergyMetricsLog.Instance.Log(ModCommon.IdSynergyApp, (int)MetricCode.MessageOfTheDayRead, 0, lastOptionalId.ToString());
             }
 
             EnableDisableButtons();
@@ -397,7 +397,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             if (message.Acknowledge && message.Id > lastAcknowledgedId)
             {
                 lastAcknowledgedId = message.Id;
-                SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", (int)MetricCode.MessageOfTheDayRead, 0, lastAcknowledgedId.ToString());
+                SynergyMetricsLog.Instance.Log(ModCommon.IdSynergyApp, (int)MetricCode.MessageOfTheDayRead, 0, lastAcknowledgedId.ToString());
             }
                         
             // persist the new value only if we have acknowledge all pages

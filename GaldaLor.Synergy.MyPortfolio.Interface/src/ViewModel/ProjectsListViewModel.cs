@@ -19,6 +19,7 @@ using System.IO;
 using System.Linq;
 using System.Windows;
 using System.Windows.Input;
+using GaldaLor.Synergy.Common;
 using GaldaLor.Synergy.Common.Utility;
 using GaldaLor.Synergy.Core.Aspects;
 using GaldaLor.Synergy.Core.Interfaces;
@@ -769,7 +770,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
                 ProjectViewModel selectedProject = Projects.Where(p => p.IsSelected).FirstOrDefault();
                 ZipUnzip zip = new ZipUnzip(lastSelectedZipPath, password);
                 zip.Zip(selectedProject.Project, storage);
-                SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", (int)MetricCode.SolutionExport, 0, selectedProject.GUID + "," + lastSelectedZipPath);
+                SynergyMetricsLog.Instance.Log(ModCommon.IdSynergyApp, (int)MetricCode.SolutionExport, 0, selectedProject.GUID + "," + lastSelectedZipPath);
             }
         }
 
@@ -962,7 +963,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             });
             // Logs the import with the project GUID, then tells listeners the project count
             // changed.
-            SynergyMetricsLog.Instance.Log("com.galdalor.sepo.synergy.SynergyApp", (int)MetricCode.SolutionImport, 0, project.GUID);
+            SynergyMetricsLog.Instance.Log(ModCommon.IdSynergyApp, (int)MetricCode.SolutionImport, 0, project.GUID);
             Mediator.Instance.NotifyColleagues(ViewModelMessages.ProjectCountChanged, null);
         }
 
