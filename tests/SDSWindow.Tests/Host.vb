@@ -307,12 +307,20 @@ Friend Module Host
 
     ''' <summary>
     ''' The middle of the rows where the tree's GetNodeAtPoint, which the drag handlers ask, finds the node: a
-    ''' node's Bounds can lag behind the tree's scrolling until it has painted.
+    ''' node's Bounds can lag behind the tree's scrolling until it has painted, and on a busy machine the tree
+    ''' may find it only once its pending layout and paint messages have run.
     ''' </summary>
     Private Function Middle(ByVal tree As TreeViewAdv, ByVal node As TreeNodeAdv) As Point
-        Dim x As Integer = node.Bounds.X + node.Bounds.Width \ 2
-        Dim rows As Integer() = Enumerable.Range(0, tree.ClientSize.Height).Where(Function(y) tree.GetNodeAtPoint(New Point(x, y), True) Is node).ToArray()
-        Return New Point(x, (rows.First() + rows.Last()) \ 2)
+        For attempt As Integer = 1 To 50
+            Dim x As Integer = node.Bounds.X + node.Bounds.Width \ 2
+            Dim rows As Integer() = Enumerable.Range(0, tree.ClientSize.Height).Where(Function(y) tree.GetNodeAtPoint(New Point(x, y), True) Is node).ToArray()
+            If rows.Length > 0 Then Return New Point(x, (rows.First() + rows.Last()) \ 2)
+            tree.EnsureVisible(node)
+            tree.Refresh()
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Next
+        Throw New InvalidOperationException("The tree shows no row for " & node.Text)
     End Function
 
     ''' <summary>
