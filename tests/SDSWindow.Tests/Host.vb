@@ -296,8 +296,6 @@ Friend Module Host
     Public Function DragNode(ByVal window As frmMain, ByVal source As TreeNodeAdv, ByVal target As TreeNodeAdv, ByVal keyState As Integer) As DragDropEffects
         Dim tree As TreeViewAdv = source.TreeView
         tree.SelectedNode = source
-        tree.EnsureVisible(target)
-        Application.DoEvents()
         Dim over As Point = tree.PointToScreen(Middle(tree, target))
         Dim drag As New DragEventArgs(New DataObject(source), keyState Or 1, over.X, over.Y, DragDropEffects.All, DragDropEffects.None)
         Invoke(tree, "OnDragOver", drag)
@@ -306,18 +304,18 @@ Friend Module Host
     End Function
 
     ''' <summary>
-    ''' The middle of the rows where the tree's GetNodeAtPoint, which the drag handlers ask, finds the node: a
-    ''' node's Bounds can lag behind the tree's scrolling until it has painted, and on a busy machine the tree
-    ''' may find it only once its pending layout and paint messages have run.
+    ''' The node scrolled into view, and the middle of the rows where the tree's GetNodeAtPoint, which the drag
+    ''' handlers ask, finds it: a node's Bounds can lag behind the tree's scrolling until it has painted, and on
+    ''' a busy machine the tree may find it only once its pending layout and paint messages have run.
     ''' </summary>
     Private Function Middle(ByVal tree As TreeViewAdv, ByVal node As TreeNodeAdv) As Point
         For attempt As Integer = 1 To 50
+            tree.EnsureVisible(node)
+            Application.DoEvents()
             Dim x As Integer = node.Bounds.X + node.Bounds.Width \ 2
             Dim rows As Integer() = Enumerable.Range(0, tree.ClientSize.Height).Where(Function(y) tree.GetNodeAtPoint(New Point(x, y), True) Is node).ToArray()
             If rows.Length > 0 Then Return New Point(x, (rows.First() + rows.Last()) \ 2)
-            tree.EnsureVisible(node)
             tree.Refresh()
-            Application.DoEvents()
             Threading.Thread.Sleep(20)
         Next
         Throw New InvalidOperationException("The tree shows no row for " & node.Text)
@@ -328,8 +326,6 @@ Friend Module Host
     ''' on the target's middle, the tree's DragOver and DragDrop get the node. The effect DragOver chose.
     ''' </summary>
     Public Function MouseDrop(ByVal tree As TreeViewAdv, ByVal target As TreeNodeAdv, ByVal dragged As TreeNodeAdv) As DragDropEffects
-        tree.EnsureVisible(target)
-        Application.DoEvents()
         Cursor.Position = tree.PointToScreen(Middle(tree, target))
         Dim drag As New DragEventArgs(New DataObject("Syncfusion.Windows.Forms.Tools.TreeNodeAdv", dragged), 1, Control.MousePosition.X, Control.MousePosition.Y, DragDropEffects.All, DragDropEffects.None)
         Invoke(tree, "OnDragOver", drag)
