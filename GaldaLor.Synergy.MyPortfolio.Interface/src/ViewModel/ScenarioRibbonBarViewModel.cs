@@ -443,12 +443,15 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
             newScenario.GUID = Guid.NewGuid().ToString();
 
             newScenario.Name = projectViewModel.CreateNewScenarioName(newScenario.Name, projectViewModel.Project, 1);
-            // The current plugin is asked to save before its model is wrapped for the new window.
+            // The current plugin is asked to save before its model is copied for the new window.
             this.ParentViewModel.RequestPluginSave();
             
-            // The new scenario's GUID becomes the model identifier, and LastChangeCount is set to
-            // 0.
-            var SavedModelAndSaver = new ModelAndSaver(this.ParentViewModel.ModelAndSaver.Model, this.ParentViewModel.ModelAndSaver.Saver);
+            // The current model is written under the new scenario's GUID and loaded back from
+            // there, so the copy gets a model and saver of its own and this window's model keeps
+            // its identifier and counters. The copy's model identifier is the new GUID, and its
+            // LastChangeCount is set to 0.
+            this.ParentViewModel.ModelAndSaver.Saver.Save(Guid.Parse(newScenario.GUID));
+            var SavedModelAndSaver = this.ParentViewModel.PersistsScenario.LoadScenario(Guid.Parse(newScenario.GUID));
 
             SavedModelAndSaver.Model.Identifier = Guid.Parse(newScenario.GUID);
             SavedModelAndSaver.Model.LastChangeCount = 0L;

@@ -112,6 +112,7 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         public Collection<string> LastSavedRequirements { get { return this.lastSavedRequirementGUIDs; } }
         public IPlugin CurrentPlugin { get { return this.currentPlugin; } private set { this.currentPlugin = value; } }
         public IPluginContext CurrentPluginContext { get { return this.pluginContext; } private set { this.pluginContext = value; } }
+        public IPersistScenarios PersistsScenario { get { return this.persistsScenario; } }
 
         /// <summary>
         /// Initializes a new instance of the ScenarioWindowViewModel class.
