@@ -57,9 +57,9 @@ namespace GaldaLor.Synergy.MyPortfolio.Interface.ViewModel
         {
             this.projectViewModel = selectedProject;
 
-            // The Attachment objects are shared with the project, but each view model is new, so
-            // checking items here leaves the project's own view models untouched.
-            this.AttachmentViewModels = new ObservableCollection<AttachmentViewModel>(this.projectViewModel.Attachments.Select(avm => new AttachmentViewModel(avm.Attachment, this.projectViewModel)));
+            // Each view model is new and wraps a copy of the project's Attachment, so checking or
+            // deselecting items here leaves the project's own view models and selection untouched.
+            this.AttachmentViewModels = new ObservableCollection<AttachmentViewModel>(this.projectViewModel.Attachments.Select(avm => new AttachmentViewModel(ObjectCopier.Clone(avm.Attachment), this.projectViewModel)));
 
             // The list must exist before this line and the next two, because all three iterate it.
             this.AttachmentViewModels.ToList().ForEach(avm => avm.IsSelected = false);
