@@ -365,6 +365,10 @@ namespace GaldaLor.Synergy.SEA.ReportEngine
                     SummaryInformation.NumberOfSnapMirror++;
                 if (volume.IsSnapVault)
                     SummaryInformation.NumberOfSnapVaultVolumes++;
+                if (volume.IsFlexCache)
+                    SummaryInformation.NumberOfFlexCacheVolumes++;
+                if (volume.IsSnapLock)
+                    SummaryInformation.NumberOfSnapLockVolumes++;
 
                 cellNumber++;
 

@@ -286,5 +286,20 @@ namespace SEA.Tests
             Assert.Equal("Not Used", At(report, "EfficiencyDashboard", "J54").StringCellValue);
             Assert.Equal(0.5 / 1024, At(report, "EfficiencyDashboard", "J52").NumericCellValue);
         }
+
+        [Fact]
+        public void FlexCache_and_SnapLock_volumes_count_on_the_stickiness_sheet_like_the_other_volume_kinds()
+        {
+            AddThroughWizard("sea1.txt", "sea2.txt");
+            var sea1 = grid.StorageSystems.Single(s => s.HostName == "sea1");
+            sea1.Volumes.Single(v => v.Name == "vol1").IsFlexCache = true;
+            sea1.Volumes.Single(v => v.Name == "vol2").IsSnapLock = true;
+
+            var report = Read(Generate("Acme", 0.15, 1.218));
+            // Four volumes on the two controllers: one FlexCache, one SnapLock, as the controller sheet shows them.
+            Assert.Equal("YES", At(report, "EfficiencyData-700000101", "S14").StringCellValue);
+            Assert.Equal("1 of 4 volumes (25%)", At(report, "Software Stickiness", "F29").StringCellValue);
+            Assert.Equal("1 of 4 volumes (25%)", At(report, "Software Stickiness", "L30").StringCellValue);
+        }
     }
 }
