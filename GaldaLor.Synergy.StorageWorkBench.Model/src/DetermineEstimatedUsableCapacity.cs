@@ -48,7 +48,9 @@ namespace GaldaLor.Synergy.StorageWorkBench.Model
                 raidGroupCount++;
             }
 
-            int baseRaid1PartitionCount = 
+            // Only a single group asks for the controller count, so a system with no bound
+            // platform yet can still be estimated over several groups.
+            int baseRaid1PartitionCount = raidGroupCount != 1 ? raidGroupCount :
                 system.BoundPlatformIfKnown.PlatformModelRow.GetControllerCount();
 
 

@@ -127,6 +127,19 @@ namespace StorageWorkBenchModel.Tests
         }
 
         [Fact]
+        public void Estimated_usable_capacity_of_several_groups_needs_no_bound_platform()
+        {
+            var model = NewModel();
+            var system = HaPair(model);
+            var sas = Drive("X291A");
+            new RaidPolicy { StorageSystem = system, Model = model }.SetCustomLimitOnRaidSizeByDriveType(sas.GetDriveClass(), 16);
+            system.BoundPlatformIfKnown = null;
+
+            // 40 drives in groups of 16 make three groups, which need no controller count from the platform.
+            Assert.Equal(6, DetermineEstimatedUsableCapacity.CalculateEstimatedUsableCapacity(sas, 40, system).DriveCountSummary.ParityCount);
+        }
+
+        [Fact]
         public void Spare_status_falls_as_spares_are_taken_away()
         {
             var model = NewModel();
