@@ -21,9 +21,7 @@ namespace GaldaLor.Synergy.Core.ModelSupport
         /// A HashSet keeps each item once and has no order, so enumeration order is unspecified and
         /// adding an item already present changes nothing.
         /// </summary>
-        [NonSerialized]
         private readonly HashSet<T> contents;
-        [NonSerialized]
         private readonly Predicate<T> matches;
 
         public IndexOf(Predicate<T> criterion)

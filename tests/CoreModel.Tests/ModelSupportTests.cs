@@ -3,7 +3,9 @@ using System.Collections.Generic;
 using System.Collections.ObjectModel;
 using System.Collections.Specialized;
 using System.ComponentModel;
+using System.IO;
 using System.Linq;
+using System.Runtime.Serialization.Formatters.Binary;
 using GaldaLor.Synergy.Core.Interfaces;
 using GaldaLor.Synergy.Core.ModelSupport;
 using Xunit;
@@ -141,6 +143,23 @@ namespace CoreModel.Tests
             restored.Shelf = new Shelf { Model = model };
 
             Assert.Same(model, restored.Model);
+        }
+
+        [Fact]
+        public void An_index_keeps_its_contents_and_criterion_through_serialization()
+        {
+            var index = new IndexOf<string>(s => s.Length > 1);
+            index.Add("ab");
+            var formatter = new BinaryFormatter();
+            using (var stream = new MemoryStream())
+            {
+                formatter.Serialize(stream, index);
+                stream.Position = 0;
+                var copy = (IndexOf<string>)formatter.Deserialize(stream);
+                copy.Add("c");
+
+                Assert.Equal(new[] { "ab" }, copy);
+            }
         }
 
         [Fact]
