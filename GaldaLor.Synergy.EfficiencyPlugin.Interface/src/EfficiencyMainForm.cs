@@ -72,6 +72,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
                         try
                         {
                             System.Runtime.Serialization.IFormatter formatter = new System.Runtime.Serialization.Formatters.Binary.BinaryFormatter();
+                            formatter.Binder = new SerializedEngineBinder();
                             EfficiencyEngine = (EfficiencyEngine)formatter.Deserialize(memoryStream);
                         }
                         finally
@@ -527,6 +528,42 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Interface
             }
 
             return assemblyEntry;
+        }
+
+        /// <summary>
+        /// Binds only the types that a serialized engine holds: those of the engine's assembly and
+        /// the framework's collections, comparers and delegate holders that its fields use. Any
+        /// other type in the data node stops the read before an object of it is built.
+        /// </summary>
+        private sealed class SerializedEngineBinder : System.Runtime.Serialization.SerializationBinder
+        {
+            private static readonly Type[] frameworkTypes =
+            {
+                typeof(System.Collections.Generic.List<>), typeof(System.Collections.Generic.Dictionary<,>),
+                typeof(System.Collections.Generic.KeyValuePair<,>),
+                typeof(object).Assembly.GetType("System.Collections.Generic.GenericEqualityComparer`1"),
+                typeof(object).Assembly.GetType("System.Collections.Generic.EnumEqualityComparer`1"),
+                typeof(object).Assembly.GetType("System.Collections.Generic.ObjectEqualityComparer`1"),
+                typeof(object).Assembly.GetType("System.DelegateSerializationHolder"),
+                typeof(object).Assembly.GetType("System.DelegateSerializationHolder+DelegateEntry"),
+                typeof(object).Assembly.GetType("System.Reflection.MemberInfoSerializationHolder")
+            };
+
+            public override Type BindToType(string assemblyName, string typeName)
+            {
+                Type type = Type.GetType(typeName + ", " + assemblyName);
+                if (type == null || !IsAllowed(type))
+                    throw new System.Runtime.Serialization.SerializationException("The serialized data holds a type that is not part of an engine: " + typeName);
+                return type;
+            }
+
+            private static bool IsAllowed(Type type)
+            {
+                if (type.Assembly == typeof(EfficiencyEngine).Assembly || type.IsPrimitive || type == typeof(string))
+                    return true;
+                return Array.IndexOf(frameworkTypes, type.IsGenericType ? type.GetGenericTypeDefinition() : type) >= 0
+                    && Array.TrueForAll(type.GetGenericArguments(), IsAllowed);
+            }
         }
         #endregion
     }
