@@ -1,8 +1,8 @@
 /*
  * Sizes the mailbox data portion of a mail use case with the same structure as the log workload
  * but with its own coefficients per quota. The growth-adjusted DataSize_GiB feeds generic
- * reporting. DeriveMediaRequirementForVendorForSite bypasses the generic deriver and returns the
- * bare formula result as the whole requirement, on SATA with RAID-DP, for whichever site is passed.
+ * reporting. DeriveMediaRequirementForVendorForSite bypasses the generic deriver and returns that
+ * DataSize_GiB as the whole requirement, on SATA with RAID-DP, for whichever site is passed.
  */
 using System;
 
@@ -48,9 +48,9 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
                 throw new NotImplementedException();
             }
 
-            // All non-data parts are zero, so the requirement's total equals the basic size.
+            // All non-data parts are zero, so the requirement's total equals the grown data size.
             var size = new MediaRequirementSize_GiB {
-                DataSize_GiB = CalculateBasicSize_GiB(), BenefitFromDeDup_GiB = 0,
+                DataSize_GiB = this.DataSize_GiB, BenefitFromDeDup_GiB = 0,
                 BenefitFromCompression_GiB = 0, BenefitFromDedupAndCompression_GiB = 0, CloneCost_GiB = 0, FreeSpace_GiB = 0, SnapshotCost_GiB = 0
             };
 

@@ -1,8 +1,8 @@
 /*
  * Sizes the log portion of a mail use case from a fixed per-thousand-users formula that depends
  * only on the mail quota and the daily snapshot retention count. DataSize_GiB multiplies that
- * figure by 1024 and then applies annual growth. The per-site requirement uses the unmultiplied
- * figure with no savings, snapshot or free-space parts, on SATA drives with RAID-DP.
+ * figure by 1024 and then applies annual growth. The per-site requirement uses that DataSize_GiB
+ * with no savings, snapshot or free-space parts, on SATA drives with RAID-DP.
  */
 using System;
 
@@ -55,7 +55,7 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Logic {
             }
 
             var size = new MediaRequirementSize_GiB {
-                DataSize_GiB = CalculateBasicSize_GiB(),
+                DataSize_GiB = this.DataSize_GiB,
                 BenefitFromDeDup_GiB = 0, CloneCost_GiB = 0, FreeSpace_GiB = 0, SnapshotCost_GiB = 0
             };
 

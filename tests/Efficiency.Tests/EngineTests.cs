@@ -82,6 +82,17 @@ namespace Efficiency.Tests
         }
 
         [Fact]
+        public void A_mail_use_case_asks_each_site_for_its_data_and_logs_in_GiB_grown_to_the_year()
+        {
+            var mail = new ExchangeUseCase("Mail") { UserCount = 5000, MailQuota_MiB = 1024 };
+            var requirements = new MediaDerivationEngine(new GaldaLorVendor(), new IUseCase[] { mail }).YieldMediaRequirementsForYear(2).ToList();
+            Assert.Contains(requirements, r => r.AtomicWorkload is ExchangeDataAtomicWorkload);
+            Assert.Contains(requirements, r => r.AtomicWorkload is ExchangeLogAtomicWorkload);
+            // 5000 users with a 1 GiB quota hold about 15 TiB of mailboxes and snapshots, grown 20% a year.
+            Assert.All(requirements, r => Assert.Equal(r.AtomicWorkload.DataSize_GiB, r.Size_GiB.Total_GiB));
+        }
+
+        [Fact]
         public void A_second_use_case_of_the_same_name_is_refused()
         {
             var engine = EngineWith("Database");
