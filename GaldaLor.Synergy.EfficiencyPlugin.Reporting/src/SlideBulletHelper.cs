@@ -81,11 +81,12 @@ namespace GaldaLor.Synergy.EfficiencyPlugin.Reporting
                 var maker = new Func<string, int, Paragraph>((text, level) =>
                     MakeBulletParagraphGivenTemplates(targetParagraph, targetPortion, text, level));
 
-                // Bullets are appended after all existing paragraphs, and only then is the
-                // placeholder paragraph removed. For paragraphs [P, X] with bullets a and b, the
-                // result is [X, a, b].
+                // Bullets are inserted in order right after the placeholder paragraph, and only
+                // then is the placeholder paragraph removed. For paragraphs [P, X] with bullets a
+                // and b, the result is [a, b, X].
+                int position = index;
                 foreach (var p in Bullets.SelectMany(b => b.MakeFlatConcrete(maker)))
-                    paragraphs.Add(p);
+                    paragraphs.Insert(++position, p);
 
                 paragraphs.RemoveAt(index);
 

@@ -61,5 +61,25 @@ namespace Efficiency.Tests
             var slide = new SlideExporter("StorEffTemplate.ppt", null).Presentation.FindSlidesContainingText("<_ChartName>").First();
             Assert.False(slide.SetBullets("<_UseCaseOptions>", new[] { "Option" }));
         }
+
+        [Fact]
+        public void Bullets_take_the_place_of_their_placeholder_ahead_of_the_text_after_it()
+        {
+            // Through the reporting helper and through the plug-in utility's own.
+            var setters = new System.Func<Aspose.Slides.Slide, bool>[] {
+                slide => slide.SetBullets("<_UseCaseOptions>", new[] { "Size", "Growth" }),
+                slide => com.galdalor.pelnevan.synergy.plugin.util.aspose.AsposeSlidesUtil.Instance.SetSlideBullets(slide, "<_UseCaseOptions>", new System.Collections.Generic.List<string> { "Size", "Growth" }) };
+            foreach (var setBullets in setters)
+            {
+                var slide = new SlideExporter("StorEffTemplate.ppt", null).Presentation.FindSlidesContainingText("<_UseCaseOptions>").First();
+                var paragraphs = slide.Shapes.Cast<Aspose.Slides.Shape>().Select(s => s.TextFrame?.Paragraphs)
+                                      .First(p => p != null && p.GetPortions().Any(r => r.Text == "<_UseCaseOptions>"));
+                var after = new Aspose.Slides.Paragraph(paragraphs[0]);
+                after.Portions[0].Text = "Footnote";
+                paragraphs.Add(after);
+                Assert.True(setBullets(slide));
+                Assert.Equal(new[] { "Size", "Growth", "Footnote" }, paragraphs.GetPortions().Select(r => r.Text));
+            }
+        }
     }
 }

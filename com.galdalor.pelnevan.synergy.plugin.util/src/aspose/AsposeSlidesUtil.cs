@@ -209,6 +209,7 @@ namespace com.galdalor.pelnevan.synergy.plugin.util.aspose {
                     if (para.Portions != null)  {
                         foreach(Portion portion in para.Portions) {
                             if (portion.Text.CompareTo(strPlaceholder) == 0) {
+                                int position = i;
                                 foreach(string strNewPara in lstBullets) {
                                     short  hdepth = 0;
                                     // Leading tabs set the bullet depth and are stripped from the
@@ -219,15 +220,15 @@ namespace com.galdalor.pelnevan.synergy.plugin.util.aspose {
                                     Paragraph pnew  = new Paragraph(para);
                                     pnew.Depth      = hdepth;
                                     pnew.Portions.Clear();
-                                    // New paragraphs are appended at the end of the frame in list
-                                    // order, not at the placeholder's position.
-                                    frame.Paragraphs.Add(pnew);
+                                    // New paragraphs go in list order right after the placeholder's
+                                    // paragraph, so they take its position once it is removed.
+                                    frame.Paragraphs.Insert(++position, pnew);
 
                                     Portion portNew = new Portion(strValue);
                                     pnew.Portions.Add(portNew);
                                 }
-                                // The placeholder paragraph is removed only after all adds, while
-                                // index i still points at it; returning at once means the loops
+                                // The placeholder paragraph is removed only after all inserts, which
+                                // all go after it, so index i still points at it; returning at once means the loops
                                 // never continue over the collections just changed.
                                 frame.Paragraphs.RemoveAt(i);
                                 return true;

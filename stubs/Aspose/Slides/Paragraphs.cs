@@ -24,6 +24,15 @@ namespace Aspose.Slides
             body.AppendChild(paragraph.Element);
         }
 
+        /// <summary>Puts the paragraph at index, moving the one there and those after it down; at Count it adds it at the end.</summary>
+        public void Insert(int index, Paragraph paragraph)
+        {
+            if (index < Count)
+                body.InsertBefore(paragraph.Element, body.Elements<A.Paragraph>().ElementAt(index));
+            else
+                Add(paragraph);
+        }
+
         public void RemoveAt(int index)
         {
             body.Elements<A.Paragraph>().ElementAt(index).Remove();
