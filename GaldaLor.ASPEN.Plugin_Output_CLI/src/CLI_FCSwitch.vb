@@ -168,7 +168,10 @@ Module CLI_FCSwitch
             If helper.IsBrocadeSwitch(zonedr.SwitchID) Then
                 tempstr = "zonecreate " & Chr(34) & zonedr.Name & Chr(34) & ", " & Chr(34)
             ElseIf helper.IsCiscoSwitch(zonedr.SwitchID) Then
-                tempstr = "zone name " & zonedr.Name & "vsan "
+                ' The zone is declared in the VSAN of its first member, as GetVSAN finds it (VSAN 1
+                ' for a zone with no members); the design check flags a zone spanning VSANs.
+                Dim zonemembers() As CalreRix.FilerDataSet.ZoneMemberRow = FilerDS.ZoneMember.Select("ZoneID = " & zonedr.ZoneID)
+                tempstr = "zone name " & zonedr.Name & " vsan " & If(zonemembers.Length = 0, 1, helper.GetVSAN(zonemembers(0).MemberID, zonemembers(0).MemberType))
                 print_to_file(FileName, tempstr)
             End If
 

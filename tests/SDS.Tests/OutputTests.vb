@@ -106,7 +106,8 @@ Public Class OutputTests
                  ' Both VSANs get their interfaces inside one vsan database block.
                  Dim config As String() = File.ReadAllLines(OutputDir("Acme", "CLISan", "CLI", "mds1_switchconfig.txt"))
                  Assert.Equal({"vsan 10 interface fc1/1", "vsan 20", "vsan 20 interface fc1/2", "exit"}, config.SkipWhile(Function(l) l <> "vsan 10 interface fc1/1").Take(4))
-                 Assert.Contains("member fcalias SRV_host1_hba0", File.ReadAllLines(OutputDir("Acme", "CLISan", "CLI", "mds1_zoning.txt")))
+                 ' The zone is declared in its member's VSAN.
+                 Assert.Equal({"conf t", "zone name z1 vsan 10", "member fcalias SRV_host1_hba0", "exit", "end"}, File.ReadAllLines(OutputDir("Acme", "CLISan", "CLI", "mds1_zoning.txt")))
              End Sub)
     End Sub
 
