@@ -327,10 +327,10 @@ Public Class UserControl_NFS
 
         newRow.FilerID = Me.ComboBox_Controller.SelectedValue
         newRow.VolumeID = Me.ComboBox_Volume.SelectedValue
-        ' An empty qtree, other path or export string leaves that column as it was: unset on a new
-        ' row, unchanged on an edited one.
-        If Not Me.Qtree = "" Then newRow.QtreeID = Me.ComboBox_Qtree.SelectedValue
-        If Not Me.OtherPath = "" Then newRow.Path = Me.OtherPath
+        ' An empty qtree or other path stores the column's default (-1, ""), so an edited export
+        ' drops the qtree and path it had. An empty export string leaves that column as it was.
+        If Not Me.Qtree = "" Then newRow.QtreeID = Me.ComboBox_Qtree.SelectedValue Else newRow.QtreeID = -1
+        If Not Me.OtherPath = "" Then newRow.Path = Me.OtherPath Else newRow.Path = ""
         If Not Me.Export = "" Then newRow.ExportString = Me.Export
         If currentRecordID < 0 Then
             Me.FilerDS.NFSExport.AddNFSExportRow(newRow)

@@ -57,6 +57,40 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
+    Public Sub ExportOpenedAgainAndSavedWithoutItsQtreeAndPathKeepsNeither()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "Exports")
+                     AddVolume(window, "fas1", "aggr1", "home", 100)
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1", "home"), "MenuHandler_Add_Qtree")
+                     Find(Of UserControl_Qtree)(window, "UserControl_QtreeEditor").QtreeName = "q1"
+                     Find(Of Button)(Find(Of Control)(window, "UserControl_QtreeEditor"), "Button_Save").PerformClick()
+                     Dim nfs As UserControl_NFS = ShowEditor(Of UserControl_NFS)(window, "UserControl_NFS1")
+                     nfs.Controller = "fas1"
+                     nfs.Volume = "home"
+                     nfs.Qtree = "q1"
+                     nfs.OtherPath = "data"
+                     nfs.Export = "rw=db1"
+                     Find(Of Button)(nfs, "Button_Save").PerformClick()
+                     Dim export As FilerDataSet.NFSExportRow = Design(window).FilerDS.NFSExport.Single()
+                     Assert.Equal("/vol/home/q1/data", export.expFullPath)
+                     ' Opened from the grid, its qtree and path cleared, saved: the export is the volume's.
+                     Dim grid As DataGridView = Find(Of DataGridView)(nfs, "DataGridView1")
+                     grid.Rows(0).Selected = True
+                     Invoke(nfs, "DataGridView1_DoubleClick", grid, EventArgs.Empty)
+                     Assert.Equal("/vol/home/q1/data", nfs.FullPath)
+                     nfs.Qtree = ""
+                     nfs.OtherPath = ""
+                     Find(Of Button)(nfs, "Button_Save").PerformClick()
+                     Assert.Equal("/vol/home", export.expFullPath)
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OptionsAreAddedOnceAndCopiedToThePartner()
         OnUi(Sub()
                  Dim window As frmMain = StartWindow()
