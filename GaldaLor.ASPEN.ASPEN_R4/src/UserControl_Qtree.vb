@@ -257,8 +257,8 @@ Partial Public Class UserControl_Qtree
             _row.AcceptChanges()
             ' Renaming a qtree that is a mirror or vault destination also renames the destination
             ' stored in that relationship.
-            If _row.SnapMirrorId > -1 Then helper.UpdateSnapMirrorDestQtreeName(_row.SnapMirrorId, _row.Name)
-            If _row.SnapVaultId > -1 Then helper.UpdateSnapVaultDestQtreeName(_row.SnapVaultId, _row.Name)
+            If Not _row.IsSnapMirrorIdNull AndAlso _row.SnapMirrorId > -1 Then helper.UpdateSnapMirrorDestQtreeName(_row.SnapMirrorId, _row.Name)
+            If Not _row.IsSnapVaultIdNull AndAlso _row.SnapVaultId > -1 Then helper.UpdateSnapVaultDestQtreeName(_row.SnapVaultId, _row.Name)
 
             CurrentRecordID = _row.QtreeID
             UpdateSaveButton(Button_Save, SaveMode.Update, "")
@@ -546,8 +546,8 @@ Partial Public Class UserControl_Qtree
                 Me.QtreeName = e.FormattedValue
 
                 'Rename any existing snapshot to reflect new qtree name
-                If _tmpQtreeRow.SnapMirrorId > -1 Then helper.UpdateSnapMirrorDestQtreeName(_tmpQtreeRow.SnapMirrorId, Me.QtreeName)
-                If _tmpQtreeRow.SnapVaultId > -1 Then helper.UpdateSnapVaultDestQtreeName(_tmpQtreeRow.SnapVaultId, Me.QtreeName)
+                If Not _tmpQtreeRow.IsSnapMirrorIdNull AndAlso _tmpQtreeRow.SnapMirrorId > -1 Then helper.UpdateSnapMirrorDestQtreeName(_tmpQtreeRow.SnapMirrorId, Me.QtreeName)
+                If Not _tmpQtreeRow.IsSnapVaultIdNull AndAlso _tmpQtreeRow.SnapVaultId > -1 Then helper.UpdateSnapVaultDestQtreeName(_tmpQtreeRow.SnapVaultId, Me.QtreeName)
             End If
 
 

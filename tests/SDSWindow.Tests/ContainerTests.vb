@@ -85,6 +85,33 @@ Public Class ContainerTests
     End Sub
 
     <Fact>
+    Public Sub QtreeWithoutMirrorAndVaultIdsIsSavedAfterAnEdit()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "QtreeIds")
+                     AddVolume(window, "fas1", "aggr1", "vol1", 100)
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1", "vol1"), "MenuHandler_Add_Qtree")
+                     Dim qtrees As UserControl_Qtree = Find(Of UserControl_Qtree)(window, "UserControl_QtreeEditor")
+                     qtrees.QtreeName = "q1"
+                     Find(Of Button)(qtrees, "Button_Save").PerformClick()
+                     ' No mirror or vault ID, as a design file written without those columns reads.
+                     Dim q1 As FilerDataSet.QtreeRow = Design(window).FilerDS.Qtree.Single()
+                     q1.SetSnapMirrorIdNull()
+                     q1.SetSnapVaultIdNull()
+                     Dim grid As DataGridView = Find(Of DataGridView)(qtrees, "DataGridView_Qtree")
+                     grid.Rows(0).Selected = True
+                     Invoke(qtrees, "DataGridView_Qtree_CellDoubleClick", grid, New DataGridViewCellEventArgs(0, 0))
+                     qtrees.QtreeName = "q2"
+                     Find(Of Button)(qtrees, "Button_Save").PerformClick()
+                     Assert.Equal("q2", q1.Name)
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub IgroupWhoseControllerAloneIsChangedIsSavedOnTheOtherController()
         OnUi(Sub()
                  Dim window As frmMain = StartWindow()
