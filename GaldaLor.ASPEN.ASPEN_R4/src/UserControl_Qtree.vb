@@ -176,8 +176,8 @@ Partial Public Class UserControl_Qtree
 
     ''' <summary>
     ''' Each setter fires its control's change handler, so UpdateMe runs several times during the
-    ''' reset. The final UpdateSaveButton and SetStatus calls settle the form in Add state once
-    ''' CurrentRecordID is -1.
+    ''' reset. The final UpdateSaveButton, SetStatus and SetDisabledForDestination calls settle the
+    ''' form in Add state once CurrentRecordID is -1, unlocking the fields of a loaded existing qtree.
     ''' </summary>
     Private Sub clearform()
         'Clears all data entry fields
@@ -193,6 +193,7 @@ Partial Public Class UserControl_Qtree
         CurrentRecordID = -1
         UpdateSaveButton(Button_Save, SaveButtonMode, "")
         SetStatus()
+        SetDisabledForDestination(True)
 
 
     End Sub
@@ -390,8 +391,9 @@ Partial Public Class UserControl_Qtree
 
         SetStatus()
 
-        'Disable new qtree creations on snapmirror or snapvault destinations.
-        SetDisabledForDestination(True)
+        'Disable new qtree creations on snapmirror or snapvault destinations. A loaded existing
+        'object keeps its fields locked, as Populate left them.
+        SetDisabledForDestination(CurrentRecordID < 0 OrElse Not FilerDS.Qtree.FindByQtreeID(CurrentRecordID).ExistingObject)
     End Sub
     
     ''' <summary>

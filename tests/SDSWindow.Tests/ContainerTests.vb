@@ -85,6 +85,33 @@ Public Class ContainerTests
     End Sub
 
     <Fact>
+    Public Sub ExistingQtreeStaysLockedWhenItsSecurityStyleChanges()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     BuildPair(window, "QtreeLock")
+                     AddVolume(window, "fas1", "aggr1", "vol1", 100)
+                     StorageMenu(window, StorageNode(window, "fas1", "aggr1", "vol1"), "MenuHandler_Add_Qtree")
+                     Dim qtrees As UserControl_Qtree = Find(Of UserControl_Qtree)(window, "UserControl_QtreeEditor")
+                     qtrees.QtreeName = "q1"
+                     Find(Of Button)(qtrees, "Button_Save").PerformClick()
+                     ' Marked as on the system already, as an ASUP import does, and opened from the grid.
+                     Design(window).FilerDS.Qtree.Single().ExistingObject = True
+                     Dim grid As DataGridView = Find(Of DataGridView)(qtrees, "DataGridView_Qtree")
+                     grid.Rows(0).Selected = True
+                     Invoke(qtrees, "DataGridView_Qtree_CellDoubleClick", grid, New DataGridViewCellEventArgs(0, 0))
+                     qtrees.SecurityStyle = "ntfs"
+                     Assert.Equal({False, False, False}, {Find(Of TextBox)(qtrees, "TextBox_QtreeName").Enabled, Find(Of ComboBox)(qtrees, "ComboBox_Controller").Enabled, Find(Of ComboBox)(qtrees, "ComboBox_Volume").Enabled})
+                     ' Clear starts a new qtree with the fields open again.
+                     Find(Of Button)(qtrees, "Button_Clear").PerformClick()
+                     Assert.Equal({True, True, True}, {Find(Of TextBox)(qtrees, "TextBox_QtreeName").Enabled, Find(Of ComboBox)(qtrees, "ComboBox_Controller").Enabled, Find(Of ComboBox)(qtrees, "ComboBox_Volume").Enabled})
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub QtreeWithoutMirrorAndVaultIdsIsSavedAfterAnEdit()
         OnUi(Sub()
                  Dim window As frmMain = StartWindow()
