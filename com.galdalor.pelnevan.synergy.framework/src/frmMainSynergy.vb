@@ -224,8 +224,15 @@ Public Class frmMainSynergy
                 Return
             End If
             bDirValidation = False
-            ' Tag and title are updated before the file is written, so the window names the new
-            ' file even if the window was already open.
+            ' An open portfolio is closed first, as Close does (its unsaved changes are offered for
+            ' saving), so ShowMyPortfolio below loads the new file instead of keeping the old tree.
+            ' Cancelling that question cancels New.
+            If modCommon.CounterProject > 0 Then
+                myPortfolioProject.Close()
+                If Not myPortfolioProject.IsDisposed Then Return
+            End If
+            ' Tag and title are updated before the file is written; ShowMyPortfolio sets them
+            ' again when it loads the file.
             myPortfolioProject.Tag = strPathName
             myPortfolioProject.Text = "My Portfolio -- " & myPortfolioProject.Tag
             Dim myPortfolioRoot As com.galdalor.pelnevan.synergy.pluginAPI.MyPortfolioRoot = com.galdalor.pelnevan.synergy.pluginAPI.MyPortfolioNodeFactory.Instance.createNewPortfolio()
@@ -253,8 +260,7 @@ Public Class frmMainSynergy
                 Call settings.save()
             End If
 
-            ' The path is applied only when no portfolio has been loaded in this session.
-            ' Otherwise the existing window is just re-shown.
+            ' No portfolio is loaded any more, so the path is applied and the new file loaded.
             ShowMyPortfolio(strPathName)
             Me.Refresh()
 

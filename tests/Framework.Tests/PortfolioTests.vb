@@ -66,6 +66,31 @@ Public Class PortfolioTests
     End Sub
 
     ''' <summary>
+    ''' New while a portfolio is open: the window shows the new, empty file, and Save writes that
+    ''' instead of the old tree.
+    ''' </summary>
+    <Fact>
+    Public Sub NewPortfolioReplacesTheOpenOne()
+        OnUi(Sub()
+                 Dim frm As frmMainSynergy = OpenMainWindow()
+                 ClickMenu(frm, "MyPortfolioToolStripMenuItem")
+                 answerName("Add Project Folder", "Old Folder")
+                 ClickMenu(frmProjects.Instance, "btnNewFolder")
+                 Dim strNew As String = Path.Combine(TempDir, "New.clv")
+                 Dialogs.Answers("Create New Synergy 'My Portfolio' As") = Sub(f)
+                                                                              f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = strNew
+                                                                              f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                                                                          End Sub
+                 Dialogs.Answer("My Portfolio", DialogResult.No)
+                 ClickMenu(frm, "NewPortfolioToolStripMenuItem")
+                 Assert.Equal("My Portfolio -- " & strNew, frmProjects.Instance.Text)
+                 Assert.Equal(1, treeLabels().Length)
+                 ClickMenu(frm, "SavePortfolioToolStripMenuItem1")
+                 Assert.DoesNotContain("Old Folder", modXmlUtil.Load_Zipped_XML(strNew).OuterXml)
+             End Sub)
+    End Sub
+
+    ''' <summary>
     ''' A second start hands its command line to the running program (the loader's controller raises
     ''' StartupNextInstance); the .clv named there is imported into the open portfolio.
     ''' </summary>
