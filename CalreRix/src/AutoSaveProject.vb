@@ -20,15 +20,20 @@ Public Class AutoSaveProject
     Private thread As Threading.Thread
     Private SaveFileName As String
     ''' <summary>
-    ''' Live dataset stored by AutoSave; CheckIsProjectUpdated compares against it and SaveFile
-    ''' writes it.
+    ''' Live dataset stored by AutoSave, and before each comparison a copy of it taken on the UI
+    ''' thread; CheckIsProjectUpdated compares against it and SaveFile writes it.
     ''' </summary>
     Private filerDS As FilerDataSet
     Dim myproject As SDSProject
+    ''' <summary>
+    ''' The thread that calls AutoSave, the UI thread that edits the dataset.
+    ''' </summary>
+    Private uiContext As Threading.SynchronizationContext
 
     Sub AutoSave(ByVal sdsProject As SDSProject)
         filerDS = sdsProject.FilerDS
         myproject = sdsProject
+        uiContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())
         thread = New Threading.Thread(AddressOf AutoSaveThread)
         thread.Start()
     End Sub
@@ -41,6 +46,9 @@ Public Class AutoSaveProject
             If Not myproject Is Nothing Then
                 SaveFileName = ASPEN_Util.GenerateSaveFilePath(ASPEN_Settings("OutputPath"), myproject.CustomerName, myproject.ProjectName, "")
                 If Not RunImmediate Then
+                    ' The dataset is not safe to read while the UI thread edits it, so the
+                    ' comparison and the write read a copy taken there between edits.
+                    uiContext.Send(Sub(state) filerDS = myproject.FilerDS.Copy(), Nothing)
                     If isProjectUpdated(SaveFileName) Then
                         Save_ASPEN_File(SaveFileName)
                     End If
@@ -138,10 +146,10 @@ Public Class AutoSaveProject
         End Try
     End Sub
     ''' <summary>
-    ''' Returns True at the first difference between the saved dataset FilerDS2 and the live
-    ''' filerDS: first any table whose row counts differ, then any row whose key match has a column
-    ''' with a different text value. Tables are looked up in the live dataset by name, and a saved
-    ''' row with no key match counts as a difference.
+    ''' Returns True at the first difference between the saved dataset FilerDS2 and the copy of the
+    ''' live dataset in filerDS: first any table whose row counts differ, then any row whose key
+    ''' match has a column with a different text value. Tables are looked up in the copy by name,
+    ''' and a saved row with no key match counts as a difference.
     ''' </summary>
     Private Function CheckIsProjectUpdated(ByVal FilerDS2 As System.Data.DataSet) As Boolean
         For Each tbl As System.Data.DataTable In FilerDS2.Tables()

@@ -140,4 +140,39 @@ Public Class ProjectTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AutosaveTakesNoCopyInTheMiddleOfAnEdit()
+        Dim proj As SDSProject = Nothing
+        Dim strCopy As String = Nothing
+        Dim auto As New AutoSaveProject()
+        SDS_Globals.ASPEN_Settings("OptionAutoSaveProjectIntervals") = 0
+        Try
+            OnUi(Sub()
+                     proj = NewProject("Acme", "Midway")
+                     proj.Save_Project_File(SaveFile(proj))
+                     strCopy = Path.Combine(Path.GetDirectoryName(ASPEN_Util.FixFileName(SaveFile(proj))), "RecentSaveFiles", "Acme_Midway_AutoGenerate.ads")
+                     ' Started on the UI thread, as the SDS window starts it.
+                     auto.AutoSave(proj)
+                 End Sub)
+            Threading.Thread.Sleep(500)
+            Dim bWrittenMidway As Boolean = True
+            OnUi(Sub()
+                     ' One edit in two steps: no copy is to be written between them.
+                     proj.FilerDS.Aggregate(0).Name = "aggr_renamed"
+                     Threading.Thread.Sleep(2000)
+                     bWrittenMidway = File.Exists(strCopy)
+                     proj.FilerDS.FlexVol(0).Name = "vol_renamed"
+                 End Sub)
+            Assert.False(bWrittenMidway)
+            Dim sw As Stopwatch = Stopwatch.StartNew()
+            While Not File.Exists(strCopy) AndAlso sw.ElapsedMilliseconds < 20000
+                Threading.Thread.Sleep(100)
+            End While
+            Assert.True(File.Exists(strCopy))
+        Finally
+            auto.CloseAutoSave()
+            SDS_Globals.ASPEN_Settings("OptionAutoSaveProjectIntervals") = 1
+        End Try
+    End Sub
+
 End Class
