@@ -53,7 +53,7 @@ namespace GaldaLor.eSOW.DataAccessComponent
         public static string AssumptionTable = "vw_tmpSES_Assumption";
         public static string SubtaskJunctionTable = "vw_tmpSES_SubTask_Foreign_Languages";
         public static string TaskJunctionTable = "vw_tmpSES_Task_Foreign_Languages";
-        public static string DeliverablesJunctionTable = "";
+        public static string DeliverablesJunctionTable = "vw_tmpSES_Deliverable_Foreign_Languages";
     }
 }
 
