@@ -3,8 +3,8 @@
  * long-running code check it for cancellation. The caller calls SetupAndShow once, then
  * ShowInProgress repeatedly from its own loop on the UI thread, then Finish. While the form is
  * registered as an application message filter, the DoEvents pumping dispatches only paint messages
- * and messages sent to this form. Cancellation reaches the caller as an exception thrown from
- * ShowInProgress.
+ * and messages sent to this form or its Cancel button. Cancellation reaches the caller as an
+ * exception thrown from ShowInProgress.
  */
 using System;
 using System.ComponentModel;
@@ -30,6 +30,7 @@ namespace GaldaLor.eSOW
         private System.Windows.Forms.Label label1;
         private System.Windows.Forms.Timer tmrProgress;
         private ProgressBarAdv pbProgress;
+        private System.Windows.Forms.Button eCancel;
 
         public ShowProgress()
         {
@@ -101,10 +102,10 @@ namespace GaldaLor.eSOW
         public bool PreFilterMessage(ref Message m)
         {
             bool mypaint = m.Msg == WM_PAINT;
-            bool showpaint = Visible && m.HWnd == Handle;
+            bool showpaint = Visible && (m.HWnd == Handle || m.HWnd == eCancel.Handle);
             bool paint = mypaint || showpaint;
             // Returning true discards the message, so every non-paint message aimed at another
-            // window is dropped while the filter is registered.
+            // window than this form and its Cancel button is dropped while the filter is registered.
             return !paint;
         }
 
@@ -142,6 +143,7 @@ namespace GaldaLor.eSOW
             this.label1 = new System.Windows.Forms.Label();
             this.tmrProgress = new System.Windows.Forms.Timer(this.components);
             this.pbProgress = new Syncfusion.Windows.Forms.Tools.ProgressBarAdv();
+            this.eCancel = new System.Windows.Forms.Button();
             ((System.ComponentModel.ISupportInitialize)(this.pbProgress)).BeginInit();
             this.SuspendLayout();
             // 
@@ -194,12 +196,22 @@ namespace GaldaLor.eSOW
             this.pbProgress.WaitingGradientInterval = 70;
             this.pbProgress.WaitingGradientWidth = 100;
             // 
+            // eCancel
+            // 
+            this.eCancel.Location = new System.Drawing.Point(240, 114);
+            this.eCancel.Name = "eCancel";
+            this.eCancel.Size = new System.Drawing.Size(75, 23);
+            this.eCancel.TabIndex = 6;
+            this.eCancel.Text = "Cancel";
+            this.eCancel.Click += new System.EventHandler(this.eCancel_Click);
+            // 
             // ShowProgress
             // 
             this.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None;
             this.BackColor = System.Drawing.SystemColors.Control;
-            this.ClientSize = new System.Drawing.Size(327, 114);
+            this.ClientSize = new System.Drawing.Size(327, 146);
             this.ControlBox = false;
+            this.Controls.Add(this.eCancel);
             this.Controls.Add(this.pbProgress);
             this.Controls.Add(this.label1);
             this.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog;

@@ -70,6 +70,30 @@ Public Class PortfolioTests
     End Sub
 
     ''' <summary>
+    ''' The wait dialog shown while a project opens from My Portfolio: its Cancel button, which its
+    ''' message filter lets through, stops the work that polls it.
+    ''' </summary>
+    <Fact>
+    Public Sub CancelOnTheWaitDialogStopsTheOpening()
+        OnUi(Sub()
+                 Dim owner As New Form()
+                 Dim pf As New ShowProgress()
+                 Try
+                     pf.SetupAndShow(owner, "Please wait while Project Data is loading...")
+                     Threading.Thread.Sleep(600)
+                     pf.ShowInProgress(0.3)
+                     Dim btn As Button = pf.Controls.OfType(Of Button)().Single()
+                     Assert.False(pf.PreFilterMessage(Message.Create(btn.Handle, &H201, IntPtr.Zero, IntPtr.Zero)))
+                     btn.PerformClick()
+                     Assert.Equal("Operation canceled", Assert.Throws(Of Exception)(Sub() pf.ShowInProgress(0.4)).Message)
+                 Finally
+                     pf.Finish()
+                     owner.Dispose()
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>
     ''' The files the stand-in upload server has received (stubs/servers/serve.py keeps them in run/uploads).
     ''' </summary>
     Private Function uploads() As String()
