@@ -196,8 +196,9 @@ namespace com.galdalor.pelnevan.synergy.bootstrap
             {
                 // CompareTo is case-sensitive, so the given path must match the loaded Location
                 // exactly in case and form, such as the single-backslash join built by
-                // isFrameworkLoaded.
-                if (assem.Location.CompareTo(strPathName) == 0)
+                // isFrameworkLoaded. An in-memory (dynamic) assembly has no Location and is passed
+                // over.
+                if (!assem.IsDynamic && assem.Location.CompareTo(strPathName) == 0)
                 {
                     bIsLoaded = true;
                     break;

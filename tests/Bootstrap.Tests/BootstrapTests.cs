@@ -3,6 +3,7 @@ using System.Diagnostics;
 using System.IO;
 using System.IO.Compression;
 using System.Reflection;
+using System.Reflection.Emit;
 using System.Security.Cryptography;
 using System.Text;
 using com.galdalor.pelnevan.synergy.bootstrap;
@@ -19,6 +20,14 @@ public class BootstrapTests
         // No SynergyFramework.dll sits beside the test runner, so the load fails on that path.
         FileNotFoundException ex = Assert.Throws<FileNotFoundException>(() => FrameworkUtil.Instance.Framework);
         Assert.Equal(Path.Combine(strEntryDir, "SynergyFramework.dll"), ex.FileName);
+    }
+
+    [Fact]
+    public void LoadedCheckPassesOverInMemoryAssemblies()
+    {
+        AppDomain.CurrentDomain.DefineDynamicAssembly(new AssemblyName("InMemory"), AssemblyBuilderAccess.Run);
+        Assert.False(AssemblyUtil.Instance.isFrameworkLoaded());
+        Assert.True(AssemblyUtil.Instance.isAssemblyLoaded(typeof(AssemblyUtil).Assembly.Location));
     }
 
     [Fact]
