@@ -228,8 +228,8 @@ namespace com.galdalor.pelnevan.synergy.plugin.util.aspose {
                                     pnew.Portions.Add(portNew);
                                 }
                                 // The placeholder paragraph is removed only after all inserts, which
-                                // all go after it, so index i still points at it; returning at once means the loops
-                                // never continue over the collections just changed.
+                                // all go after it, so index i still points at it; returning at once
+                                // means the loops never continue over the collections just changed.
                                 frame.Paragraphs.RemoveAt(i);
                                 return true;
                             }
