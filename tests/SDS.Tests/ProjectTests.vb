@@ -124,7 +124,7 @@ Public Class ProjectTests
              End Sub)
         SDS_Globals.ASPEN_Settings("OptionAutoSaveProjectIntervals") = 0
         Dim auto As New AutoSaveProject()
-        auto.AutoSave(proj)
+        OnUi(Sub() auto.AutoSave(proj))
         Try
             Threading.Thread.Sleep(500)
             Assert.False(File.Exists(strCopy))
