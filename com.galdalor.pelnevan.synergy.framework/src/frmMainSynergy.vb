@@ -226,10 +226,11 @@ Public Class frmMainSynergy
             bDirValidation = False
             ' An open portfolio is closed first, as Close does (its unsaved changes are offered for
             ' saving), so ShowMyPortfolio below loads the new file instead of keeping the old tree.
-            ' Cancelling that question cancels New.
+            ' Cancelling that question cancels New; otherwise the lines below act on the new window.
             If modCommon.CounterProject > 0 Then
                 myPortfolioProject.Close()
                 If Not myPortfolioProject.IsDisposed Then Return
+                myPortfolioProject = frmProjects.Instance
             End If
             ' Tag and title are updated before the file is written; ShowMyPortfolio sets them
             ' again when it loads the file.
