@@ -775,6 +775,7 @@ namespace GaldaLor.eSOW.Manager
                 drExpense.expense_name = strExpenseName;
                 drExpense.description = strDescription;
                 drExpense.reason = strReason;
+                drExpense.expense_total = strExpenseTotal;
                 drExpense.AcceptChanges();
                 isSaved = true;
             }

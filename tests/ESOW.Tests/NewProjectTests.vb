@@ -223,6 +223,13 @@ Public Class NewProjectTests
     End Sub
 
     <Fact>
+    Public Sub SavedExpenseKeepsItsTotal()
+        Dim financials As New Manager.FinancialsManager()
+        Assert.True(financials.SaveExpense(-1, "2", "Hardware", "Rails", "Mounting", "40"))
+        Assert.Equal("40", financials.FinancialInfo.projectexpense.Single().expense_total)
+    End Sub
+
+    <Fact>
     Public Sub NewProjectShowsTheNewLabourCostsInTheLabourGrids()
         OnUi(Sub()
                  Dim frm As MainForm = OpenEsow()
