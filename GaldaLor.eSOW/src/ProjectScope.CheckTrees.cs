@@ -246,9 +246,7 @@ namespace GaldaLor.eSOW
                             {
                                 // With no search text, every zero-level ad-hoc row whose
                                 // task_id_copy equals this task's id is appended under the task
-                                // node. This branch attaches no ancestors, so these rows show
-                                // under a task that a regular sub-task has already placed in the
-                                // tree.
+                                // node, and the task chain is attached as for a regular sub-task.
                                 wbs.subtaskDataTable SubTaskDT = _managerClass.Wbs_Manager.AdHocSubTaskDT;
 
                                 foreach (wbs.subtaskRow adHocSubTaskRow in SubTaskDT)
@@ -266,6 +264,9 @@ namespace GaldaLor.eSOW
                                         
                                         AddWBSComponent(adhocSubTaskNode, adHocSubTaskRow.id, Enumerations.ScopeItemSource.AdminTaskAdHocSubTask);
                                         TaskNode.Nodes.Add(adhocSubTaskNode);
+                                        if (TaskNode.Parent == null) ServiceNode.Nodes.Add(TaskNode);
+                                        if (ServiceNode.Parent == null) CategoryNode.Nodes.Add(ServiceNode);
+                                        if (CategoryNode.Parent == null) treeViewWbs.Nodes.Add(CategoryNode);
                                         adHocSubTaskRow.ui_ref = CategoryNode.Index + "," + ServiceNode.Index + "," + TaskNode.Index + "," + adhocSubTaskNode.Index;
                                     }
                                 }

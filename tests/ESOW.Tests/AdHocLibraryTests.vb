@@ -38,6 +38,28 @@ Public Class AdHocLibraryTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ZeroLevelSubTaskShowsUnderATaskWithNoOtherSubTasks()
+        OnUi(Sub()
+                 Dim frm As MainForm = OpenEsow()
+                 ShowTab(frm, "tbPagePrjScope")
+                 Dim scope As ProjectScope = Member(frm, "ucProjectScope")
+                 ' A catalogue task with no subtasks of its own, and a zero-level subtask kept for it in the library.
+                 Dim wbsManager As Manager.WBSManager = frm._managerClass.Wbs_Manager
+                 Dim task As Schema.wbs.taskRow = wbsManager.WBSDS.task.NewtaskRow()
+                 task.id = "29" : task.service_Id = "11" : task.name = "Handover"
+                 wbsManager.WBSDS.task.AddtaskRow(task)
+                 Dim row As Schema.wbs.subtaskRow = wbsManager.AdHocSubTaskDT.NewsubtaskRow()
+                 row.id = "z1" : row.name = "Sign-off" : row.task_id_copy = "29" : row.isZeroLevel = "true"
+                 wbsManager.AdHocSubTaskDT.Rows.Add(row)
+                 Invoke(scope, "PopulateTasksTreeView")
+                 Dim tree As Syncfusion.Windows.Forms.Tools.TreeViewAdv = Find(Of Syncfusion.Windows.Forms.Tools.TreeViewAdv)(scope, "treeViewWbs")
+                 Dim at As Integer() = row.ui_ref.Split(","c).Select(Function(i) CInt(i)).ToArray()
+                 Assert.Equal("Sign-off", tree.Nodes(at(0)).Nodes(at(1)).Nodes(at(2)).Nodes(at(3)).Text)
+                 frm.Close()
+             End Sub)
+    End Sub
+
     Private Sub AddToLibrary(ByVal scope As ProjectScope, ByVal strName As String)
         CType(Member(scope, "addAdhocSubTask"), ToolStripItem).PerformClick()
         Find(Of TextBox)(scope, "txtName").Text = strName
