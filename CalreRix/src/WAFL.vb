@@ -554,7 +554,7 @@ Public Module WAFL
                                ByVal SnapReserve As Double, _
                                ByVal SyncMirrored As Boolean, _
                                ByVal filerDS As FilerDataSet, _
-                               Optional ByVal unit As String = "MB", Optional ByVal includeParityDisks As Boolean = True) As UInteger
+                               Optional ByVal unit As String = "MB", Optional ByVal includeParityDisks As Boolean = True) As ULong
         Dim usableSizeMB1 As Integer = 0
         Dim maxNumDisk1 As Long
         Dim numRGs As UInteger = 0
@@ -627,7 +627,7 @@ Public Module WAFL
             ' converted to UInteger.
             Select Case unit
                 Case "KB"
-                    Return CType((usableSize * 1024), UInteger)
+                    Return CType((usableSize * 1024), ULong)
                 Case "MB"
                     Return CType(usableSize, UInteger)
                 Case "GB"

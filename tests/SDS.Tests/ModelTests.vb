@@ -57,6 +57,8 @@ Public Class ModelTests
                  Assert.Equal(9245048UI, WAFL.CalculateDisksUsableSize("450SAS15K", 28, 16, "RAID-DP", 0, False, ds, "MB"))
                  Assert.Equal(4622524UI, WAFL.CalculateDisksUsableSize("450SAS15K", 28, 16, "RAID-DP", 0, True, ds, "MB"))
                  Assert.Equal(0UI, WAFL.CalculateDisksUsableSize("NOSUCHDISK", 28, 16, "RAID-DP", 0, False, ds, "MB"))
+                 ' In KB the same 28 disks pass 4 TB: 9245048 * 1024 KB.
+                 Assert.Equal(9466929152UL, WAFL.CalculateDisksUsableSize("450SAS15K", 28, 16, "RAID-DP", 0, False, ds, "KB"))
                  ' A model missing from the catalogue gets the default 100 TB aggregate limit and no ONTAP releases.
                  Assert.Equal(104857600L, WAFL.getMaxAggrMBSize("8.1", "NOSUCHMODEL", SDS_Globals.AggregateType.Aggr64Bit))
                  Assert.Equal(0, SynergyDataManager.getInstance.getOSbyModel("NOSUCHMODEL").Count)
