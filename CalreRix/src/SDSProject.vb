@@ -114,7 +114,12 @@ Public Class SDSProject
         DataSet_Fixes.DoDataSetFixes(FilerDS, plugin)
 
         'Now save the project file so it is updated and hopefully improved :)
-        Save_Project_File(filename)
+        ' A file that cannot be written back, a read-only or locked one, still opens.
+        Try
+            Save_Project_File(filename)
+        Catch ex As Exception
+
+        End Try
 
         Try
             ' Turning constraints back on checks every row at once and throws if any row breaks a
@@ -193,7 +198,12 @@ Public Class SDSProject
             ' The path is the directory from GenerateSaveDirStandAlone followed by the file name
             ' from GenerateSaveFileName; both take CustomerName and ProjectName, so they follow
             ' those properties' fallbacks.
-            Save_Project_File(ASPEN_Util.GenerateSaveDirStandAlone(CustomerName, ProjectName) & ASPEN_Util.GenerateSaveFileName("", CustomerName, ProjectName, ""))
+            ' A copy that cannot be written there does not stop the load.
+            Try
+                Save_Project_File(ASPEN_Util.GenerateSaveDirStandAlone(CustomerName, ProjectName) & ASPEN_Util.GenerateSaveFileName("", CustomerName, ProjectName, ""))
+            Catch ex As Exception
+
+            End Try
         End If
 
         Me.initializing = False
@@ -480,8 +490,8 @@ Public Class SDSProject
 
     ''' <summary>
     ''' Creates the target folder if needed, copies an existing file aside with MakeBackupCopy
-    ''' before overwriting it, then writes the dataset as XML. Every exception is caught and
-    ''' dropped, so callers get no sign that the write did not happen.
+    ''' before overwriting it, then writes the dataset as XML. A failure to write throws, so the
+    ''' caller does not go on as if the project were saved.
     ''' </summary>
     Public Sub Save_Project_File(ByVal filename As String)
 
@@ -493,7 +503,7 @@ Public Class SDSProject
 
             FilerDS.WriteXml(ASPEN_Util.FixFileName(filename))
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub

@@ -56,6 +56,19 @@ Public Class ProjectTests
     End Sub
 
     <Fact>
+    Public Sub ASaveThatCannotBeWrittenFails()
+        OnUi(Sub()
+                 Dim proj As SDSProject = NewProject("Acme", "Unwritable")
+                 Dim strFile As String = SaveFile(proj)
+                 ' A file stands where the project's folder would be.
+                 Dim strFolder As String = Path.GetDirectoryName(ASPEN_Util.FixFileName(strFile))
+                 Directory.CreateDirectory(Path.GetDirectoryName(strFolder))
+                 File.WriteAllText(strFolder, "")
+                 Assert.ThrowsAny(Of IOException)(Sub() proj.Save_Project_File(strFile))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OldProjectIsUpgradedOnLoad()
         OnUi(Sub()
                  Dim old As SDSProject = NewProject("Acme", "Old", bOldFormat:=True)
