@@ -335,17 +335,15 @@ Partial Public Class UserControl_DiskShelves_v3
     End Sub
 
     ''' <summary>
-    ''' Runs as a FilerPort row is being deleted and rebuilds the init-port tree of the controller
-    ''' that owns it. Rows of any filer other than the primary or the partner change neither tree.
+    ''' Runs once a FilerPort row has been deleted and rebuilds the init-port trees of the primary
+    ''' and, when there is one, the partner, as after a stack is deleted. The row is gone from both
+    ''' trees then; its FilerID can no longer be read (a row never accepted is detached).
     ''' </summary>
-    Private Sub myFilerPortTable_FilerPortRowDeleting(sender As Object, e As FilerDataSet.FilerPortRowChangeEvent) Handles myFilerPortTable.FilerPortRowDeleting
+    Private Sub myFilerPortTable_FilerPortRowDeleted(sender As Object, e As FilerDataSet.FilerPortRowChangeEvent) Handles myFilerPortTable.FilerPortRowDeleted
 
-        ' The primary and partner trees are filled separately, so only the tree of the owning
-        ' filer is rebuilt.
-        If e.Row.FilerID = primaryID Then
-            populateInitPort(primaryID, TreeViewAdv_PrimaryInitPorts)
+        populateInitPort(primaryID, TreeViewAdv_PrimaryInitPorts)
 
-        ElseIf e.Row.FilerID = partnerID Then
+        If partnerID > -1 Then
             populateInitPort(partnerID, TreeViewAdv_PartnerInitPorts)
 
         End If

@@ -192,4 +192,29 @@ Public Class ShelfTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub DeletedInitiatorPortLeavesTheShelfEditorsPortTree()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     NewDesign(window, "ShelfPorts")
+                     AddCluster(window, "fas1", "fas2")
+                     Dim shelfTree As Control = Find(Of Control)(window, "UserControl_DiskShelfTree1")
+                     Dim tree As TreeViewAdv = Find(Of TreeViewAdv)(shelfTree, "TreeViewAdv1")
+                     tree.SelectedNode = tree.Nodes(0)
+                     Invoke(shelfTree, "AddStackHandler", Nothing, EventArgs.Empty)
+                     Dim ports As TreeViewAdv = Find(Of TreeViewAdv)(Find(Of Control)(window, "UserControl_DiskShelves_v31"), "TreeViewAdv_PrimaryInitPorts")
+                     Dim ds As FilerDataSet = Design(window).FilerDS
+                     Dim port As FilerDataSet.FilerPortRow = CType(ds.FilerPort.Select("PortMode = 'Initiator' AND FilerID = " & ds.Filer.Single(Function(f) f.Hostname = "fas1").FilerID)(0), FilerDataSet.FilerPortRow)
+                     Dim label As String = port.PortName & " - Empty"
+                     Assert.Contains(label, Texts(ports.Nodes))
+                     ' The port's row deleted, as when its card is taken out, leaves the tree.
+                     port.Delete()
+                     Assert.DoesNotContain(label, Texts(ports.Nodes))
+                 Finally
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
 End Class
