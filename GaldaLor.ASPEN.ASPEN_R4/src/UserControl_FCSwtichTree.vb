@@ -320,8 +320,8 @@ Private Function isDroppable(ByVal destTreeview As TreeViewAdv, ByVal srcNode As
 ''' <summary>
 ''' Builds a new context menu on each right-button release, and only when at least one storage
 ''' system exists. Empty space is treated as a node of type Error with ID 0, which offers "Add
-''' Switch". The menu handlers then act on TreeViewAdv1.SelectedNode, not on the node found
-''' here.
+''' Switch". A right-clicked node is made the selected one, so the menu handlers, which act on
+''' TreeViewAdv1.SelectedNode, act on it.
 ''' </summary>
 Private Sub TreeViewAdv_Hosts_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv1.MouseUp
 
@@ -340,6 +340,9 @@ Private Sub TreeViewAdv_Hosts_MouseUp(ByVal sender As Object, ByVal e As System.
                ' The node's Tag must hold a TreeUtils.NodeInfo, whose Type picks the menu
                ' entries.
                targetInfo = CType(targetNode.Tag, TreeUtils.NodeInfo)
+               If Not targetNode.Equals(Me.TreeViewAdv1.SelectedNode) Then
+                   Me.TreeViewAdv1.SelectedNode = targetNode
+               End If
            End If
            Dim ScreenPoint As Point = Me.TreeViewAdv1.PointToScreen(pointClickedInTree)
 
@@ -372,10 +375,10 @@ Private Sub TreeViewAdv_Hosts_MouseUp(ByVal sender As Object, ByVal e As System.
                    oMenu.MenuItems.Add("Clear Port", AddressOf ClearPortHandler)
                Case Else
                    ' Every node except a port gets a separator. Rename, Delete and Expand All
-                   ' follow only when the table holds at least one switch, and modules get no
-                   ' Rename.
+                   ' follow only when the table holds at least one switch and a node was
+                   ' right-clicked, and modules get no Rename.
                    oMenu.MenuItems.Add("-")
-                   If FilerDS.FCSwitch.Rows.Count > 0 Then
+                   If FilerDS.FCSwitch.Rows.Count > 0 AndAlso targetNode IsNot Nothing Then
                        If targetInfo.Type <> NodeType.SwitchModule Then
                            oMenu.MenuItems.Add("Rename", AddressOf RenameNodeHandler)
                        End If

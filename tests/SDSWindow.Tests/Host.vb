@@ -322,6 +322,42 @@ Friend Module Host
     End Function
 
     ''' <summary>
+    ''' A right click on the node (Nothing: below the nodes), the button pressed and released over it; the menu
+    ''' the tree then shows is closed, and its item of that text (if one is named) clicked. The menu's item texts.
+    ''' </summary>
+    Public Function RightClick(ByVal tree As TreeViewAdv, ByVal node As TreeNodeAdv, ByVal item As String) As String()
+        Dim at As Point = If(node Is Nothing, New Point(2, tree.ClientSize.Height - 2), Middle(tree, node))
+        Dim shown As Menu = Nothing
+        Dim tmr As New Windows.Forms.Timer With {.Interval = 50}
+        ' Mono shows a context menu in a loop of its own until the menu's window hides.
+        AddHandler tmr.Tick, Sub()
+                                 Dim popup As Control = MenuWindow()
+                                 If popup Is Nothing Then Return
+                                 tmr.Stop()
+                                 shown = CType(popup.GetType().GetField("menu", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(popup), Menu)
+                                 popup.Hide()
+                             End Sub
+        tmr.Start()
+        Invoke(tree, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, at.X, at.Y, 0))
+        Invoke(tree, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, at.X, at.Y, 0))
+        tmr.Dispose()
+        Dim items As MenuItem() = shown.MenuItems.Cast(Of MenuItem).ToArray()
+        If item IsNot Nothing Then items.Single(Function(i) i.Text = item).PerformClick()
+        Return items.Select(Function(i) i.Text).ToArray()
+    End Function
+
+    ''' <summary>The shown window of a context menu, among Mono's windows (its Hwnd table).</summary>
+    Private Function MenuWindow() As Control
+        Dim hwnd As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.Hwnd")
+        Dim windows As Hashtable = CType(hwnd.GetField("windows", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Hashtable)
+        For Each w As Object In windows.Values.Cast(Of Object).ToArray()
+            Dim c As Control = Control.FromHandle(CType(hwnd.GetProperty("Handle").GetValue(w), IntPtr))
+            If c IsNot Nothing AndAlso c.GetType().Name = "PopUpWindow" AndAlso c.Visible Then Return c
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' A node dragged onto a node of a tree whose drag handlers read where the mouse is: the pointer is put
     ''' on the target's middle, the tree's DragOver and DragDrop get the node. The effect DragOver chose.
     ''' </summary>

@@ -155,4 +155,37 @@ Public Class NetworkTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub DeleteOnASwitchsMenuDeletesThatSwitch()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     NewDesign(window, "SwitchDelete")
+                     AddCluster(window, "fas1", "fas2")
+                     Dim fc As UserControl_FCSwitch = ShowEditor(Of UserControl_FCSwitch)(window, "UserControl_FCSwitch1")
+                     Dim switchTree As Control = Find(Of Control)(fc, "UserControl_FCSwtichTree1")
+                     Dim models As ComboBoxAdv = Find(Of ComboBoxAdv)(fc, "ComboBoxAdv_SwitchModel")
+                     For Each name As String In {"sw1", "sw2"}
+                         Invoke(switchTree, "AddSwitchMenuHandler", Nothing, EventArgs.Empty)
+                         fc.SwitchName = name
+                         models.SelectedIndex = models.FindStringExact("Brocade BR300")
+                         Find(Of Button)(fc, "Button_AddSwitch").PerformClick()
+                     Next
+                     Dim tree As TreeViewAdv = Find(Of TreeViewAdv)(switchTree, "TreeViewAdv1")
+                     tree.SelectedNode = tree.Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text.StartsWith("sw1"))
+                     ' With sw1 selected, Delete on sw2's menu deletes sw2.
+                     Answers("Delete FC Switch") = Sub(f) f.DialogResult = DialogResult.Yes
+                     RightClick(tree, tree.Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text.StartsWith("sw2")), "Delete")
+                     Dim ds As FilerDataSet = Design(window).FilerDS
+                     Assert.Equal({"sw1"}, ds.FCSwitch.Select(Function(s) s.Name))
+                     Assert.Equal({"sw1 (Brocade BR300)"}, Texts(tree.Nodes))
+                     ' Below the nodes the menu has no Delete, which would act on sw1.
+                     Assert.DoesNotContain("Delete", RightClick(tree, Nothing, Nothing))
+                 Finally
+                     Answers.Remove("Delete FC Switch")
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
 End Class

@@ -6,7 +6,8 @@ using System.Windows.Forms;
 namespace Syncfusion.Windows.Forms.Tools
 {
     /// <summary>
-    /// A right click selects the node under the mouse and raises ShowContextMenu with the screen point.
+    /// A right click leaves the selection as it is (the library keeps the clicked node apart, as RMouseDownNode)
+    /// and raises ShowContextMenu with the screen point.
     /// AfterInteractiveChecks follows every change of a node's check box. BeforeExpand and BeforeCollapse
     /// may cancel; a drag hands ItemDrag the selected nodes as an array. Label editing (LabelEdit, BeginEdit)
     /// raises BeforeEdit, then NodeEditorValidateString and NodeEditorValidating, which may refuse the label
@@ -226,12 +227,6 @@ namespace Syncfusion.Windows.Forms.Tools
         public void BeginInit() { }
 
         public void EndInit() { }
-
-        protected override void OnMouseDown(MouseEventArgs e)
-        {
-            if (e.Button == MouseButtons.Right && GetNodeAt(e.Location) is TreeNode node) base.SelectedNode = node;
-            base.OnMouseDown(e);
-        }
 
         protected override void OnMouseUp(MouseEventArgs e)
         {
