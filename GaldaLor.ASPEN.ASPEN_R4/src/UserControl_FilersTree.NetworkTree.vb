@@ -223,7 +223,7 @@ Partial Public Class UserControl_FilersTree
                     ' keeping it in the Deleted state.
                     FilerDS.VIF.AcceptChanges()
                     currentNode.Remove()
-                Case SDS_Globals.NodeType.NetworkVlanPort
+                Case SDS_Globals.NodeType.NetworkVlanPort, SDS_Globals.NodeType.NetworkVIFVlanPort
                     niRow = FilerDS.NetworkInterface.FindByIfaceID(nodeID)
                     ' Unlike the VIF branch, no AcceptChanges follows, so the interface row stays
                     ' in the Deleted state in the table.

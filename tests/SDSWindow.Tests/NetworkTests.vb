@@ -188,4 +188,34 @@ Public Class NetworkTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub VlanOnAVifIsDeletedFromItsNode()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     NewDesign(window, "VifVlanDelete")
+                     AddCluster(window, "fas1", "fas2")
+                     ' A VLAN on a VIF as a saved design holds it (a VIF VLAN port), shown in the VIF.
+                     Dim filers As Control = Find(Of Control)(window, "UserControl_FilersTree1")
+                     Dim net As TreeViewAdv = Find(Of TreeViewAdv)(filers, "TreeViewAdv_Network")
+                     Answers("Add VIF") = Sub(f)
+                                              Find(Of TextBox)(f, "TextBox_VIFName").Text = "vif1"
+                                              Find(Of Button)(f, "OK_Button").PerformClick()
+                                          End Sub
+                     net.SelectedNode = NodeAt(net, "fas1")
+                     Invoke(filers, "MenuHandler_Add_VIF", Nothing, EventArgs.Empty)
+                     Dim ds As FilerDataSet = Design(window).FilerDS
+                     Dim vif As FilerDataSet.VIFRow = ds.VIF.Single()
+                     ds.NetworkInterface.AddNetworkInterfaceRow(vif.FilerRow, "vif1-12", ds.IPSpace.FindByIPSpaceID(vif.IPSpaceID), "", "", vif, "", 12, NodeType.NetworkVIFVlanPort)
+                     Answers("Delete Other") = Sub(f) f.DialogResult = DialogResult.Yes
+                     RightClick(net, NodeAt(net, "fas1", "default-ipspace", "vif1", "vif1-12"), "Delete")
+                     Assert.Empty(ds.NetworkInterface.Select("Name = 'vif1-12'"))
+                     Assert.Empty(NodeAt(net, "fas1", "default-ipspace", "vif1").Nodes)
+                 Finally
+                     Answers.Remove("Delete Other")
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
 End Class
