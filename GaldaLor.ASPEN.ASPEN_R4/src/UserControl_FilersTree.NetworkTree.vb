@@ -54,7 +54,8 @@ Partial Public Class UserControl_FilersTree
 
     ''' <summary>
     ''' Builds a new context menu on each right-click, but only once the StorageSystem table has a
-    ''' row; other buttons and an empty data set show nothing.
+    ''' row; other buttons and an empty data set show nothing. A right-clicked node is made the
+    ''' selected one, so the menu handlers, which act on the selected node, act on it.
     ''' </summary>
     Private Sub TreeViewAdv_Network_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv_Network.MouseUp
         Dim menu_NetTree As System.Windows.Forms.ContextMenu
@@ -71,6 +72,9 @@ Partial Public Class UserControl_FilersTree
                 ni = New TreeUtils.NodeInfo(SDS_Globals.NodeType.VoidNode, 0)
             Else
                 ni = CType(tn.Tag, TreeUtils.NodeInfo)
+                If Not tn.Equals(TreeViewAdv_Network.SelectedNode) Then
+                    TreeViewAdv_Network.SelectedNode = tn
+                End If
             End If
             ' The click point is relative to the tree, but the menu is shown relative to this
             ' control, so it goes to screen coordinates and back to this control's client
@@ -166,8 +170,8 @@ Partial Public Class UserControl_FilersTree
     End Sub
 
     ''' <summary>
-    ''' Expands the whole subtree of the selected node; the right-click does not change the
-    ''' selection, so this acts on whatever node was selected beforehand.
+    ''' Expands the whole subtree of the selected node: the right-clicked node, or the node selected
+    ''' beforehand when the right-click was on empty space.
     ''' </summary>
     Public Sub NetworkExpandAllBelow(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim current_node As Syncfusion.Windows.Forms.Tools.TreeNodeAdv = TreeViewAdv_Network.SelectedNode

@@ -189,6 +189,28 @@ Public Class NetworkTests
     End Sub
 
     <Fact>
+    Public Sub VlanIsAddedOnTheRightClickedPort()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     NewDesign(window, "VlanMenu")
+                     AddCluster(window, "fas1", "fas2")
+                     Dim net As TreeViewAdv = Find(Of TreeViewAdv)(window, "TreeViewAdv_Network")
+                     net.SelectedNode = NodeAt(net, "fas1", "default-ipspace", "e0b")
+                     Answers("VLAN ID") = Sub(f)
+                                              f.Controls.OfType(Of TextBox).First().Text = "12"
+                                              f.AcceptButton.PerformClick()
+                                          End Sub
+                     RightClick(net, NodeAt(net, "fas1", "default-ipspace", "e0a"), "Add VLAN Tagged Interface")
+                     Assert.Equal({"e0a-12"}, Design(window).FilerDS.NetworkInterface.Select("VLANTag = 12").Select(Function(i) i("Name")))
+                 Finally
+                     Answers.Remove("VLAN ID")
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub VlanOnAVifIsDeletedFromItsNode()
         OnUi(Sub()
                  Dim window As frmMain = StartWindow()
