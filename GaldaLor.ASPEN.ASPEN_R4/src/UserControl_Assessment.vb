@@ -584,7 +584,8 @@ Public Class UserControl_Assessment
 
     ''' <summary>
     ''' Builds a fresh context menu on each right click, with items chosen by the type stored in the
-    ''' node's Tag; clicking empty space offers Add Application.
+    ''' node's Tag; clicking empty space offers Add Application. A right-clicked node is made the
+    ''' selected one, so the menu handlers, which act on the selected node, act on it.
     ''' </summary>
     Private Sub TreeViewAdv1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv1.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Right Then
@@ -600,6 +601,9 @@ Public Class UserControl_Assessment
                 cm.MenuItems.Add("Add Application", AddressOf Me.add_app_via_menu_handler)
             Else
                 ni = CType(n.Tag, TreeUtils.NodeInfo)
+                If Not n.Equals(Me.TreeViewAdv1.SelectedNode) Then
+                    Me.TreeViewAdv1.SelectedNode = n
+                End If
                 Select Case ni.Type
                     Case APP
                         cm.MenuItems.Add("Expand All", AddressOf Me.ExpandAll)

@@ -851,14 +851,17 @@ Public Class UserControl_CIFS
                 mytag = New TreeUtils.NodeInfo(NodeType.Others, 0)
             Else
                 mytag = CType(myNode.Tag, TreeUtils.NodeInfo)
+                If Not myNode.Equals(TreeViewAdv_CIFS.SelectedNode) Then
+                    TreeViewAdv_CIFS.SelectedNode = myNode
+                End If
             End If
             ' The point is converted from tree coordinates to this control's coordinates because
             ' the menu is shown relative to Me.
             Dim p As Point = TreeViewAdv_CIFS.PointToScreen(myPoint)
             Dim myp As Point = Me.PointToClient(p)
             rmbMenu.MenuItems.Clear()
-            ' The menu handlers read TreeViewAdv_CIFS.SelectedNode rather than the node found
-            ' here.
+            ' The menu handlers read TreeViewAdv_CIFS.SelectedNode, which the right-click on a
+            ' node set to it.
             Select Case mytag.Type
                 Case NodeType.Filer
                     rmbMenu.MenuItems.Add("Add Share", AddressOf Me.add_share_via_menu_handler)

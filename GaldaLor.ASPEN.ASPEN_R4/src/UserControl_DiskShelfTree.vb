@@ -336,7 +336,8 @@ Public Class UserControl_DiskShelfTree
     ''' Builds a new context menu on every right click, with items chosen by the type of the clicked
     ''' node. Clicking empty space gives NodeInfo(Unassigned, 0), which matches no case and shows an
     ''' empty menu. Stack and system items need exactly one selected node because their handlers
-    ''' read SelectedNode.
+    ''' read SelectedNode. A right-clicked node outside the selection is made the selected one, so
+    ''' the handlers act on it; one inside keeps the selection.
     ''' </summary>
     Private Sub TreeViewAdv_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv1.MouseUp
         If e.Button = MouseButtons.Right Then
@@ -348,6 +349,9 @@ Public Class UserControl_DiskShelfTree
                 ni = New TreeUtils.NodeInfo(SDS_Globals.NodeType.Unassigned, 0)
             Else
                 ni = CType(selNode.Tag, TreeUtils.NodeInfo)
+                If Not Me.TreeViewAdv1.SelectedNodes.Contains(selNode) Then
+                    Me.TreeViewAdv1.SelectedNode = selNode
+                End If
             End If
 
             ' The click point is relative to the tree, but the menu is shown on Me, so it goes

@@ -191,6 +191,9 @@ Partial Public Class UserControl_DiskShelves_v2
             ' Find the current node
             ClickPoint = New Point(e.X, e.Y)
             Node = sender_tree.GetNodeAtPoint(ClickPoint)
+            If Node IsNot Nothing AndAlso Not Node.Equals(sender_tree.SelectedNode) Then
+                sender_tree.SelectedNode = Node
+            End If
 
             ' The click point is relative to the tree, but the menu is shown relative to this
             ' control, so it goes to screen coordinates and back into this control's client

@@ -771,7 +771,8 @@ Partial Public Class UserControl_DiskShelves_v3
 
     ''' <summary>
     ''' A right click on any of the four port trees opens a one-item context menu. The item's
-    ''' handler is chosen by the tree's name. Other mouse buttons do nothing.
+    ''' handler is chosen by the tree's name and acts on the tree's selected node, which a right
+    ''' click on a node sets to it. Other mouse buttons do nothing.
     ''' </summary>
     Private Sub TreeViewAdv_PrimaryInitPorts_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles TreeViewAdv_PrimaryInitPorts.MouseUp, TreeViewAdv_PartnerInitPorts.MouseUp, TreeViewAdv_SwitchPorts_A.MouseUp, TreeViewAdv_SwitchPorts_B.MouseUp
         Dim tree As TreeViewAdv = TryCast(sender, Syncfusion.Windows.Forms.Tools.TreeViewAdv)
@@ -785,6 +786,9 @@ Partial Public Class UserControl_DiskShelves_v3
             Dim nodeDiskshelf As TreeNodeAdv
             Dim clickPoint As New Point(e.X, e.Y)
             nodeDiskshelf = tree.GetNodeAtPoint(clickPoint)
+            If nodeDiskshelf IsNot Nothing AndAlso Not nodeDiskshelf.Equals(tree.SelectedNode) Then
+                tree.SelectedNode = nodeDiskshelf
+            End If
             ' The click point is converted from tree coordinates to screen coordinates, then to
             ' this control's coordinates, because the menu is shown relative to Me.
             Dim screenPT As Point = tree.PointToScreen(clickPoint)

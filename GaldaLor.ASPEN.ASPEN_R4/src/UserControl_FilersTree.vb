@@ -83,8 +83,8 @@ Partial Public Class UserControl_FilersTree
     End Sub
 
     ''' <summary>
-    ''' Menu handler that acts on the current selection, not on the right-clicked node, and does
-    ''' nothing when no node is selected.
+    ''' Menu handler that acts on the current selection: the right-clicked node, or the node selected
+    ''' beforehand when the right-click was on empty space. It does nothing when no node is selected.
     ''' </summary>
     Public Sub MultiStoreExpandAllBelow(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim myselectedNode As TreeNodeAdv = Me.TreeViewAdv_MultiStore.SelectedNode
@@ -106,7 +106,8 @@ Partial Public Class UserControl_FilersTree
 
     ''' <summary>
     ''' Right-click menus are offered only after at least one StorageSystem row exists, so an empty
-    ''' design shows no menu.
+    ''' design shows no menu. A right-clicked node is made the selected one, so the menu handlers
+    ''' that act on the selected node act on it.
     ''' </summary>
     Private Sub TreeViewAdv_MultiStore_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewAdv_MultiStore.MouseUp
         Dim tree As TreeViewAdv = TryCast(sender, TreeViewAdv)
@@ -124,6 +125,9 @@ Partial Public Class UserControl_FilersTree
             Else
                 ' Every node's Tag must hold a TreeUtils.NodeInfo, or this cast throws.
                 selectedNodeinfo = CType(selectedNode.Tag, TreeUtils.NodeInfo)
+                If Not selectedNode.Equals(Me.TreeViewAdv_MultiStore.SelectedNode) Then
+                    Me.TreeViewAdv_MultiStore.SelectedNode = selectedNode
+                End If
             End If
 
             ' The point is taken from tree client coordinates to screen coordinates and back into

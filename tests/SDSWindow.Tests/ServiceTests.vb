@@ -155,6 +155,17 @@ Public Class ServiceTests
                      ' The same volume, or its aggregate, is not taken twice.
                      Assert.Equal(DragDropEffects.None, MouseDrop(appTree, appTree.Nodes(0), volume))
                      Assert.Equal(DragDropEffects.None, MouseDrop(appTree, appTree.Nodes(0), StorageNode(window, "fas1", "aggr1")))
+
+                     ' With Oracle selected, Delete Application on another application's menu deletes that one.
+                     assessment.add_app_via_menu_handler(Nothing, EventArgs.Empty)
+                     Find(Of TextBox)(assessment, "TextBox_AppName").Text = "Exchange"
+                     Find(Of ComboBox)(assessment, "ComboBox_Protocol").SelectedItem = "NFS"
+                     Find(Of ComboBox)(assessment, "ComboBox_Unit").SelectedItem = "GiB"
+                     Find(Of NumericUpDown)(assessment, "NumericUpDown_Size").Value = 100
+                     Find(Of Button)(assessment, "Button1_Save").PerformClick()
+                     appTree.SelectedNode = appTree.Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text.StartsWith("Oracle"))
+                     RightClick(appTree, appTree.Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text.StartsWith("Exchange")), "Delete Application")
+                     Assert.Equal({"Oracle"}, ds.Application.Select(Function(a) a.AppName))
                  Finally
                      window.Close()
                  End Try

@@ -133,6 +133,30 @@ Public Class ShelfTests
     End Sub
 
     <Fact>
+    Public Sub DeleteStackOnAStacksMenuDeletesThatStack()
+        OnUi(Sub()
+                 Dim window As frmMain = StartWindow()
+                 Try
+                     NewDesign(window, "ShelfStackMenu")
+                     AddCluster(window, "fas1", "fas2")
+                     AddShelves(window, 1)
+                     AddShelves(window, 2)
+                     Dim tree As TreeViewAdv = Find(Of TreeViewAdv)(Find(Of Control)(window, "UserControl_DiskShelfTree1"), "TreeViewAdv1")
+                     Dim ds As FilerDataSet = Design(window).FilerDS
+                     ' With Stack1 selected, Delete Stack on Stack2's menu deletes Stack2 (Yes keeps its shelves).
+                     tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text.StartsWith("Stack1"))
+                     Answers("Delete Shelf Stack") = Sub(f) f.DialogResult = DialogResult.Yes
+                     RightClick(tree, tree.Nodes(0).Nodes.Cast(Of TreeNodeAdv).Single(Function(n) n.Text.StartsWith("Stack2")), "Delete Stack")
+                     Assert.Equal({1S}, ds.ShelfStack.Select(Function(s) s.StackNumber))
+                     Assert.Equal(1, ds.ShelfStack.Single().GetDiskShelfRows().Length)
+                 Finally
+                     Answers.Remove("Delete Shelf Stack")
+                     window.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub StackEditedWithACabinetThatIsNoNumberKeepsItsShelves()
         OnUi(Sub()
                  Dim window As frmMain = StartWindow()
